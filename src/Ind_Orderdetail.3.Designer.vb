@@ -1,0 +1,4 @@
+Partial Class Ind_Orderdetail
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,812 @@
+Imports MySql.Data.MySqlClient
+Imports TORVAVIK.components
+Partial Public Class Issueorder2
+    Inherits System.Windows.Forms.Form
+
+    Function loadAll() As Boolean
+        Dim cmdbc, cmdq, cmdde, cmdsi, cmdcol, cmdsh As MySqlCommand
+        Dim sqly As String
+        sqly = "select distinct(bcode) from buyer"
+        cmdbc = New MySqlCommand(sqly, con)
+
+        ' The reader is opened outside the Try, so a failing query goes to the caller. Each reader
+        ' is closed before the next ExecuteReader on con, because a Connector/NET connection
+        ' allows only one open reader at a time.
+        Dim dr As MySqlDataReader = cmdbc.ExecuteReader
+        Try
+            While dr.Read
+                txtbuyercode.Items.Add(dr.GetString(0))
+                ' Each value goes into both the drop-down and the completion list, so typed text
+                ' completes to the same choices.
+                txtbuyercode.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+        Catch ex As Exception
+        Finally
+            dr.Close()
+        End Try
+        sqly = "select distinct(quality) from quality order by quality "
+        cmdq = New MySqlCommand(sqly, con)
+
+        Dim dr1 As MySqlDataReader = cmdq.ExecuteReader
+        Try
+            While dr1.Read
+                txtquality.Items.Add(dr1.GetString(0))
+                txtquality.AutoCompleteCustomSource.Add(dr1.GetString(0))
+            End While
+            dr1.Close()
+        Catch ex As Exception
+        Finally
+            dr1.Close()
+        End Try
+
+        sqly = "select distinct(design) from design order by design "
+        cmdde = New MySqlCommand(sqly, con)
+        Dim dr2 As MySqlDataReader = cmdde.ExecuteReader
+        Try
+            While dr2.Read
+                txtdesign.Items.Add(dr2.GetString(0))
+                txtdesign.AutoCompleteCustomSource.Add(dr2.GetString(0))
+            End While
+            dr2.Close()
+        Catch ex As Exception
+        Finally
+            dr2.Close()
+        End Try
+
+        sqly = "select distinct(siz) from siz order by siz "
+        cmdsi = New MySqlCommand(sqly, con)
+        Dim dr3 As MySqlDataReader = cmdsi.ExecuteReader
+        Try
+            While dr3.Read
+                txtsize.Items.Add(dr3.GetString(0))
+                txtsize.AutoCompleteCustomSource.Add(dr3.GetString(0))
+            End While
+            dr3.Close()
+
+        Catch ex As Exception
+        Finally
+            dr3.Close()
+        End Try
+
+        sqly = "select distinct(color) from color order by color "
+        cmdcol = New MySqlCommand(sqly, con)
+        Dim dr4 As MySqlDataReader = cmdcol.ExecuteReader
+        Try
+            While dr4.Read
+                txtcolor.Items.Add(dr4.GetString(0))
+                txtcolor.AutoCompleteCustomSource.Add(dr4.GetString(0))
+            End While
+        Catch ex As Exception
+        Finally
+            dr4.Close()
+        End Try
+
+        sqly = "select distinct(shape) from shape order by shape "
+        cmdsh = New MySqlCommand(sqly, con)
+        Dim dr5 As MySqlDataReader = cmdsh.ExecuteReader
+        Try
+            While dr5.Read
+                txtshape.Items.Add(dr5.GetString(0))
+                txtshape.AutoCompleteCustomSource.Add(dr5.GetString(0))
+            End While
+            dr5.Close()
+        Catch ex As Exception
+        Finally
+            dr5.Close()
+        End Try
+    End Function
+
+
+    Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
+
+        If cbSubJobOrder.Checked = True Then Exit Sub
+        If CheckBox3.Checked = True Then Exit Sub
+
+    End Sub
+
+    Private Sub rbPcs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPcs.Click
+
+        If cbSubJobOrder.Checked = True Then Exit Sub
+        If CheckBox3.Checked = True Then Exit Sub
+
+    End Sub
+
+    Private Sub list_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles list.MouseDoubleClick
+
+
+        Dim cnt As Integer = 0
+        For i As Integer = 0 To list.Items.Count - 1
+            If list.Items(i).Selected = True Then
+                cnt = cnt + 1
+            End If
+        Next
+
+        Dim lp As Integer
+        ' The loop body is empty, so lp ends on the last selected index and the picture follows
+        ' that row. With nothing selected, lp stays 0.
+        For Each lp In list.SelectedIndices
+
+        Next
+
+        Dim qual, desg, sz As String
+
+        qual = list.Items(lp).SubItems(3).Text
+        desg = list.Items(lp).SubItems(4).Text
+        sz = list.Items(lp).SubItems(5).Text
+        qual = Trim(qual)
+        desg = Trim(desg)
+        sz = Trim(sz)
+        qual = qual.Replace("/", "@")
+
+
+        Dim strPic As String = qual + "_" + desg + "_" + sz
+        ' If no picture file exists, the previous image stays shown.
+        Try
+            PictureBox2.Image = Image.FromFile(GetImageDir() + strPic + ".img")
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If CheckBox3.Checked = True Then
+            lblOsNo.Text = "Color"
+            loadColor()
+            txtordersheet.Text = ""
+        Else
+            lblOsNo.Text = "Order No"
+            LoadOrders()
+            txtordersheet.Text = ""
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Items is cleared, but AutoCompleteCustomSource is not, so completion entries build up with
+    ''' each reload.
+    ''' </summary>
+    Function loadColor()
+        Dim cmdda As New MySqlCommand
+        Dim dr As MySqlDataReader
+        Try
+            Dim query As String
+            query = "select distinct(color) from sheetdetails  order by color"
+            cmdda = New MySqlCommand(query, con)
+            dr = cmdda.ExecuteReader()
+            txtordersheet.Items.Clear()
+            While dr.Read
+                txtordersheet.Items.Add(dr.GetString(0))
+                txtordersheet.AutoCompleteCustomSource.Add(dr.GetString(0))
+
+            End While
+            dr.Close()
+        Catch ex As Exception
+            dr.Close()
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Both id boxes are emptied first, so picking a new street never leaves ids from the previous
+    ''' street.
+    ''' </summary>
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        Try
+            txtId.Text = ""
+            txtId.Items.Clear()
+            cmbid.Text = ""
+            cmbid.Items.Clear()
+
+
+            Dim sqly As String
+
+            sqly = "select distinct(cid) from contractor where street=@street order by cid "
+
+
+            Dim cmdid As New MySqlCommand(sqly, con)
+            cmdid.Parameters.AddWithValue("@street", ComboBox1.Text)
+
+            Dim dr As MySqlDataReader
+            Try
+                dr = cmdid.ExecuteReader
+                While dr.Read
+                    ' Items keep the column's own type, while the completion source takes strings.
+                    txtId.Items.Add(dr.GetValue(0))
+                    txtId.AutoCompleteCustomSource.Add(dr.GetString(0))
+                    cmbid.Items.Add(dr.GetValue(0))
+                    cmbid.AutoCompleteCustomSource.Add(dr.GetString(0))
+                End While
+                dr.Close()
+            Catch ex As Exception
+            Finally
+                dr.Close()
+            End Try
+
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub txtBaleNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBaleNo.LostFocus
+        ' The bale number is trimmed on leaving the field, so stray spaces never reach later
+        ' lookups.
+        txtBaleNo.Text = Trim(txtBaleNo.Text)
+    End Sub
+
+    Private Sub txtcolorchg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcolorchg.TextChanged
+        For Each lp As Integer In list.SelectedIndices
+            ' Column 5 is also the column the double-click reads as size, so this edit changes
+            ' which picture is looked up.
+            list.Items(lp).SubItems(5).Text = txtcolorchg.Text
+
+        Next
+    End Sub
+
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
+    End Sub
+
+    Private Sub txtSlipNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSlipNo.TextChanged
+
+    End Sub
+
+    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
+
+    End Sub
+
+    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdays.KeyDown
+        If e.KeyCode = Keys.Enter Then
+
+            If txtdays.Text = "" Then
+                MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
+                Exit Sub
+            End If
+            ' The KeyPress filter blocks only letters, so signs and punctuation can still reach
+            ' CInt. CInt rounds a half to even: "2.5" becomes 2 and "3.5" becomes 4.
+            Dim days As Integer = CInt(txtdays.Text)
+            ' The due date is the issue date plus the day count. An issue date of 10th plus 15
+            ' days gives the 25th of the same month.
+            ddat.Value = DateAdd(DateInterval.Day, days, dt.Value)
+            btnadd.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Color wins over design, and design wins over order number. This handler and the CheckBox3
+    ''' one share this order, so toggling either box gives the same result.
+    ''' </summary>
+    Private Sub CheckBox5_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
+        If CheckBox3.Checked = True Then
+            loadColor()
+            lblOsNo.Text = "Colour"
+            txtordersheet.Text = ""
+
+        ElseIf CheckBox5.Checked = True Then
+            loddesgn()
+            lblOsNo.Text = "Design"
+
+            txtordersheet.Text = ""
+
+        Else
+            LoadOrders()
+            lblOsNo.Text = "Order NO"
+
+            txtordersheet.Text = ""
+        End If
+    End Sub
+
+    Function loddesgn()
+        Try
+            lblOsNo.Text = "Design"
+
+            txtordersheet.Items.Clear()
+            txtordersheet.Text = ""
+            Dim cmdda As New MySqlCommand
+            Dim query As String
+            query = "select distinct(design) from sheetdetails order by design"
+            cmdda = New MySqlCommand(query, con)
+            Dim dr As MySqlDataReader = cmdda.ExecuteReader()
+            While dr.Read
+                txtordersheet.Items.Add(dr.GetString(0))
+                txtordersheet.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
+
+    End Function
+
+    Private Sub CheckBox3_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
+        If CheckBox3.Checked = True Then
+            loadColor()
+            lblOsNo.Text = "Colour"
+            txtordersheet.Text = ""
+
+        ElseIf CheckBox5.Checked = True Then
+            loddesgn()
+            lblOsNo.Text = "Design"
+
+            txtordersheet.Text = ""
+
+
+        Else
+            LoadOrders()
+            lblOsNo.Text = "Order NO"
+
+            txtordersheet.Text = ""
+
+
+        End If
+    End Sub
+
+    Private Sub CheckBox6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox6.CheckedChanged
+        If CheckBox6.Checked = True Then
+            load_best_cont()
+
+            Panel11.Visible = True
+        Else
+            Panel11.Visible = False
+        End If
+    End Sub
+
+    Function load_best_cont()
+        Dim cmd, cmd1 As MySqlCommand
+        ListView1.Items.Clear()
+        cmd = New MySqlCommand
+
+        cmd1 = New MySqlCommand
+        Dim cmd2 As New MySqlCommand
+        Dim no, i As Integer
+        Dim test As Boolean
+        Dim strUnit As String
+        Dim strLocation As String
+        Dim tmpLocation As String
+        Dim var As Decimal
+        Dim locList As List(Of Integer)
+        Dim qtyList As List(Of Decimal)
+        Dim unitList As List(Of String)
+        Dim area As Decimal
+        Dim MasterPrice As Decimal = 0
+        Dim dr2 As MySqlDataReader
+        area = 0
+        strUnit = ""
+        var = 0
+        i = 0
+        no = 0
+        strLocation = ""
+        test = False
+        unitList = New List(Of String)
+        locList = New List(Of Integer)
+        qtyList = New List(Of Decimal)
+        i = 0
+        Try
+            con4.Open()
+
+            Dim sel2 As String
+            sel2 = "select distinct(id) from issueorder order by id "
+
+            cmd2 = New MySqlCommand(sel2, con4)
+            dr2 = cmd2.ExecuteReader
+
+            test = False
+            ' The outer reader stays open on con4 while each inner query runs on con. Two
+            ' connections are needed because one connection cannot hold two open readers. dr1 must
+            ' be closed before the next pass.
+            While dr2.Read
+
+                Dim sqly As String
+                sqly = "select * from issueorder where id=@id "
+                cmd = New MySqlCommand(sqly, con)
+                cmd.Parameters.AddWithValue("@id", dr2.GetString(0))
+                Dim dr1 As MySqlDataReader = cmd.ExecuteReader
+                test = False
+                While dr1.Read
+                    ' A row counts only when both CheckGreaterMonth calls hold: one against the
+                    ' fixed start text, one against today's date formatted dd/MM/yyyy. Column 2 is
+                    ' the value both calls compare.
+                    If CheckGreaterMonth("01/04/2010", dr1.GetValue(2)) = True And CheckGreaterMonth(dr1.GetValue(2), Format(Date.Today, "dd/MM/yyyy")) = True Then
+                        strUnit = dr1.GetString(6)
+                        strUnit = strUnit.Trim
+                        test = True
+
+                        If strUnit = "M" Then
+                            strUnit = "Meter"
+                        ElseIf strUnit = "F" Then
+                            strUnit = "Feet"
+                        ElseIf strUnit = "I" Then
+                            strUnit = "Inch"
+                        ElseIf strUnit = "Y" Then
+                            strUnit = "Yard"
+                        ElseIf strUnit = "P" Then
+                            ' Kept spelled as it is, because calculateArea receives this exact
+                            ' string.
+                            strUnit = "peice"
+                        End If
+
+                        no = no + dr1.GetString(3)
+                        calculateArea(dr1.GetString(10), strUnit)
+                        ' cAREA is read right after calculateArea runs for this row's column 10
+                        ' with the unit word. The result is weighted by the quantity in column 3.
+                        ' For example, cAREA 2.5 with quantity 4 adds 10.
+                        area = area + cAREA * dr1.GetString(3)
+
+
+                    End If
+                End While
+                ' Only ids with at least one qualifying row get a line. i indexes ListView rows,
+                ' so it advances only when a row is added.
+                If test = True Then
+                    ListView1.Items.Add(dr2.GetString(0))
+                    ListView1.Items(i).SubItems.Add(no)
+                    ListView1.Items(i).SubItems.Add(area)
+                    i = i + 1
+                End If
+                ' The per-id totals reset here, so each contractor's pieces and area start from
+                ' zero.
+                dr1.Close()
+                test = False
+                no = 0
+                area = 0
+                strUnit = ""
+
+
+            End While
+            dr2.Close()
+            con4.Close()
+
+
+        Catch ex As Exception
+            dr2.Close()
+            con4.Close()
+
+        End Try
+
+    End Function
+
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
+        Panel11.Visible = False
+    End Sub
+
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
+        ' Any width above 20 collapses the panel to 20; otherwise it opens to 200. The arrow text
+        ' shows which way the next click goes.
+        If Panel4.Width > 20 Then
+
+            Panel4.Width = 20
+            Button19.Text = "<"
+        Else
+            Panel4.Width = 200
+            Button19.Text = ">"
+
+        End If
+    End Sub
+
+    Private Sub txtdays_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtdays.KeyPress
+
+        If Char.IsLetter(e.KeyChar) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' btnadd.Focus() in the Enter handler makes txtdays lose focus, so this runs again and sets
+    ''' the same due date a second time. An empty field shows the message on every focus loss.
+    ''' </summary>
+    Private Sub txtdays_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdays.LostFocus
+        If txtdays.Text = "" Then
+            MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
+            Exit Sub
+        End If
+        Dim days As Integer = CInt(txtdays.Text)
+        ddat.Value = DateAdd(DateInterval.Day, days, dt.Value)
+
+        btnadd.Focus()
+    End Sub
+
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        Dim frm As New Order_and_Material_Report
+        frm.ShowDialog()
+        frm.Focus()
+
+    End Sub
+
+
+    Private Sub CheckBox10_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox10.CheckedChanged
+        If CheckBox10.Checked = True Then
+            Label34.Visible = True
+            Label35.Visible = True
+            txtnam.Visible = True
+            txtslp.Visible = True
+        Else
+            Label34.Visible = False
+            Label35.Visible = False
+            txtnam.Visible = False
+            txtslp.Visible = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A size passes if it is empty of "x", or if it has exactly one "x" and each side has at most
+    ''' one ".". "4.5x6" passes, "4x6x2" and "4..5x6" fail, and "46" passes. The empty check reads
+    ''' txtsize.Text, not strSize.
+    ''' </summary>
+    Function check_size(ByVal strSize As String) As Boolean
+        If txtsize.Text = "" Then
+            MsgBox("Please Enter Valid Size!", MsgBoxStyle.Critical, "Size Error")
+            Return False
+        End If
+        Dim bol1 As Boolean = False
+        Dim str1, str2 As String
+        For i As Integer = 1 To strSize.Length
+            If Mid(strSize, i, 1) = "x" Or Mid(strSize, i, 1) = "X" Then
+                str1 = Trim(Mid(strSize, 1, i - 1))
+                str2 = Trim(Mid(strSize, i + 1))
+                bol1 = True
+                Exit For
+
+            End If
+        Next
+        Dim cnt As Integer = 0
+        If bol1 = True Then
+
+            For j As Integer = 1 To strSize.Length
+                If Mid(strSize, j, 1) = "x" Or Mid(strSize, j, 1) = "X" Then
+                    cnt = cnt + 1
+                Else
+
+                End If
+            Next
+            If cnt > 1 Then
+                MsgBox("Please Enter Valid Size!", MsgBoxStyle.Critical, "Size Error")
+                Return False
+            End If
+            cnt = 0
+            For j As Integer = 1 To str1.Length
+                If Mid(str1, j, 1) = "." Then
+                    cnt = cnt + 1
+                End If
+            Next
+            If cnt > 1 Then
+                MsgBox("Please Enter Valid Size!", MsgBoxStyle.Critical, "Size Error")
+                Return False
+            End If
+            cnt = 0
+            For j As Integer = 1 To str2.Length
+                If Mid(str2, j, 1) = "." Then
+                    cnt = cnt + 1
+                End If
+            Next
+
+        End If
+        ' When there is no "x", cnt is still 0 here, so the size is accepted.
+        If cnt > 1 Then
+            MsgBox("Please Enter Valid Size!", MsgBoxStyle.Critical, "Size Error")
+            Return False
+        Else
+            Return True
+        End If
+
+    End Function
+
+    ''' <summary>
+    ''' Both branches open a modal form. Unchecking opens another copy of this form.
+    ''' </summary>
+    Private Sub CheckBox9_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox9.CheckedChanged
+        If CheckBox9.Checked = True Then
+            Dim frm As New Issueorder
+            frm.ShowDialog()
+            frm.Focus()
+        Else
+            Dim frm As New Issueorder2
+            frm.ShowDialog()
+            frm.Focus()
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The next piece number is the last tno the reader returns plus one. Returned tnos 1, 2, 3
+    ''' give 4. No rows, or an error while reading, gives 1. The query sets no order, so "last" is
+    ''' whatever row the server sends last.
+    ''' </summary>
+    Function cmplt_tno() As Boolean
+
+        Dim intCount As Integer
+        Dim cmd As MySqlCommand
+        intCount = 0
+        Dim i As Integer = 0
+        Dim str3 As String
+        str3 = "select distinct(tno) from sheetdetails where osno= @osno"
+
+        cmd = New MySqlCommand(str3, con)
+        cmd.Parameters.AddWithValue("@osno", txtordersheet.Text)
+        Dim dr2 As MySqlDataReader = cmd.ExecuteReader
+        Try
+            While dr2.Read
+                intCount = dr2.GetString(0)
+            End While
+            dr2.Close()
+        Catch ex As Exception
+            dr2.Close()
+            intCount = 0
+        End Try
+        txttno.Text = intCount + 1
+    End Function
+
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
+        Pnlissuorder.Visible = False
+        ' If the box was checked, clearing it raises CheckedChanged, and the Else branch opens a
+        ' new Issueorder2 dialog.
+        CheckBox9.Checked = False
+    End Sub
+
+    Private Sub txtsize_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtsize.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtshape.Focus()
+        End If
+
+    End Sub
+
+    Private Sub txtsize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtsize.KeyPress
+        ' Chr(8) is backspace. It is let through so the field can still be edited.
+        If CStr(e.KeyChar) = "X" Or CStr(e.KeyChar) = "x" Or CStr(e.KeyChar) = "." Or IsNumeric(e.KeyChar) Or CStr(e.KeyChar) = Chr(8) Then
+            e.Handled = False
+        Else
+            e.Handled = True
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' A failed check only shows a message; focus still moves on.
+    ''' </summary>
+    Private Sub txtsize_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsize.LostFocus
+        Try
+            If check_size(txtsize.Text) = False Then
+                Exit Sub
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub txtsize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsize.SelectedIndexChanged
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Enter moves along a fixed chain: quality, design, color, size, shape, dispatch, remarks,
+    ''' quantity, rate.
+    ''' </summary>
+    Private Sub txtquality_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtquality.KeyDown
+
+
+        If e.KeyCode = Keys.Enter Then
+            txtdesign.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A quality can be picked only after an order sheet is chosen. Focus is sent back to the order
+    ''' sheet field.
+    ''' </summary>
+    Private Sub txtquality_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtquality.MouseClick
+        If txtordersheet.Text = "" Then
+            txtordersheet.Focus()
+            MsgBox("Please Select Order No Field ", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+    End Sub
+
+    Private Sub txtquality_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtquality.SelectedIndexChanged
+        If txtordersheet.Text = "" Then
+            txtordersheet.Focus()
+            MsgBox("Please Select Order No Field ", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+    End Sub
+
+    Private Sub txtdesign_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdesign.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtcolor.Focus()
+        End If
+    End Sub
+
+    Private Sub txtdesign_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdesign.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub txtcolor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcolor.KeyDown
+
+
+        If e.KeyCode = Keys.Enter Then
+            txtsize.Focus()
+        End If
+
+    End Sub
+
+    Private Sub txtcolor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcolor.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub txtshape_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtshape.KeyDown
+
+
+        If e.KeyCode = Keys.Enter Then
+            cmbdispno.Focus()
+        End If
+    End Sub
+
+    Private Sub txtshape_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtshape.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub ComboBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbdispno.KeyDown
+
+        If e.KeyCode = Keys.Enter Then
+            txtremarks.Focus()
+        End If
+    End Sub
+
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbdispno.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub txtremarks_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtremarks.KeyDown
+
+        If e.KeyCode = Keys.Enter Then
+            txtqunt.Focus()
+
+        End If
+    End Sub
+
+    Private Sub txtremarks_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtremarks.TextChanged
+
+    End Sub
+
+    Private Sub txtqunt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtqunt.KeyDown
+
+
+        If e.KeyCode = Keys.Enter Then
+            txtratt.Focus()
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Only letters are blocked, so the Try in LostFocus covers other non-numeric text.
+    ''' </summary>
+    Private Sub txtqunt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtqunt.KeyPress
+
+        If Char.IsLetter(e.KeyChar) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This runs on every focus loss, so leaving the field twice adds the same quantity to endbal
+    ''' twice. If either text is not numeric, endbal keeps its old value.
+    ''' </summary>
+    Private Sub txtqunt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqunt.LostFocus
+        ' The bale and piece numbers are refreshed before the running total, so they reflect the
+        ' order sheet chosen at that moment.
+        cretBaleNo()
+        cmplt_tno()
+
+        Try
+            endbal.Text = CDbl(endbal.Text * 1) + CDbl(txtqunt.Text)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub txtqunt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtqunt.TextChanged
+
+    End Sub
+
+
+End Class

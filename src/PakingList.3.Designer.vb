@@ -1,0 +1,62 @@
+Partial Class PakingList
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ColumnHeader23 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ColumnHeader24 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents labLengthType As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader25 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panellable As System.Windows.Forms.Panel
+    Friend WithEvents lblsize As System.Windows.Forms.Label
+    Friend WithEvents lblcolor As System.Windows.Forms.Label
+    Friend WithEvents lbldsg As System.Windows.Forms.Label
+    Friend WithEvents lblqlty As System.Windows.Forms.Label
+    Friend WithEvents Onlysiz As System.Windows.Forms.CheckBox
+    Friend WithEvents chbCreateProformaInvoiceOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents cmbEURO As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbFOB As System.Windows.Forms.ComboBox
+    Friend WithEvents dtpPackingDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbOrderSheetNo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtInvoiceNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtpakno As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents byrcod As System.Windows.Forms.ComboBox
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader26 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents txtsize As System.Windows.Forms.ComboBox
+    Friend WithEvents txtcolor As System.Windows.Forms.ComboBox
+    Friend WithEvents txtdesign As System.Windows.Forms.ComboBox
+    Friend WithEvents txtquality As System.Windows.Forms.ComboBox
+    Friend WithEvents txtcarpetno As System.Windows.Forms.ComboBox
+    Friend WithEvents txtshape As System.Windows.Forms.ComboBox
+    Friend WithEvents Txtchgordr As System.Windows.Forms.TextBox
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents ColumnHeader27 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader28 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Labeltno As System.Windows.Forms.Label
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+
+End Class

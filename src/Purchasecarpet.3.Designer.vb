@@ -1,0 +1,56 @@
+Partial Class Purchasecarpet
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtchallan As System.Windows.Forms.TextBox
+    Friend WithEvents txtorderno As System.Windows.Forms.TextBox
+    Friend WithEvents txtcarpetno As System.Windows.Forms.TextBox
+    Friend WithEvents txtarea As System.Windows.Forms.TextBox
+    Friend WithEvents btnsavedata As System.Windows.Forms.Button
+    Friend WithEvents btncanceldata As System.Windows.Forms.Button
+    Friend WithEvents btnprint As System.Windows.Forms.Button
+    Friend WithEvents radmeter As System.Windows.Forms.RadioButton
+    Friend WithEvents radfeet As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cbRejected As System.Windows.Forms.CheckBox
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents cmbCollectionNo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cmbShape As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ListView2 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader17 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader18 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader19 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader20 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnCreateCollection As System.Windows.Forms.Button
+    Friend WithEvents Rdyard As System.Windows.Forms.RadioButton
+    Friend WithEvents BtnRemuv As System.Windows.Forms.Button
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents strpono As System.Windows.Forms.Label
+    Friend WithEvents strosno As System.Windows.Forms.Label
+    Friend WithEvents btnPdelete As System.Windows.Forms.Button
+    Friend WithEvents btnPupdate As System.Windows.Forms.Button
+    Friend WithEvents btnPclose As System.Windows.Forms.Button
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents txtPrate As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents cmbPshape As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents cmbPcolor As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents cmbPdesign As System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents cmbPquality As System.Windows.Forms.ComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents cmbPsize As System.Windows.Forms.ComboBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents rdpcs As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cmbstdsiz As System.Windows.Forms.ComboBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+End Class

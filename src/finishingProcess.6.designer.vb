@@ -1,0 +1,65 @@
+Partial Class finishingProcess
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnSend As System.Windows.Forms.Button
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbTempStock As System.Windows.Forms.RadioButton
+    Friend WithEvents rbFinishedStock As System.Windows.Forms.RadioButton
+    Friend WithEvents rbRawStock As System.Windows.Forms.RadioButton
+    Friend WithEvents lishMain As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents datDue As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents lbBranchRec As System.Windows.Forms.Label
+    Friend WithEvents lbAddRec As System.Windows.Forms.Label
+    Friend WithEvents lbNameRec As System.Windows.Forms.Label
+    Friend WithEvents cmbFinRec As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents listFinRec As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents grbLengthRec As System.Windows.Forms.GroupBox
+    Friend WithEvents grbSub As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents chkHeightRec As System.Windows.Forms.CheckBox
+    Friend WithEvents txtRate2Rec As System.Windows.Forms.TextBox
+    Friend WithEvents txtlen2Rec As System.Windows.Forms.TextBox
+    Friend WithEvents chkLengthRec As System.Windows.Forms.CheckBox
+    Friend WithEvents txtRate1Rec As System.Windows.Forms.TextBox
+    Friend WithEvents txtlen1Rec As System.Windows.Forms.TextBox
+    Friend WithEvents lbRateRec As System.Windows.Forms.Label
+    Friend WithEvents lblenRec As System.Windows.Forms.Label
+    Friend WithEvents rbrecRunning As System.Windows.Forms.RadioButton
+    Friend WithEvents rbrecSquire As System.Windows.Forms.RadioButton
+    Friend WithEvents rbrecWhole As System.Windows.Forms.RadioButton
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents grbIssueRec As System.Windows.Forms.GroupBox
+    Friend WithEvents datRecDue As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents btnRecIssue As System.Windows.Forms.Button
+    Friend WithEvents txtChallanRec As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents datIssuRec As System.Windows.Forms.DateTimePicker
+    Friend WithEvents listIssuRec As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+
+End Class

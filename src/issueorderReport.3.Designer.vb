@@ -1,0 +1,4 @@
+Partial Class issueorderReport
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class prntrec
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ColorsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChemicalsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MaterialSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CollectionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SizeSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ApplicationSettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BuyersOrderSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VendorOrderSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Maporder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VendorOrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VendorOrderSheetToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReceiveFromVendorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitVendorOrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaterialsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaterialStockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaterialSettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaterialRequirementsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IssueMaterialToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReturnMaterialToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DyingTwistingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IssueToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReceiveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Dreport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Dlegr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapOrderDesignerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReceiveToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapIssueWeaverToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IssueToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReturnToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SellPurhaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PurchaseCarpetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SellCarpetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderMaterialPurchaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderMaterialPurchaseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReceivePurchaseOrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrdersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SimpleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AllOrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,229 @@
+Imports MySql.Data.MySqlClient
+Partial Public Class purchasematerial
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Each loader uses the shared connection in turn. Panel4 starts hidden.
+    ''' </summary>
+    Private Sub purchasematerial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Call show_Sub_material()
+        Call show_material()
+        Call show_orderno()
+        Call show_name()
+        Call show_address()
+        Call show_lotno()
+        Call show_dyrname()
+        Call maxchallan()
+        Panel4.Visible = False
+    End Sub
+    ''' <summary>
+    ''' Loads every contractor of any type and does not clear txtid first, so calling it adds to any
+    ''' entries already there.
+    ''' </summary>
+    Function aoto_id()
+        Dim sql1 As String = "select distinct(cid) from contractor order by cid "
+        Dim cmd As New MySqlCommand(sql1, con)
+        Dim ds1 As MySqlDataReader = cmd.ExecuteReader()
+        While ds1.Read
+            txtid.Items.Add(ds1.GetString(0))
+            txtid.AutoCompleteCustomSource.Add(ds1.GetString(0))
+        End While
+        ds1.Close()
+    End Function
+
+    Public Function show_dyrname() As Boolean
+        cmbdyrname.Items.Clear()
+        ' An empty catch means a failed query leaves the list cleared, with no message.
+        Try
+            Dim sql As String
+            sql = "select  distinct(dyrname) from dyngissu"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+                ' A NULL value makes GetString throw. The catch then ends the load with only the
+                ' rows read so far.
+                cmbdyrname.Items.Add(dr.GetString(0))
+                cmbdyrname.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            ' The reader must be closed before the next loader runs, because a MySqlConnection
+            ' allows only one open reader at a time.
+            dr.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+    Public Function show_lotno() As Boolean
+        cmblot.Items.Clear()
+        Try
+            Dim sql As String
+            sql = "select  distinct(lotno) from purchasematerial"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+
+                cmblot.Items.Add(dr.GetString(0))
+                cmblot.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+
+        Catch ex As Exception
+        End Try
+    End Function
+    Public Function show_address() As Boolean
+
+        txtaddr.Text = ""
+
+        Try
+            Dim sql As String
+            ' Earlier addresses are offered only as autocomplete suggestions, taken from remarks1
+            ' of placed orders.
+            sql = "select  distinct(remarks1) from placematorder"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+                txtaddr.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+    Public Function show_name() As Boolean
+
+
+        txtid.Text = ""
+        ' The list is cleared before refilling so repeated loads do not duplicate entries.
+        txtid.Items.Clear()
+        Try
+            ' Only contractors of this type are listed. The type is passed as a parameter rather
+            ' than joined into the SQL text.
+            Dim v1 As String = "Yarn Supplier"
+            Dim sql As String
+            sql = "select distinct(cid) from contractor where type = @type order by cid"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            ds.Parameters.AddWithValue("@type", v1)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+
+                txtid.Items.Add(dr.GetString(0))
+                txtid.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+
+            dr.Close()
+
+        Catch ex As Exception
+        End Try
+    End Function
+
+
+    Public Function show_orderno() As Boolean
+        cmbosno.Items.Clear()
+        Try
+
+            Dim sql As String
+            sql = "select  distinct(osno) from ordersheet"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+                cmbosno.Items.Add(dr.GetString(0))
+                cmbosno.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+
+    Public Function show_material() As Boolean
+
+        cmbmaterial.Items.Clear()
+        Try
+            Dim sql As String
+            sql = "select  distinct (material) from materials"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+                cmbmaterial.Items.Add(dr.GetString(0))
+                cmbmaterial.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+
+            dr.Close()
+
+        Catch ex As Exception
+        End Try
+    End Function
+
+    Public Function show_Sub_material() As Boolean
+        cmbsubmat.Items.Clear()
+        Try
+            Dim sql As String
+            sql = "select  distinct (submaterial) from materials"
+            Dim ds As MySqlCommand = New MySqlCommand(sql, con)
+            Dim dr As MySqlDataReader = ds.ExecuteReader
+            While dr.Read()
+                cmbsubmat.Items.Add(dr.GetString(0))
+                cmbsubmat.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+
+            dr.Close()
+
+        Catch ex As Exception
+        End Try
+    End Function
+
+    Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
+
+        TORVAVIK.components.FadeClose(Me)
+    End Sub
+
+    Private Sub txtrate_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtrate.KeyDown
+        ' Enter moves straight to the GST field for keyboard-only entry.
+        If e.KeyCode = Keys.Enter Then
+            txtgst.Focus()
+        End If
+    End Sub
+
+    Private Sub txtrate_TextChanged(sender As Object, e As EventArgs) Handles txtrate.TextChanged
+
+    End Sub
+
+
+    Function add_List() As Boolean
+        ' Or evaluates every test. Only the three spellings 0, 0.0 and 0.00 count as zero
+        ' quantity. Lot, order sheet and order numbers may stay blank.
+        If cmbmaterial.Text = Nothing Or txtqnty.Text = Nothing Or txtqnty.Text = "0" Or txtqnty.Text = "0.0" Or txtqnty.Text = "0.00" Or cmbsubmat.Text = Nothing Or txtchallan.Text = Nothing Or txtid.Text = Nothing Or txtinvno.Text = Nothing Or txtrate.Text = Nothing Or txtgst.Text = Nothing Or cmbtype.Text = Nothing Then
+            MsgBox("Please enter proper field values", MsgBoxStyle.Information, "Blank fields")
+        Else
+            Me.listview1.Items.Add(cmbmaterial.Text)
+
+            ' q must equal the index of the row just added, which is the row count before the Add,
+            ' or these subitems go to another row.
+            Me.listview1.Items(q).SubItems.Add(cmbsubmat.Text)
+            Me.listview1.Items(q).SubItems.Add(txtqnty.Text)
+            Me.listview1.Items(q).SubItems.Add(txtrate.Text)
+            ' total is added as it stands now; it is not recalculated from quantity and rate here.
+            Me.listview1.Items(q).SubItems.Add(total)
+            Me.listview1.Items(q).SubItems.Add(txtgst.Text)
+            Me.listview1.Items(q).SubItems.Add(cmblot.Text)
+            Me.listview1.Items(q).SubItems.Add(cmbosno.Text)
+            Me.listview1.Items(q).SubItems.Add(cmbOrdno.Text)
+            q = q + 1
+            Dim ItemCount As Integer
+            ' After this loop ItemCount holds the last selected index, so only one row of
+            ' ListView2 is removed.
+            Dim selected As ListView.SelectedIndexCollection = ListView2.SelectedIndices
+            For Each ItemCount In selected
+            Next
+            ' The empty catch swallows the out-of-range error when ListView2 has no rows.
+            Try
+                ListView2.Items.RemoveAt(ItemCount)
+            Catch ex As Exception
+            End Try
+
+            ' Only quantity and rate are cleared, so the next line keeps the same material,
+            ' challan, supplier and invoice.
+            txtqnty.Text = ""
+            txtrate.Text = ""
+        End If
+
+
+    End Function
+
+End Class
