@@ -85,6 +85,7 @@ Public Class Buyer
         txtwork.Text = ""
         txtmobile.Text = ""
         txtdesign.Text = ""
+        txtimgloc.Text = ""
     End Function
 
 
@@ -187,9 +188,24 @@ Public Class Buyer
             btnattechimages.Enabled = False
             show_buyerdata()
         End If
-        ' Clear the shared flag so the next opening starts in insert mode. Typing in the rate
+        ' Clear the shared flags so the next opening starts in insert mode. Typing in the rate
         ' fields then edits no row until one is selected.
         TORVAVIK.components.Buyer_update = False
+        TORVAVIK.components.Buyer_bool = False
+    End Sub
+
+    Private Sub Buyer_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Selecting a rate row sets Buyer_update; closing by any way must not leave it set.
+        TORVAVIK.components.Buyer_update = False
+    End Sub
+
+    Private Sub btnattechimages_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnattechimages.Click
+        Dim ofd As New OpenFileDialog With {.Filter = "Images|*.jpg;*.jpeg;*.png;*.bmp;*.gif|All files|*.*"}
+        If ofd.ShowDialog() = DialogResult.OK Then txtimgloc.Text = ofd.FileName
+    End Sub
+
+    Private Sub txtimgloc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtimgloc.TextChanged
+        PictureBox1.ImageLocation = txtimgloc.Text
     End Sub
 
     Function loadQualityDesign() As Boolean
@@ -261,6 +277,7 @@ Public Class Buyer
             txtwork.Text = show_sdetail.GetString(6)
             txthomeph.Text = show_sdetail.GetString(7)
             txtmobile.Text = show_sdetail.GetString(8)
+            txtimgloc.Text = show_sdetail.GetString(9)
             show_sdetail.Close()
 
             'rate detail load
@@ -310,6 +327,7 @@ Public Class Buyer
             txthomeph.Text = rdr.GetString(7)
             txtwork.Text = rdr.GetString(6)
             txtmobile.Text = rdr.GetString(8)
+            txtimgloc.Text = rdr.GetString(9)
 
             rdr.Close()
 
@@ -550,7 +568,7 @@ Public Class Buyer
         Try
             ' The code itself may be changed here. The row is found by the original code held in
             ' txtbcod2.
-            Dim qry As String = "update buyer set bcode=@bcode, bname=@bname,street=@street,city=@city,state=@state,country=@country,workphone=@workphone,homephone=@homephone,mobile=@mobile where bcode=@oldbcode"
+            Dim qry As String = "update buyer set bcode=@bcode, bname=@bname,street=@street,city=@city,state=@state,country=@country,workphone=@workphone,homephone=@homephone,mobile=@mobile,imgloc=@imgloc where bcode=@oldbcode"
             Dim adp As New MySql.Data.MySqlClient.MySqlCommand(qry, TORVAVIK.components.con)
             adp.Parameters.AddWithValue("@bcode", txtbcode.Text)
             adp.Parameters.AddWithValue("@bname", txtname.Text)
@@ -561,12 +579,13 @@ Public Class Buyer
             adp.Parameters.AddWithValue("@workphone", txtwork.Text)
             adp.Parameters.AddWithValue("@homephone", txthomeph.Text)
             adp.Parameters.AddWithValue("@mobile", txtmobile.Text)
+            adp.Parameters.AddWithValue("@imgloc", txtimgloc.Text)
             adp.Parameters.AddWithValue("@oldbcode", txtbcod2.Text)
             adp.ExecuteNonQuery()
-            ' For Buyer Rate Update
+            ' For Buyer Rate Update: the rates stored under the code as loaded are replaced.
             Dim qry2 = "delete from buyerrate where bcode=@bcode"
             Dim adpd As New MySql.Data.MySqlClient.MySqlCommand(qry2, TORVAVIK.components.con)
-            adpd.Parameters.AddWithValue("@bcode", txtbcode.Text)
+            adpd.Parameters.AddWithValue("@bcode", txtbcod2.Text)
             adpd.ExecuteNonQuery()
 
             ' Each statement runs on its own. If one fails, the statements before it stay applied
@@ -703,6 +722,7 @@ Public Class Buyer
 
         ' ShowDialog is modal, so the Focus call runs only after the dialog closes.
         Dim ship As New ShipingDetail
+        ship.cmbbuyer.Text = txtbcode.Text
         ship.ShowDialog()
         ship.Focus()
 
