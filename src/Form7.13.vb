@@ -373,7 +373,7 @@ Partial Public Class Form7
         End Try
     End Function
 
-    Private Sub byercode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub byercode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles byercode.SelectedIndexChanged
         osnobycod()
     End Sub
 
@@ -383,7 +383,7 @@ Partial Public Class Form7
     ''' <summary>
     ''' Any change to CheckBox2, including unchecking it, leaves CheckBox1 checked.
     ''' </summary>
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         CheckBox1.Checked = True
     End Sub
 End Class

@@ -464,7 +464,7 @@ Partial Public Class Form7
     ''' <summary>
     ''' The date range controls are hidden when the form loads.
     ''' </summary>
-    Private Sub Form7_Load(sender As Object, e As EventArgs)
+    Private Sub Form7_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Label46.Visible = False
         Label47.Visible = False
@@ -476,7 +476,14 @@ Partial Public Class Form7
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    ''' <summary>
+    ''' Form7's own start step for its Load. The program's start (Module1.Main) runs once and leaves
+    ''' con open for these reports, so nothing more is needed here.
+    ''' </summary>
+    Private Sub Main()
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         If txtodrno.Text = "" And byercode.Text = "" Then
             MsgBox("Enetr Order No Or Buyer Code")
         Else
@@ -494,7 +501,7 @@ Partial Public Class Form7
         End If
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         If txtodrno.Text = "" And byercode.Text = "" Then
             MsgBox("Enetr Order No Or Buyer Code")
         Else
@@ -513,7 +520,7 @@ Partial Public Class Form7
         End If
     End Sub
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         If txtodrno.Text = "" And byercode.Text = "" Then
             MsgBox("Enetr Order No Or Buyer Code")
         Else

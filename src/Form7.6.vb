@@ -283,7 +283,7 @@ Partial Public Class Form7
                             ' The packing-list key is the bale number, a dash, and the endbale
                             ' column value, the same form as the received key.
                             endbaleno = startbale + n - 1
-                            For x = startbale To endbaleno
+                            For x As Integer = startbale To endbaleno
                                 read = False
                                 Try
                                     con3.Open()

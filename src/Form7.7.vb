@@ -371,7 +371,7 @@ Partial Public Class Form7
     ''' The buyer code decides which family of reports runs. With a buyer code, or with neither
     ''' field filled, a pobalszbcod report runs. With only an order number, a pobalsz report runs.
     ''' </summary>
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' This If is separate from the chain below, but the four conditions exclude each other, so
         ' only one report loads.
         If (txtodrno.Text = "" And byercode.Text = "") Then

@@ -32,9 +32,11 @@ Partial Public Class Form7
         Dim odrno As New List(Of String)
         Dim recno As String
 
-        ' The order number narrows the query only when a buyer code is also given.
+        ' The order number narrows the query when a buyer code is also given; alone it names the order.
         If byercode.Text <> "" And txtodrno.Text <> "" Then
             sql = "select distinct(osno) from  ordersheet where buyercode=@buyercode and osno=@osno"
+        ElseIf byercode.Text = "" Then
+            sql = "select distinct(osno) from  ordersheet where osno=@osno"
         Else
             sql = "select distinct(osno) from  ordersheet where buyercode=@buyercode"
         End If
@@ -237,6 +239,12 @@ Partial Public Class Form7
         Catch ex As Exception
 
         End Try
+    End Function
+    ''' <summary>
+    ''' printII_buyercode's bale status report for the one order in txtodrno, with no buyer code.
+    ''' </summary>
+    Function odrno_data_PrintII()
+        printII_buyercode()
     End Function
     ''' <summary>
     ''' Reports a single order taken from txtodrno. The buyer code is not used. Columns 12, 14 and

@@ -1395,10 +1395,10 @@ Partial Public Class Order_Tally
         ' saving.
         app.Application.Visible = True
         Try
-            ' The file name is a leading space, "ordertally-", the selected slip and a
+            ' The file name is a leading space, "ordertally-", the selected slip ("/" as "-") and a
             ' timestamp in d_M_yyyy h_m_s form, which contains no slashes or colons. Any
             ' SaveAs error is ignored, and the sheet stays open unsaved.
-            wrkbk.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & " ordertally-" & slip & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+            wrkbk.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
         Catch ex As Exception
 
         End Try

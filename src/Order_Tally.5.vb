@@ -139,7 +139,7 @@ Partial Public Class Order_Tally
                             MM = MM + 1
                         Else
 
-                            For x = 0 To col2.Count - 1
+                            For x As Integer = 0 To col2.Count - 1
                                 If col2(x) = matname And col1(x) = rs.GetString(2) And wc(x) = rs.GetString(1) Then
                                     zwf = x
                                     RepeatMat = True

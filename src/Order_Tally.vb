@@ -44,6 +44,7 @@ Partial Public Class Order_Tally
     Dim cnt As Integer
     Private Sub Form67_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         load_id()
+        loaddata()
         Me.DoubleBuffered = True 'to avoid flickering
         wp = 2
     End Sub

@@ -1784,7 +1784,7 @@ Partial Public Class Order_Tally
 
             ' The time stamp, accurate to the second, keeps repeated runs from overwriting one
             ' another.
-            xlworkbk1.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " & "ordertally-" & slip & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlworkbk1.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " & "ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
         Catch ex As Exception
 
         End Try

@@ -295,7 +295,7 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub txtSlipNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtSlipNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSlipNo.SelectedIndexChanged
         ' With CheckBox9 checked, picking a slip only moves focus to the worker box and does not
         ' load the list.
         If CheckBox9.Checked = True Then
@@ -306,7 +306,7 @@ Partial Public Class recieve
     ''' Enter reloads both the order-sheet choices for the slip and the list. At least a slip or a
     ''' worker must be chosen.
     ''' </summary>
-    Private Sub txtId_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtId_KeyDown(sender As Object, e As KeyEventArgs) Handles txtId.KeyDown
         If e.KeyCode = Keys.Enter Then
             If CheckBox9.Checked = False Then
                 If txtSlipNo.Text = "" And txtId.Text = "" Then
@@ -323,7 +323,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' Choosing a worker reloads the list without reloading the order sheets.
     ''' </summary>
-    Private Sub txtId_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtId_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.SelectedIndexChanged
         If CheckBox9.Checked = False Then
             If txtSlipNo.Text = "" And txtId.Text = "" Then
                 MsgBox(" Please Select Slip No or Name ")

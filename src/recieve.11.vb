@@ -98,7 +98,7 @@ Partial Public Class recieve
     ''' Only letters are blocked, so digits, punctuation and control keys still reach the box and
     ''' the text can still be non-numeric.
     ''' </summary>
-    Private Sub txtrat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtrat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtrat.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
@@ -108,7 +108,7 @@ Partial Public Class recieve
     ''' Each keystroke copies the rate into column 18 of every highlighted row. The empty Catch
     ''' covers rows with fewer than 19 columns.
     ''' </summary>
-    Private Sub txtrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtrat.TextChanged
         Try
             indexes = ListView1.SelectedIndices
             i = 0
@@ -122,7 +122,7 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub txtcomm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtcomm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcomm.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
@@ -131,7 +131,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' Same as the rate box, but for the commission in column 19.
     ''' </summary>
-    Private Sub txtcomm_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtcomm_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcomm.TextChanged
         Try
             indexes = ListView1.SelectedIndices
             i = 0
@@ -148,7 +148,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' Rate and commission can be edited only while CheckBox5 is ticked.
     ''' </summary>
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             txtrat.Enabled = True
             txtcomm.Enabled = True
@@ -163,7 +163,7 @@ Partial Public Class recieve
     ''' least one ticked row, then user confirmation. The rows written below are the highlighted
     ''' ones, not the ticked ones.
     ''' </summary>
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If ListView1.Items.Count = 0 Then
             MsgBox("Please add record in the list.", MsgBoxStyle.Exclamation, "No Record Found")
         ElseIf txtSlipNo.Text = "" Then
@@ -355,7 +355,7 @@ Partial Public Class recieve
     ''' Ticking switches to issue-order mode. It shows the issue panel, turns off the receive
     ''' controls, proposes the next bale and serial numbers, and reloads the order sheets.
     ''' </summary>
-    Private Sub CheckBox9_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox9_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox9.CheckedChanged
         If CheckBox9.Checked = True Then
             Pnlissuorder.Visible = True
             Button1.Enabled = False
@@ -449,13 +449,13 @@ Partial Public Class recieve
     ''' <summary>
     ''' Enter moves the cursor to the next field.
     ''' </summary>
-    Private Sub txtpenolty2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtpenolty2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtpenolty2.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtcno.Focus()
         End If
     End Sub
 
-    Private Sub txtpenolty2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtpenolty2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtpenolty2.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If

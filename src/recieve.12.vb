@@ -309,7 +309,7 @@ saveend:
         End Try
 
     End Function
-    Private Sub btnsav_Click(sender As Object, e As EventArgs)
+    Private Sub btnsav_Click(sender As Object, e As EventArgs) Handles btnsav.Click
         Try
 
             ' Checks stop at the first empty field, so one click shows one message and focuses
@@ -376,7 +376,7 @@ saveend:
 
     End Sub
 
-    Private Sub txtqunt_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtqunt_KeyDown(sender As Object, e As KeyEventArgs) Handles txtqunt2.KeyDown
 
 
         If e.KeyCode = Keys.Enter Then
@@ -386,7 +386,7 @@ saveend:
 
     End Sub
 
-    Private Sub txtqunt2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtqunt2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtqunt2.KeyPress
         ' Only letters are blocked. Symbols and spaces still pass, so the conversions in
         ' SaveDataorder can still fail.
         If (Char.IsLetter(e.KeyChar)) Then
@@ -396,7 +396,7 @@ saveend:
         End If
     End Sub
 
-    Private Sub txtqunt_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtqunt_LostFocus(sender As Object, e As EventArgs) Handles txtqunt2.LostFocus
         cretBaleNo()
 
         cmplt_tno()
@@ -544,12 +544,12 @@ saveend:
     End Function
 
 
-    Private Sub Button17_Click(sender As Object, e As EventArgs)
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
         Pnlissuorder.Visible = False
         CheckBox9.Checked = False
     End Sub
 
-    Private Sub txtbuyercode_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtbuyercode_KeyDown(sender As Object, e As KeyEventArgs) Handles txtbuyercode.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             txtono.Focus()
@@ -562,7 +562,7 @@ saveend:
     End Sub
 
 
-    Private Sub cmbprodmangr_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbprodmangr_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbprodmangr.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtquality.Focus()
         End If

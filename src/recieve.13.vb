@@ -405,7 +405,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' Enter moves focus on to the measured-size box.
     ''' </summary>
-    Private Sub txtshape_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtshape_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtshape.KeyDown
         If e.KeyCode = Keys.Enter Then
             TextBox2.Focus()
         End If

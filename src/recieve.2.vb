@@ -386,25 +386,25 @@ Partial Public Class recieve
         Next
 
     End Function
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         FadeClose(Me)
     End Sub
 
-    Private Sub txtPenalty_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPenalty_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPenalty.KeyDown
         If e.KeyCode = Keys.Return Then
             txtcno2.Focus()
         End If
     End Sub
 
 
-    Private Sub txtPenalty_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPenalty_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPenalty.KeyPress
         ' Only letters are blocked. Digits, signs, punctuation and control keys such as Backspace
         ' still get through.
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub txtPenalty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtPenalty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPenalty.TextChanged
 
         ' Converting the text to a number throws on input such as "." or "-" alone, which KeyPress
         ' lets through. The Catch then leaves the cells unchanged.
@@ -427,14 +427,14 @@ Partial Public Class recieve
         End Try
     End Sub
 
-    Private Sub txtRemarks_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRemarks_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRemarks.KeyDown
         ' Enter in remarks moves on to the size box.
         If e.KeyCode = Keys.Return Then
             txtSize.Focus()
         End If
     End Sub
 
-    Private Sub txtRemarks_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtRemarks_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRemarks.TextChanged
         Try
             indexes = ListView1.SelectedIndices
             i = 0
@@ -448,19 +448,19 @@ Partial Public Class recieve
         End Try
     End Sub
 
-    Private Sub txtRecievedWt_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRecievedWt_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRecievedWt.KeyDown
         ' Enter moves through received weight, then penalty, then txtcno2.
         If e.KeyCode = Keys.Return Then
             txtPenalty.Focus()
         End If
     End Sub
-    Private Sub txtRecievedWt_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtRecievedWt_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRecievedWt.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub txtRecievedWt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtRecievedWt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRecievedWt.TextChanged
         indexes = ListView1.SelectedIndices
         i = 0
         Try
@@ -481,7 +481,7 @@ Partial Public Class recieve
         End Try
     End Sub
 
-    Private Sub listID_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub listID_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles listID.KeyDown
         If e.KeyCode = Keys.Return Then
             ' Disabling as well as hiding the panel keeps the ID list from taking keys while the
             ' order sheet picker is shown.
@@ -495,7 +495,7 @@ Partial Public Class recieve
         End If
     End Sub
 
-    Private Sub listID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub listID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles listID.SelectedIndexChanged
         Try
             indexes = listID.SelectedIndices
             i = 0

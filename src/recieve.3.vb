@@ -44,29 +44,29 @@ Partial Public Class recieve
         End Try
     End Sub
 
-    Private Sub txtId_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtId_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.GotFocus, btnShowId.Click
         panelID.Visible = True
         panelID.Enabled = True
         panelOrdersheet.Visible = False
     End Sub
 
-    Private Sub txtSlipNo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtSlipNo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSlipNo.Enter
         loadOrdersheet()
     End Sub
 
-    Private Sub btnShowData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnShowData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowData.Click
         Me.Close()
         Dim frm As New recieve
         frm.ShowDialog()
         frm.Focus()
     End Sub
 
-    Private Sub txtQnty_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQnty_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQnty.Click
         Button1.Enabled = True
 
     End Sub
 
-    Private Sub txtQnty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtQnty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQnty.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtRecievedWt.Focus()
             Button1.Enabled = True
@@ -84,13 +84,13 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub txtQnty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQnty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQnty.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub txtQnty_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtQnty_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtQnty.MouseClick
 
         Try
             indexes = ListView1.SelectedIndices
@@ -179,7 +179,7 @@ Partial Public Class recieve
         Return slip
     End Function
 
-    Private Sub txtQnty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQnty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQnty.TextChanged
         Try
             indexes = ListView1.SelectedIndices
             i = 0
@@ -247,13 +247,13 @@ Partial Public Class recieve
         End If
     End Function
 
-    Private Sub txtSize_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSize_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSize.KeyDown
         If e.KeyCode = Keys.Enter Then
             Button1.Focus()
         End If
     End Sub
 
-    Private Sub txtSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSize.KeyPress
         ' A size such as "8.5x5.2" needs only digits, "x" or "X", "." and backspace. Every other
         ' key is dropped.
         If e.KeyChar = "X" Or e.KeyChar = "x" Or e.KeyChar = "." Or IsNumeric(e.KeyChar) Or e.KeyChar = vbBack Then
@@ -263,7 +263,7 @@ Partial Public Class recieve
         End If
     End Sub
 
-    Private Sub txtSize_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSize_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSize.LostFocus
 
         ' calculateArea leaves its result in cAREA, so the call must come before the label reads
         ' it.
@@ -271,7 +271,7 @@ Partial Public Class recieve
         lblArea.Text = "Area : " & TORVAVIK.components.cAREA
     End Sub
 
-    Private Sub txtSize_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSize_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSize.TextChanged
         Try
             indexes = ListView1.SelectedIndices
             i = 0
@@ -292,7 +292,7 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub btnRecieve_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRecieve_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRecieve.Click
         Dim count As Integer = 0
         For i = 0 To ListView2.Items.Count - 1
             count += 1

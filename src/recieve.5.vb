@@ -196,7 +196,7 @@ Partial Public Class recieve
 
         obegh = read.GetValue(0)
         read.Close()
-        obegh = obegh + txttno.Text
+        obegh = obegh + txtqunt2.Text
         apc = "update sheetdetails set recqnty=@recqnty where osno=@osno and tno=@tno"
         cmd = New MySql.Data.MySqlClient.MySqlCommand(apc, con)
         cmd.Parameters.AddWithValue("@recqnty", obegh.ToString())
@@ -204,8 +204,7 @@ Partial Public Class recieve
         cmd.Parameters.AddWithValue("@tno", txttno.Text)
         cmd.ExecuteNonQuery()
 
-        ' Rate and commission come from ListView2 subitems 18 and 19; the order sheet comes from
-        ' 15, and quality and design from 2 and 3.
+        ' Rate and commission are the ones entered for this receipt.
         If CheckBox5.Checked = True Then
             Dim rate As Decimal = 0
             Dim co As Decimal = 0
@@ -213,11 +212,11 @@ Partial Public Class recieve
             Dim quality As String = ""
             Dim design As String = ""
             Dim isuquery As String
-            rate = CDec(ListView2.Items(i).SubItems(18).Text)
-            co = CDec(ListView2.Items(i).SubItems(19).Text)
-            osn = ListView2.Items(i).SubItems(15).Text
-            quality = ListView2.Items(i).SubItems(2).Text
-            design = ListView2.Items(i).SubItems(3).Text
+            rate = CDec(txtratt.Text)
+            co = CDec(txtcomitn.Text)
+            osn = txtOrderSheet.Text
+            quality = txtquality.Text
+            design = txtdesign.Text
 
             isuquery = "update isumasterrate set weavingrate = @rate, comission = @comission where osno=@osno and id=@id and slipno=@slipno and qlty=@qlty and design=@design"
             Dim isucommand = New MySqlCommand(isuquery, con)
@@ -263,7 +262,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' Choosing an ID hides and disables its panel, then loads and shows the order sheets.
     ''' </summary>
-    Private Sub listID_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub listID_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles listID.DoubleClick
         panelID.Visible = False
         panelID.Enabled = False
         loadOrdersheet()
@@ -278,7 +277,7 @@ Partial Public Class recieve
     ''' Mirrors the bale number into column 1 of every selected ListView1 row as it is typed. Errors
     ''' are ignored.
     ''' </summary>
-    Private Sub txtBaleNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBaleNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBaleNo.TextChanged
 
         Try
             indexes = ListView1.SelectedIndices
@@ -292,7 +291,7 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub txtBaleNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtBaleNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBaleNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             Exit Sub
         End If
@@ -301,7 +300,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' Enter in the challan box loads that challan's data.
     ''' </summary>
-    Private Sub txtChallanNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtChallanNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtChallanNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             show_chnodata()
         End If

@@ -443,7 +443,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' txtRejectCarpet is shown only while cbReject is checked.
     ''' </summary>
-    Private Sub cbReject_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbReject_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbReject.CheckedChanged
         If cbReject.Checked = True Then
             lblReject.Visible = True
             txtRejectCarpet.Visible = True
@@ -453,7 +453,7 @@ Partial Public Class recieve
         End If
     End Sub
 
-    Private Sub txtRejectCarpet_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtRejectCarpet_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRejectCarpet.MouseHover
         ToolTip1.Active = True
         ToolTip1.ShowAlways = True
     End Sub
@@ -462,7 +462,7 @@ Partial Public Class recieve
     ''' Copies the typed text into the rejected column (14) of every selected row. Rows that are not
     ''' selected keep their value, and errors are ignored.
     ''' </summary>
-    Private Sub txtRejectCarpet_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtRejectCarpet_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRejectCarpet.TextChanged
         Try
             indexes = ListView1.SelectedIndices
             i = 0

@@ -15,7 +15,7 @@ Partial Public Class recieve
     Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
 
     Dim updatebaleno As String
-    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         Dim chk As Boolean = False
         ' Update works on checked rows. Button1_Click works on selected rows.
         For x As Integer = 0 To ListView1.Items.Count - 1 Step +1
@@ -237,7 +237,7 @@ Partial Public Class recieve
         End Try
     End Sub
     Dim strqnty As Integer, strlc As String
-    Private Sub txtChallanNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtChallanNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtChallanNo.KeyPress
         If Char.IsLetter(e.KeyChar) = True Then
             e.Handled = True
         End If
@@ -296,7 +296,7 @@ Partial Public Class recieve
     End Sub
     Private Sub txtSlipNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
-    Private Sub txtOrderSheet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtOrderSheet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOrderSheet.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' With CheckBox9 ticked, loading waits for a buyer code. Otherwise a slip number or an
             ' id is needed first.
@@ -314,7 +314,7 @@ Partial Public Class recieve
         End If
 
     End Sub
-    Private Sub txtOrderSheet_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtOrderSheet_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOrderSheet.SelectedIndexChanged, Button5.Click
         If CheckBox9.Checked = False Then
             If txtSlipNo.Text = "" And txtId.Text = "" Then
                 MsgBox(" Please Select Slip No or Name Then ")
@@ -325,7 +325,7 @@ Partial Public Class recieve
             End If
         End If
     End Sub
-    Private Sub ListView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ListView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView1.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtQnty.Focus()
         End If
@@ -333,7 +333,7 @@ Partial Public Class recieve
     ''' <summary>
     ''' With several rows selected, the fields end up showing the last selected row.
     ''' </summary>
-    Private Sub ListView1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         indexes = ListView1.SelectedIndices
         i = 0
         For Each i In indexes
@@ -466,7 +466,7 @@ Partial Public Class recieve
         End If
         Return True
     End Function
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim chk As Boolean = False
         For n As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(n).Selected = True Then

@@ -142,19 +142,19 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Dim frm As New Form101()
         frm.ShowDialog()
         frm.Focus()
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
         CheckBox1.Visible = True
     End Sub
-    Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
         CheckBox1.Visible = False
     End Sub
-    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.CheckedChanged
         CheckBox1.Visible = False
     End Sub
 
@@ -171,7 +171,7 @@ Partial Public Class recieve
     Private Sub listOrdersheet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub listOrdersheet_DoubleClick1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub listOrdersheet_DoubleClick1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles listOrdersheet.DoubleClick
         panelOrdersheet.Visible = False
 
         Dim cmd As MySqlCommand
@@ -201,7 +201,7 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub listOrdersheet_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub listOrdersheet_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles listOrdersheet.KeyDown
         ' Enter and Escape both close the panel and put the screen in receive mode: receive is
         ' enabled and update is disabled.
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Escape Then
@@ -211,7 +211,7 @@ Partial Public Class recieve
         End If
     End Sub
 
-    Private Sub listOrdersheet_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub listOrdersheet_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles listOrdersheet.SelectedIndexChanged
 
         Try
             indexes = listOrdersheet.SelectedIndices
@@ -239,7 +239,7 @@ Partial Public Class recieve
 
     End Sub
 
-    Private Sub rbincntv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbincntv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbincntv.CheckedChanged
         If rbincntv.Checked = True Then
             Try
                 indexes = ListView1.SelectedIndices
@@ -262,7 +262,7 @@ Partial Public Class recieve
     ''' removes its recieved row. It then removes every bale number in its range from carpetno,
     ''' rawstock, finishedstock and trackbale.
     ''' </summary>
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         Dim flag As Boolean = False
         Dim n As Integer = 0
@@ -351,7 +351,7 @@ Partial Public Class recieve
                             Dim balE As Integer = int_firstBal
                             Dim balChar As String = char_firstBal
                             Dim balLast As Integer = int_secondBal
-                            Dim str As String = balChar & "" & balE
+                            Dim str As String = Trim(balChar & " " & balE)
                             ' The range is inclusive. If int_secondBal is below int_firstBal,
                             ' nothing is deleted for this row.
                             While balE <= balLast
@@ -435,7 +435,7 @@ Partial Public Class recieve
     ''' On Enter, the ids and order sheets load from the slip number unless CheckBox9 is ticked.
     ''' When it is ticked, focus moves to txtId so the id can be typed in.
     ''' </summary>
-    Private Sub txtSlipNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSlipNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSlipNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             If CheckBox9.Checked = False Then
                 lod_id_Osno()

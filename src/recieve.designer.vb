@@ -2338,4 +2338,23 @@ Partial Class recieve
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents Button2, Button5, Button6, Button17, btnCancellation, btnPrint, btnShowData, btnShowId, btnsav As System.Windows.Forms.Button
+    Friend WithEvents ColumnHeader1, ColumnHeader2, ColumnHeader3, ColumnHeader4, ColumnHeader5, ColumnHeader6, ColumnHeader7, ColumnHeader8, ColumnHeader9, ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11, ColumnHeader12, ColumnHeader13, ColumnHeader14, ColumnHeader15, ColumnHeader16, ColumnHeader17, ColumnHeader18, ColumnHeader19, ColumnHeader20 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader21, ColumnHeader22, ColumnHeader23, ColumnHeader24, ColumnHeader25, ColumnHeader26, ColumnHeader27, ColumnHeader28, ColumnHeader29, ColumnHeader30 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader31, ColumnHeader32, ColumnHeader33, ColumnHeader34, ColumnHeader35, ColumnHeader36, ColumnHeader37, ColumnHeader38, ColumnHeader39, ColumnHeader40 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader41, ColumnHeader42, ColumnHeader43, ColumnHeader44, ColumnHeader45, ColumnHeader46, ColumnHeader47, ColumnHeader48, ColumnHeader49, ColumnHeader50 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader51 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cmbdispno, cmbprodmangr, txtono As System.Windows.Forms.ComboBox
+    Friend WithEvents ocomp, ostart, txtdate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label1, Label2, Label4, Label5, Label6, Label7, Label8, Label9, Label10, Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13, Label14, Label15, Label17, Label18, Label19, Label20, Label21, Label22, Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24, Label25, Label26, Label27, Label28, Label29, Label30, Label31, Label32, Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label34, Label35, Label36, Label37, Label38, Label39, Label40, Label41, Label42, Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44, Label45, Label46, Label47, Label48, Label49, Label50, Label51, Label52, Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54, Label55, Label56, Label57, Label58, Label59, lblOsNo As System.Windows.Forms.Label
+    Friend WithEvents Panel1, Panel2, Panel3, Panel4, Panel5, Panel6, Panel7, Panel8, Panel9, Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents Panel11, Panel15, Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton3, RadioButton6, RadioButton7, rbPcs, rdbtnpnlt As System.Windows.Forms.RadioButton
+    Friend WithEvents TextBox1, TextBox3, txtWarp, txtWeft, txtcomitn, txtgrswt, txtpht, txtply, txtweight As System.Windows.Forms.TextBox
 End Class

@@ -1,0 +1,160 @@
+Imports System.IO
+
+Public Class ReceivingTests
+
+    ''' <summary>Weaver T8W with slip T8S1 on order T8OS: 5 pieces of Q8/D8/C8 5x8 (sheet line 1, bales 1-5).</summary>
+    Private Sub Issued()
+        Start()
+        For Each t In {"issueorder", "isudetails", "isumasterrate", "recieved", "recieved_ret"}
+            Sql("delete from " & t & " where id = @p0", "T8W")
+        Next
+        For Each t In {"sheetdetails", "ordersheet", "orderoptions", "rawstock", "finishingstock", "finishedstock"}
+            Sql("delete from " & t & " where osno in (@p0, @p1)", "T8OS", "T8OS2")
+        Next
+        Sql("delete from contractor where cid = 'T8W'")
+        Sql("delete from carpetno where carpetno like 'T8 %' or carpetno like '8300_'")
+        Sql("insert into contractor (cid, nam, street, city) values ('T8W', 'Weaver Eight', 'Loom Lane', 'Mirzapur')")
+        Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 5, '1', 'T8S1', 'F', '1', '5', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
+        Sql("insert into isudetails values ('T8W', 'T8OS', 'T8S1', 'Q8', 'D8', 'C8', '1', '100', '0')")
+        Sql("insert into isumasterrate values ('T8W', 'T8OS', 'T8S1', '100', '0', '5', 'Q8', 'D8', '5x8')")
+        Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, isueqnty, tno, startbale, endbale, recqnty, quality) values ('T8OS', '5x8', 'D8', 'Rect', 'C8', 5, 5, 1, '1', '5', 0, 'Q8')")
+    End Sub
+
+    ''' <summary>A saved receipt of the given pieces under a challan (recieved row, raw stock, carpet numbers).</summary>
+    Private Sub Received(challan As String, first As Integer, qty As Integer)
+        Sql("insert into recieved values ('T8W', 'T8OS', 'T8S1', @p0, '1', '30/04/2026', @p1, @p2, 0, '---', 0, '5x8', '05/04/2026', 'F', 1, 0)",
+            "T8 " & first & "-T8 " & (first + qty - 1), challan, qty)
+        For n = first To first + qty - 1
+            Sql("insert into rawstock values ('T8OS', @p0, 'Q8', 'D8', '5x8', 'C8', 'Rect', 1, 'F', 'No', '', '05/04/2026', '1')", "T8 " & n)
+            Sql("insert into carpetno values (@p0)", "T8 " & n)
+        Next
+        Sql("update sheetdetails set recqnty = recqnty + @p0 where osno = 'T8OS'", qty)
+    End Sub
+
+    Private Function Opened() As recieve
+        Dim f As New recieve
+        f.Show()
+        Return f
+    End Function
+
+    ''' <summary>The challan's rows in ListView1, as Enter in the challan box loads them; the first is selected and ticked.</summary>
+    Private Function Challan(f As recieve, no As String) As ListViewItem
+        f.txtChallanNo.Text = no
+        Fire(f.txtChallanNo, "KeyDown", New KeyEventArgs(Keys.Enter))
+        f.ListView1.Items(0).Selected = True
+        f.ListView1.Items(0).Checked = True
+        Return f.ListView1.Items(0)
+    End Function
+
+    Private Function Report(prefix As String) As String
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Return File.ReadAllText(Directory.GetFiles(dir, prefix & "*").OrderBy(Function(x) File.GetLastWriteTime(x)).Last())
+    End Function
+
+    <Fact>
+    Public Sub ReceivesCarpetsAgainstASlip()
+        Issued()
+        Dim f = Opened()
+        f.listID.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W").Selected = True
+        Fire(f.listID, "DoubleClick")
+        Assert.Equal({"T8S1", "T8OS", "5"}, {f.listOrdersheet.Items(0).SubItems(1).Text, f.listOrdersheet.Items(0).SubItems(2).Text, f.listOrdersheet.Items(0).SubItems(3).Text})
+        f.listOrdersheet.Items(0).Selected = True
+        Fire(f.listOrdersheet, "DoubleClick")
+        f.txtOrderSheet.SelectedIndex = 0
+        Assert.Equal("5", f.ListView1.Items(0).Text)
+        f.ListView1.Items(0).Selected = True
+        f.txtQnty.Text = "2"
+        f.txtcod2.Text = "T8"
+        f.txtcno2.Text = "101"
+        Fire(f.Button1, "Click")
+        f.txtChallanNo.Text = "T8CH1"
+        Run(Sub() Fire(f.btnRecieve, "Click"), DialogResult.Yes)
+        Dim r = Sql("select quantity, baleno, slipno, tno from recieved where challan = 'T8CH1'")
+        Assert.Equal({"2", "T8 101-T8 102", "T8S1", "1"}, r.Rows(0).ItemArray.Select(Function(x) x.ToString()))
+        Assert.Equal(2, Sql("select * from rawstock where baleno in ('T8 101', 'T8 102') and instock = 1").Rows.Count)
+        Assert.Equal(2, Sql("select * from carpetno where carpetno in ('T8 101', 'T8 102')").Rows.Count)
+        Assert.Equal(2.0, Sql("select recqnty from sheetdetails where osno = 'T8OS'").Rows(0)(0))
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub EditsAChallanAndPrintsIt()
+        Issued()
+        Received("T8CH2", 201, 2)
+        Dim f = Opened()
+        Challan(f, "T8CH2")
+        f.RadioButton1.Checked = True
+        f.txtRecievedWt.Text = "12.5"
+        f.txtRemarks.Text = "ok"
+        Run(Sub() Fire(f.btnUpdate, "Click"), DialogResult.Yes)
+        Assert.Equal({"12.5", "ok", "2"}, Sql("select weight, remarks, quantity from recieved where challan = 'T8CH2'").Rows(0).ItemArray.Select(Function(x) x.ToString()))
+        Run(Sub() Fire(f.btnPrint, "Click"), onDialog:=Sub(d)
+                                                           CType(d, Form101).cmbchallan.Text = "T8CH2"
+                                                           Fire(CType(d, Form101).Button1, "Click")
+                                                           d.Close()
+                                                       End Sub)
+        Dim text = Report("Recieve_")
+        Assert.Contains("Weaver: T8W Weaver Eight", text)
+        Assert.Contains("T8 201-T8 202" & vbTab & "T8OS" & vbTab & "2" & vbTab & "5x8" & vbTab & "12.5" & vbTab & "0" & vbTab & "ok", text)
+        Fire(f.Button2, "Click")
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub DeletesReceiptRows()
+        Issued()
+        Received("T8CH3", 301, 3)
+        Dim f = Opened()
+        Challan(f, "T8CH3")
+        Run(Sub() Fire(f.Button3, "Click"), DialogResult.Yes)
+        Assert.Equal(0, Sql("select * from recieved where challan = 'T8CH3'").Rows.Count)
+        Assert.Equal(0, Sql("select * from rawstock where baleno like 'T8 30_'").Rows.Count)
+        Assert.Equal(0, Sql("select * from carpetno where carpetno like 'T8 30_'").Rows.Count)
+        Assert.Equal(0.0, Sql("select recqnty from sheetdetails where osno = 'T8OS'").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReturnsCarpets()
+        Issued()
+        Received("T8CH4", 401, 3)
+        Dim f = Opened()
+        f.CheckBox6.Checked = True
+        Challan(f, "T8CH4")
+        f.txtQnty.Text = "1"
+        Run(Sub() Fire(f.Button4, "Click"), DialogResult.Yes)
+        Assert.Equal(2, Sql("select quantity from recieved where challan = 'T8CH4'").Rows(0)(0))
+        Assert.Equal(2.0, Sql("select recqnty from sheetdetails where osno = 'T8OS'").Rows(0)(0))
+        Assert.Equal({"T8 401-T8 403", "1"}, Sql("select baleno, quantity from recieved_ret where challan = 'T8CH4'").Rows(0).ItemArray.Select(Function(x) x.ToString()))
+        Assert.Equal(1, f.ListView2.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReceivesWithoutAnIssueOrder()
+        Issued()
+        Dim f = Opened()
+        f.CheckBox9.Checked = True
+        f.txtId.Text = "T8W"
+        f.txtSlipNo.Text = "T8S2"
+        f.txtOrderSheet.Text = "T8OS2"
+        f.txtbuyercode.Text = "B8"
+        For Each c In {f.txtquality, f.txtdesign, f.txtcolor, f.txtshape}
+            c.Text = "X8"
+        Next
+        f.cmbsize.Text = "4x6"
+        f.TextBox2.Text = "4x6"
+        f.txtqunt2.Text = "2"
+        Fire(f.txtqunt2, "LostFocus")
+        f.txtChallanNo.Text = "T8CH5"
+        f.txtcno.Text = "83001"
+        Run(Sub() Fire(f.btnsav, "Click"), DialogResult.Yes)
+        Assert.Equal(1, Sql("select * from ordersheet where osno = 'T8OS2' and totqnty = 2").Rows.Count)
+        Assert.Equal(1, Sql("select * from issueorder where slipno = 'T8S2' and quantity = 2 and len = 'Y'").Rows.Count)
+        Assert.Equal(2, Sql("select quantity from recieved where challan = 'T8CH5'").Rows(0)(0))
+        Assert.Equal(2.0, Sql("select recqnty from sheetdetails where osno = 'T8OS2'").Rows(0)(0))
+        Assert.Equal(2, Sql("select * from rawstock where osno = 'T8OS2'").Rows.Count)
+        Assert.Equal(2, Sql("select * from carpetno where carpetno in ('83001', '83002')").Rows.Count)
+        f.Close()
+    End Sub
+End Class
