@@ -238,19 +238,16 @@ Module components
     ''' </summary>
     Public Sub ProcessCommand(ByVal Command As String, ByVal controlForm As Form)
         If Command = "ordersheet" Then
-            ordersheet.MdiParent = controlForm
             Dim obj = New ordersheet
             obj.ShowDialog()
             obj.Focus()
         End If
         If Command = "VendorOrderSheet" Then
-            ordersheet.MdiParent = controlForm
             Dim obj = New Issueorder2
             obj.ShowDialog()
             obj.Focus()
         End If
         If Command = "Map_Details" Then
-            ordersheet.MdiParent = controlForm
             Dim obj = New Map_Details
             obj.ShowDialog()
             obj.Focus()
@@ -275,7 +272,21 @@ Module components
                 CompanyNam = Reader.GetValue(0)
                 CompanyAddress1 = Reader.GetValue(1)
                 CompanyYear = Reader.GetValue(11)
+                isdefault = "Y"
+                CompanyID = Reader("id")
+                compmob = Reader("mobile")
+                compmail = Reader("email")
+                compgst = Reader("gstno")
                 SetCompanyName()
+            End While
+            Reader.Close()
+            ' Every company, for the code that repeats a change in each company's database.
+            CompanyIDList.Clear() : CompanyNameList.Clear() : IsDefaultList.Clear()
+            Reader = New MySqlCommand("select id, name, isdefault from company", mysqlcon).ExecuteReader
+            While Reader.Read
+                CompanyIDList.Add(Reader.GetValue(0))
+                CompanyNameList.Add(LCase(Reader.GetString(1)))
+                IsDefaultList.Add(Reader.GetString(2))
             End While
             Reader.Close()
         Catch ex As Exception
@@ -1061,7 +1072,7 @@ rp:
                 Case 10
                     n1f = "Ten"
                 Case 11
-                    n1f = "Elevan"
+                    n1f = "Eleven"
                 Case 12
                     n1f = "Twelve"
                 Case 13
@@ -1077,7 +1088,7 @@ rp:
                 Case 18
                     n1f = "Eighteen"
                 Case 19
-                    n1f = "Ninteen"
+                    n1f = "Nineteen"
                 Case 20
                     n1f = "Twenty"
             End Select
@@ -1148,7 +1159,7 @@ rp:
                     Case 10
                         e2 = "Ten"
                     Case 11
-                        e2 = "Elevan"
+                        e2 = "Eleven"
                     Case 12
                         e2 = "Twelve"
                     Case 13
@@ -1164,7 +1175,7 @@ rp:
                     Case 18
                         e2 = "Eighteen"
                     Case 19
-                        e2 = "Ninteen"
+                        e2 = "Nineteen"
                     Case 20
                         e2 = "Twenty"
                 End Select

@@ -42,9 +42,8 @@ Partial Public Class prntrec
                 If nwl = 0 Then
                     Continue While
                 End If
-                ' The first column shows the combo text, so it is blank when no buyer code is
-                ' selected.
-                ListView1.Items.Add(ComboBox1.Text)
+                ' The first column shows the row's buyer code (field 2).
+                ListView1.Items.Add(dr.GetString(2))
                 ' q counts only rows that were added, not rows that were read. Skipped records do
                 ' not advance it, so it always points at the item just added.
                 ListView1.Items(q).SubItems.Add(dr.GetString(0))
@@ -396,10 +395,9 @@ Partial Public Class prntrec
             allDate = ListView1.Items(indx).SubItems(2).Text
             allTqnt = ListView1.Items(indx).SubItems(3).Text
             allIsuqnt = ListView1.Items(indx).SubItems(4).Text
-            ' allLen receives column 6 (ordersheet field 5) and allDd receives column 5 (the
-            ' pending quantity).
+            ' allLen receives column 6 (ordersheet field 5) and allDd column 7 (the delivery date).
             allLen = ListView1.Items(indx).SubItems(6).Text
-            allDd = ListView1.Items(indx).SubItems(5).Text
+            allDd = ListView1.Items(indx).SubItems(7).Text
         Next
         ' The shared values are all assigned before the detail form is created and shown.
         f = New Allorderdetailreport
@@ -421,9 +419,9 @@ Partial Public Class prntrec
 
     End Sub
 
-    Private Sub SplitVendorOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SplitVendorOrderToolStripMenuItem.Click
-        ' Both flags are set before Map_Details2 is shown.
-        mkbilFin = False : mkbil = True
+    Private Sub SplitVendorOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SplitVendorOrderToolStripMenuItem.Click, Button13.Click
+        ' The flags are set before Map_Details2 is shown; dbtnot is cleared after a Debit Note.
+        mkbilFin = False : mkbil = True : dbtnot = False
         Map_Details2.Show()
     End Sub
 
@@ -436,14 +434,14 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub OrderMaterialPurchaseToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles OrderMaterialPurchaseToolStripMenuItem1.Click
-        material_ordr_agnst_req2.Show()
+        material_ordr_agnst_req.Show()
     End Sub
 
     Private Sub ReceivePurchaseOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReceivePurchaseOrderToolStripMenuItem.Click
         purchasematerial.Show()
     End Sub
 
-    Private Sub MaterialStockToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialStockToolStripMenuItem.Click
+    Private Sub MaterialStockToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialStockToolStripMenuItem.Click, MaterialStockToolStripMenuItem1.Click
         StatementOfMat.Show()
     End Sub
 
@@ -456,14 +454,16 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub IssueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IssueToolStripMenuItem.Click
+        rbutn = 0
         Form5.Show()
     End Sub
 
     Private Sub ReceiveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReceiveToolStripMenuItem.Click
+        rbutn = 2
         Form5.Show()
     End Sub
 
-    Private Sub MaterialSettingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialSettingToolStripMenuItem.Click
+    Private Sub MaterialSettingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialSettingToolStripMenuItem.Click, MaterialSettingsToolStripMenuItem.Click
         MaterialSetting.Show()
     End Sub
 
@@ -471,7 +471,7 @@ Partial Public Class prntrec
         Mat_req_forPO.Show()
     End Sub
 
-    Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
+    Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click, CreateBuyerToolStripMenuItem.Click
         Dim f As New Buyer
         ' ShowDialog blocks until the dialog closes, so Focus runs only after the user has closed
         ' it.
@@ -498,6 +498,7 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
+        rbutn = 0
         Dim f As New Form5
         f.ShowDialog()
         f.Focus()
@@ -509,20 +510,20 @@ Partial Public Class prntrec
         f.Focus()
     End Sub
 
-    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
+    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click, IssueOrderToolStripMenuItem.Click
         Dim f As New issueorderReport
         f.ShowDialog()
         f.Focus()
     End Sub
 
-    Private Sub Button24_Click(sender As Object, e As EventArgs)
+    Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click
         Dim f As New Issuematerial2
         f.ShowDialog()
         f.Focus()
     End Sub
 
     Private Sub Button24_Click_1(sender As Object, e As EventArgs)
-        Dim f As New printOrderSheet2
+        Dim f As New printOrderSheet
         f.ShowDialog()
         f.Focus()
     End Sub
@@ -549,7 +550,7 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub MaterialOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialOrderToolStripMenuItem.Click
-        material_ordr_agnst_req2.Show()
+        material_ordr_agnst_req.Show()
     End Sub
 
     Private Sub MaterialPurchaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialPurchaseToolStripMenuItem.Click
@@ -584,40 +585,202 @@ Partial Public Class prntrec
         sale_item = 0
     End Sub
 
-    Private Sub MaterialPurchasePrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MaterialPurchasePrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialPurchasePrintToolStripMenuItem.Click
         sale_item = 0
-        purchase_mat_bill02.Show()
+        purchase_mat_bill.Show()
     End Sub
 
-    Private Sub CarpetBazarPrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CarpetBazarPrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CarpetBazarPrintToolStripMenuItem.Click, ProductionStatusToolStripMenuItem.Click
         frmProductionStatusReport.Show()
     End Sub
 
-    Private Sub CarpetBazarPrintToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub CarpetBazarPrintToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CarpetBazarPrintToolStripMenuItem1.Click
         Form101.Show()
     End Sub
 
-    Private Sub CarpetPurchaseBillToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CarpetPurchaseBillToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CarpetPurchaseBillToolStripMenuItem.Click
         PurchaseBillForm.Show()
     End Sub
 
-    Private Sub FinishingChallanPrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FinishingChallanPrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FinishingChallanPrintToolStripMenuItem.Click
         finishing_print.Show()
     End Sub
 
-    Private Sub InvoicePrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub InvoicePrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InvoicePrintToolStripMenuItem.Click
         Invice.Show()
     End Sub
 
-    Private Sub LocalInvPrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        purchase_mat_bill2.Show()
+    Private Sub LocalInvPrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LocalInvPrintToolStripMenuItem.Click
+        purchase_mat_bill.Show()
     End Sub
 
-    Private Sub Button25_Click(sender As Object, e As EventArgs)
+    Private Sub Button25_Click(sender As Object, e As EventArgs) Handles Button25.Click
         ' All three flags are set before the dialog opens. The dialog blocks until closed, so they
         ' keep these values while it is open.
         mkbilFin = False : mkbil = False : dbtnot = True
         Dim f As New Map_Details2
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub prntrec_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        SetCompanyName()
+        For Each h As String In New String() {"Buyer Code", "Order No", "Order Date", "Order Qty", "Issued", "Balance", "Unit", "Delivery Date"}
+            ListView1.Columns.Add(h, 70)
+        Next
+        For Each h As String In New String() {"", "Order No", "Order Date", "Ordered", "Received", "Balance", "", "Delivery Date"}
+            ListView2.Columns.Add(h, 60)
+            ListView3.Columns.Add(If(h = "Received", "Packed", h), 60)
+        Next
+        Dim dr As MySqlDataReader = New MySqlCommand("select distinct(bcode) from buyer", con).ExecuteReader
+        While dr.Read
+            ComboBox1.Items.Add(dr.GetString(0))
+        End While
+        dr.Close()
+        lod_order()
+        lod_order2()
+        lod_order3()
+        Timer1.Enabled = True
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        tim.Text = Format(Now, "HH:mm:ss")
+        dat.Text = Format(Now, "dd/MM/yyyy")
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        lod_order()
+        lod_order2()
+        lod_order3()
+    End Sub
+
+    Private Sub ComboBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles ComboBox1.KeyDown
+        If e.KeyCode = Keys.Enter Then ComboBox1_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
+        print_to_excel()
+    End Sub
+
+    Private Sub releaseObject(ByVal obj As Object)
+        Try
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(obj)
+            obj = Nothing
+        Catch ex As Exception
+            obj = Nothing
+        Finally
+            GC.Collect()
+        End Try
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        CreateBackup()
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click, ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub BuyersOrderSheetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuyersOrderSheetToolStripMenuItem.Click
+        ProcessCommand("ordersheet", Me)
+    End Sub
+
+    Private Sub VendorOrderSheetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VendorOrderSheetToolStripMenuItem.Click, VendorOrderSheetToolStripMenuItem1.Click
+        ProcessCommand("VendorOrderSheet", Me)
+    End Sub
+
+    Private Sub ReceiveFromVendorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReceiveFromVendorToolStripMenuItem.Click
+        Dim f As New recieve
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub CollectionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CollectionsToolStripMenuItem.Click
+        Dim f As New createCollection
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub ColorsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColorsToolStripMenuItem.Click
+        Dim f As New Edit_Color_Code
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub SizeSettingsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SizeSettingsToolStripMenuItem.Click
+        Dim f As New Sizesetting
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub CreateContractorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreateContractorToolStripMenuItem.Click
+        Dim f As New Contractor
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub CreateFinisherToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreateFinisherToolStripMenuItem.Click
+        Dim f As New Finisher
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub ItemsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ItemsToolStripMenuItem.Click
+        Dim f As New Creatematerial
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub FinishingsTypeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FinishingsTypeToolStripMenuItem.Click
+        Dim f As New Finishingtype0
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
+        Dim f As New Find_Carpet_Info
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
+        Dim f As New Form73
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
+        Dim f As New Payment_summery
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
+        Dim f As New Form7
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        Dim f As New finishingProcess
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub IssueMaterialToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles IssueMaterialToolStripMenuItem1.Click
+        Dim f As New Material_report
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub MaterialConsumptionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialConsumptionToolStripMenuItem.Click
+        Dim f As New material_consumption
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub AllOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AllOrderToolStripMenuItem.Click
+        Dim f As New Allorder
         f.ShowDialog()
         f.Focus()
     End Sub
