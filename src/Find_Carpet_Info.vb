@@ -533,8 +533,6 @@ Public Class Find_Carpet_Info
                     dr.Close()
                     Exit Function
                 Else
-                    list.Items(i).SubItems.Add("---")
-                    list.Items(i).SubItems.Add("---")
                     dr4.Close()
                     con1.Close()
                 End If

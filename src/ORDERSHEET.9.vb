@@ -4,8 +4,6 @@ Partial Public Class ordersheet
 
     'Required by the Windows Form Designer
 
-    Dim i As Integer
-    ' i is just a count, not a constant
 
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
 

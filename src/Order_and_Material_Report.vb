@@ -17,7 +17,7 @@ Public Class Order_and_Material_Report
 
         Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
 
-        oWB = oXl.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Order_Material_Report.xls.")
+        oWB = oXl.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Order_Material_Report.xls")
 
 
         oSheet = oWB.Worksheets("sheet1")
@@ -121,10 +121,10 @@ Public Class Order_and_Material_Report
 
                     oSheet.Cells(slip, 3) = dr.GetString(2)
 
-                    ' In VB, a Dim without an initializer inside a loop is not reset on each pass.
-                    ' When a detail lookup finds no row, q, t, d and h keep what an earlier pass
-                    ' read.
+                    ' Cleared for each piece (a Dim in a loop keeps the earlier pass's values), so a
+                    ' detail lookup that finds no row leaves them empty.
                     Dim q, t, d, h As String
+                    q = Nothing : t = Nothing : d = Nothing : h = Nothing
                     ' Order Sheet takes quality, design, colour and size from the first
                     ' sheetdetails row for the order and tno. Issue Order takes them from the
                     ' first isudetails row for the order, wf, slip and contractor.
@@ -232,7 +232,7 @@ Public Class Order_and_Material_Report
                         ElseIf uint = "Y" Then
                             uint = "Yard"
                         ElseIf uint = "P" Then
-                            uint = "Peice"
+                            uint = "Piece"
                         ElseIf uint = "I" Then
                             uint = "Inch"
                         End If
@@ -325,11 +325,10 @@ Public Class Order_and_Material_Report
 
                             While drgct.Read
                                 istitle = True
-
-
+                                contno = drgct.GetString(3)
                             End While
                             If istitle = True Then
-                                oSheet.Cells(slip, 12) = drgct.GetString(3)
+                                oSheet.Cells(slip, 12) = contno
                             End If
 
                             istitle = False
@@ -351,10 +350,10 @@ Public Class Order_and_Material_Report
 
                             While drgct.Read
                                 istitle = True
+                                contno = drgct.GetString(0)
                             End While
-                            contno = drgct.GetString(0)
                             If istitle = True Then
-                                oSheet.Cells(slip, 11) = drgct.GetString(0)
+                                oSheet.Cells(slip, 11) = contno
                             End If
 
                             istitle = False
@@ -405,7 +404,7 @@ Public Class Order_and_Material_Report
 
         Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
 
-        oWB = oXl.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Order_Material_Report.xls.")
+        oWB = oXl.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Order_Material_Report.xls")
 
 
         oSheet = oWB.Worksheets("sheet1")
@@ -492,6 +491,7 @@ Public Class Order_and_Material_Report
                     fab_q = dr.GetString(2)
 
                     Dim q, t, d, h As String
+                    q = Nothing : t = Nothing : d = Nothing : h = Nothing
                     If RadioButton6.Checked = True Then
 
                         Try
@@ -585,7 +585,7 @@ Public Class Order_and_Material_Report
                         ElseIf uint = "Y" Then
                             uint = "Yard"
                         ElseIf uint = "P" Then
-                            uint = "Peice"
+                            uint = "Piece"
                         ElseIf uint = "I" Then
                             uint = "Inch"
                         End If
@@ -700,7 +700,7 @@ Public Class Order_and_Material_Report
 
         Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
 
-        oWB = oXl.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Order_Material_Report.xls.")
+        oWB = oXl.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Order_Material_Report.xls")
 
 
         oSheet = oWB.Worksheets("sheet1")
@@ -843,7 +843,7 @@ Public Class Order_and_Material_Report
                 ElseIf uint1 = "Y" Then
                     uint1 = "Yard"
                 ElseIf uint1 = "P" Then
-                    uint1 = "Peice"
+                    uint1 = "Piece"
                 ElseIf uint1 = "I" Then
                     uint1 = "Inch"
                 End If
@@ -970,10 +970,10 @@ Public Class Order_and_Material_Report
 
                     While drcon.Read
                         istitle = True
-
+                        contno = drcon.GetString(0)
                     End While
                     If istitle = True Then
-                        oSheet.Cells(slip, 12) = drcon.GetString(0)
+                        oSheet.Cells(slip, 12) = contno
                     End If
 
                     istitle = False

@@ -770,13 +770,13 @@ Partial Class ordersheet
         'ColumnHeader18
         '
         Me.ColumnHeader18.DisplayIndex = 3
-        Me.ColumnHeader18.Text = "Colour"
+        Me.ColumnHeader18.Text = "Size"
         Me.ColumnHeader18.Width = 75
         '
         'ColumnHeader19
         '
         Me.ColumnHeader19.DisplayIndex = 2
-        Me.ColumnHeader19.Text = "Size"
+        Me.ColumnHeader19.Text = "Colour"
         Me.ColumnHeader19.Width = 85
         '
         'ColumnHeader20

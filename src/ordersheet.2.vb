@@ -28,7 +28,7 @@ Partial Public Class ordersheet
     End Sub
 
     Function checkOSName() As Boolean
-
+        lblOsNo.Text = If(isOSName, OSName, POName)
     End Function
 
     Function loadCollection() As Boolean

@@ -328,7 +328,7 @@ Partial Public Class ordersheet
                             mq.Parameters.AddWithValue("@p4", list.Items(top).SubItems(3).Text)
                             mq.Parameters.AddWithValue("@p5", list.Items(top).SubItems(2).Text)
                             mq.Parameters.AddWithValue("@p6", list.Items(top).SubItems(4).Text)
-                            mq.Parameters.AddWithValue("@p7", list.Items(top).SubItems(14).Text)
+                            mq.Parameters.AddWithValue("@p7", list.Items(top).SubItems(15).Text)
                             mq.ExecuteNonQuery()
                         Catch ex As Exception
                         End Try

@@ -57,8 +57,19 @@ Partial Public Class ordersheet
     End Sub
 
     Private Sub txtCollectionNo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txthsn.SelectedIndexChanged
-
-
+        ' The pick list offers the collection rows of the chosen HSN / collection number.
+        ListView1.Items.Clear()
+        Dim cmd As New MySqlCommand("select quality,design,siz,color,shape,noofply from collection where collectionno=@collectionno", con)
+        cmd.Parameters.AddWithValue("@collectionno", txthsn.Text)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            Dim itm As ListViewItem = ListView1.Items.Add(dr.GetString(0))
+            For c As Integer = 1 To 5
+                itm.SubItems.Add(dr.GetString(c))
+            Next
+        End While
+        dr.Close()
+        ListView1.Visible = ListView1.Items.Count > 0
     End Sub
     ''calculate area on size change
     Private Sub rdFeet_CheckedChanged(sender As Object, e As EventArgs) Handles rdFeet.CheckedChanged
@@ -230,7 +241,7 @@ Partial Public Class ordersheet
             Try
                 Dim cmde As New MySqlCommand("select distinct(isueqnty) from sheetdetails where osno=@osno and tno=@tno", con)
                 cmde.Parameters.AddWithValue("@osno", txtordersheet.Text)
-                cmde.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(12).Text)
+                cmde.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(11).Text)
                 Dim dbr As MySqlDataReader = cmde.ExecuteReader
                 Do While dbr.Read
                     ' Only the first distinct issued quantity is read. Any value above 0 means
@@ -252,7 +263,7 @@ Partial Public Class ordersheet
             ScanDuplicate = "select * from sheetdetails where osno=@osno and tno=@tno"
             Dim cmdDuplicateScan As New MySqlCommand(ScanDuplicate, con1)
             cmdDuplicateScan.Parameters.AddWithValue("@osno", txtordersheet.Text)
-            cmdDuplicateScan.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(12).Text)
+            cmdDuplicateScan.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(11).Text)
             Dim drdr As MySqlDataReader = cmdDuplicateScan.ExecuteReader
             Do While drdr.Read
                 chk = True
@@ -271,7 +282,7 @@ Partial Public Class ordersheet
 
             Dim gocmd As New MySqlCommand(cmddo, con)
             gocmd.Parameters.AddWithValue("@osno", txtordersheet.Text)
-            gocmd.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(12).Text)
+            gocmd.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(11).Text)
             Dim gord As MySqlDataReader = gocmd.ExecuteReader
             Try
                 gord.Read()
@@ -365,7 +376,7 @@ Partial Public Class ordersheet
             getSheetDetail = "select isueqnty from sheetdetails where osno=@osno and tno=@tno"
             Dim cmdDetail As New MySqlCommand(getSheetDetail, con)
             cmdDetail.Parameters.AddWithValue("@osno", txtordersheet.Text)
-            cmdDetail.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(12).Text)
+            cmdDetail.Parameters.AddWithValue("@tno", list.Items.Item(i).SubItems(11).Text)
             Dim drdr2 As MySqlDataReader = cmdDetail.ExecuteReader
             Do While drdr2.Read
             Loop

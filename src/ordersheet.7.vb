@@ -98,7 +98,7 @@ Partial Public Class ordersheet
     ''' Clearing the order sheet number resets OSNO_Bool. Either way, the text date fields replace
     ''' the date pickers.
     ''' </summary>
-    Private Sub txtordersheet_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtordersheet_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtordersheet.TextChanged
         Try
             If txtordersheet.Text = Nothing Then
                 TORVAVIK.components.OSNO_Bool = False

@@ -1,4 +1,4 @@
 ' Placeholder until the real class comes into the build; delete this file then.
-Public Class ordersheet
+Public Class Buyer
     Inherits Form
 End Class
