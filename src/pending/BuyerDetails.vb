@@ -1,4 +1,4 @@
 ' Placeholder until the real class comes into the build; delete this file then.
-Public Class Mat_req_forPO
+Public Class BuyerDetails
     Inherits Form
 End Class
