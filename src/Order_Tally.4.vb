@@ -11,7 +11,7 @@ Partial Public Class Order_Tally
     Public Function ShowReport_byslp() As Boolean
         Dim item As String = "A10"
         Dim issq, sseta, isut, rset, chn, qlty, isosno As String
-        Dim issusm As Integer
+        Dim issusm As String
         Dim arsrac, tb, totsub As Decimal
         Dim dtd, dtd2, dtrcv, dtmat, dtord, dtmtl, dtsub, dtcr, dtpay As MySqlDataReader
         Dim myrd, myrd1, myrd2, myrd3, myrd4, myrd5, myrd6, myrd7, myrd22, myrd23 As MySqlDataReader
@@ -1398,7 +1398,7 @@ Partial Public Class Order_Tally
             ' The file name is a leading space, "ordertally-", the selected slip ("/" as "-") and a
             ' timestamp in d_M_yyyy h_m_s form, which contains no slashes or colons. Any
             ' SaveAs error is ignored, and the sheet stays open unsaved.
-            wrkbk.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+            wrkbk.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
         Catch ex As Exception
 
         End Try

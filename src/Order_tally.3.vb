@@ -15,7 +15,7 @@ Partial Public Class Order_Tally
         Dim gl As String
         Dim Stype As String
         Dim opos As Integer
-        Dim ttlkg As Integer
+        Dim ttlkg As String
         Dim Wasta As Decimal = 0
         Dim notype As String = "A10"
         Dim castr As String
@@ -1784,7 +1784,7 @@ Partial Public Class Order_Tally
 
             ' The time stamp, accurate to the second, keeps repeated runs from overwriting one
             ' another.
-            xlworkbk1.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " & "ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlworkbk1.SaveAs(Application.StartupPath & "\Common Files\XL_report\ " & "ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
         Catch ex As Exception
 
         End Try

@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class ReceivingTests
 
-    ''' <summary>Weaver T8W with slip T8S1 on order T8OS: 5 pieces of Q8/D8/C8 5x8 (sheet line 1, bales 1-5).</summary>
+    ''' <summary>Weaver T8W with slip T8/1 on order T8OS: 5 pieces of Q8/D8/C8 5x8 (sheet line 1, bales 1-5).</summary>
     Private Sub Issued()
         Start()
         For Each t In {"issueorder", "isudetails", "isumasterrate", "recieved", "recieved_ret"}
@@ -14,15 +14,15 @@ Public Class ReceivingTests
         Sql("delete from contractor where cid = 'T8W'")
         Sql("delete from carpetno where carpetno like 'T8 %' or carpetno like '8300_'")
         Sql("insert into contractor (cid, nam, street, city) values ('T8W', 'Weaver Eight', 'Loom Lane', 'Mirzapur')")
-        Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 5, '1', 'T8S1', 'F', '1', '5', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
-        Sql("insert into isudetails values ('T8W', 'T8OS', 'T8S1', 'Q8', 'D8', 'C8', '1', '100', '0')")
-        Sql("insert into isumasterrate values ('T8W', 'T8OS', 'T8S1', '100', '0', '5', 'Q8', 'D8', '5x8')")
+        Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 5, '1', 'T8/1', 'F', '1', '5', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
+        Sql("insert into isudetails values ('T8W', 'T8OS', 'T8/1', 'Q8', 'D8', 'C8', '1', '100', '0')")
+        Sql("insert into isumasterrate values ('T8W', 'T8OS', 'T8/1', '100', '0', '5', 'Q8', 'D8', '5x8')")
         Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, isueqnty, tno, startbale, endbale, recqnty, quality) values ('T8OS', '5x8', 'D8', 'Rect', 'C8', 5, 5, 1, '1', '5', 0, 'Q8')")
     End Sub
 
     ''' <summary>A saved receipt of the given pieces under a challan (recieved row, raw stock, carpet numbers).</summary>
     Private Sub Received(challan As String, first As Integer, qty As Integer)
-        Sql("insert into recieved values ('T8W', 'T8OS', 'T8S1', @p0, '1', '30/04/2026', @p1, @p2, 0, '---', 0, '5x8', '05/04/2026', 'F', 1, 0)",
+        Sql("insert into recieved values ('T8W', 'T8OS', 'T8/1', @p0, '1', '30/04/2026', @p1, @p2, 0, '---', 0, '5x8', '05/04/2026', 'F', 1, 0)",
             "T8 " & first & "-T8 " & (first + qty - 1), challan, qty)
         For n = first To first + qty - 1
             Sql("insert into rawstock values ('T8OS', @p0, 'Q8', 'D8', '5x8', 'C8', 'Rect', 1, 'F', 'No', '', '05/04/2026', '1')", "T8 " & n)
@@ -57,7 +57,7 @@ Public Class ReceivingTests
         Dim f = Opened()
         f.listID.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W").Selected = True
         Fire(f.listID, "DoubleClick")
-        Assert.Equal({"T8S1", "T8OS", "5"}, {f.listOrdersheet.Items(0).SubItems(1).Text, f.listOrdersheet.Items(0).SubItems(2).Text, f.listOrdersheet.Items(0).SubItems(3).Text})
+        Assert.Equal({"T8/1", "T8OS", "5"}, {f.listOrdersheet.Items(0).SubItems(1).Text, f.listOrdersheet.Items(0).SubItems(2).Text, f.listOrdersheet.Items(0).SubItems(3).Text})
         f.listOrdersheet.Items(0).Selected = True
         Fire(f.listOrdersheet, "DoubleClick")
         f.txtOrderSheet.SelectedIndex = 0
@@ -70,7 +70,7 @@ Public Class ReceivingTests
         f.txtChallanNo.Text = "T8CH1"
         Run(Sub() Fire(f.btnRecieve, "Click"), DialogResult.Yes)
         Dim r = Sql("select quantity, baleno, slipno, tno from recieved where challan = 'T8CH1'")
-        Assert.Equal({"2", "T8 101-T8 102", "T8S1", "1"}, r.Rows(0).ItemArray.Select(Function(x) x.ToString()))
+        Assert.Equal({"2", "T8 101-T8 102", "T8/1", "1"}, r.Rows(0).ItemArray.Select(Function(x) x.ToString()))
         Assert.Equal(2, Sql("select * from rawstock where baleno in ('T8 101', 'T8 102') and instock = 1").Rows.Count)
         Assert.Equal(2, Sql("select * from carpetno where carpetno in ('T8 101', 'T8 102')").Rows.Count)
         Assert.Equal(2.0, Sql("select recqnty from sheetdetails where osno = 'T8OS'").Rows(0)(0))
@@ -156,5 +156,71 @@ Public Class ReceivingTests
         Assert.Equal(2, Sql("select * from rawstock where osno = 'T8OS2'").Rows.Count)
         Assert.Equal(2, Sql("select * from carpetno where carpetno in ('83001', '83002')").Rows.Count)
         f.Close()
+    End Sub
+    ''' <summary>Order T8OS of buyer B8, bales 1-5 on sheet line 1; bales 1-5 issued on slip T8/1, 2 received.</summary>
+    Private Sub Ordered()
+        Issued()
+        Received("T8CH6", 601, 2)
+        Sql("update recieved set baleno = '1-5' where challan = 'T8CH6'")
+        Sql("insert into ordersheet values ('T8OS', '01/03/2026', 'B8', 5, 5, 'F', '0', '1', '5', '30/06/2026', '', '', 0)")
+    End Sub
+
+    <Fact>
+    Public Sub Form7ReportsBaleStatusOfAnOrder()
+        Ordered()
+        Dim f As New Form7
+        f.Show()
+        f.txtodrno.Text = "T8OS"
+        Fire(f.Button2, "Click")
+        Dim text = Report("Ordbal_reportII")
+        Assert.Contains("1" & vbTab & "01/03/2026" & vbTab & "T8OS" & vbTab & "Rect" & vbTab & " D8" & vbTab & " Q8" & vbTab & "C8" & vbTab & "5x8" & vbTab & "1" & vbTab & "30/06/2026" & vbTab & "READY" & vbTab & "01/04/2026" & vbTab & "T8W" & vbTab & "05/04/2026", text)
+        Assert.Contains("5" & vbTab & "01/03/2026" & vbTab & "T8OS" & vbTab & "Rect", text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form7ReportsOpenPOBalanceOfABuyer()
+        Ordered()
+        Dim f As New Form7
+        f.Show()
+        f.byercode.Text = "B8"
+        Fire(f.Button5, "Click")
+        Assert.Contains("Q8" & vbTab & "D8" & vbTab & "C8" & vbTab & "5x8" & vbTab & "T8OS" & vbTab & " 01/03/2026" & vbTab & "5" & vbTab & "5" & vbTab & "0" & vbTab & "0" & vbTab & "0" & vbTab & "5", Report("Print_Print_Dyeing_"))
+        f.Close()
+    End Sub
+
+    Private Function Tally(setUp As Action(Of Order_Tally)) As String
+        Ordered()
+        Dim f As New Order_Tally
+        f.Show()
+        setUp(f)
+        Fire(f.Button2, "Click")
+        f.Close()
+        Return Report(" ordertally-")
+    End Function
+
+    <Fact>
+    Public Sub TallyBySlipFromTheList()
+        Dim text = Tally(Sub(f) f.lv.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W" And x.SubItems(1).Text = "T8/1").Selected = True)
+        Assert.Contains("T8CH6" & vbTab & "Q8" & vbTab & "D8" & vbTab & "C8" & vbTab & "5x8" & vbTab & "2", text)
+        Assert.True(Directory.GetFiles(Path.Combine(Application.StartupPath, "Common Files", "XL_report"), " ordertally-T8-1_*").Any())
+    End Sub
+
+    <Fact>
+    Public Sub TallyByWeaverAndDatesOrSlip()
+        Dim text = Tally(Sub(f)
+                             f.CheckBox7.Checked = True
+                             f.ComboBox1.Text = "T8W"
+                             f.Datfrom.Value = New Date(2026, 4, 1)
+                             f.Datto.Value = New Date(2026, 4, 30)
+                         End Sub)
+        Assert.Contains("01/04/2026" & vbTab & "T8OS", text)
+        text = Tally(Sub(f)
+                         f.CheckBox7.Checked = True
+                         f.ComboBox1.Text = "T8W"
+                         Fire(f.ComboBox1, "LostFocus")
+                         f.cmbslip.Text = "T8/1"
+                     End Sub)
+        Assert.Contains("T8CH6", text)
     End Sub
 End Class
