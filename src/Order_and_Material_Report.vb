@@ -383,7 +383,7 @@ Public Class Order_and_Material_Report
             ' The file name carries the run time as d_M_yyyy h_m, with a 12-hour hour and no
             ' leading zeros. So 14:07 and 02:07 on the same day give the same name. If SaveAs
             ' fails, the COM objects are still released.
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
             releaseObject(oXl)
             releaseObject(oWB)
             releaseObject(oSheet)
@@ -677,7 +677,7 @@ Public Class Order_and_Material_Report
         oXl.Application.Visible = True
 
         Try
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
             releaseObject(oXl)
             releaseObject(oWB)
             releaseObject(oSheet)
@@ -995,7 +995,7 @@ Public Class Order_and_Material_Report
         oXl.Application.Visible = True
 
         Try
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
             releaseObject(oXl)
             releaseObject(oWB)
             releaseObject(oSheet)

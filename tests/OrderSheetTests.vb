@@ -221,4 +221,178 @@ Public Class OrderSheetTests
         Assert.Equal("5", balance)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub DesignImageStoredAndShownFromOrderSheetAndCosting()
+        Dim png = Path.GetTempFileName()
+        Using b As New Drawing.Bitmap(4, 4)
+            b.Save(png, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Aq = "T5/Q" : Ad = "T5D" : Ac = "Red"
+        File.Delete(GetImageDir() & "T5@Q_T5D_Red.img")
+        Dim p As New Form47
+        p.Show()
+        p.TextBox1.Text = png
+        Run(Sub() Fire(p.Button2, "Click"))
+        p.Close()
+        Dim shown As New List(Of Boolean)
+        Dim look As Action(Of Form) = Sub(d)
+                                          shown.Add(CType(d, Form47).PictureBox1.Image IsNot Nothing)
+                                          d.Close()
+                                      End Sub
+        Dim f As New ordersheet
+        f.Show()
+        f.txtquality.Text = "T5/Q" : f.txtdesign.Text = "T5D" : f.txtcolor.Text = "Red"
+        Run(Sub() Fire(f.Button15, "Click"), , look)
+        f.Close()
+        Dim c As New Ind_Orderdetail
+        c.Show()
+        c.txtqulty.Text = "T5/Q" : c.txtdesgnno.Text = "T5D" : c.txtcolor.Text = "Red"
+        Run(Sub() Fire(c.Button7, "Click"), , look)
+        c.Close()
+        Assert.Equal({True, True}, shown.ToArray())
+    End Sub
+
+    ' Costing form with wool 2 x 50, stretching 4, other charges 6.
+    Private Function Costing(design As String) As Ind_Orderdetail
+        Sql("delete from ccosting where design=@p0", design)
+        Dim c As New Ind_Orderdetail
+        c.Show()
+        c.txtdesgnno.Text = design : c.txtqulty.Text = "T5Q" : c.txtcolor.Text = "Red" : c.txtpono.Text = "77"
+        For Each t In {c.txtmap, c.txtwoolenyarn, c.txttar, c.txtsut, c.txttharry, c.txtsilk}
+            t.Text = "T5M"
+        Next
+        c.txtwoolqnty.Text = "2" : c.txtwoolrat.Text = "50" : c.txtstrechngrat.Text = "4" : c.txtothrrat.Text = "6"
+        Return c
+    End Function
+
+    <Fact>
+    Public Sub EnterAndSaveCosting()
+        Dim c = Costing("T5CD1")
+        Assert.Equal("100|4|6|110", c.TextBox2.Text & "|" & c.TextBox78.Text & "|" & c.TextBox89.Text & "|" & c.lblamt.Text)
+        Run(Sub() Fire(c.Button1, "Click"))
+        For Each f In Application.OpenForms.OfType(Of Ind_Orderdetail).ToList()
+            f.Close()
+        Next
+        Dim r = Sql("select qulty, woolqnty, woolrate, strechg, othchg from ccosting where design='T5CD1'").Rows(0)
+        Assert.Equal("T5Q|2|50|4|6", String.Join("|", r.ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub LoadUpdateAndPrintCosting()
+        Dim c = Costing("T5CD2")
+        Run(Sub() c.save())
+        c.Close()
+        For Each f In Application.OpenForms.OfType(Of Ind_Orderdetail).ToList()
+            f.Close()
+        Next
+        c = New Ind_Orderdetail
+        c.Show()
+        c.txtdesgnno.SelectedItem = "T5CD2"
+        Assert.Equal("T5Q|2|50|100|110", c.txtqulty.Text & "|" & c.txtwoolqnty.Text & "|" & c.txtwoolrat.Text & "|" & c.TextBox2.Text & "|" & c.lblamt.Text)
+        c.txtwoolrat.Text = "60"
+        Run(Sub() Fire(c.Button6, "Click"))
+        Assert.Equal("60", Sql("select woolrate from ccosting where design='T5CD2'").Rows(0)(0))
+        Fire(c.Button3, "Click")
+        Run(Sub() Fire(c.Button4, "Click"))
+        Dim rows = Report("Costing_T5CD2")
+        Assert.Equal("Wool|T5M|2|60|120.00", String.Join("|", rows(9).Take(5)))
+        Assert.Equal("Total||||130.00", String.Join("|", rows(24).Take(5)))
+        c.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FindCarpetByCompanyNumberAndExport()
+        Order("T5OS12")
+        For Each t In {"rawstock", "tempstock", "finishedstock", "finishing6", "finishing7"}
+            Sql("delete from " & t & " where baleno='T5C1'")
+        Next
+        Sql("delete from issueorder where osno='T5OS12'")
+        Sql("delete from packingdetail where carpetno='T5C1'")
+        Sql("insert into rawstock values ('T5OS12','T5C1','T5Q','T5D','5x8','Red','Rect',1,'F','','','05/05/2026','1')")
+        Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno) values ('T5W','T5OS12','02/04/2026',2,'1','S5')")
+        Sql("insert into packingdetail (baleno, carpetno, packinglistno) values ('PB5','T5C1','INV5')")
+        Sql("insert into finishing7 (osno, id, baleno, instock) values ('T5OS12','T5FIN','T5C1',1)")
+        Dim f As New Find_Carpet_Info
+        f.Show()
+        f.txtcrpno.Text = "T5C1"
+        Run(Sub() Fire(f.Button1, "Click"))
+        Dim row = f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)
+        Assert.Equal("T5OS12|T5C1|T5Q|T5D|Red|5x8|T5W|02/04/2026|S5|05/05/2026|---|---|PB5|INV5|T5FIN|Repair", String.Join("|", row))
+        Run(Sub() Fire(f.Button6, "Click"))
+        Assert.Equal(String.Join("|", row), String.Join("|", Report("Print_Findcarp.no")(6)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FindCarpetByBuyerNumber()
+        Order("T5OS13")
+        Sql("delete from recieved where baleno='T5E1'")
+        Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno, startbale, endbale) values ('T5W','T5OS13','02/04/2026',1,'2','S6','T5BC1','T5E1')")
+        Sql("insert into recieved (osno, baleno, recdate) values ('T5OS13','T5E1','09/05/2026')")
+        Dim f As New Find_Carpet_Info
+        f.Show()
+        f.RadioButton1.Checked = True
+        f.txtcrpno.Text = "T5BC1"
+        Run(Sub() Fire(f.Button1, "Click"))
+        Dim row = f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)
+        Assert.Equal("T5OS13|T5E1/T5BC1|T5Q|T5D|Blue|4x6|T5W|02/04/2026|S6|09/05/2026|---|---|---|---|---|---", String.Join("|", row))
+        f.Close()
+    End Sub
+
+    ' Two pieces issued on slip T5S11 (order T5OS11, line 1); the first has map T5M1.
+    Private Function MapReport() As Order_and_Material_Report
+        Order("T5OS11")
+        Sql("delete from contractor where cid='T5W'")
+        Sql("delete from mapno where id='T5W'")
+        Sql("delete from isucancel where cid='T5W'")
+        Sql("delete from isumaterialreq where id='T5W'")
+        Sql("insert into contractor (cid, nam) values ('T5W','T5 Weaver')")
+        Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno, len, paymode) values ('T5W','T5OS11','10/04/2026',2,'1','T5S11','F','5x8')")
+        Sql("insert into mapno values ('10/04/2026','T5S11','T5W','T5M1','T5Q','T5D','Red','5x8','1')")
+        Dim r As New Order_and_Material_Report
+        r.Show()
+        r.osno.Text = "T5OS11"
+        r.RadioButton6.Checked = True
+        r.datfrom.Value = New Date(2026, 4, 1) : r.datto.Value = New Date(2026, 4, 30)
+        Return r
+    End Function
+
+    <Fact>
+    Public Sub MapIssuedAndNotIssuedReports()
+        Dim r = MapReport()
+        Run(Sub() Fire(r.Button12, "Click"))
+        Dim rows = Report(" Order_Material_Report")
+        Assert.Equal("T5 Weaver|T5S11|10/04/2026| T5Q| T5D|Red|5x8|1|40.00|T5OS11|T5B|T5M1", String.Join("|", rows(6).Take(12)))
+        Assert.Equal("1|40.00|T5OS11|T5B|", String.Join("|", rows(7).Skip(7).Take(5)))
+        r.CheckBox3.Checked = True
+        Run(Sub() Fire(r.Button12, "Click"))
+        rows = Report(" Order_Material_Report")
+        Assert.Equal("T5 Weaver|T5S11|10/04/2026| T5Q| T5D|Red|5x8|1|40.00|T5OS11|T5B|", String.Join("|", rows(6).Take(12)))
+        Assert.Equal(6, rows.Count - 1)
+        r.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReturnedOrdersReportAndDataTransfer()
+        Dim r = MapReport()
+        Sql("insert into isucancel values ('T5W','T5W','T5S12','2','1','SUB1','','F','5x8','T5OS11','12/04/2026','R')")
+        Sql("insert into isumaterialreq values ('T5W','T5OS11','T5S12','HS KATI 60C','',1.5), ('T5W','T5OS11','T5S12','HS KATI 60C','',2)")
+        r.CheckBox1.Checked = True
+        Run(Sub() Fire(r.Button12, "Click"))
+        Dim rows = Report(" Order_Material_Report")
+        Assert.Equal("T5 Weaver|T5S12 / R|12/04/2026| T5Q| T5D|Red|5x8|2|80.00|SUB1|SUB1|T5B|3.5", String.Join("|", rows(6).Take(13)))
+        Dim opened = ""
+        Run(Sub() Fire(r.Button1, "Click"), , Sub(d)
+                                                  opened = d.GetType().Name
+                                                  d.Close()
+                                              End Sub)
+        r.Close()
+        Dim t As New test_db_exl
+        t.Show()
+        t.ComboBox1.SelectedItem = "contractor"
+        Run(Sub() Fire(t.Button1, "Click"))
+        t.Close()
+        Assert.Equal("test_db_exl", opened)
+        Assert.Contains(Report("contractor_"), Function(x) x(0) = "T5W" AndAlso x(1) = "T5 Weaver")
+    End Sub
 End Class
