@@ -95,8 +95,8 @@ Partial Public Class ordersheet
     End Sub
 
     ''' <summary>
-    ''' Clearing the order sheet number resets OSNO_Bool. Either way, the text date fields replace
-    ''' the date pickers.
+    ''' Clearing the order sheet number resets OSNO_Bool. Either way, the date pickers replace the
+    ''' text date fields that Show put up.
     ''' </summary>
     Private Sub txtordersheet_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtordersheet.TextChanged
         Try

@@ -55,6 +55,15 @@ Public Class OrderSheetTests
         Assert.Equal("2|T5E|3|10.00|F", String.Join("|", d.Rows(1).ItemArray))
         Assert.Equal(2, Sql("select * from orderoptions where osno='T5OS1'").Rows.Count)
         Assert.Equal("3", Sql("select noofply from collection where collectionno='T5HSN' and design='T5D'").Rows(0)(0))
+        ' The saved collection is offered in the pick list of a new sheet.
+        f = New ordersheet
+        f.Show()
+        f.txthsn.Text = "T5HSN"
+        Fire(f.txthsn, "SelectedIndexChanged")
+        f.ListView1.Items(0).Selected = True
+        Fire(f.ListView1, "Click")
+        Assert.Equal("T5D|5x8|Red|Rect", f.txtdesign.Text & "|" & f.txtsize.Text & "|" & f.txtcolor.Text & "|" & f.txtshape.Text)
+        f.Close()
     End Sub
     <Fact>
     Public Sub ImportLinesFromBuyersExcelOrder()
