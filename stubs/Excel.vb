@@ -119,9 +119,23 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ' Paths in the program are written with "\"; off Windows they become "/".
+        ' On a system with "/" paths, "\" becomes "/", and a folder or file not found as written is
+        ' matched without regard to case, as Windows does.
         Friend Shared Function MapPath(p As String) As String
-            If System.IO.Path.DirectorySeparatorChar <> "\"c Then Return p.Replace("\", "/")
-            Return p
+            If System.IO.Path.DirectorySeparatorChar = "\"c Then Return p
+            Dim parts() As String = p.Replace("\", "/").Split("/"c)
+            Dim result As String = parts(0)
+            For i As Integer = 1 To parts.Length - 1
+                Dim folder As String = If(result = "", "/", result)
+                Dim candidate As String = folder.TrimEnd("/"c) & "/" & parts(i)
+                If Not File.Exists(candidate) AndAlso Not Directory.Exists(candidate) AndAlso Directory.Exists(folder) Then
+                    For Each entry As String In Directory.GetFileSystemEntries(folder)
+                        If String.Equals(System.IO.Path.GetFileName(entry), parts(i), StringComparison.OrdinalIgnoreCase) Then candidate = entry
+                    Next
+                End If
+                result = candidate
+            Next
+            Return result
         End Function
     End Class
 
