@@ -7,7 +7,7 @@ Partial Public Class Bazar_Regester
     ''' Shows the sale list, empties both lists and the two combo boxes, then reloads them, so rows
     ''' from the other mode never reach an export.
     ''' </summary>
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         ListView1.Visible = False
         ListView2.Visible = True
         ListView2.Items.Clear()
@@ -22,7 +22,7 @@ Partial Public Class Bazar_Regester
     ''' Mirror of RadioButton1: shows the purchase list, clears both lists and reloads the combo
     ''' boxes.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         ListView2.Visible = False
         ListView1.Visible = True
         ListView2.Items.Clear()
@@ -32,7 +32,7 @@ Partial Public Class Bazar_Regester
         lod_id_osno()
     End Sub
 
-    Private Sub Bazar_Regester_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Bazar_Regester_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lod_id_osno()
     End Sub
 
@@ -40,7 +40,7 @@ Partial Public Class Bazar_Regester
     ''' Picks the export from the checked radio button, testing them in this order; if none is
     ''' checked, nothing is exported.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If RadioButton1.Checked = True Then
             printBazar()
         ElseIf RadioButton2.Checked = True Then

@@ -125,20 +125,20 @@ Partial Public Class Bazar_Regester
         End Try
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim fm As New DayBookCarpets
         fm.ShowDialog()
         fm.Focus()
     End Sub
 
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim fm As New Material_Purchase_and_Issue_Report
         fm.ShowDialog()
         fm.Focus()
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim fm As New pur_report
         fm.ShowDialog()
         fm.Focus()
@@ -147,7 +147,7 @@ Partial Public Class Bazar_Regester
     ''' <summary>
     ''' Switching the option empties both lists and the combo text before lod_id_osno runs.
     ''' </summary>
-    Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
         ListView2.Visible = False
         ListView1.Visible = True
         ListView2.Items.Clear()
@@ -157,7 +157,7 @@ Partial Public Class Bazar_Regester
         lod_id_osno()
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
         ListView2.Visible = False
         ListView1.Visible = True
         ListView2.Items.Clear()

@@ -232,7 +232,7 @@ Partial Public Class Bazar_Regester
 
 
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         ' Shows exactly one list for the chosen view before loading it. If no option matches, the
         ' lists and data stay as they were.
         Select Case RadioButton2.Checked

@@ -257,6 +257,8 @@ Public Class CISProductionStatusReport
 		Dim mlen As New List(Of String)
 		Dim mtno As New List(Of Integer)
 		Dim tno As Integer
+		' One entry per order line (osno, tno): the join below already gives a row per receipt.
+		Dim pairs As New List(Of String)
 
 		'GET IPO & TNO 
 		sql = "select distinct(tno),osno,recdate from recieved"
@@ -264,14 +266,17 @@ Public Class CISProductionStatusReport
 			cmd = New MySqlCommand(sql, con)
 			dr = cmd.ExecuteReader()
 			Do While dr.Read()
+				If pairs.Contains(dr.GetValue(1) & "|" & dr.GetValue(0)) Then Continue Do
 				If isDate = True Then
 					If CheckGreaterMonth(_FromDate, dr.GetValue(2)) = True And CheckGreaterMonth(dr.GetValue(2), _ToDate) = True Then
 						osno.Add(dr.GetValue(1))
 						mtno.Add(dr.GetValue(0))
+						pairs.Add(dr.GetValue(1) & "|" & dr.GetValue(0))
 					End If
 				Else
 					osno.Add(dr.GetValue(1))
 					mtno.Add(dr.GetValue(0))
+					pairs.Add(dr.GetValue(1) & "|" & dr.GetValue(0))
 				End If
 			Loop
 		Catch ex As Exception

@@ -1,4 +1,4 @@
 ' Placeholder until the real class comes into the build; delete this file then.
-Public Class PurchaseBillForm
+Public Class pur_report
     Inherits Form
 End Class

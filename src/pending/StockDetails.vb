@@ -1,4 +1,4 @@
 ' Placeholder until the real class comes into the build; delete this file then.
-Public Class frmProductionStatusReport
+Public Class StockDetails
     Inherits Form
 End Class
