@@ -13,13 +13,13 @@ Partial Public Class Bazar_Regester
 
     Private Sub InitializeComponent()
         ' The check is set before the field takes the control, so no handler runs before Load.
-        RadioButton1 = New RadioButton With {.Text = "Weaving Bazar", .Checked = True, .Location = New Point(12, 8), .AutoSize = True}
-        RadioButton2 = New RadioButton With {.Text = "Carpet Purchase", .Location = New Point(130, 8), .AutoSize = True}
-        RadioButton3 = New RadioButton With {.Text = "Sale", .Location = New Point(260, 8), .AutoSize = True}
-        RadioButton4 = New RadioButton With {.Text = "Issue", .Location = New Point(330, 8), .AutoSize = True}
-        chkmatrl = New CheckBox With {.Text = "With Material", .Location = New Point(400, 8), .AutoSize = True}
-        CheckBox1 = New CheckBox With {.Text = "Kati Less Tana/Silk", .Location = New Point(510, 8), .AutoSize = True}
-        CheckBox2 = New CheckBox With {.Text = "Branch", .Location = New Point(510, 44), .AutoSize = True}
+        RadioButton1 = New RadioButton With {.Text = "Weaving Bazar", .Checked = True, .Location = New Point(12, 8), .Size = New Size(110, 24)}
+        RadioButton2 = New RadioButton With {.Text = "Carpet Purchase", .Location = New Point(125, 8), .Size = New Size(130, 24)}
+        RadioButton3 = New RadioButton With {.Text = "Sale", .Location = New Point(260, 8), .Size = New Size(60, 24)}
+        RadioButton4 = New RadioButton With {.Text = "Issue", .Location = New Point(325, 8), .Size = New Size(65, 24)}
+        chkmatrl = New CheckBox With {.Text = "With Material", .Location = New Point(395, 8), .Size = New Size(110, 24)}
+        CheckBox1 = New CheckBox With {.Text = "Kati Less Tana/Silk", .Location = New Point(510, 8), .Size = New Size(160, 24)}
+        CheckBox2 = New CheckBox With {.Text = "Branch", .Location = New Point(510, 44), .Size = New Size(100, 24)}
         cmbid = New ComboBox With {.Location = New Point(40, 44), .Size = New Size(120, 24)}
         cmbOrderSheetNo = New ComboBox With {.Location = New Point(230, 44), .Size = New Size(100, 24)}
         Datfrom = New DateTimePicker With {.Format = DateTimePickerFormat.Custom, .CustomFormat = "dd/MM/yyyy", .Location = New Point(380, 44), .Size = New Size(100, 24)}

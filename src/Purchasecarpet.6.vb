@@ -46,6 +46,11 @@ Partial Public Class Purchasecarpet
         btnsavedata.Enabled = True
     End Sub
 
+    ' Yard, Inch and Piece recalculate the area as Feet and Meter do.
+    Private Sub Rdyard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rdyard.Click, RadioButton1.Click, rdpcs.Click
+        cmbsiz_TextChanged(sender, e)
+    End Sub
+
     Private Sub BtnRemuv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemuv.Click
         If ListView1.SelectedIndices.Count = 0 Then Exit Sub
         ListView1.Items.RemoveAt(ListView1.SelectedIndices(0))

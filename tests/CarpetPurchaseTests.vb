@@ -6,12 +6,12 @@ Public Class CarpetPurchaseTests
         Start()
     End Sub
 
-    ' A purchase bill T16-1 of carpet T16A (5x8 feet = 40, rate 100, penalty 50; finished stock).
+    ' A purchase bill 9161 of carpet T16A (5x8 feet = 40, rate 100, penalty 50; finished stock).
     Private Sub Bill()
         For Each t In {"purchase", "finishedstock", "rawstock", "tempstock", "purchase_ret", "carpetno"}
             Sql("delete from " & t & If(t = "carpetno", " where carpetno", " where baleno") & " like 'T16%' or " & If(t = "carpetno", "carpetno", "baleno") & " like '1690_'")
         Next
-        Sql("insert into purchase values ('OS16','02/04/2026','T16-1','T16A','T16SUP','Q16','D16','5x8','RED',100,'F',50,'RECT','T16 ROAD','3','26','1')")
+        Sql("insert into purchase values ('OS16','02/04/2026','9161','T16A','T16SUP','Q16','D16','5x8','RED',100,'F',50,'RECT','T16 ROAD','3','26','1')")
         Sql("insert into finishedstock values ('OS16','T16A','Q16','D16','5x8','RED','RECT',1,'F','','','02/04/2026','1')")
     End Sub
 
@@ -56,7 +56,7 @@ Public Class CarpetPurchaseTests
         Dim main As New prntrec
         Fire(main.PurchaseCarpetToolStripMenuItem, "Click")
         Dim f = My.Forms.Purchasecarpet
-        f.txtorderno.Text = "OS16" : f.txtchallan.Text = "T16-2" : f.txtnameid.Text = "T16SUP" : f.txtremark.Text = "T16 ROAD"
+        f.txtorderno.Text = "OS16" : f.txtchallan.Text = "9162" : f.txtnameid.Text = "T16SUP" : f.txtremark.Text = "T16 ROAD"
         f.radfeet.Checked = True
         f.txtcarpetno.Text = "16901" : f.cmbquality.Text = "Q16" : f.cmbdesign.Text = "D16" : f.cmbcolor.Text = "NAVY16"
         f.cmbsiz.Text = "5x8" : f.txtrate.Text = "10" : f.txtremarks.Text = "15" : f.txtqntt.Text = "2"
@@ -69,7 +69,7 @@ Public Class CarpetPurchaseTests
         f.RadioRaw.Checked = True
         Run(Sub() Fire(f.btnpanelSave, "Click"))
         Dim row = Sql("select challan, sid, siz, rate, len, remarks, sno from purchase where baleno like '1690_'")
-        Assert.Equal("T16-2|T16SUP|5x8|10|F|15|1", String.Join("|", row.Rows.Cast(Of DataRow).Single().ItemArray))
+        Assert.Equal("9162|T16SUP|5x8|10|F|15|1", String.Join("|", row.Rows.Cast(Of DataRow).Single().ItemArray))
         Assert.Equal("1|F|Q16", String.Join("|", Sql("select instock, len, quality from rawstock where baleno='16901'").Rows(0).ItemArray))
         Assert.Equal(1, Sql("select * from carpetno where carpetno like '1690_'").Rows.Count)
         Assert.Equal(0, f.ListView1.Items.Count)
@@ -89,7 +89,7 @@ Public Class CarpetPurchaseTests
         Assert.Equal(0, f.ListView1.Items.Count)
         f.CheckBox1.Checked = True
         Fire(f.txtcarpetno, "KeyDown", New KeyEventArgs(Keys.Enter))
-        Assert.Equal("T16-1|T16SUP|100", f.txtchallan.Text & "|" & f.txtnameid.Text & "|" & f.txtrate.Text)
+        Assert.Equal("9161|T16SUP|100", f.txtchallan.Text & "|" & f.txtnameid.Text & "|" & f.txtrate.Text)
         Run(Sub() Fire(f.btnaddlist, "Click"))
         Run(Sub() Fire(f.btnsavedata, "Click"))
         Run(Sub() Fire(f.btnpanelSave, "Click"))
@@ -104,11 +104,11 @@ Public Class CarpetPurchaseTests
         Dim f As New Purchasecarpet
         f.Show()
         f.CheckBox1.Checked = True
-        f.txtchallan.Text = "T16-1"
+        f.txtchallan.Text = "9161"
         Fire(f.txtchallan, "KeyDown", New KeyEventArgs(Keys.Enter))
         Fire(f.btnPrintToExcel, "Click")
         Dim xl = Report("Print_Purchasecarpet_")
-        Assert.Equal("Date|" & f.cmbdat.Text & "|Challan No|T16-1", xl(6).Replace(vbTab, "|").TrimEnd("|"c))
+        Assert.Equal("Date|" & f.cmbdat.Text & "|Challan No|9161", xl(6).Replace(vbTab, "|").TrimEnd("|"c))
         Assert.Equal("Order No|OS16|Name|T16SUP", xl(7).Replace(vbTab, "|").TrimEnd("|"c))
         Assert.Equal("T16A|Q16|D16|5x8|RED||100", xl(10).Replace(vbTab, "|").TrimEnd("|"c))
         f.Close()
@@ -117,7 +117,7 @@ Public Class CarpetPurchaseTests
     <Fact>
     Public Sub EditPurchaseBillCorrectsPurchaseAndStock()
         Bill()
-        purchno = "T16-1"
+        purchno = "9161"
         Dim f As New Editpurchasecarpet
         f.Show()
         f.ListView1.Items(0).Selected = True
@@ -140,7 +140,7 @@ Public Class CarpetPurchaseTests
         Dim main As New prntrec
         Fire(main.CarpetPurchaseBillToolStripMenuItem, "Click")
         Dim f = My.Forms.PurchaseBillForm
-        f.cmbchallan.Text = "T16-1"
+        f.cmbchallan.Text = "9161"
         Fire(f.btnshow, "Click")
         Dim t As DataTable = f.ReportViewer1.LocalReport.DataSources(0).Value
         Assert.Equal({"T16A|Q16|D16|5x8|RED|40.0000|100|4000.00|50|3950.00", "Total|||||40.0000||4000.00|50|3950.00"},
@@ -159,11 +159,11 @@ Public Class CarpetPurchaseTests
         Assert.Contains("T16SUP", f.cmbid.Items.Cast(Of String))
         f.cmbid.Text = "T16SUP"
         Fire(f.Button17, "Click")
-        Assert.Equal({"02/04/2026|T16-1|OS16|T16A|Q16|D16|RED|5x8|T16SUP|1|40.0000|100|4000.00|50|3"}, Rows(f.ListView1))
+        Assert.Equal({"02/04/2026|9161|OS16|T16A|Q16|D16|RED|5x8|T16SUP|1|40.0000|100|4000.00|50|3"}, Rows(f.ListView1))
         Fire(f.Button2, "Click")
         Dim xl = Report("Bazar_pur")
         Assert.Equal("ID: T16SUP", xl(4).Split(vbTab)(3))
-        Assert.Equal("02/04/2026|T16-1|OS16|T16A|Q16|D16|RED|5x8|T16SUP|1|40.0000|100|4000.00|50|3", xl(6).Replace(vbTab, "|").TrimEnd("|"c))
+        Assert.Equal("02/04/2026|9161|OS16|T16A|Q16|D16|RED|5x8|T16SUP|1|40.0000|100|4000.00|50|3", xl(6).Replace(vbTab, "|").TrimEnd("|"c))
         Dim tot = xl(7).Split(vbTab)
         Assert.Equal("1|40|3", tot(9) & "|" & tot(10) & "|" & tot(14))
         f.Close()
