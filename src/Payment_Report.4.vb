@@ -226,7 +226,6 @@ Partial Public Class Payment_Report
                         cmd2.Parameters.AddWithValue("@cid", rd1.GetString(0))
                         rd2 = cmd2.ExecuteReader
                         While rd2.Read
-                            adNam.Add(rd2.GetString(0))
                             ok = True
                             listDue.Items(cnt).SubItems.Add(rd2.GetString(0))
                         End While
@@ -513,6 +512,8 @@ Partial Public Class Payment_Report
                 gTQty.Add(tQty)
                 gRQty.Add(ggTlKg)
                 gNam.Add(rName(i))
+                ' The contractor's street, from its last detail row, for the summary.
+                adNam.Add(listDue.Items(cnt - 1).SubItems(2).Text)
                 gQty.Add(tpenlty)
                 gAmt.Add(ggAmt)
                 gArea.Add(ggndu)

@@ -23,6 +23,10 @@ Partial Public Class Payment_Report
     Friend WithEvents ChkalMtr As System.Windows.Forms.CheckBox
     Friend WithEvents chksumry As System.Windows.Forms.CheckBox
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub

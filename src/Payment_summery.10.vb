@@ -47,6 +47,7 @@ Partial Public Class Payment_summery
         Dim flagbal As String = False
         Dim opbal As Decimal = 0.0
         Dim ct3 As Integer = 0
+        Dim i As Integer
 
         ' The netbal row for this supplier gives the balance date in column 1 and the opening
         ' balance in column 2. If several rows match, the last one read wins.
@@ -265,7 +266,7 @@ Partial Public Class Payment_summery
                         dbpiamt = 0.0
                         dbpidrrow = 0.0
                         con3.Open()
-                        ' Every purchase row on this date subtracts the full day's payment total.
+                        ' The day's payment total; the slip block below subtracts the payments.
                         sql2 = "select amount from payments where dat=@dat  and processof='Purchase Carpet'and id= @id"
 
                         cc = New MySqlCommand(sql2, con3)
@@ -287,9 +288,9 @@ Partial Public Class Payment_summery
                             mm.Close()
                             con3.Close()
                         End Try
-                        ' The net for this row is the value minus payments, minus column 11, plus
-                        ' dbpirec. For example, 500 - 200 - 50 + 0 = 250.
-                        dbpidrrow = dbpidr - dbpiamt - stpurtype + dbpirec
+                        ' The net for this row is the value minus column 11, plus dbpirec. For
+                        ' example, 500 - 50 + 0 = 450.
+                        dbpidrrow = dbpidr - stpurtype + dbpirec
                         mbal = mbal + dbpidrrow
 
                         dbpiflat = dbpirec

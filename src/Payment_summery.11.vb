@@ -77,7 +77,6 @@ Partial Public Class Payment_summery
         ListView1.Items(ck7).SubItems.Add("0.00")
         ListView1.Items(ck7).SubItems.Add(opbal)
         ListView1.Items(ck7).SubItems.Add(opbal)
-        ListView1.Items(ck7).SubItems.Add(opbal)
 
         ck7 = ck7 + 1
         ' gt is the running balance: opening balance plus bill totals minus payments.
@@ -244,7 +243,6 @@ Partial Public Class Payment_summery
                     flag = True
                     If ca = 0 Then
                         ListView1.Items.Add(dt(k))
-                        ListView1.Items(ck7).SubItems.Add("Add")
                         ListView1.Items(ck7).SubItems.Add(rd9.GetValue(4) & " / " & rd9.GetValue(5))
 
                         ListView1.Items(ck7).SubItems.Add(rd1.GetString(0))
@@ -266,8 +264,6 @@ Partial Public Class Payment_summery
                     gt = gt + tdtnet
                     If ca = 0 Then
                         ListView1.Items(ck7).SubItems.Add(tdtnet)
-                        ListView1.Items(ck7).SubItems.Add(gt)
-
                         ListView1.Items(ck7).SubItems.Add(gt)
                     Else
                         ListView1.Items(ck7).SubItems.Add(0)
@@ -498,6 +494,99 @@ Partial Public Class Payment_summery
             p = p + 1
         Next
         ijk = ijk + 1
+    End Sub
+
+    ''' <summary>
+    ''' The carpet twin of load_purmatall: one row per supplier (sid) with purchases (challan below
+    ''' 999, as load_datapur) and payments plus purchase remarks within the range, the opening
+    ''' balance, the net for each supplier and a cumulative total.
+    ''' </summary>
+    Public Sub load_datallpur()
+        ListView1.Items.Clear()
+        Dim str As String
+        Dim cmd As MySqlCommand
+        Dim rd As MySqlDataReader
+        Dim namelst As New List(Of String)
+        Dim amt2, amt3, opbal, tamt, gtot As Decimal
+        str = "select distinct(sid) from purchase where sid <> @opcmp and sid <> @id2 order by sid"
+        cmd = New MySqlCommand(str, con)
+        cmd.Parameters.AddWithValue("@opcmp", "HEAD OFFICE-SRINAGAR")
+        cmd.Parameters.AddWithValue("@id2", "HEAD OFFICE")
+        rd = cmd.ExecuteReader
+        Try
+            While rd.Read
+                namelst.Add(rd.GetString(0))
+            End While
+            rd.Close()
+        Catch ex As Exception
+            rd.Close()
+        End Try
+        For c As Integer = 0 To namelst.Count - 1
+            opbal = 0
+            amt2 = 0
+            amt3 = 0
+            str = "select * from netbal where id= @id and remark2 ='purchase carpet'"
+            cmd = New MySqlCommand(str, con)
+            cmd.Parameters.AddWithValue("@id", namelst(c))
+            rd = cmd.ExecuteReader
+            Try
+                While rd.Read
+                    If CheckGreaterMonth(Datfrom.Text, rd.GetValue(1)) = True And CheckGreaterMonth(rd.GetValue(1), Datto.Text) = True Then
+                        opbal = rd.GetValue(2)
+                    End If
+                End While
+                rd.Close()
+            Catch ex As Exception
+                rd.Close()
+            End Try
+
+            str = "select * from purchase where sid= @sid"
+            cmd = New MySqlCommand(str, con)
+            cmd.Parameters.AddWithValue("@sid", namelst(c))
+            rd = cmd.ExecuteReader
+            Try
+                While rd.Read
+                    If rd.GetValue(2) < 999 And CheckGreaterMonth(Datfrom.Text, rd.GetValue(1)) = True And CheckGreaterMonth(rd.GetValue(1), Datto.Text) = True Then
+                        If rd.GetString(10) = "M" Then calculateArea(rd.GetString(7), "Meter")
+                        If rd.GetString(10) = "F" Then calculateArea(rd.GetString(7), "Feet")
+                        If rd.GetString(10) = "Y" Then calculateArea(rd.GetString(7), "Yard")
+                        If rd.GetString(10) = "I" Then calculateArea(rd.GetString(7), "Inch")
+                        If rd.GetString(10) = "P" Then calculateArea(rd.GetString(7), "Piece")
+                        amt2 = amt2 + Format(cAREA * rd.GetValue(9), "0")
+                        amt3 = amt3 + rd.GetValue(11)
+                    End If
+                End While
+                rd.Close()
+            Catch ex As Exception
+                rd.Close()
+            End Try
+
+            str = "select * from payments where processof ='Purchase Carpet' and id= @id"
+            cmd = New MySqlCommand(str, con)
+            cmd.Parameters.AddWithValue("@id", namelst(c))
+            rd = cmd.ExecuteReader
+            Try
+                While rd.Read
+                    If CheckGreaterMonth(Datfrom.Text, rd.GetValue(0)) = True And CheckGreaterMonth(rd.GetValue(0), Datto.Text) = True Then
+                        amt3 = amt3 + rd.GetValue(3)
+                    End If
+                End While
+                rd.Close()
+            Catch ex As Exception
+                rd.Close()
+            End Try
+
+            tamt = amt2 - amt3 + opbal
+            gtot = gtot + tamt
+            ListView1.Items.Add(c + 1)
+            ListView1.Items(c).SubItems.Add(namelst(c))
+            ListView1.Items(c).SubItems.Add(0)
+            ListView1.Items(c).SubItems.Add(amt2)
+            ListView1.Items(c).SubItems.Add(amt3)
+            ListView1.Items(c).SubItems.Add(opbal)
+            ListView1.Items(c).SubItems.Add(tamt)
+            ListView1.Items(c).SubItems.Add(gtot)
+        Next
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click

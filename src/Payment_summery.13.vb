@@ -38,7 +38,7 @@ Partial Public Class Payment_summery
 
                 load_saldatall()
             ElseIf cmbnam.Text <> "" Then
-                load_saldata()
+                load_saldata_rsm()
             End If
 
         ElseIf rdofinishing.Checked = True Then
@@ -101,9 +101,11 @@ Partial Public Class Payment_summery
             If CheckBox4.Checked = False Then
 
                 If cmbnam.Text = "" And cmbbilno.Text = "" Then
-
+                    load_purmatall()
+                    data = False
                 Else
                     Call load_purmat()
+                    data = True
                 End If
 
             ElseIf CheckBox4.Checked = True Then
@@ -159,7 +161,7 @@ Partial Public Class Payment_summery
 
             Try
 
-                oSheet.Cells(2, 1) = components.CompanyAddress1
+                oSheet.Cells(2, 1) = TORVAVIK.components.CompanyAddress1
                 oSheet.Cells(3, 1) = cmbnam.Text
                 If rdoweavr.Checked = True Then
                     oSheet.Cells(4, 1) = " Ledger of Weaving From Date: " & Datfrom.Text & " To " & Datto.Text
@@ -209,8 +211,8 @@ Partial Public Class Payment_summery
 
             Try
 
-                oSheet.Cells(1, 1) = components.CompanyNam
-                oSheet.Cells(2, 1) = components.CompanyAddress1
+                oSheet.Cells(1, 1) = TORVAVIK.components.CompanyNam
+                oSheet.Cells(2, 1) = TORVAVIK.components.CompanyAddress1
 
                 oSheet.Cells(3, 1) = cmbnam.Text
 

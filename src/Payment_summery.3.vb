@@ -293,16 +293,16 @@ Partial Public Class Payment_summery
                             jrate = 0
                             recsecdamt = 0
                             ' The worker is paid area × jarea × quantity. Security is 1% and TDS
-                            ' is NRC% of that amount less the penalties summed so far in rectotal.
-                            ' Example: area 10.00, jarea 5, qty 2 gives 100.00. With penalties of
+                            ' is NRC% of that amount less this row's penalty (receivedrate).
+                            ' Example: area 10.00, jarea 5, qty 2 gives 100.00. With a penalty of
                             ' 20 the base is 80, so security is 0.80.
                             receivedamt = Format(cAREA * jarea * qty, "0.00")
-                            recsecdamt = Format((((receivedamt - rectotal) * 1) / 100), "0.00")
+                            recsecdamt = Format((((receivedamt - receivedrate) * 1) / 100), "0.00")
 
                             ' TDSPER is an Integer, so each assignment rounds to a whole number
                             ' with banker's rounding. With NRC 2 the 1.60 becomes 2, and adding
                             ' the 0.80 security gives 2.80, which is stored as 3.
-                            TDSPER = ((receivedamt - rectotal) * (NRC / 100))
+                            TDSPER = ((receivedamt - receivedrate) * (NRC / 100))
                             TDSPER = (Format((TDSPER + recsecdamt), "0.00"))
                             TWAMT = TWAMT + receivedamt
                             jrate = Format(TDSPER, "0.00")

@@ -204,6 +204,7 @@ ff77:
 
         For a = 0 To updated.Count - 1
             flag12 = False
+            Dim paidin As Boolean = False
             amt10 = Decimal.Zero
             Dim iso1 As Decimal
             iso1 = Decimal.Zero
@@ -243,7 +244,7 @@ ff77:
             Try
                 While (dr4.Read())
                     ' Columns read from recieved: 1 osno, 2 slip number, 4 wf, 7 piece count, 8
-                    ' rate behind amt10, 11 size, 12 date, 13 unit code.
+                    ' penalty (amt10, in Rs.), 11 size, 12 date, 13 unit code.
                     If CheckGreaterMonth(Datfrom.Text, CStr(dr4.GetValue(12))) = True And CheckGreaterMonth(CStr(dr4.GetValue(12)), Datto.Text) = True Then
                         totalrow1 = 0
                         flag12 = False
@@ -330,8 +331,8 @@ ff77:
                         End Try
                         Try
                             ' Example: cAREA 6, 2 pieces, fabrate 50, fabrate123 5 and column 8 at
-                            ' 2.5 give amt11 600.00, amt9 60.00 and amt10 30.
-                            amt10 = dr4.GetString(8) * (cAREA * totalrow1)
+                            ' 30 give amt11 600.00, amt9 60.00 and amt10 30.
+                            amt10 = dr4.GetString(8)
                             ' Format rounds to two places before the value goes back into a
                             ' Decimal. amt10 is not rounded.
                             amt11 = Format(cAREA * fabrate * totalrow1, "0.00")
@@ -375,12 +376,14 @@ ff77:
                         drmast1 = cmdmast1.ExecuteReader
                         Try
                             ' All weaving payments made on this date are summed into tax and shown
-                            ' together with amt10 in the deductions column.
+                            ' together with amt10 in the deductions column of the date's first lot.
                             While (drmast1.Read())
                                 tax = tax + drmast1.GetValue(0)
 
 
                             End While
+                            If paidin Then tax = 0
+                            paidin = True
                             ListView1.Items(time).SubItems.Add(tax + amt10)
                         Catch ex As Exception
                             ListView1.Items(time).SubItems.Add("0")

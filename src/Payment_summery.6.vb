@@ -29,6 +29,7 @@ Partial Public Class Payment_summery
         Dim j As Integer = 0
         Dim dbl As New List(Of String)
         Dim tmp As String
+        Dim i As Integer
 
         'open all bills con
         If cmbbilno.Text = "" Then
@@ -317,7 +318,7 @@ Partial Public Class Payment_summery
                             ' bill's date, across all slips.
                             qry1 = "select amount from payments where dat=@dat  and processof='Finishing'and id= @id"
                         Else
-                            qry1 = "select amount from payments where dat=@dat  and processof='Finishing'and id= @id and gpno = @gpno"
+                            qry1 = "select amount from payments where dat=@dat  and processof='Finishing'and id= @id and slipno = @gpno"
                         End If
 
                         cmd2 = New MySqlCommand(qry1, con3)

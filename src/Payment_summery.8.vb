@@ -255,13 +255,13 @@ Partial Public Class Payment_summery
             Dim Arr() As String
             Dim d, m, y As String
             Dim dbo1 As Date
-            ' The stored date is day/month/year; it is reordered to month/day/year before being
-            ' converted, and the range then starts at the opening balance date.
+            ' The stored date is day/month/year; its parts make the date, and the range then
+            ' starts at the opening balance date.
             Arr = Sam.Split("/")
             d = Arr(0)
             m = Arr(1)
             y = Arr(2)
-            dbo1 = m & "/" & d & "/" & y
+            dbo1 = DateSerial(y, m, d)
             Datfrom.Text = dbo1
         End If
         ' This row is always added, with an empty date and 0 when no netbal row exists, so bill
@@ -361,8 +361,7 @@ Partial Public Class Payment_summery
                         g1wt = Drdpy.GetValue(7)
                         Obal2 = Drdpy.GetValue(11)
                     Catch ex As Exception
-                        ' A failed read sets the divisor to 0, so the division below throws and
-                        ' that row adds to gotwt but not to netwt or Tot_pcs.
+                        ' A failed read sets the GST % to 0.
                         g1wt = "0"
                         Obal2 = "0"
                     End Try
@@ -370,9 +369,9 @@ Partial Public Class Payment_summery
                     Try
                         ''quantity
                         gotwt = gotwt + Format(g1wt * g2wt, "0.00")
-                        ' Example: g1wt 10 and quantity 5 add 50 to gotwt; column 11 of 10 adds 5
-                        ' to netwt.
-                        netwt = netwt + Format((g1wt * g2wt) / Obal2, "0.00")
+                        ' Example: g1wt 10 and quantity 5 add 50 to gotwt; GST % (column 11) of 10
+                        ' adds 5 to netwt, as load_purmat.
+                        netwt = netwt + Format((g1wt * g2wt) * Obal2 / 100, "0.00")
                         Tot_pcs = Tot_pcs + g2wt
                         g1wt = "0"
                         Obal2 = "0"

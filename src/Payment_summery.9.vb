@@ -276,10 +276,9 @@ Partial Public Class Payment_summery
                             b = b + dr.GetValue(11)
 
                             Z0 = Z0 + Format((Basic_Amount * count), "0.00")
-                            ' The adjusted value is the row value divided by column 11, e.g. 50 *
-                            ' 10 / 4 = 125. When column 11 is zero the division throws after Z0 is
-                            ' already added, so Z1 and Tot_pcs skip that row.
-                            Z1 = Z1 + Format((Basic_Amount * count / Adj), "0.00")
+                            ' GST is the row value times the GST % in column 11, as load_purmat,
+                            ' e.g. 50 * 10 * 5 / 100 = 25.
+                            Z1 = Z1 + Format((Basic_Amount * count * Adj / 100), "0.00")
                             Tot_pcs = Tot_pcs + count
                             Basic_Amount = "0"
                             Adj = "0"
@@ -310,7 +309,7 @@ Partial Public Class Payment_summery
                 End Try
 
                 ' Unlike purchases, no paid term is subtracted here. Only the payments table
-                ' reduces the amount owed, e.g. 500 - 300 + 125 = 325.
+                ' reduces the amount owed, e.g. 500 - 300 + 25 = 225.
                 remain = Z0 - amount + Z1
                 ' b_balance starts at 0 once per call and accumulates across slips as the running
                 ' balance.
