@@ -121,7 +121,7 @@ CREATE TABLE IF NOT EXISTS color (
   PRIMARY KEY (color)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Edit_Color_Code (edit/delete only)
+-- Creatematerial (shade code); Edit_Color_Code edits and deletes
 CREATE TABLE IF NOT EXISTS color_code (
   color VARCHAR(255) NOT NULL DEFAULT '',
   code VARCHAR(255) NOT NULL DEFAULT '',
@@ -129,7 +129,7 @@ CREATE TABLE IF NOT EXISTS color_code (
   dgn VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.3 (id only); Contractor form missing
+-- Contractor; Issueorder2.3 (id only)
 CREATE TABLE IF NOT EXISTS contractor (
   cid VARCHAR(255) NOT NULL DEFAULT '',
   nam VARCHAR(255) NOT NULL DEFAULT '',
@@ -259,7 +259,7 @@ CREATE TABLE IF NOT EXISTS finishedstock (
   tno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- finishingProcess.6 (id only); Finisher form missing
+-- Finisher; finishingProcess.6 (id only)
 CREATE TABLE IF NOT EXISTS finisher (
   fid VARCHAR(255) NOT NULL DEFAULT '',
   nam VARCHAR(255) NOT NULL DEFAULT '',
@@ -278,7 +278,7 @@ CREATE TABLE IF NOT EXISTS finisher (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- finishingProcess.11 (col 1 is quality; finishingProcess.5 says qulty)
+-- Finishing_Rate, finishingProcess.11 (col 1 is quality; finishingProcess.5 says qulty)
 CREATE TABLE IF NOT EXISTS finisherrate (
   fid VARCHAR(255) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -678,7 +678,7 @@ CREATE TABLE IF NOT EXISTS finishing9 (
   dd VARCHAR(20) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- finishingProcess.11
+-- Finishing_Rate, finishingProcess.11
 CREATE TABLE IF NOT EXISTS finishingrate (
   fintype VARCHAR(255) NOT NULL DEFAULT '',
   qulty VARCHAR(255) NOT NULL DEFAULT '',
@@ -704,7 +704,7 @@ CREATE TABLE IF NOT EXISTS finishingstock (
   tno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Finishingtype0 missing)
+-- Finishingtype0 (tablename 1-10 names the finishing<N> table)
 CREATE TABLE IF NOT EXISTS finishingtype (
   finishingname VARCHAR(255) NOT NULL DEFAULT '',
   tablename VARCHAR(255) NOT NULL DEFAULT ''
@@ -1691,14 +1691,14 @@ CREATE TABLE IF NOT EXISTS sizemaster (
   feet VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code; Purchasecarpet, pur_report read
+-- Sizesetting (size scale); Purchasecarpet, pur_report read
 CREATE TABLE IF NOT EXISTS sizescale (
   fsize VARCHAR(255) NOT NULL DEFAULT '',
   msize VARCHAR(255) NOT NULL DEFAULT '',
   ysize VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Sizesetting missing)
+-- Sizesetting
 CREATE TABLE IF NOT EXISTS sizesetting (
   ms VARCHAR(255) NOT NULL DEFAULT '',
   khap VARCHAR(255) NOT NULL DEFAULT '',

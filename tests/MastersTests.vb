@@ -271,6 +271,7 @@ Public Class MastersTests
     <Fact>
     Public Sub SizeSettingsAddsReplacesAndDeletesSizes()
         Sql("delete from sizesetting where ms like 'TM%'")
+        Sql("delete from sizescale where fsize like 'TM%'")
         FromMenu(Function(m) m.SizeSettingsToolStripMenuItem,
                  Sub(d)
                      Dim f = DirectCast(d, Sizesetting)
@@ -282,9 +283,14 @@ Public Class MastersTests
                      Fire(f.btnsave, "Click")
                      Pick(f.ListView1, "TM200x300")
                      Fire(f.btndelete, "Click")
+                     f.chkscale.Checked = True
+                     f.txtms.Text = "TM170x240" : f.txtfinishing.Text = "TM5.7x8" : f.txtysize.Text = "1.8x2.6"
+                     Fire(f.btnsave, "Click")
                  End Sub)
-        ' recieve and finishingProcess read khap by standard size; PakingList the finishing size of Meter rows.
+        ' recieve and finishingProcess read khap by standard size; PakingList the finishing size of Meter rows;
+        ' Purchasecarpet and pur_report the standard size of a feet size.
         Assert.Equal({"TM170x240|166x236|5.7x8|Meter"}, Col("select * from sizesetting where ms like 'TM%'"))
+        Assert.Equal({"TM5.7x8|TM170x240|1.8x2.6"}, Col("select * from sizescale where fsize like 'TM%'"))
     End Sub
 
     <Fact>
