@@ -21,6 +21,7 @@ Partial Public Class Payment_Report
         Dim WaflNam As String
 
         Dim TlQty As Integer = 0
+        Dim tpen As Decimal = 0
 
         Dim osno As String
         Dim wafl As String
@@ -191,6 +192,7 @@ Partial Public Class Payment_Report
                 lrpe = False
                 cAREA = 0
                 TlQty = 0
+                tpen = 0
 
                 str = "select * from recieved where id=@id  and slipno=@slipno and recievedsiz=@siz and recdate=@recdate"
                 cmd = New MySqlCommand(str, con)
@@ -207,6 +209,7 @@ Partial Public Class Payment_Report
                     ' slip, size and date. The string column is converted to a number
                     ' implicitly.
                     TlQty = TlQty + rd1.GetString(7)
+                    tpen = tpen + rd1.GetString(8)
                     lrpe = True
                 End While
 
@@ -430,15 +433,15 @@ Partial Public Class Payment_Report
 
                         listDue.Items(cnt).SubItems.Add(tRat)
                         ' For example, with an area of 2.5, a rate of 40 and a quantity of 4,
-                        ' the amount is 400.00. A master rate of 30 gives 300.00. If column 8
-                        ' of the received row holds 50, the net is 350.00. One percent of the
-                        ' amount is 4.00.
+                        ' the amount is 400.00. A master rate of 30 gives 300.00. If the
+                        ' penalties (column 8) of its received rows sum to 50, the net is
+                        ' 350.00. One percent of the amount is 4.00.
                         trper = Format((((cAREA * tRat) * TlQty)), "0.00")
                         listDue.Items(cnt).SubItems.Add(trper)
                         trper = Format((((mRat * cAREA) * TlQty)), "0.00")
                         listDue.Items(cnt).SubItems.Add(trper)
 
-                        trper = Format((((cAREA * tRat) * TlQty) - rd1.GetString(8)), "0.00")
+                        trper = Format((((cAREA * tRat) * TlQty) - tpen), "0.00")
                         listDue.Items(cnt).SubItems.Add(trper)
 
                         trper = Format(((((cAREA * tRat) * TlQty) / 100) * 1), "0.00")

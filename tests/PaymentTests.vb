@@ -17,11 +17,10 @@ Public Class PaymentTests
         Sql("insert into payments values ('03/08/2026','T17-1','By Cash',150,'T17SUP','171','adv','Purchase Carpet','03/08/2026')")
     End Sub
 
-    ' The form as the main window's Payment Report opens it, for August 2026 in the given mode.
-    Private Function Opened(Optional mode As RadioButton = Nothing) As Payment_summery
+    ' The form as the main window's Payment Report opens it, for August 2026.
+    Private Function Opened() As Payment_summery
         Dim f As New Payment_summery
         f.Show()
-        If mode IsNot Nothing Then mode.Checked = True
         f.Datfrom.Value = New Date(2026, 8, 1)
         f.Datto.Value = New Date(2026, 8, 31)
         Return f
@@ -31,10 +30,18 @@ Public Class PaymentTests
         Return lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToArray()
     End Function
 
+    ' Rows of the newest file in XL_report whose name starts with prefix, cells joined by "|".
+    Private Function Newest(prefix As String) As String()
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Return File.ReadAllLines(Directory.GetFiles(dir, prefix & "*").OrderBy(Function(x) File.GetLastWriteTime(x)).Last()).Select(Function(l) l.Replace(vbTab, "|")).ToArray()
+    End Function
+
     <Fact>
     Public Sub CarpetLedgerShowsPurchasesLessPaymentsAndOpensTheBill()
         Carpets()
         Dim f = Opened()
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17SUP|171|400|170|0|230", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17SUP|")).Split("|"c).Skip(1).Take(6)))
         f.CheckBox4.Checked = False
         Fire(f.Button2, "Click")
         Dim mine = f.ListView1.Items.Cast(Of ListViewItem).Single(Function(x) x.SubItems(1).Text = "T17SUP")
@@ -44,6 +51,10 @@ Public Class PaymentTests
         Assert.Equal({"01/08/2026|Opening Balance|Opn.Bal.|100|0.00|0.00|100|100",
                       "02/08/2026|5x8/D17/Q17/1 Pcs|171|400|20|0|380|480",
                       "03/08/2026|Pyt.Aganst P.Carpet  adv|T17-1|0|150|0|0|330"}, Rows(f.ListView1))
+        Fire(f.Button1, "Click")
+        Dim xl = Newest("Print_Party_Ledger")
+        Assert.Equal({"T17SUP", " Ledger of Purchase Carpet From Date: 01/08/2026 To 31/08/2026", "Date| Name|Ch.No.|Tot. Amt.|Pay.Amt.|Tax.Amt.|Balance|Tot.Bal",
+                      "02/08/2026|5x8/D17/Q17/1 Pcs|171|400|20|0|380|480"}, {xl(3), xl(4), xl(5), xl(7)}.Select(Function(l) l.TrimEnd("|"c)))
         f.ListView1.Items(1).Selected = True
         Dim bill As String = ""
         Run(Sub() Fire(f.ListView1, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)), onDialog:=Sub(d)
@@ -98,5 +109,128 @@ Public Class PaymentTests
         Assert.Equal(0, Sql("select * from payments where id='T17SUP'").Rows.Count)
         Assert.Equal("480", f.ListView1.Items(f.ListView1.Items.Count - 1).SubItems(7).Text)
         f.Close()
+    End Sub
+
+    ' Weaver T17W (Job Worker, Loom Lane), slip T17S: two 5x8 feet carpets at 10 a unit received on 05/08/2026 with
+    ' penalties 20 and 10, and 100 paid that day.
+    Private Sub Weaving()
+        For Each t In {"recieved", "isudetails", "isumasterrate", "payments", "netbal"}
+            Sql("delete from " & t & " where id='T17W'")
+        Next
+        Sql("delete from contractor where cid='T17W'")
+        Sql("insert into contractor (cid, nam, street, type) values ('T17W','Weaver','Loom Lane','Job Worker')")
+        Sql("insert into isudetails values ('T17W','T17OS','T17S','Q17','D17','RED','1','10','0')")
+        Sql("insert into isumasterrate values ('T17W','T17OS','T17S','10','0','0','Q17','D17','5x8')")
+        For Each r In {"'T17R1','1','30/08/2026','T17C',1,20", "'T17R2','1','30/08/2026','T17C',1,10"}
+            Sql("insert into recieved values ('T17W','T17OS','T17S'," & r & ",'',0,'5x8','05/08/2026','F',0,0)")
+        Next
+        Sql("insert into payments values ('05/08/2026','T17-3','By Cash',100,'T17W','T17S','adv','Weaving','05/08/2026')")
+    End Sub
+
+    <Fact>
+    Public Sub WeaverLedgerAndSummaryTakePaymentsAndPenaltiesOnce()
+        Weaving()
+        Dim f = Opened()
+        f.rdoweavr.Checked = True
+        f.cmbnam.Text = "T17W"
+        Fire(f.Button2, "Click")
+        Assert.Equal({"01/08/2026|Opening Balance |Opn.Bal.|0|0.00|0.00|0|0",
+                      "05/08/2026|5x8/D17/Q17/1 Pcs|T17S|400.00|120|0.00|280.00|280.00",
+                      "05/08/2026|5x8/D17/Q17/1 Pcs|T17S|400.00|10|0.00|390.00|670.00"}, Rows(f.ListView1))
+        f.cmbnam.Text = ""
+        f.txtsec.Text = "10"
+        f.ChkalMtr.Checked = False
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17W|800.00|30|0|100|85|585.00", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17W|")).Split("|"c).Skip(1)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MaterialLedgerAndSummariesShowBillsWithGstLessPayments()
+        Sql("delete from purchasematerial where name='T17MAT'")
+        Sql("delete from payments where id='T17MAT'")
+        Sql("delete from netbal where id='T17MAT'")
+        Sql("insert into purchasematerial (dat,name,material,submaterial,quantity,rate,total,chno,vat) values ('14/08/2026','T17MAT','WOOL','W17',10,6,63,'T17-M1',5)")
+        Sql("insert into netbal values ('T17MAT','13/08/2026',100,'Opn.Balance','Purchase Material')")
+        Sql("insert into payments values ('15/08/2026','T17-4','By Bank',20,'T17MAT','T17-M1','','Purchase Material','15/08/2026')")
+        Dim f = Opened()
+        f.RadioButton2.Checked = True
+        f.CheckBox4.Checked = False
+        f.cmbnam.Text = "T17MAT"
+        Fire(f.Button2, "Click")
+        Assert.Equal({"13/08/2026|Opening Balance|Opn Bal.|100|0.00|0.00|100|100",
+                      "14/08/2026|WOOL / W17|T17-M1|60|0|3|63|163",
+                      "15/08/2026|Pay Aganst  Purchase Material|T17-4|0|20|0|0|143"}, Rows(f.ListView1))
+        f.CheckBox4.Checked = True
+        Fire(f.Button2, "Click")
+        Assert.Equal("14/08/2026|T17MAT|T17-M1|60|20|3|43|143", Rows(f.ListView1)(1))
+        f.cmbnam.Text = ""
+        Fire(f.Button2, "Click")
+        Assert.Equal("14/08/2026|T17MAT|T17-M1|60|20|3|43", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17MAT|")).Split("|"c).Take(7)))
+        f.CheckBox4.Checked = False
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17MAT|0|63|20|100|143", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17MAT|")).Split("|"c).Skip(1).Take(6)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PaymentListShowsWeavingAndPurchaseDuesAndPrints()
+        Weaving()
+        Carpets()
+        Dim f = Opened()
+        Dim shown As String = ""
+        Run(Sub() Fire(f.Button4, "Click"), onDialog:=Sub(d)
+                                                          shown = d.GetType().Name
+                                                          d.Close()
+                                                      End Sub)
+        Assert.Equal("Payment_Report", shown)
+        f.Close()
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = New Date(2026, 8, 1)
+        r.Datto.Value = New Date(2026, 8, 31)
+        r.ChkalMtr.Checked = False
+        r.cmbnam.Text = "T17W"
+        Fire(r.Button3, "Click")
+        Assert.Equal("05/08/2026|T17W|Loom Lane|T17S|5x8  D17|2|80|10|800.00|0.00|770.00|8.00", Rows(r.listDue)(0))
+        Assert.Equal("Total.|T17W|Loom Lane|1  Items|-|2|80|-|800|0|770|8", Rows(r.listDue)(3))
+        r.RadioButton3.Checked = True
+        r.cmbnam.Text = "T17SUP"
+        Fire(r.Button3, "Click")
+        Fire(r.Button2, "Click")
+        Assert.Equal("02/08/2026|T17SUP|-|171|5x8  D17|1|40|10|400.00|0|380.00|3.80", Newest("Payment_report_")(8))
+        r.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FinishingWorkListsAmountsLessPenaltyPerFinisher()
+        Sql("delete from finishingtype where finishingname='T17WASH'")
+        Sql("delete from finishing10 where id='T17F'")
+        Sql("delete from finisher where fid='T17F'")
+        Sql("insert into finishingtype values ('T17WASH','10')")
+        Sql("insert into finisher (fid, street) values ('T17F','Wash Lane')")
+        For Each b In {"T17B1", "T17B2"}
+            Sql("insert into finishing10 values ('T17OS','T17F',@p0,1,'F','','05/08/2026',1717,'','','5x8','','2','','06/08/2026','0','')", b)
+        Next
+        Dim f = Opened()
+        f.rdofinishing.Checked = True
+        f.ChkalMtr.Checked = False
+        f.cmbIfintyp.SelectedItem = "T17WASH"
+        f.cmbnam.Text = "T17F"
+        Fire(f.Button2, "Click")
+        Assert.Equal({"06/08/2026|T17F 5x8 2 Pcs|1717|160|0|0|160", "Total.|1  Items|80|-|-|0|160"}, Rows(f.ListView1).Take(2).ToArray())
+        f.Close()
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = New Date(2026, 8, 1)
+        r.Datto.Value = New Date(2026, 8, 31)
+        r.ChkalMtr.Checked = False
+        r.RadioButton2.Checked = True
+        r.cmbId.Text = "T17WASH"
+        r.chksumry.Checked = True
+        Fire(r.Button3, "Click")
+        Assert.Equal("T17F|Wash Lane|-|-|2|80|-|160|0|160|1.6", String.Join("|", Rows(r.listDue).Single(Function(x) x.Contains("|T17F|")).Split("|"c).Skip(1)))
+        r.Close()
+        Sql("delete from finishingtype where finishingname='T17WASH'")
     End Sub
 End Class
