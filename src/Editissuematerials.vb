@@ -367,7 +367,7 @@ Public Class Editissuematerials
 
         Try
             Dim str As String
-            str = "update issuedmaterial set challan =@newchallan  where challan=@challan and id=@id"
+            str = "update issuedmaterial set challan =@newchallan  where slipno=@challan and id=@id"
             Dim cm As MySqlCommand
             cm = New MySqlCommand(str, con)
             cm.Parameters.AddWithValue("@newchallan", TextBox1.Text)
@@ -402,7 +402,7 @@ Public Class Editissuematerials
 
         Try
             Dim str As String
-            str = "update issuedmaterial set dat=@dat  where challan =@challan and id =@id"
+            str = "update issuedmaterial set dat=@dat  where slipno =@challan and id =@id"
             Dim cm As MySqlCommand
             cm = New MySqlCommand(str, con)
             cm.Parameters.AddWithValue("@dat", TextBox2.Text)
@@ -436,7 +436,7 @@ Public Class Editissuematerials
 
         Try
             Dim str As String
-            str = "update issuedmaterial set id =@newid  where challan =@challan and id =@id"
+            str = "update issuedmaterial set id =@newid  where slipno =@challan and id =@id"
             Dim cm As MySqlCommand
             cm = New MySqlCommand(str, con)
             cm.Parameters.AddWithValue("@newid", txtnewnam.Text)

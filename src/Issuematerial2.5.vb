@@ -533,7 +533,7 @@ Partial Public Class Issuematerial2
                 ' 'Kg. '. A failed insert is ignored, and the line stays in ListView1save.
                 If CType(check, Double) = 0 Then
                     Try
-                        Dim queryud = "insert into materials values(@material,@submaterial,@quantity,'Kg. ')"
+                        Dim queryud = "insert into materials (material,submaterial,quantity,type) values(@material,@submaterial,@quantity,'Kg. ')"
                         Dim cmd2 = New MySqlCommand(queryud, con)
                         cmd2.Parameters.AddWithValue("@material", cmbmaterial.Text)
                         cmd2.Parameters.AddWithValue("@submaterial", cmbsubmaterial.Text)

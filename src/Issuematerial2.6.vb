@@ -60,7 +60,7 @@ Partial Public Class Issuematerial2
             cmbmaterial.Text = ListView1save.Items(index_s).Text
             cmbsubmaterial.Text = ListView1save.Items(index_s).SubItems(1).Text
             txtqnty.Text = ListView1save.Items(index_s).SubItems(2).Text
-            txtremarks.Text = ListView1save.Items(index_s).SubItems(3).Text
+            txtcolor.Text = ListView1save.Items(index_s).SubItems(3).Text
         Next index_s
         btnAdd.Text = "&Update"
     End Sub
@@ -102,15 +102,21 @@ Partial Public Class Issuematerial2
         ' rows or stock changes.
         If CheckBox1.Checked = True Then
             Try
-                Dim qry As String = "insert into mapno values(@dat,@slipno,@issueto,@mapno)"
+                Dim qry As String = "insert into mapno values(@dat,@slipno,@issueto,@mapno,@qlty,@desgn,@color,@siz,@sno)"
                 Dim com As New MySqlCommand(qry, con)
                 com.Parameters.AddWithValue("@dat", cmbdate.Text)
                 com.Parameters.AddWithValue("@slipno", txtslipno.Text)
                 com.Parameters.AddWithValue("@issueto", txtissueto.Text)
                 com.Parameters.AddWithValue("@mapno", TextBox1.Text)
+                com.Parameters.AddWithValue("@qlty", txtqlty.Text)
+                com.Parameters.AddWithValue("@desgn", txtdesgn.Text)
+                com.Parameters.AddWithValue("@color", txtcolor.Text)
+                com.Parameters.AddWithValue("@siz", txtsiz.Text)
+                com.Parameters.AddWithValue("@sno", txtsno.Text)
                 com.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox("This Map No allready Exist", MsgBoxStyle.Information, "allready Saved")
+                Exit Function
             End Try
             MsgBox("Map Record saved", MsgBoxStyle.Information, "Saved")
             Exit Function
@@ -340,7 +346,7 @@ Partial Public Class Issuematerial2
     ''' Red" and "Wool Blue" both add to "Wool". A name without a space, or one starting with a
     ''' space, is used whole.
     ''' </summary>
-    Function seperateMaterial(ByVal mat As String, ByVal qnty As Integer) As Boolean
+    Function seperateMaterial(ByVal mat As String, ByVal qnty As Decimal) As Boolean
         Dim matNam As String
         Dim charArray(100) As Char
         Dim i As Integer
@@ -449,18 +455,16 @@ Partial Public Class Issuematerial2
         End If
     End Sub
     ''' <summary>
-    ''' Proposes one more than the value read from the challan list. Any failure, including an empty
-    ''' table, falls back to 1.
+    ''' Proposes one more than the highest challan number. Any failure, including an empty table,
+    ''' falls back to 1.
     ''' </summary>
     Public Function invoiceno()
-        Dim qry As Object = "select distinct (challan) from issuedmaterial"
+        Dim qry As Object = "select max(challan * 1) from issuedmaterial"
         Dim com As New MySqlCommand(qry, con)
         Dim rdr As MySqlDataReader = Nothing
         Try
             rdr = com.ExecuteReader()
-            While rdr.Read
-
-            End While
+            rdr.Read()
             Dim u As Integer = CInt(rdr.GetValue(0))
             txtinvoice.Text = u + 1
             rdr.Close()

@@ -515,7 +515,7 @@ Partial Public Class Issuematerial2
             btnAdd.Visible = True
             txtqlty.Visible = False
             txtdesgn.Visible = False
-            txtsiz.Visible = True
+            txtsiz.Visible = False
             cmbmaterial.Visible = True
             cmbsubmaterial.Visible = True
             txtqnty.Visible = True
@@ -558,6 +558,7 @@ Partial Public Class Issuematerial2
         Catch ex As Exception
 
         End Try
+        TextBox1.Text = ""
         chkmapno()
 
 
@@ -591,9 +592,6 @@ Partial Public Class Issuematerial2
             TextBox1.Text = map
             MsgBox("This Map is allready issued", MsgBoxStyle.Information, " Allready Issued ")
             Return True
-        Else
-            TextBox1.Text = ""
-
         End If
     End Function
 End Class

@@ -908,9 +908,8 @@ next9:
         ListView1.Items(sno).SubItems.Add(depp)
         ListView1.Items(sno).BackColor = Color.LightGreen
 
-        ' With CheckBox3 checked, the stored stock row for this material and submaterial is
-        ' replaced with depp: the row is deleted, then inserted again with the unit fixed as Kg..
-        ' In loop mode this happens for every name.
+        ' With CheckBox3 checked, the stock of the stored row for this material and submaterial
+        ' is set to depp. In loop mode this happens for every name.
         If CheckBox3.Checked = True Then
 
 
@@ -918,13 +917,7 @@ next9:
             Dim cmd3, cmd4, cmd5 As MySqlCommand
             Dim bal As String
             bal = "Kg."
-            qry3 = "delete from materials where material=@item and submaterial=@subitem"
-            cmd5 = New MySqlCommand(qry3, con)
-            AddReportParameters(cmd5, "", "")
-            cmd5.ExecuteNonQuery()
-            ' The insert has no column list, so it depends on materials having exactly these four
-            ' columns in this order.
-            qry = "insert into materials values(@item,@subitem,@qty,@unit)"
+            qry = "update materials set quantity=@qty where material=@item and submaterial=@subitem"
 
             cmd3 = New MySqlCommand(qry, con)
             AddReportParameters(cmd3, "", "")

@@ -493,19 +493,12 @@ Partial Public Class Material_Purchase_and_Issue_Report
             ListView1.Items(fl).BackColor = Color.LightGreen
 
 
-            ' Stock is saved by deleting and then inserting, so at most one row per
-            ' material/submaterial is left from this code. The unit is always "Kg.". Errors on
+            ' The stock of the material/submaterial row is set to the balance. Errors on
             ' materials are not caught here and leave the function.
             If CheckBox3.Checked = True Then
                 unit = "Kg."
-                Dim q1 As String = "delete from materials where material=@material and submaterial=@submaterial"
+                Dim q1 As String = "update materials set quantity=@qty where material=@material and submaterial=@submaterial"
                 Dim cmd3 As MySqlCommand = New MySqlCommand(q1, con)
-                cmd3.Parameters.AddWithValue("@material", cmbitem.Text)
-                cmd3.Parameters.AddWithValue("@submaterial", cmbsubitem.Text)
-
-                cmd3.ExecuteNonQuery()
-                q1 = "insert into materials values(@material,@submaterial,@qty,@unit)"
-                cmd3 = New MySqlCommand(q1, con)
                 cmd3.Parameters.AddWithValue("@material", cmbitem.Text)
                 cmd3.Parameters.AddWithValue("@submaterial", cmbsubitem.Text)
                 cmd3.Parameters.AddWithValue("@qty", CStr(bal))

@@ -515,14 +515,7 @@ labelo:
         ' Writes the closing stock for the current material and submaterial, once per ledger.
         If CheckBox3.Checked = True Then
             Dim uni As String = "Kg."
-            ' Deleting before inserting leaves a single materials row per material and submaterial
-            ' pair.
-            Dim cond1 As String = "delete from materials where material=@material and submaterial=@submaterial"
-            Dim cmd111 As New MySqlCommand(cond1, con)
-            cmd111.Parameters.AddWithValue("@material", cmbitem.Text)
-            cmd111.Parameters.AddWithValue("@submaterial", cmbsubitem.Text)
-            cmd111.ExecuteNonQuery()
-            Dim cond As String = "insert into materials values(@material,@submaterial,@stock,@unit)"
+            Dim cond As String = "update materials set quantity=@stock where material=@material and submaterial=@submaterial"
             Dim cmd11 As New MySqlCommand(cond, con)
             cmd11.Parameters.AddWithValue("@material", cmbitem.Text)
             cmd11.Parameters.AddWithValue("@submaterial", cmbsubitem.Text)

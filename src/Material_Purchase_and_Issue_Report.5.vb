@@ -563,15 +563,10 @@ iib2:
                 unite = "Kg."
 
 
-                ' Delete then insert replaces any existing row for this material and sub-material.
-                ' The unit is always saved as Kg.
-                Dim inserting As String = ("delete from materials where material=@item and submaterial=@color")
-                Dim cmd3 As MySqlCommand = New MySqlCommand(inserting, con)
-                cmd3.Parameters.AddWithValue("@item", cmbitem.Text)
-                cmd3.Parameters.AddWithValue("@color", cmbsubitem.Text)
-                cmd3.ExecuteNonQuery()
-                Dim inserting2 As String = ("insert into materials values(@item,@color,'" & amt & "','" & unite & "')")
+                ' The stock of the existing row for this material and sub-material is set to amt.
+                Dim inserting2 As String = ("update materials set quantity=@qty where material=@item and submaterial=@color")
                 Dim cmd4 As MySqlCommand = New MySqlCommand(inserting2, con)
+                cmd4.Parameters.AddWithValue("@qty", CStr(amt))
                 cmd4.Parameters.AddWithValue("@item", cmbitem.Text)
                 cmd4.Parameters.AddWithValue("@color", cmbsubitem.Text)
                 cmd4.ExecuteNonQuery()

@@ -49,8 +49,10 @@ Partial Public Class Material_Purchase_and_Issue_Report
         xlsheet.Cells(4, 1) = "Material :" & "   " & cmbitem.Text & "  " & cmbsubitem.Text
         xlsheet.Cells(5, 1) = "Date" & Datfrom.Text & " To" & Datto.Text
 
-        ' Each list row goes to sheet row 7 onward. List columns 0-2 and 4-7 go to sheet columns
-        ' of the same number, and list columns 8 and 9 go to sheet columns 9 and 10.
+        ' Each list row goes to sheet row 7 onward. List columns 0-2 go to sheet columns 1-3; the
+        ' purchase layout's columns 3-9 (Opn.Bal. to Clo.Bal.) go to sheet columns 4-10 and the
+        ' dyeing layout's columns 4-7 to sheet columns 4-7.
+        Dim o As Integer = If(RadioButton1.Checked, 1, 0)
         For i = 0 To ListView1.Items.Count - 1
             ' Each cell has its own Try, so a row with fewer subitems leaves that cell blank
             ' instead of stopping the export.
@@ -71,29 +73,34 @@ Partial Public Class Material_Purchase_and_Issue_Report
             End Try
 
             Try
-                xlsheet.Cells(count, 4) = ListView1.Items.Item(i).SubItems(4).Text()
+                xlsheet.Cells(count, 4) = ListView1.Items.Item(i).SubItems(4 - o).Text()
             Catch ex As Exception
                 xlsheet.Cells(count, 4) = ""
             End Try
             Try
-                xlsheet.Cells(count, 5) = ListView1.Items.Item(i).SubItems(5).Text()
+                xlsheet.Cells(count, 5) = ListView1.Items.Item(i).SubItems(5 - o).Text()
             Catch ex As Exception
                 xlsheet.Cells(count, 5) = ""
             End Try
 
             Try
-                xlsheet.Cells(count, 6) = ListView1.Items.Item(i).SubItems(6).Text()
+                xlsheet.Cells(count, 6) = ListView1.Items.Item(i).SubItems(6 - o).Text()
             Catch ex As Exception
                 xlsheet.Cells(count, 6) = ""
             End Try
             Try
-                xlsheet.Cells(count, 7) = ListView1.Items.Item(i).SubItems(7).Text()
+                xlsheet.Cells(count, 7) = ListView1.Items.Item(i).SubItems(7 - o).Text()
             Catch ex As Exception
                 xlsheet.Cells(count, 7) = ""
             End Try
-            ' Only the purchase layout fills sheet columns 9 and 10; the dyeing layout has headers
+            ' Only the purchase layout fills sheet columns 8 to 10; the dyeing layout has headers
             ' up to column 6.
-            If RadioButton2.Checked = False Then
+            If RadioButton1.Checked = True Then
+                Try
+                    xlsheet.Cells(count, 8) = ListView1.Items.Item(i).SubItems(7).Text()
+                Catch ex As Exception
+                    xlsheet.Cells(count, 8) = ""
+                End Try
                 Try
                     xlsheet.Cells(count, 9) = ListView1.Items.Item(i).SubItems(8).Text()
                 Catch ex As Exception

@@ -53,7 +53,7 @@ Partial Public Class pur_report
             ElseIf cmbqlity.Text <> "" And cmbdegn.Text = "" Then
                 qry = "select distinct(color) from finishedstock where quality =@quality and instock = 1 and siz in (select distinct(fsize) from sizescale where msize = @msize)  order by color "
             Else
-                qry = "select distinct(color) from finishedstock where instock = 1 and order by color "
+                qry = "select distinct(color) from finishedstock where instock = 1 order by color "
             End If
             If cmbqlity.Text <> "" And cmbsize.Text <> "" Then
                 qry = "select distinct(color) from finishedstock where instock = 1 and quality =@quality and siz in (select distinct(fsize) from sizescale where msize = @msize)  order by color "
@@ -303,7 +303,7 @@ Partial Public Class pur_report
     ''' These four boxes act as one choice: checking a box unchecks the other three. The unchecked
     ''' boxes' handlers then run with Checked False, and only CheckBox5 reacts to that.
     ''' </summary>
-    Private Sub CheckBox2_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             cmbsize.Visible = True
             cmbdegn.Visible = True
@@ -314,7 +314,7 @@ Partial Public Class pur_report
             loddesgn()
         End If
     End Sub
-    Private Sub CheckBox3_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox3_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             cmbdegn.Visible = True
             CheckBox2.Checked = False
@@ -325,7 +325,7 @@ Partial Public Class pur_report
         End If
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked = True Then
             cmbcolor.Visible = True
             CheckBox3.Checked = False
@@ -335,7 +335,7 @@ Partial Public Class pur_report
         End If
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             ListView.Visible = True
             cmbsize.Visible = True
@@ -364,7 +364,7 @@ Partial Public Class pur_report
 
     End Sub
 
-    Private Sub cmbqlity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbqlity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbqlity.KeyDown
         If e.KeyCode = Keys.Enter Then
             loddesgnbyqlty()
         End If
@@ -373,13 +373,13 @@ Partial Public Class pur_report
     ''' <summary>
     ''' A change of quality reloads the designs, and a change of design (below) reloads the colours.
     ''' </summary>
-    Private Sub cmbqlity_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbqlity_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbqlity.SelectedIndexChanged
         loddesgnbyqlty()
 
     End Sub
 
 
-    Private Sub cmbdegn_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbdegn_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbdegn.SelectedIndexChanged
         lodcolor()
     End Sub
 
@@ -457,7 +457,7 @@ Partial Public Class pur_report
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
     End Function
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' Export runs only when the chart has rows. Rows with a total of 0 were already dropped
         ' when the chart was built.
         If ListView.Items.Count = 0 Then
