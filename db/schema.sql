@@ -716,7 +716,7 @@ CREATE TABLE IF NOT EXISTS finishingtype2 (
   tablename VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details2 finishing issue bill)
+-- Map_Details2 (Sale Item bill)
 CREATE TABLE IF NOT EXISTS finiss (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -740,7 +740,7 @@ CREATE TABLE IF NOT EXISTS finiss (
   adjustment VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details2)
+-- Map_Details2 (Finishing Bill)
 CREATE TABLE IF NOT EXISTS finiss2 (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1075,7 +1075,7 @@ CREATE TABLE IF NOT EXISTS knotrec (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS map (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -1085,7 +1085,7 @@ CREATE TABLE IF NOT EXISTS map (
   mapno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS mapissu (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1097,7 +1097,7 @@ CREATE TABLE IF NOT EXISTS mapissu (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
@@ -1117,7 +1117,7 @@ CREATE TABLE IF NOT EXISTS mapno (
   UNIQUE KEY (mapno)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS maporder (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1129,13 +1129,13 @@ CREATE TABLE IF NOT EXISTS maporder (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS maprec (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1147,13 +1147,13 @@ CREATE TABLE IF NOT EXISTS maprec (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS mapretweav (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1165,7 +1165,7 @@ CREATE TABLE IF NOT EXISTS mapretweav (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
@@ -1766,7 +1766,7 @@ CREATE TABLE IF NOT EXISTS users (
   type VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details2 weaving bill)
+-- Map_Details2 (Debit Note)
 CREATE TABLE IF NOT EXISTS wasrec (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',

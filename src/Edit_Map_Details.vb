@@ -472,6 +472,8 @@ Public Class Edit_Map_Details
                 sql = "update wasrec set gpno =@newgpno where gpno=@gpno and id=@id"
             ElseIf RadioButton3.Checked = True Then
                 sql = "update finiss set gpno =@newgpno where gpno=@gpno and id=@id"
+            ElseIf RadioButton4.Checked = True Then
+                sql = "update finiss2 set gpno =@newgpno where gpno=@gpno and id=@id"
             Else
                 sql = "update finrec set gpno =@newgpno where gpno=@gpno and id=@id"
             End If
@@ -512,6 +514,8 @@ Public Class Edit_Map_Details
                 sql = "update wasrec set dat=@dat where gpno =@gpno and id =@id"
             ElseIf RadioButton3.Checked = True Then
                 sql = "update finiss set dat=@dat where gpno =@gpno and id =@id"
+            ElseIf RadioButton4.Checked = True Then
+                sql = "update finiss2 set dat=@dat where gpno =@gpno and id =@id"
             Else
                 sql = "update finrec set dat=@dat where gpno =@gpno and id =@id"
             End If
@@ -553,6 +557,8 @@ Public Class Edit_Map_Details
                 sql = "update wasrec set id =@newid where gpno =@gpno and id =@id"
             ElseIf RadioButton3.Checked = True Then
                 sql = "update finiss set id =@newid where gpno =@gpno and id =@id"
+            ElseIf RadioButton4.Checked = True Then
+                sql = "update finiss2 set id =@newid where gpno =@gpno and id =@id"
             Else
                 sql = "update finrec set id =@newid where gpno =@gpno and id =@id"
             End If

@@ -226,7 +226,7 @@ Partial Public Class Map_Details2
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         sale_item = 20
-        Dim ps As New Payment_summery0
+        Dim ps As New Payment_summery
         ps.ShowDialog()
         ps.Focus()
     End Sub
