@@ -138,7 +138,7 @@ Public Class EDIT_DYG_REC
                 Dim query As String
                 Try
                     If RadioButton1.Checked Then
-                        query = "update dyngrec2 set item=@item,color=@color,dat=@dat,recweight=@recweight,balweight=@balweight,loss=@loss where chno=@chno and item=@olditem and color=@oldcolor and loss=@oldloss and dat=@olddat"
+                        query = "update dyngrec2 set item=@item,color=@color,dat=@dat,recweight=@recweight,balweight=@balweight,loss=@loss,rate=@rate where chno=@chno and item=@olditem and color=@oldcolor and loss=@oldloss and dat=@olddat"
                     Else
                         query = "update dyngrec set item=@item,color=@color,dat=@dat,recweight=@recweight,balweight=@balweight,loss=@loss,rate=@rate where chno=@chno and item=@olditem and color=@oldcolor and loss=@oldloss and dat=@olddat"
                     End If
@@ -253,6 +253,12 @@ Public Class EDIT_DYG_REC
                         obj.Parameters.AddWithValue("@dat", listview1.Items(i).SubItems(2).Text)
                         obj.ExecuteNonQuery()
                         recweight = listview1.Items(i).SubItems(4).Text
+                        ' The receipt added its actual weight to stock; take it back.
+                        Dim back As New MySqlCommand("update materials set quantity=quantity-@quantity where material=@material and submaterial=@submaterial", con)
+                        back.Parameters.AddWithValue("@quantity", recweight)
+                        back.Parameters.AddWithValue("@material", listview1.Items(i).Text)
+                        back.Parameters.AddWithValue("@submaterial", listview1.Items(i).SubItems(5).Text)
+                        back.ExecuteNonQuery()
                         loaddata_list()
                         MsgBox("Record Deleted successfully", MsgBoxStyle.Information, "Deleted")
                         clear_Data()

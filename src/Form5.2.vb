@@ -6,8 +6,7 @@ Partial Public Class Form5
     Public Function save_data() As Boolean
         Try
 
-            ' When CheckBox1 is ticked, this method skips both the checks and every insert, and
-            ' shows no message.
+            ' When CheckBox1 is ticked, the blank-field checks are skipped.
             If CheckBox1.Checked = False Then
 
                 If cmbsubitm.Text = Nothing Or TextBox1.Text = Nothing Or TextBox2.Text = Nothing Or ListView1.Items.Count = 0 Then
@@ -22,7 +21,18 @@ Partial Public Class Form5
             End If
             Dim tdt As String = DateTimePicker1.Text
             Dim rdt As String = DateTimePicker2.Text
-            If CheckBox1.Checked = False Then
+            ' With CheckBox1 ticked every ListView2 row is saved in turn: its material, sub material,
+            ' quantity (column 3) and shade go into the fields a single entry uses.
+            Dim rows As Integer = 1
+            If CheckBox1.Checked = True Then rows = ListView2.Items.Count
+            For r As Integer = 0 To rows - 1
+                If CheckBox1.Checked = True Then
+                    cmbitm.Text = ListView2.Items(r).Text
+                    cmbsubitm.Text = ListView2.Items(r).SubItems(1).Text
+                    txtrecqnt.Text = ListView2.Items(r).SubItems(3).Text
+                    txtactqnt.Text = ListView2.Items(r).SubItems(3).Text
+                    cmbcolr.Text = ListView2.Items(r).SubItems(4).Text
+                End If
 
                 Dim str_ins_item As String
                 Dim ins_values As Object()
@@ -120,10 +130,8 @@ Partial Public Class Form5
                 Catch ex As Exception
                 End Try
 
-
-                MsgBox("Record saved successfully", MsgBoxStyle.Information, "Saved")
-
-            End If
+            Next
+            MsgBox("Record saved successfully", MsgBoxStyle.Information, "Saved")
 
         Catch ex As Exception
 

@@ -114,6 +114,67 @@ Partial Public Class Form5
             req_qty_issue = 0
         Next
     End Function
+    ''' <summary>
+    ''' Yarn requirement of order cmbordno: for each sheetdetails line the materialsetting2 rows of
+    ''' its quality and design, quantity per unit area times the line's area (calculateArea in the
+    ''' order's unit, ordersheet.len) times its pieces, summed per material, sub material and dye
+    ''' shade (make_color). Column 2 and 3 get the requirement, 4 the shade, 5 "0"; qnty_wast the
+    ''' same sums with the wastage added, len the unit.
+    ''' </summary>
+    Sub LoadSlipData()
+        ListView2.Items.Clear()
+        qnty_wast = New List(Of String)
+        len = New List(Of String)
+        Dim unit As String = ""
+        Dim cmd As New MySqlCommand("select len from ordersheet where osno=@osno", con)
+        cmd.Parameters.AddWithValue("@osno", cmbordno.Text)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            unit = Trim(dr.GetString(0))
+        End While
+        dr.Close()
+        Dim qualities As New List(Of String), designs As New List(Of String), areas As New List(Of Decimal)
+        cmd = New MySqlCommand("select quality,design,siz,quantity from sheetdetails where osno=@osno", con)
+        cmd.Parameters.AddWithValue("@osno", cmbordno.Text)
+        dr = cmd.ExecuteReader
+        While dr.Read
+            cAREA = 0
+            calculateArea(dr.GetString(2), unit)
+            qualities.Add(dr.GetString(0))
+            designs.Add(dr.GetString(1))
+            areas.Add(cAREA * dr.GetValue(3))
+        End While
+        dr.Close()
+        Dim names As New List(Of String), req As New List(Of Decimal), wast As New List(Of Decimal)
+        For n As Integer = 0 To qualities.Count - 1
+            cmd = New MySqlCommand("select material,submaterial,make_color,quantity,wastage from materialsetting2 where quality=@quality and design=@design", con)
+            cmd.Parameters.AddWithValue("@quality", qualities(n))
+            cmd.Parameters.AddWithValue("@design", designs(n))
+            dr = cmd.ExecuteReader
+            While dr.Read
+                Dim name As String = dr.GetString(0) & vbTab & dr.GetString(1) & vbTab & dr.GetString(2)
+                If Not names.Contains(name) Then
+                    names.Add(name)
+                    req.Add(0)
+                    wast.Add(0)
+                End If
+                req(names.IndexOf(name)) += dr.GetValue(3) * areas(n)
+                wast(names.IndexOf(name)) += (dr.GetValue(3) + dr.GetValue(4)) * areas(n)
+            End While
+            dr.Close()
+        Next
+        For n As Integer = 0 To names.Count - 1
+            Dim row As ListViewItem = ListView2.Items.Add(names(n).Split(vbTab)(0))
+            row.SubItems.Add(names(n).Split(vbTab)(1))
+            row.SubItems.Add(Format(req(n), "0.000"))
+            row.SubItems.Add(Format(req(n), "0.000"))
+            row.SubItems.Add(names(n).Split(vbTab)(2))
+            row.SubItems.Add("0")
+            qnty_wast.Add(Format(wast(n), "0.000"))
+            len.Add(unit)
+        Next
+    End Sub
+
     Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbordno.KeyDown
         ' 13 is the Enter key. The list reloads only when RadioButton1 or RadioButton5 is
         ' selected.
@@ -129,7 +190,7 @@ Partial Public Class Form5
 
     ''' <summary>
     ''' Returns this line's proportional share of the amount typed in TextBox5. The share is
-    ''' weighted by the line's quantity within the whole gpno.
+    ''' weighted by the line's quantity within the whole programme (gpno in cmbprogm).
     ''' </summary>
     Function set_rec_qnty(ByVal num As Decimal)
         Dim cmd As New MySqlCommand
@@ -144,10 +205,9 @@ Partial Public Class Form5
         totqnt = 0
 
         ' The total is queried again on every call, once per list row.
-        sql = "select quantity  from dyngissu where address=@address and gpno=@gpno"
+        sql = "select quantity  from dyngissu where gpno=@gpno"
         cmd = New MySqlCommand(sql, con)
-        cmd.Parameters.AddWithValue("@address", cmbordno.Text)
-        cmd.Parameters.AddWithValue("@gpno", mat_gpno)
+        cmd.Parameters.AddWithValue("@gpno", cmbprogm.Text)
         dr = cmd.ExecuteReader
         While dr.Read
             tot_qnt = tot_qnt + dr.GetString(0)
@@ -172,7 +232,7 @@ Partial Public Class Form5
 
     ''' <summary>
     ''' On Enter with RadioButton2 selected, the received quantity in TextBox5 is split across all
-    ''' ListView2 lines in proportion to their quantities.
+    ''' ListView2 lines in proportion to their issued quantities (column 3), which the shares replace.
     ''' </summary>
     Private Sub TextBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         If e.KeyCode = 13 Then
@@ -184,7 +244,7 @@ Partial Public Class Form5
                     stocksp = 0
                     Dim j As Integer = 0
                     For j = 0 To ListView2.Items.Count - 1
-                        stocksp = (set_rec_qnty(ListView2.Items(j).SubItems(2).Text))
+                        stocksp = (set_rec_qnty(ListView2.Items(j).SubItems(3).Text))
                         ' Each share is rounded to three places on its own, so the rows can differ
                         ' from the entered total by the rounding.
                         stocksp = Format(stocksp, "0.000")

@@ -129,7 +129,12 @@ Partial Public Class Form5
     End Sub
 
     Private Sub ListView2_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView2.MouseDoubleClick
-
+        ' Opens Panel7 to change the required quantity and shade of the row (applied by Button12).
+        TextBox7.Text = ListView2.Items(index_chg_qty).Text
+        TextBox6.Text = ListView2.Items(index_chg_qty).SubItems(3).Text
+        TextBox8.Text = ListView2.Items(index_chg_qty).SubItems(4).Text
+        Panel7.Visible = True
+        Panel7.BringToFront()
     End Sub
 
     Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
@@ -252,8 +257,8 @@ Partial Public Class Form5
             ComboBox3.Items.Clear()
             Dim cmd8 As MySqlCommand
             Dim qry8 As String
-            ' Fills ComboBox3 with the distinct chno values for the dyer in TextBox2.
-            qry8 = "select distinct(chno) from dyrrawmaterial where dyrname =@dyrname"
+            ' Fills ComboBox3 with the distinct pass numbers (pchno) for the dyer in TextBox2.
+            qry8 = "select distinct(pchno) from dyrrawmaterial where dyrname =@dyrname"
             cmd8 = New MySqlCommand(qry8, con)
             cmd8.Parameters.AddWithValue("@dyrname", TextBox2.Text)
             reader8 = cmd8.ExecuteReader

@@ -168,10 +168,10 @@ Partial Public Class Form5
             For k = 0 To ListView2.Items.Count - 1
 
 
-                If cmbitm.Text = ListView2.Items(k).SubItems(1).Text And cmbsubitm.Text = ListView2.Items(k).SubItems(2).Text Then
+                If cmbitm.Text = ListView2.Items(k).Text And cmbsubitm.Text = ListView2.Items(k).SubItems(1).Text Then
                     ' Val reads non-numeric text as 0. For example, entering 120 against a
                     ' required 100 asks the user, while 100 against 100 passes.
-                    If Val(txtrecqnt.Text) > Val(ListView2.Items(k).SubItems(4).Text) Then
+                    If Val(txtrecqnt.Text) > Val(ListView2.Items(k).SubItems(3).Text) Then
                         Dim result As MsgBoxResult = MsgBox("Entered Quantity is Greater Than Required Quantity.Do You Want To Continue?", MsgBoxStyle.YesNo)
                         If result = MsgBoxResult.Yes Then
                             Return True
@@ -227,9 +227,7 @@ Partial Public Class Form5
             Else
 
 
-                ' Every listed material gets the same txtrecqnt added, not the quantity held in
-                ' its own row.
-                For i = 0 To ListView2.Items.Count - 1  'For Inward
+                For i As Integer = 0 To ListView2.Items.Count - 1  'For Inward
 
                     Dim sql_qnty As String = "select issueqnty from dyrrawmaterial where pchno=@pchno and dyrname=@dyrname and material=@material"
                     Dim cmd_updt As New MySqlCommand(sql_qnty, con)
@@ -239,7 +237,7 @@ Partial Public Class Form5
                     Dim reader_updt As MySqlDataReader = cmd_updt.ExecuteReader
                     Dim th As Decimal = 0
                     While reader_updt.Read()
-                        th = reader_updt.GetValue(0) * 1 + txtrecqnt.Text * 1
+                        th = reader_updt.GetValue(0) * 1 + ListView2.Items(i).SubItems(3).Text * 1
                     End While
                     reader_updt.Close()
 
@@ -291,7 +289,7 @@ Partial Public Class Form5
 
             Else
                 Dim totalqtyfetch As Decimal = 0
-                For i = 0 To ListView2.Items.Count - 1   'For Inward
+                For i As Integer = 0 To ListView2.Items.Count - 1   'For Inward
 
                     Dim sqlquery As String = "select quantity,issueqnty from dyrrawmaterial where pchno=@pchno and dyrname=@dyrname and material=@material"
                     Dim cmd2 As New MySqlCommand(sqlquery, con)
@@ -363,8 +361,9 @@ Partial Public Class Form5
         rbutn = 0
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ' Switches between yarn issue and yarn receive, as Button18 does.
+        Button18_Click(sender, e)
     End Sub
 
 
