@@ -9,8 +9,8 @@ Imports MySql.Data.MySqlClient
 Public Class Editdyngissue
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents RadioButton1 As New RadioButton With {.Text = "Canvas Yarn", .Location = New Point(520, 13), .AutoSize = True}
-    Friend WithEvents RadioButton2 As New RadioButton With {.Text = "Yarn", .Location = New Point(440, 13), .AutoSize = True, .Checked = True}
+    Friend WithEvents RadioButton1 As New RadioButton With {.Text = "Canvas Yarn", .Location = New Point(510, 11), .Size = New Size(110, 22)}
+    Friend WithEvents RadioButton2 As New RadioButton With {.Text = "Yarn", .Location = New Point(440, 11), .Size = New Size(60, 22), .Checked = True}
     Friend WithEvents cmbgpno As New ComboBox With {.Location = New Point(86, 10), .Size = New Size(110, 22)}
     Friend WithEvents cmbname As New TextBox With {.Location = New Point(260, 10), .Size = New Size(160, 22)}
     Friend WithEvents Button1 As New Button With {.Text = "Show", .Location = New Point(660, 8), .Size = New Size(68, 24)}

@@ -30,7 +30,7 @@ Partial Public Class Form5
                     cmbitm.Text = ListView2.Items(r).Text
                     cmbsubitm.Text = ListView2.Items(r).SubItems(1).Text
                     txtrecqnt.Text = ListView2.Items(r).SubItems(3).Text
-                    txtactqnt.Text = ListView2.Items(r).SubItems(3).Text
+                    If RadioButton2.Checked Or RadioButton6.Checked Then txtactqnt.Text = ListView2.Items(r).SubItems(3).Text
                     cmbcolr.Text = ListView2.Items(r).SubItems(4).Text
                 End If
 

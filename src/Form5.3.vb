@@ -364,7 +364,7 @@ Partial Public Class Form5
         Try
             Dim dr As MySqlDataReader
             Dim dr1 As MySqlDataReader = Nothing
-            Dim gp1 As Integer
+            Dim gp1 As String
             Dim xlApp As Excel.Application
             Dim xlWorkBook As Excel.Workbook
             Dim xlWorkSheet As Excel.Worksheet
@@ -386,7 +386,7 @@ Partial Public Class Form5
             cmd.Parameters.AddWithValue("@gpno", cmbchallan.Text)
             dr = cmd.ExecuteReader
             ' If several rows match, the header shows values from the last row read. gp1 takes
-            ' that row's osno as an Integer, or stays 0 when there are no rows.
+            ' that row's osno, or stays Nothing when there are no rows.
             While dr.Read
                 xlWorkSheet.Cells(4, 7) = dr.GetString(0)
                 xlWorkSheet.Cells(5, 7) = dr.GetString(1)

@@ -31,6 +31,8 @@ Partial Public Class Form5
     Dim index_chg_qty As Integer
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Canvas receive hides the colour box: its shade is the shade no. in cmbordno.
+        If RadioButton6.Checked = True Then cmbcolr.Text = cmbordno.Text
         If cmbcolr.Text = "" Then
             MsgBox("Please Select Make Colour Fields  !")
             cmbcolr.Focus()

@@ -22,7 +22,7 @@ Public Class twistng_dyng_report
         Me.ClientSize = New Size(875, 460)
         Me.StartPosition = FormStartPosition.CenterScreen
         For Each h As String In {"Date", "Gate Pass", "Dyer", "Order No", "Item", "Sub Item", "Shade", "Issued", "Received", "Actual", "Balance"}
-            ListView1.Columns.Add(h, 77)
+            ListView1.Columns.Add(h, 75)
         Next
         Me.Controls.AddRange(New Control() {New Label With {.Text = "Dyer", .Location = New Point(12, 15), .AutoSize = True}, cmbdyer, chkdate, Datfrom, Datto, Button1, Button2, ListView1})
     End Sub
