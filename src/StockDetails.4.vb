@@ -1,5 +1,4 @@
 Imports System
-Imports System.String
 Imports System.Data
 Imports MySql.Data.MySqlClient
 

@@ -10,7 +10,7 @@ Partial Public Class StockDetails
     ''' 4 and 6 of the stock table, area, rate and amount. Report_To_Excel reads these cells by
     ''' position, so keep both in step.
     ''' </summary>
-    Public Function Load_AllData3() As Boolean
+    Public Function Load_AllData3(Optional ByVal bales As Integer = 3) As Boolean
         Dim balno As String
         Dim qty As Integer
         Dim i As Integer
@@ -37,7 +37,14 @@ Partial Public Class StockDetails
         rate = 0
 
         ' The query below reads sort_carpetno in num order, and the rows are listed in that order.
-        split_carpertno3()
+        ' The bales are the in-stock ones (3), every finished one (1) or the packed ones (2).
+        If bales = 1 Then
+            split_carpertno()
+        ElseIf bales = 2 Then
+            split_carpertno2()
+        Else
+            split_carpertno3()
+        End If
         sql = "select * from sort_carpetno order by num asc"
         cmd = New MySqlCommand(sql, con)
         rd = cmd.ExecuteReader
@@ -80,8 +87,9 @@ Partial Public Class StockDetails
                 ListView1.Items(i).SubItems.Add(reader.GetString(5))
                 ListView1.Items(i).SubItems.Add(reader.GetString(4))
                 ListView1.Items(i).SubItems.Add(reader.GetString(6))
-                ' Column 7 adds up into the quantity total shown on the totals row.
-                total += reader.GetValue(7)
+                ' Each row is one piece in the quantity total shown on the totals row (packed
+                ' bales too, whose column 7 is 0).
+                total += 1
 
 
                 ' con2 is opened here because reader is still open on con1.
@@ -205,6 +213,7 @@ Partial Public Class StockDetails
                     total += reader.GetValue(7)
 
                     con2.Open()
+                    rate = 0
 
                     'cal amount
                     sql = "select rate from purchase where baleno =@baleno"
@@ -307,6 +316,20 @@ Partial Public Class StockDetails
         ListView1.Items(i).SubItems.Add(finishingrate)
 
 
+    End Function
+
+    ''' <summary>
+    ''' The Load_AllData3 listing over every finished bale, packed or not.
+    ''' </summary>
+    Public Function Load_AllData() As Boolean
+        Return Load_AllData3(1)
+    End Function
+
+    ''' <summary>
+    ''' The Load_AllData3 listing over the packed finished bales.
+    ''' </summary>
+    Public Function Load_AllData2() As Boolean
+        Return Load_AllData3(2)
     End Function
 
     Private Sub btnShowAllStock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowAllStock.Click

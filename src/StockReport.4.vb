@@ -262,8 +262,8 @@ Partial Public Class StockReport
                 ws.Cells(i, 8) = "Area"
                 i = i + 1
                 For row = 0 To strcolor.Count - 1
-                    ' len is selected here but not read. The unit for this section comes from the
-                    ' form-level Len field instead.
+                    ' As in the finished section, the len of the last record read is the unit for
+                    ' the whole line.
                     mystr = "select instock,len from rawstock where quality=@quality and design=@design and siz=@siz and color=@color and instock=1"
                     cmd = New MySqlCommand(mystr, con)
                     cmd.Parameters.AddWithValue("@quality", wt(row))
@@ -274,6 +274,7 @@ Partial Public Class StockReport
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         product = product + 1
+                        Len = Trim(dtr.GetString(1))
                     End While
                     dtr.Close()
                     ws.Cells(i + row, 3) = "'" & wt(row)
@@ -281,8 +282,7 @@ Partial Public Class StockReport
                     ws.Cells(i + row, 5) = "'" & strcolor(row)
                     ws.Cells(i + row, 6) = strsize(row)
                     ws.Cells(i + row, 7) = product
-                    ' The mapping overwrites Len itself. Once it holds a full name, no branch
-                    ' matches, so later lines pass it unchanged.
+                    ' Maps the unit letter to the name used for the area calculation.
                     If Len = "M" Then
                         Len = "Meter"
                     ElseIf Len = "F" Then
@@ -307,8 +307,7 @@ Partial Public Class StockReport
                 ws.Cells(i + 1, 4) = a
                 i = i + 3
             End If
-            ' Temporary stock follows the same layout. Its line query counts records only and
-            ' reads no unit.
+            ' Temporary stock follows the same layout.
             If CheckBox12.Checked Then
                 a = 0
                 ws.Cells(i, 1) = "Temp.Stock"
@@ -382,7 +381,7 @@ Partial Public Class StockReport
                 ws.Cells(i, 8) = "Area"
                 i = i + 1
                 For row = 0 To strcolor.Count - 1
-                    mystr = "select instock from tempstock where quality=@quality and design=@design and siz=@siz and color=@color and instock=1"
+                    mystr = "select instock,len from tempstock where quality=@quality and design=@design and siz=@siz and color=@color and instock=1"
                     cmd = New MySqlCommand(mystr, con)
                     cmd.Parameters.AddWithValue("@quality", wt(row))
                     cmd.Parameters.AddWithValue("@design", strdesign(row))
@@ -392,6 +391,7 @@ Partial Public Class StockReport
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         product = product + 1
+                        Len = Trim(dtr.GetString(1))
                     End While
                     dtr.Close()
                     ws.Cells(i + row, 3) = "'" & wt(row)

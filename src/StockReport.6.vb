@@ -309,7 +309,7 @@ Partial Public Class StockReport
 
         End Try
     End Function
-    Private Sub StockReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StockReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         finshing()
     End Sub
 

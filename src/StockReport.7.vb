@@ -342,6 +342,7 @@ Partial Public Class StockReport
                     dr2.Close()
                     con1.Close()
 
+                    grandsum += sum
                     grandqty += counter
                     counter = 0
                     sum = 0
@@ -353,6 +354,7 @@ Partial Public Class StockReport
         End If
         xlWS.Cells(i + 2, 5) = "Grand Total:"
         xlWS.Cells(i + 2, 6) = grandqty
+        xlWS.Cells(i + 2, 7) = grandsum
         'making excel visible to user
         xlApp.Application.Visible = True
 

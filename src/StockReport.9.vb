@@ -305,6 +305,103 @@ xyz:
         End If
     End Function
 
+    ''' <summary>
+    ''' Chart of every in-stock size of the All Stocks panel's ticked stocks (finished, raw,
+    ''' temporary): chartprnt's layout with no size list and no order filter.
+    ''' </summary>
+    Public Function chartprntall()
+        Dim tables As New List(Of String)
+        If CheckBox9.Checked Then tables.Add("finishedstock")
+        If CheckBox10.Checked Then tables.Add("rawstock")
+        If CheckBox12.Checked Then tables.Add("tempstock")
+        chart_of(tables)
+    End Function
+
+    ''' <summary>
+    ''' Chart counterpart of printraw_finished: finished stock when CheckBox9 is ticked, then the
+    ''' finishing stock.
+    ''' </summary>
+    Public Function printchart()
+        Dim tables As New List(Of String)
+        If CheckBox9.Checked Then tables.Add("finishedstock")
+        tables.Add("finishingstock")
+        chart_of(tables)
+    End Function
+
+    ''' <summary>
+    ''' Writes the in-stock pieces of the given stock tables on Chart_Stock_Details.xls as chartprnt
+    ''' does: one column per size (length on row 4, breadth on row 5), one row per design, quality
+    ''' and colour from row 6 with its piece count under each size, then the Pcs. and Area rows and
+    ''' the totals as Excel formulas.
+    ''' </summary>
+    Function chart_of(ByVal tables As List(Of String)) As Boolean
+        Dim pieces As New List(Of String())
+        For Each t As String In tables
+            Dim cmd As New MySql.Data.MySqlClient.MySqlCommand("select design, quality, color, siz from " & t & " where instock=1", TORVAVIK.components.con)
+            Dim rd As MySql.Data.MySqlClient.MySqlDataReader = cmd.ExecuteReader()
+            While rd.Read()
+                pieces.Add(New String() {rd.GetString(0), rd.GetString(1), rd.GetString(2), rd.GetString(3)})
+            End While
+            rd.Close()
+        Next
+        Dim sizes As List(Of String) = pieces.Select(Function(p) p(3)).Distinct().ToList()
+        If sizes.Count = 0 Then
+            MsgBox("No Stock Found.", MsgBoxStyle.Critical, "No Data")
+            Return False
+        End If
+        Dim lines As List(Of String) = pieces.Select(Function(p) p(0) & vbTab & p(1) & vbTab & p(2)).Distinct().ToList()
+        Dim alpha As List(Of String) = New Num2Aplha.Num2Alpha().Num2Alpha(4, 3 + sizes.Count)
+
+        Dim XL As New Excel.Application
+        Dim Book As Excel.Workbook = XL.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Chart_Stock_Details.xls")
+        Dim SHEET As Excel.Worksheet = Book.Worksheets("sheet1")
+        XL.Visible = True
+        SHEET.Cells(2, 6) = TORVAVIK.components.CompanyNam
+        SHEET.Cells(3, 11) = "Print Date : " & Format(Date.Today, "d/M/yyyy")
+        SHEET.Cells(5, 3) = "Size"
+        For c As Integer = 0 To sizes.Count - 1
+            SeperateSize(sizes(c))
+            SHEET.Cells(4, c + 4) = Len
+            SHEET.Cells(5, c + 4) = Bre
+        Next
+        Dim r As Integer = 6
+        For Each line As String In lines
+            Dim k() As String = line.Split(vbTab)
+            SHEET.Cells(r, 1) = " " & k(1)
+            SHEET.Cells(r, 2) = k(0)
+            SHEET.Cells(r, 3) = k(2)
+            For c As Integer = 0 To sizes.Count - 1
+                Dim n As Integer = pieces.Where(Function(p) p(0) = k(0) And p(1) = k(1) And p(2) = k(2) And p(3) = sizes(c)).Count()
+                If n > 0 Then SHEET.Cells(r, c + 4) = n
+            Next
+            r += 1
+        Next
+        r += 1
+        SHEET.Cells(r, 3) = "Pcs."
+        SHEET.Cells(r + 1, 3) = "Area"
+        For c As Integer = 0 To sizes.Count - 1
+            SHEET.Cells(r, c + 4) = "=sum(" & alpha(c) & "6:" & alpha(c) & (r - 1) & ")"
+            ' As in chartprnt, a leading number of 28 or less is in yards, a larger one in meters.
+            If Val(sizes(c)) <= 28 Then
+                TORVAVIK.components.calculateArea(sizes(c), "Yard")
+            Else
+                TORVAVIK.components.calculateArea(sizes(c), "Meter")
+            End If
+            SHEET.Cells(r + 1, c + 4) = "=" & cAREA & "*" & alpha(c) & r
+        Next
+        r += 3
+        SHEET.Cells(r, 1) = "Total Pcs."
+        SHEET.Cells(r, 2) = "=sum(" & alpha(0) & (r - 3) & ":" & alpha(alpha.Count - 1) & (r - 3) & ")"
+        r += 1
+        SHEET.Cells(r, 1) = "Total Area"
+        SHEET.Cells(r, 2) = "=sum(" & alpha(0) & (r - 3) & ":" & alpha(alpha.Count - 1) & (r - 3) & ")"
+        Book.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Chart_stk_Report_" & Format(DateTime.Now, "d_M_yy"))
+        releaseObject(XL)
+        releaseObject(Book)
+        releaseObject(SHEET)
+        Return True
+    End Function
+
     Public Function prnt_crptnowise()
 
         ' This report has no osno filter, so only the size list and RadioButton14 are checked.

@@ -588,13 +588,13 @@ Partial Public Class StockSummery
                     Dim strsql7 As String
                     If ComboBox1.Text <> "" And cmbgrade.Text <> "" Then
 
-                        strsql7 = "select * from purchase_ret where quality =@grade and design =@design order by quality "
+                        strsql7 = "select *, sno from purchase_ret where quality =@grade and design =@design order by quality "
                     ElseIf ComboBox1.Text = "" And cmbgrade.Text <> "" Then
 
-                        strsql7 = "select * from purchase_ret where quality =@grade order by quality "
+                        strsql7 = "select *, sno from purchase_ret where quality =@grade order by quality "
                     Else
 
-                        strsql7 = "select * from purchase_ret where quality=@quality"
+                        strsql7 = "select *, sno from purchase_ret where quality=@quality"
 
                     End If
 
@@ -729,13 +729,13 @@ Partial Public Class StockSummery
                     Dim strsql7 As String
                     If ComboBox1.Text <> "" And cmbgrade.Text <> "" Then
 
-                        strsql7 = "select * from purchase_ret where quality =@grade and design =@design order by quality "
+                        strsql7 = "select *, sno from purchase_ret where quality =@grade and design =@design order by quality "
 
                     ElseIf ComboBox1.Text = "" And cmbgrade.Text <> "" Then
-                        strsql7 = "select * from purchase_ret where quality =@grade order by quality "
+                        strsql7 = "select *, sno from purchase_ret where quality =@grade order by quality "
                     Else
 
-                        strsql7 = "select * from purchase_ret where quality=@quality"
+                        strsql7 = "select *, sno from purchase_ret where quality=@quality"
 
                     End If
 

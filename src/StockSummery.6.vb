@@ -579,11 +579,11 @@ NextBranch:
                     If chk_date.Checked = True Then
                         con4.Open()
                         If ComboBox1.Text = "" And cmbgrade.Text = "" Then
-                            qryt = "select * from purchase_ret where color =@color"
+                            qryt = "select *, sno from purchase_ret where color =@color"
                         ElseIf ComboBox1.Text <> "" And cmbgrade.Text <> "" Then
-                            qryt = "select * from purchase_ret where quality =@quality and color =@color order by color "
+                            qryt = "select *, sno from purchase_ret where quality =@quality and color =@color order by color "
                         ElseIf ComboBox1.Text = "" And cmbgrade.Text <> "" Then
-                            qryt = "select * from purchase_ret where quality =@quality and color =@color order by color "
+                            qryt = "select *, sno from purchase_ret where quality =@quality and color =@color order by color "
                         End If
 
                         q1 = New MySqlCommand(qryt, con4)
@@ -719,11 +719,11 @@ NextBranch:
                         ' Without chk_date, every purchase_ret row for the colour is counted, with
                         ' no financial-year bound.
                         If ComboBox1.Text = "" And cmbgrade.Text = "" Then
-                            qryt = "select * from purchase_ret where color =@color"
+                            qryt = "select *, sno from purchase_ret where color =@color"
                         ElseIf ComboBox1.Text <> "" And cmbgrade.Text <> "" Then
-                            qryt = "select * from purchase_ret where quality =@quality and color =@color order by color "
+                            qryt = "select *, sno from purchase_ret where quality =@quality and color =@color order by color "
                         ElseIf ComboBox1.Text = "" And cmbgrade.Text <> "" Then
-                            qryt = "select * from purchase_ret where quality =@quality and color =@color order by color "
+                            qryt = "select *, sno from purchase_ret where quality =@quality and color =@color order by color "
 
                         End If
                         con4.Open()

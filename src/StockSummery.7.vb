@@ -613,11 +613,11 @@ JUMPBRANCH:
                         con4.Open()
 
                         If ComboBox1.Text = "" And cmbgrade.Text = "" Then
-                            Query4 = "select * from purchase_ret where siz =@siz"
+                            Query4 = "select *, sno from purchase_ret where siz =@siz"
                         ElseIf ComboBox1.Text <> "" And cmbgrade.Text <> "" Then
-                            Query4 = "select * from purchase_ret where quality =@quality and siz =@siz order by siz "
+                            Query4 = "select *, sno from purchase_ret where quality =@quality and siz =@siz order by siz "
                         ElseIf ComboBox1.Text = "" And cmbgrade.Text <> "" Then
-                            Query4 = "select * from purchase_ret where quality =@quality and siz =@siz order by siz "
+                            Query4 = "select *, sno from purchase_ret where quality =@quality and siz =@siz order by siz "
                         End If
                         cmd4 = New MySqlCommand(Query4, con4)
                         cmd4.Parameters.AddWithValue("@quality", cmbgrade.Text)
@@ -759,11 +759,11 @@ JUMPBRANCH:
                         Dim reqd As Decimal
                         Dim p_rate As Decimal
                         If ComboBox1.Text = "" And cmbgrade.Text = "" Then
-                            Query4 = "select * from purchase_ret where siz =@siz"
+                            Query4 = "select *, sno from purchase_ret where siz =@siz"
                         ElseIf ComboBox1.Text <> "" And cmbgrade.Text <> "" Then
-                            Query4 = "select * from purchase_ret where quality =@quality and siz =@siz order by siz "
+                            Query4 = "select *, sno from purchase_ret where quality =@quality and siz =@siz order by siz "
                         ElseIf ComboBox1.Text = "" And cmbgrade.Text <> "" Then
-                            Query4 = "select * from purchase_ret where quality =@quality and siz =@siz order by siz "
+                            Query4 = "select *, sno from purchase_ret where quality =@quality and siz =@siz order by siz "
                         End If
 
                         con4.Open()
@@ -1151,9 +1151,8 @@ JUMPBRANCH:
                     ds.Companynm = CompanyNam
                     ds.Companyad = CompanyAddress1
                     ' tr_itm is still "" when no purchase or purchasebranch row was valued for
-                    ' this size. CInt("") then throws, the Catch around dr3 takes over, and no
-                    ' report row is added for this size.
-                    ds.Design = CInt(tr_itm)
+                    ' this size.
+                    ds.Design = tr_itm
 
                     ' Qlty receives the size from grade_list, not the cmbgrade text.
                     ds.Qlty = grade_list(i)

@@ -5,7 +5,7 @@ Public Class StockSummeryClass
     Private _companyNm As String
     Private _CompanyAd As String
     Private _Qlty As String
-    Private _Design As Integer
+    Private _Design As String
     Private _OpStock As Decimal
     Private _PurQnty As Integer
     Private _Saleqnty As Integer
@@ -68,11 +68,11 @@ Public Class StockSummeryClass
             _Qlty = value
         End Set
     End Property
-    Public Property Design() As Integer
+    Public Property Design() As String
         Get
             Return _Design
         End Get
-        Set(ByVal value As Integer)
+        Set(ByVal value As String)
             _Design = value
         End Set
     End Property

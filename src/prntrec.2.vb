@@ -614,6 +614,10 @@ Partial Public Class prntrec
         purchase_mat_bill.Show()
     End Sub
 
+    Private Sub CarpetPurchaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CarpetPurchaseToolStripMenuItem.Click
+        StockSummery.Show()
+    End Sub
+
     Private Sub Button25_Click(sender As Object, e As EventArgs) Handles Button25.Click
         ' All three flags are set before the dialog opens. The dialog blocks until closed, so they
         ' keep these values while it is open.
