@@ -37,7 +37,7 @@ CREATE TABLE IF NOT EXISTS buyerrate (
   length VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.3 (15 values; Invice.11 also reads 15-17, which do not exist)
+-- PakingList.3 (15 values; read back by PakingList.3 and Invice.11)
 CREATE TABLE IF NOT EXISTS buyertemplates (
   buyercode VARCHAR(255) NOT NULL DEFAULT '',
   exporter VARCHAR(1000) NOT NULL DEFAULT '',

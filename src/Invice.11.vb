@@ -496,6 +496,7 @@ Partial Public Class Invice
             Pac_No = ListView2.Items(i).SubItems(0).Text
             Inv_No = ListView2.Items(i).SubItems(1).Text
             odrno_dat = ListView2.Items(i).SubItems(3).Text
+            list_osno = ListView2.Items(i).Tag
         Next
     End Sub
 
@@ -532,10 +533,6 @@ Partial Public Class Invice
                     txtportofdischarge = dr.GetString(12)
                     txtfinaldestination = dr.GetString(13)
                     txtTermOfPayment = dr.GetString(14)
-                    txtMarksNo = dr.GetString(15)
-
-                    txtKindsOfPackage = dr.GetString(16)
-                    txtDescriptionOfGoods = dr.GetString(17)
                 End While
                 dr.Close()
             Else

@@ -7,9 +7,10 @@ Partial Public Class Invice
     ''' <summary>
     ''' Fills the invoice template from the packing list in Pac_No and saves it under Common
     ''' Files\XL_report. Item rows start at sheet row 12. The amount in words goes to row 46. It
-    ''' always returns Nothing.
+    ''' always returns Nothing. cp heads the sheet with the company's own name and address (the
+    ''' "_cp" layout, as PakingList.pack_cp).
     ''' </summary>
-    Public Function qualty_design_Siz2()
+    Public Function qualty_design_Siz2(Optional ByVal cp As Boolean = False)
 
 
         Dim newstr As String
@@ -86,6 +87,10 @@ Partial Public Class Invice
 
 
         xlWorkSheet1 = xlWorkBook.Worksheets("sheet1")
+        If cp Then
+            xlWorkSheet1.Cells(1, 1) = CompanyNam
+            xlWorkSheet1.Cells(2, 1) = CompanyAddress1
+        End If
 
 
         xlWorkSheet1.Cells(8, 13) = odrno_dat

@@ -456,20 +456,20 @@ Partial Public Class Invice
                 ' exported but the panel still closes.
                 If radqulityws.Checked Then
                     If CheckBox10.Checked Then
-                        InvoiceToExcel2_cp()
+                        InvoiceToExcel2(True)
 
                     Else
-                        InvoiceToExcel()
+                        InvoiceToExcel2()
                     End If
                 ElseIf radtaxinv.Checked Then
 
-                    Inv_cp()
+                    qualty_design_Siz2(True)
                 ElseIf radqltdgnsz.Checked Then
 
                     If CheckBox7.Checked Then
                         Shipment_qualty_design_Siz2()
                     Else
-                        qualty_design_Siz2pnp()
+                        qualty_design_Siz2()
 
                     End If
 

@@ -9,7 +9,6 @@ Imports System.Text
 Imports System.Threading.Thread
 Imports Microsoft.ReportingServices
 Imports Microsoft.Office.Interop
-Imports Microsoft.Office.Interop.Excel.XlPageOrientation
 
 
 Partial Public Class Invice
@@ -46,10 +45,28 @@ Partial Public Class Invice
     Dim Inv_No As String
 
     ''' <summary>
-    ''' Fills the Invoice2.xls template for packing list Pac_No and invoice Inv_No, then saves a
-    ''' copy. It returns no value. Excel is left open and visible for the user.
+    ''' Lists the saved packing lists to choose from: packing list no, invoice no, buyer code, order
+    ''' no and date. The row's Tag keeps the order sheet no for list_osno.
     ''' </summary>
-    Public Function InvoiceToExcel2()
+    Private Sub Invice_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim cmd As New MySqlCommand("select g.packinglistno, g.invoiceno, ifnull(i.buyercode, ''), g.ordersheetno, g.orderdate from packinggeneral g left join packinginfo i on i.packinglistno = g.packinglistno order by g.packinglistno", con)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            Dim item As ListViewItem = ListView2.Items.Add(dr.GetString(0))
+            item.SubItems.Add(dr.GetString(1))
+            item.SubItems.Add(dr.GetString(2))
+            item.SubItems.Add(dr.GetString(3) & " " & dr.GetString(4))
+            item.Tag = dr.GetString(3)
+        End While
+        dr.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the Invoice2.xls template for packing list Pac_No and invoice Inv_No, then saves a
+    ''' copy. It returns no value. Excel is left open and visible for the user. cp heads the sheet
+    ''' with the company's own name and address (the "_cp" layout, as PakingList.pack_cp).
+    ''' </summary>
+    Public Function InvoiceToExcel2(Optional ByVal cp As Boolean = False)
 
 
         Dim cmd As New MySqlCommand
@@ -64,6 +81,10 @@ Partial Public Class Invice
 
         xlWorkSheet = xlWorkBook.Worksheets("sheet1")
         xlApp.Application.Visible = True
+        If cp Then
+            xlWorkSheet.Cells(1, 1) = CompanyNam
+            xlWorkSheet.Cells(2, 1) = CompanyAddress1
+        End If
 
         xlWorkSheet.Cells(3, 4) = Inv_No
 

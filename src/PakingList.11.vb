@@ -281,6 +281,46 @@ Partial Public Class PakingList
         End If
     End Sub
 
+    ''' <summary>
+    ''' Packing without stock: the carpet entered with Panel15 is bought (its carpet number, a
+    ''' purchase row and the lookup values) and put on the packing list.
+    ''' </summary>
+    Private Sub btnpanelSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpanelSave.Click
+        txtsize.Text = txtsizz.Text
+        txtlen.Text = cmbln.Text
+        txtRate.Text = txtratt.Text
+        txtOrderNo.Text = TextBox4.Text
+        Txtchgordr.Text = TextBox4.Text
+        If txtBaleNo.Text = "" Or txtcarpetno.Text = "" Or txtquality.Text = "" Or txtdesign.Text = "" Or txtcolor.Text = "" Or txtsize.Text = "" Or txtnameid.Text = "" Then
+            MsgBox("Some fields are empty", MsgBoxStyle.Exclamation, "Empty Fields Error!")
+            Exit Sub
+        End If
+        Try
+            Dim cmd As New MySqlCommand("insert into carpetno values(@carpetno)", con)
+            cmd.Parameters.AddWithValue("@carpetno", txtcarpetno.Text)
+            cmd.ExecuteNonQuery()
+            cmd = New MySqlCommand("insert into purchase values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12,@p13,@p14,@p15,@p16)", con)
+            Dim values() As String = {TextBox4.Text, cmbdat.Text, txtchallan.Text, txtcarpetno.Text, txtnameid.Text, txtquality.Text, txtdesign.Text, _
+                    txtsizz.Text, txtcolor.Text, txtratt.Text, Microsoft.VisualBasic.Left(cmbln.Text, 1), "0", txtshape.Text, "", "0", cmbyearcod.Text, ""}
+            For p As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & p, values(p))
+            Next
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Carpet No. Already Exists.", MsgBoxStyle.Exclamation, "Save Error!")
+            Exit Sub
+        End Try
+        distinctQDSCS()
+        labelNoOfCarton.Text = 1
+        labLengthType.Text = Microsoft.VisualBasic.Left(cmbln.Text, 1)
+        Labeltno.Text = ""
+        LoadInPackingList()
+        labTotalNoOfCartons.Text = totalCartons
+        labTotalPcs.Text = totalpcs
+        txtsno.Text = Val(txtsno.Text) + 1
+        auto_crptno()
+    End Sub
+
     Private Sub Panel12_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel12.Paint
 
     End Sub

@@ -12,7 +12,7 @@ Partial Public Class PakingList
     Private Sub cmbSelectedOrderNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbccno.SelectedIndexChanged
         loadbillNo()
     End Sub
-    Public Function load_data2()
+    Public Function load_data()
         Dim ssql As String
 
         ' When checked, search by quality, design, colour and size; otherwise search by order
@@ -66,6 +66,8 @@ Partial Public Class PakingList
 
                     i = i + 1
                 End While
+                ' The bulk add (Button8) checks its quantity against this count.
+                txtstkqnt.Text = i
                 myData.Close()
             Else
                 MsgBox("Stock is NOT Available", MsgBoxStyle.Exclamation, "Data Not Found!")

@@ -55,7 +55,8 @@ Partial Public Class PakingList
     End Sub
     
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        dowork()
+        ' dowork fills the form's controls, so it runs on the form's own thread.
+        Me.Invoke(New MethodInvoker(AddressOf dowork))
     End Sub
     Public Function qlty_dsgn_siz()
         Dim qty As String
@@ -415,13 +416,13 @@ Partial Public Class PakingList
         End Try
     End Sub
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        ' An empty list is refused before pack_cp is called.
+        ' An empty list is refused before the print layouts (Panel14) are offered.
         If PackingList.Items.Count = 0 Then
             MsgBox("Please Add Items In The List.", MsgBoxStyle.Information, "No Data")
             Exit Sub
         End If
 
-        pack_cp()
+        Panel14.Visible = True
     End Sub
     Public Function SendToExcel() As Boolean
         Dim xlApp As Excel.Application = New Excel.Application
