@@ -34,10 +34,11 @@ Public Class PackingTests
         Return File.ReadAllText(f.FullName)
     End Function
 
+    ''' <summary>PakingList as the main window's Sell Carpet opens it.</summary>
     Private Function Opened() As PakingList
         Start()
-        Dim f As New PakingList
-        f.Show()
+        Fire(New prntrec().SellCarpetToolStripMenuItem, "Click")
+        Dim f = My.Forms.PakingList
         f.cmbcomp.Text = "TORTANOR RUGS"
         Return f
     End Function
@@ -179,13 +180,13 @@ Public Class PackingTests
 
     <Fact>
     Public Sub PacksACarpetBoughtWithoutStock()
-        Sql("delete from carpetno where carpetno='PKT-W1'")
-        Sql("delete from purchase where baleno='PKT-W1'")
+        Sql("delete from carpetno where carpetno='159001'")
+        Sql("delete from purchase where baleno='159001'")
         Dim f = Opened()
         Try
             f.Onlysiz.Checked = True
             Assert.True(f.Panel15.Visible)
-            f.txtcarpetno.Text = "PKT-W1"
+            f.txtcarpetno.Text = "159001"
             f.txtnameid.Text = "PKT-V"
             f.txtquality.Text = "PKT-W" : f.txtdesign.Text = "PKT-D" : f.txtcolor.Text = "RED"
             f.txtsizz.Text = "5x8"
@@ -194,10 +195,10 @@ Public Class PackingTests
             f.TextBox4.Text = "PKT-OS"
             f.txtBaleNo.Text = "1"
             Fire(f.btnpanelSave, "Click")
-            Assert.Equal("PKT-V|PKT-W|5x8|12|F", Sql("select concat(sid,'|',quality,'|',siz,'|',rate,'|',len) from purchase where baleno='PKT-W1' and osno='PKT-OS'").Rows(0)(0))
-            Assert.Equal(1, Sql("select * from carpetno where carpetno='PKT-W1'").Rows.Count)
+            Assert.Equal("PKT-V|PKT-W|5x8|12|F", Sql("select concat(sid,'|',quality,'|',siz,'|',rate,'|',len) from purchase where baleno='159001' and osno='PKT-OS'").Rows(0)(0))
+            Assert.Equal(1, Sql("select * from carpetno where carpetno='159001'").Rows.Count)
             Dim row = f.PackingList.Items.Cast(Of ListViewItem).Single()
-            Assert.Equal("PKT-W1|F|12", row.SubItems(5).Text & "|" & row.SubItems(6).Text & "|" & row.SubItems(12).Text)
+            Assert.Equal("159001|F|12", row.SubItems(5).Text & "|" & row.SubItems(6).Text & "|" & row.SubItems(12).Text)
             ' the same carpet no cannot be bought twice
             Said.Clear()
             Run(Sub() Fire(f.btnpanelSave, "Click"))
