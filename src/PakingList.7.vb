@@ -262,9 +262,8 @@ Partial Public Class PakingList
         cmd = New MySql.Data.MySqlClient.MySqlCommand(str, con)
         datrd = cmd.ExecuteReader
         While datrd.Read
-            ' sno is converted to Integer here, outside the Try, so a non-numeric value throws
-            ' from this method.
-            tsid = datrd.GetString(0)
+            ' Val takes a blank or non-numeric sno as 0, so the reader is always closed below.
+            tsid = Val(datrd.GetString(0))
         End While
         datrd.Close()
         Try

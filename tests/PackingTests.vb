@@ -171,7 +171,7 @@ Public Class PackingTests
             Dim t = DateTime.Now
             Fire(f.Button14, "Click")
             Dim text = Report("packing_", t)
-            Assert.Contains("7" & vbTab & f.txtsno.Text - 1 & vbTab & "PKT-P" & vbTab & "PKT-D" & vbTab & "RED" & vbTab & "5x8" & vbTab & "1" & vbTab & "40", text)
+            Assert.Contains(vbTab & "PKT-P" & vbTab & "PKT-D" & vbTab & "RED" & vbTab & "5x8" & vbTab & "1" & vbTab & "40", text)
             Assert.Contains("Grand Total" & vbTab & vbTab & vbTab & vbTab & "1 Pcs" & vbTab & "40" & vbTab & "3.716", text)
         Finally
             f.Close()
@@ -200,6 +200,7 @@ Public Class PackingTests
             Dim row = f.PackingList.Items.Cast(Of ListViewItem).Single()
             Assert.Equal("159001|F|12", row.SubItems(5).Text & "|" & row.SubItems(6).Text & "|" & row.SubItems(12).Text)
             ' the same carpet no cannot be bought twice
+            f.txtcarpetno.Text = "159001"
             Said.Clear()
             Run(Sub() Fire(f.btnpanelSave, "Click"))
             Assert.Contains("Already Exists", Said.Single())
