@@ -188,7 +188,7 @@ Public Class PackingTests
             Assert.True(f.Panel15.Visible)
             f.txtcarpetno.Text = "159001"
             f.txtnameid.Text = "PKT-V"
-            f.txtquality.Text = "PKT-W" : f.txtdesign.Text = "PKT-D" : f.txtcolor.Text = "RED"
+            f.txtquality.Text = "PKT-W" : f.txtdesign.Text = "PKT-D" : f.txtcolor.Text = "PKT-C"
             f.txtsizz.Text = "5x8"
             f.cmbln.Text = "Feet"
             f.txtratt.Text = "12"
