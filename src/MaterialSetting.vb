@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Public Class MaterialSetting
     ''' <summary>
     ''' i_coun is the row index while filling the list. z is addData_list's loop variable. gcount
-    ''' holds the last row count and is set back to 0 in save_Data before it is used.
+    ''' holds the number of saved rows read_set loaded, which save_Data skips.
     ''' </summary>
     Dim gcount, i_coun, z As Integer
     ''' <summary>
@@ -412,9 +412,8 @@ Public Class MaterialSetting
             Exit Function
         End If
         Dim L As Integer = 0
-        ' Starting at 0 inserts every row in the list, including rows that read_set or
-        ' add_listdata loaded from the database, not only rows added on this form.
-        gcount = 0
+        ' Rows before gcount are the saved setting that read_set loaded; only the rows added
+        ' after them are inserted.
         If listcollist.Items.Count = 0 Then
             MsgBox("There are No data for save!", MsgBoxStyle.Exclamation, "Blank fields")
             btnsave.Enabled = False
@@ -436,12 +435,10 @@ Public Class MaterialSetting
                     ' RadioButton1 saves to materialsetting. Any other state saves to
                     ' materialsetting2, the default, because RadioButton2 starts checked.
                     If RadioButton1.Checked = True Then
-                        ' The insert has no column list, so the table's column order must be
-                        ' quality, design, material, submaterial, qnty, unit, color, shade,
-                        ' wastage, persnt, remark. The add_listdata functions read "select *" by
-                        ' these positions: 2 material, 3 submaterial, 4 quantity, 7 shade, 8
-                        ' wastage, 9 persnt, 10 remark.
-                        Dim sql As String = "insert into materialsetting values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
+                        ' The add_listdata functions read "select *" by these positions: 2
+                        ' material, 3 submaterial, 4 quantity, 7 shade, 8 wastage, 9 persnt, 10
+                        ' remark; column 11 (categery) is left at its default.
+                        Dim sql As String = "insert into materialsetting (quality,design,material,submaterial,quantity,lentype,color,make_color,wastage,persnt,remark) values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
                         Dim cmd As New MySqlCommand(sql, con)
                         cmd.Parameters.AddWithValue("@quality", txtqlty.Text)
                         cmd.Parameters.AddWithValue("@design", txtdsgn.Text)
@@ -459,7 +456,7 @@ Public Class MaterialSetting
                         cmd.ExecuteNonQuery()
 
                     Else
-                        Dim sql As String = "insert into materialsetting2 values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
+                        Dim sql As String = "insert into materialsetting2 (quality,design,material,submaterial,quantity,lentype,color,make_color,wastage,persnt,remark) values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
                         Dim cmd As New MySqlCommand(sql, con)
                         cmd.Parameters.AddWithValue("@quality", txtqlty.Text)
                         cmd.Parameters.AddWithValue("@design", txtdsgn.Text)
@@ -483,6 +480,7 @@ Public Class MaterialSetting
                 If CheckBox3.Checked = False Then
                 Else
                     listcollist.Items.Clear()
+                    gcount = 0
                     load_Cmbcolor()
                     load_Cmbsubmat()
                     btnsave.Enabled = False

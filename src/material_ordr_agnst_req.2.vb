@@ -19,9 +19,9 @@ Partial Public Class material_ordr_agnst_req
     ''' <summary>
     ''' These lists run in parallel, with one entry per tno of the selected order sheet.
     ''' </summary>
-    Dim tno_list, isu_qnty As List(Of String)
-    Dim quality_list, design_list, color_list, size_list, area_list As List(Of String)
-    Dim catgry As String
+    Dim tno_list As New List(Of String), isu_qnty As New List(Of String)
+    Dim quality_list As New List(Of String), design_list As New List(Of String), color_list As New List(Of String), size_list As New List(Of String), area_list As New List(Of String)
+    Dim catgry As Boolean
     Private Sub material_ordr_agnst_req_Load(ByVal sender As System.Object,
                                              ByVal e As System.EventArgs) Handles MyBase.Load
         ' The combos are filled first and the requirement panel is hidden before category and
@@ -309,8 +309,7 @@ Partial Public Class material_ordr_agnst_req
             Next
 
         Next
-        ' catgry is converted to Boolean here. When it is true, Calculate2 builds the
-        ' requirement instead of Calculate.
+        ' When a category was picked, Calculate2 builds the requirement instead of Calculate.
         If catgry Then
             Call Calculate2()
         Else
@@ -424,6 +423,7 @@ Partial Public Class material_ordr_agnst_req
                     ListView3.Items.Add(myreader.GetValue(2))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(myreader.GetValue(3))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
+                    m_list1.Add(myreader.GetValue(11))
 
                     flag = False
                     If index = 0 Then

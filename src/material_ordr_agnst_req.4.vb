@@ -362,7 +362,16 @@ Partial Public Class material_ordr_agnst_req
     End Sub
 
     Function lod_catgry()
-
+        cmbcatgry.Items.Clear()
+        Try
+            Dim dr As MySqlDataReader = New MySqlCommand("select distinct(material) from materials", con).ExecuteReader
+            While dr.Read
+                cmbcatgry.Items.Add(dr.GetString(0))
+                cmbcatgry.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
     End Function
     Private Sub cmbtype_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbtype.KeyDown
         If e.KeyCode = 13 Then

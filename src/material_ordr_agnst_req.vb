@@ -197,7 +197,7 @@ Partial Public Class material_ordr_agnst_req
             ' flag starts as Nothing, which for Boolean is False, so a pair with no rows counts as
             ' new.
             If flag = False Then
-                str = "insert into materials  values(@material,@submaterial,@stock,@unit)"
+                str = "insert into materials (material,submaterial,quantity,type) values(@material,@submaterial,@stock,@unit)"
                 cmd = New MySqlCommand(str, con)
                 cmd.Parameters.AddWithValue("@material", listview1.Items(cnt).Text)
                 cmd.Parameters.AddWithValue("@submaterial", listview1.Items(cnt).SubItems(1).Text)
@@ -235,6 +235,14 @@ Partial Public Class material_ordr_agnst_req
             flag = False
         Next
     End Function
+    Private Sub btnremove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnremove.Click
+        If listview1.SelectedItems.Count = 0 Then
+            MsgBox("Please select perticular record", MsgBoxStyle.Information, "NO any selected data")
+        Else
+            listview1.SelectedItems(0).Remove()
+            q = q - 1
+        End If
+    End Sub
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
         Me.Close()
     End Sub

@@ -452,10 +452,10 @@ Public Class purchase_mat_bill
                     While sliprdr.Read
                         Dim billob As New purchaseBill_class
                         compname = sliprdr.GetString(2)
-                        ' GetString throws when column 12 is null or absent, so the extra address
-                        ' part falls back to an empty string.
+                        ' Column 15 (remarks1) holds the state / address part the order was saved
+                        ' with; GetString throws when it is null, so it falls back to "".
                         Try
-                            add = sliprdr.GetString(12)
+                            add = sliprdr.GetString(15)
                         Catch ex As Exception
                             add = ""
                         End Try
@@ -530,12 +530,12 @@ Public Class purchase_mat_bill
                         rate1 = Format(rate1, "0.000")
                         billob.Qlty = Format(rate1, "0.000")
 
-                        siz1 = sliprdr.GetString(9)
+                        siz1 = sliprdr.GetString(13)
                         siz1 = Format(siz1, "0.00")
                         billob.Design = siz1
-                        ' The order line amount is column 7 times column 9, and column 7 is also
-                        ' summed as quantity.
-                        tamt = sliprdr.GetString(7) * sliprdr.GetString(9)
+                        ' The order line amount is column 7 (quantity) times column 13 (rate), and
+                        ' column 7 is also summed as quantity.
+                        tamt = sliprdr.GetString(7) * sliprdr.GetString(13)
                         ' Purchase orders carry no tax. amtperwt stays zero, so adw is zero and
                         ' the totals below show nosheet with no tax deduction.
                         amtperwt = 0
@@ -760,8 +760,8 @@ Public Class purchase_mat_bill
                         siz1 = Format(siz1, "0.00")
                         billd.Design = siz1
                         tamt = sliprdr.GetString(9) * sliprdr.GetString(7)
+                        ' issuedmaterial keeps no GST rate, so an issue line carries no tax.
                         amtperwt = 0
-                        amtperwt = (tamt * sliprdr.GetValue(11)) / 100
                         adw = adw + amtperwt
                         billd.Siz = Format(tamt + amtperwt, "0.00")
                         bint = bint + 1

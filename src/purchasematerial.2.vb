@@ -226,4 +226,96 @@ Partial Public Class purchasematerial
 
     End Function
 
+    ''' <summary>
+    ''' Lists the material order lines placed against the order sheet in cmbosno (placematorder)
+    ''' that are not yet fully received from their supplier: 0 ordered, 1 received, 2 material
+    ''' (the order's category), 3 sub material (the order's item), 4 order slip, 5 supplier, 6
+    ''' order sheet.
+    ''' </summary>
+    Function load_data()
+        ListView2.Items.Clear()
+        Try
+            Dim sql As String = "select sum(p.qunatity), (select ifnull(sum(m.quantity),0) from purchasematerial m where m.orderno=p.osno and m.name=p.id and m.material=p.categery and m.submaterial=p.material) as rec, p.categery, p.material, p.slipno, p.id, p.osno from placematorder p where p.osno=@osno group by p.slipno, p.id, p.osno, p.categery, p.material having sum(p.qunatity) > rec order by p.slipno"
+            Dim cmd As New MySqlCommand(sql, con)
+            cmd.Parameters.AddWithValue("@osno", cmbosno.Text)
+            Dim dr As MySqlDataReader = cmd.ExecuteReader
+            While dr.Read
+                Dim itm As ListViewItem = ListView2.Items.Add(Format(dr.GetDecimal(0), "0.000"))
+                itm.SubItems.Add(Format(dr.GetDecimal(1), "0.000"))
+                For c As Integer = 2 To 6
+                    itm.SubItems.Add(dr.GetString(c))
+                Next
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+
+    ''' <summary>Unit, rate and GST % of the item from materials (Kg., 0, 0 when the lookup fails).</summary>
+    Function lod_ratGstItm()
+        Try
+            Dim cmd As New MySqlCommand("select type,purrate,gst from materials where material=@material and submaterial=@submaterial", con)
+            cmd.Parameters.AddWithValue("@material", cmbmaterial.Text)
+            cmd.Parameters.AddWithValue("@submaterial", cmbsubmat.Text)
+            Dim dr As MySqlDataReader = cmd.ExecuteReader
+            While dr.Read
+                cmbtype.Text = dr.GetString(0)
+                txtrate.Text = dr.GetString(1)
+                txtgst.Text = dr.GetString(2)
+            End While
+            dr.Close()
+        Catch ex As Exception
+            cmbtype.Text = "Kg."
+            txtrate.Text = 0
+            txtgst.Text = 0
+        End Try
+    End Function
+
+    ''' <summary>For a picked order line: the item's GST, then the unit and rate the order was placed at.</summary>
+    Function lod_ratGst()
+        lod_ratGstItm()
+        Try
+            Dim cmd As New MySqlCommand("select type,rate from placematorder where slipno=@slipno and categery=@material and material=@submaterial", con)
+            cmd.Parameters.AddWithValue("@slipno", cmbOrdno.Text)
+            cmd.Parameters.AddWithValue("@material", cmbmaterial.Text)
+            cmd.Parameters.AddWithValue("@submaterial", cmbsubmat.Text)
+            Dim dr As MySqlDataReader = cmd.ExecuteReader
+            While dr.Read
+                cmbtype.Text = dr.GetString(0)
+                txtrate.Text = dr.GetString(1)
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+
+    ''' <summary>Fills cmbOrdno with the material order slips placed with the supplier in txtid.</summary>
+    Public Function lodnmslp()
+        cmbOrdno.Items.Clear()
+        cmbOrdno.AutoCompleteCustomSource.Clear()
+        Try
+            Dim cmd As New MySqlCommand("select distinct(slipno) from placematorder where id=@id order by slipno", con)
+            cmd.Parameters.AddWithValue("@id", txtid.Text)
+            Dim reader As MySqlDataReader = cmd.ExecuteReader
+            Do While reader.Read
+                cmbOrdno.Items.Add(reader.GetString(0))
+                cmbOrdno.AutoCompleteCustomSource.Add(reader.GetString(0))
+            Loop
+            reader.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+
+    Private Sub cmbOrdno_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbOrdno.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            cmbmaterial.Focus()
+        End If
+    End Sub
+
+    Private Sub cmbstt_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbstt.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            btnadd.Focus()
+        End If
+    End Sub
+
 End Class

@@ -226,7 +226,7 @@ Partial Public Class purchasematerial
                 rd = smd.ExecuteReader()
 
                 Try
-                    Dim qnt As Integer
+                    Dim qnt As Decimal
 
                     ' A connection can have only one open MySQL reader, so the reader is closed
                     ' before the update runs. If materials has no row for this material and
@@ -236,9 +236,8 @@ Partial Public Class purchasematerial
                     qnt = rd.GetString(0)
                     rd.Close()
 
-                    ' Stock is held as Integer, so fractional quantities are rounded before the
-                    ' update. Example: buying 5 with 20 in stock stores 25.
-                    Dim final As Integer = (listview1.Items(i).SubItems(2).Text * 1) + (qnt * 1)
+                    ' Example: buying 5.5 with 20 in stock stores 25.5.
+                    Dim final As Decimal = (listview1.Items(i).SubItems(2).Text * 1) + (qnt * 1)
                     Dim quer1 As String = "update materials set quantity=@quantity where material=@material and submaterial=@submaterial"
                     cmd = New MySqlCommand(quer1, con)
                     cmd.Parameters.AddWithValue("@quantity", CStr(final))
@@ -259,13 +258,13 @@ Partial Public Class purchasematerial
                 rd = smd.ExecuteReader()
 
                 Try
-                    Dim qnt1 As Integer
+                    Dim qnt1 As Decimal
 
                     rd.Read()
                     qnt1 = rd.GetString(0)
                     rd.Close()
 
-                    Dim final As Integer = (listview1.Items(i).SubItems(2).Text * 1) + (qnt1 * 1)
+                    Dim final As Decimal = (listview1.Items(i).SubItems(2).Text * 1) + (qnt1 * 1)
                     Dim quer6 As String = "update materials2 set quantity=@quantity where material=@material and submaterial=@submaterial and lotno=@lotno"
                     cmd = New MySqlCommand(quer6, con)
                     cmd.Parameters.AddWithValue("@quantity", CStr(final))
@@ -578,14 +577,14 @@ Partial Public Class purchasematerial
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim fb As New Purchase_Material_Report()
+        Dim fb As New Material_Purchase_and_Issue_Report()
         fb.ShowDialog()
         fb.Focus()
 
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim pord As New material_ordr_agnst_req2()
+        Dim pord As New material_ordr_agnst_req()
         pord.ShowDialog()
         pord.Focus()
     End Sub
@@ -619,7 +618,7 @@ Partial Public Class purchasematerial
 
     End Sub
 
-    Private Sub ListView2_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListView2_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView2.MouseDoubleClick
 
         Panel4.Visible = True
 
@@ -632,7 +631,7 @@ Partial Public Class purchasematerial
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
-        Dim pord As New purchase_mat_bill02()
+        Dim pord As New purchase_mat_bill()
         pord.ShowDialog()
         pord.Focus()
 
