@@ -435,10 +435,12 @@ Public Class MaterialSetting
                     ' RadioButton1 saves to materialsetting. Any other state saves to
                     ' materialsetting2, the default, because RadioButton2 starts checked.
                     If RadioButton1.Checked = True Then
-                        ' The add_listdata functions read "select *" by these positions: 2
-                        ' material, 3 submaterial, 4 quantity, 7 shade, 8 wastage, 9 persnt, 10
-                        ' remark; column 11 (categery) is left at its default.
-                        Dim sql As String = "insert into materialsetting (quality,design,material,submaterial,quantity,lentype,color,make_color,wastage,persnt,remark) values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
+                        ' The insert has no column list, so the table's column order must be
+                        ' quality, design, material, submaterial, qnty, unit, color, shade,
+                        ' wastage, persnt, remark. The add_listdata functions read "select *" by
+                        ' these positions: 2 material, 3 submaterial, 4 quantity, 7 shade, 8
+                        ' wastage, 9 persnt, 10 remark.
+                        Dim sql As String = "insert into materialsetting values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
                         Dim cmd As New MySqlCommand(sql, con)
                         cmd.Parameters.AddWithValue("@quality", txtqlty.Text)
                         cmd.Parameters.AddWithValue("@design", txtdsgn.Text)
@@ -456,7 +458,7 @@ Public Class MaterialSetting
                         cmd.ExecuteNonQuery()
 
                     Else
-                        Dim sql As String = "insert into materialsetting2 (quality,design,material,submaterial,quantity,lentype,color,make_color,wastage,persnt,remark) values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
+                        Dim sql As String = "insert into materialsetting2 values(@quality,@design,@material,@submaterial,@qnty,@unit,@color,@shade,@wastage,@persnt,@remark)"
                         Dim cmd As New MySqlCommand(sql, con)
                         cmd.Parameters.AddWithValue("@quality", txtqlty.Text)
                         cmd.Parameters.AddWithValue("@design", txtdsgn.Text)

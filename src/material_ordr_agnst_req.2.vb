@@ -48,8 +48,8 @@ Partial Public Class material_ordr_agnst_req
                 cmbmaterial.Items.Add(myreader.GetString(0))
                 cmbmaterial.AutoCompleteCustomSource.Add(myreader.GetString(0))
             Loop
-            cmbmaterial.Text = myreader.GetString(0)
             myreader.Close()
+            cmbmaterial.Text = cmbmaterial.Items(cmbmaterial.Items.Count - 1)
         Catch ex As Exception
 
         End Try
@@ -359,10 +359,10 @@ Partial Public Class material_ordr_agnst_req
             ' RadioButton2 picks the materialsetting2 table instead of materialsetting, for
             ' both the colour match and the fallback without colour.
             If RadioButton2.Checked Then
-                str = "select * from materialsetting2 where quality=@quality and design=@design and color=@color"
+                str = "select *, categery from materialsetting2 where quality=@quality and design=@design and color=@color"
 
             Else
-                str = "select * from materialsetting where quality=@quality and design=@design and color=@color"
+                str = "select *, categery from materialsetting where quality=@quality and design=@design and color=@color"
             End If
             cmd = New MySql.Data.MySqlClient.MySqlCommand(str, con)
             cmd.Parameters.AddWithValue("@quality", ListView4.Items(i).Text)
@@ -381,8 +381,9 @@ Partial Public Class material_ordr_agnst_req
                 ' 0.25 × 48 = 12.000.
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
 
-                ' Column 11 of each setting row is collected in read order, and each total row
-                ' later takes its m_value from this list by position.
+                ' Column 11 (categery, named after the visible columns) of each setting row is
+                ' collected in read order, and each total row later takes its m_value from this
+                ' list by position.
                 m_list1.Add(myreader.GetValue(11))
                 flag = False
                 ' index is 0 only before the first key is stored. After that, a key is added
@@ -409,10 +410,10 @@ Partial Public Class material_ordr_agnst_req
                 myreader.Close()
                 flag1 = False
                 If RadioButton2.Checked Then
-                    str = "select * from materialsetting2 where quality=@quality and design=@design"
+                    str = "select *, categery from materialsetting2 where quality=@quality and design=@design"
 
                 Else
-                    str = "select * from materialsetting where quality=@quality and design=@design"
+                    str = "select *, categery from materialsetting where quality=@quality and design=@design"
                 End If
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(str, con)
                 cmd.Parameters.AddWithValue("@quality", ListView4.Items(i).Text)
