@@ -168,10 +168,10 @@ Public Class MaterialPurchaseTests
         f.txtqnty.Text = "10.5"
         f.cmblot.Text = "L1"
         f.txtinvno.Text = "INV9"
-        Dim bill = f.txtchallan.Text
+        f.txtchallan.Text = "99906"
         Run(Sub() Fire(f.btnadd, "Click"))
         Run(Sub() Fire(f.btnsave, "Click"))
-        Assert.Equal("T9SUP INV9 T9CAT T9WOOL 10.5 250 2756.25 5 L1 T9IPO", Lines("select name, invoice, material, submaterial, quantity, rate, total, vat, lotno, orderno from purchasematerial where chno=@p0", bill))
+        Assert.Equal("T9SUP INV9 T9CAT T9WOOL 10.5 250 2756.25 5 L1 T9IPO", Lines("select name, invoice, material, submaterial, quantity, rate, total, vat, lotno, orderno from purchasematerial where chno='99906'"))
         Assert.Equal("110.5|110.5", Stock())
         Fire(f.cmbosno, "KeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Equal("12.000 10.500 T9CAT T9WOOL 901 T9SUP T9IPO", Row(f.ListView2, 0))
