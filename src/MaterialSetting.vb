@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Public Class MaterialSetting
     ''' <summary>
     ''' i_coun is the row index while filling the list. z is addData_list's loop variable. gcount
-    ''' holds the last row count and is set back to 0 in save_Data before it is used.
+    ''' holds the number of saved rows read_set loaded, which save_Data skips.
     ''' </summary>
     Dim gcount, i_coun, z As Integer
     ''' <summary>
@@ -412,9 +412,8 @@ Public Class MaterialSetting
             Exit Function
         End If
         Dim L As Integer = 0
-        ' Starting at 0 inserts every row in the list, including rows that read_set or
-        ' add_listdata loaded from the database, not only rows added on this form.
-        gcount = 0
+        ' Rows before gcount are the saved setting that read_set loaded; only the rows added
+        ' after them are inserted.
         If listcollist.Items.Count = 0 Then
             MsgBox("There are No data for save!", MsgBoxStyle.Exclamation, "Blank fields")
             btnsave.Enabled = False
@@ -483,6 +482,7 @@ Public Class MaterialSetting
                 If CheckBox3.Checked = False Then
                 Else
                     listcollist.Items.Clear()
+                    gcount = 0
                     load_Cmbcolor()
                     load_Cmbsubmat()
                     btnsave.Enabled = False
