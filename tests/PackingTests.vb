@@ -161,7 +161,7 @@ Public Class PackingTests
             f.rdFinishedStock.Checked = True
             f.txtBaleNo.Text = "7"
             f.txtcarpetno.Text = "PKT-P1"
-            f.txtquality.Text = "PKT-P" : f.txtdesign.Text = "PKT-D" : f.txtcolor.Text = "RED" : f.txtsize.Text = "5x8"
+            f.txtquality.Text = "PKT-P" : f.txtdesign.Text = "PKT-D" : f.txtcolor.Text = "PKT-C" : f.txtsize.Text = "5x8"
             f.txtOrderNo.Text = "PKT-OS"
             f.labLengthType.Text = "F"
             Fire(f.Button8, "Click")
@@ -171,7 +171,7 @@ Public Class PackingTests
             Dim t = DateTime.Now
             Fire(f.Button14, "Click")
             Dim text = Report("packing_", t)
-            Assert.Contains(vbTab & "PKT-P" & vbTab & "PKT-D" & vbTab & "RED" & vbTab & "5x8" & vbTab & "1" & vbTab & "40", text)
+            Assert.Contains(vbTab & "PKT-P" & vbTab & "PKT-D" & vbTab & "PKT-C" & vbTab & "5x8" & vbTab & "1" & vbTab & "40", text)
             Assert.Contains("Grand Total" & vbTab & vbTab & vbTab & vbTab & "1 Pcs" & vbTab & "40" & vbTab & "3.716", text)
         Finally
             f.Close()
