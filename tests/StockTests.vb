@@ -56,22 +56,27 @@ Public Class StockTests
     End Function
 
     ''' <summary>
-    ''' Clicks the StockDetails button that opens a dialog of type T, runs the steps on that dialog
-    ''' once it is open (message boxes meanwhile answered Yes) and closes it.
+    ''' Runs open, which shows a dialog of type T, then the steps on that dialog once it is open
+    ''' (message boxes meanwhile answered Yes), and closes it.
     ''' </summary>
-    Private Sub InDialog(Of T As Form)(button As Func(Of StockDetails, Button), steps As Action(Of T))
+    Private Sub InDialog(Of T As Form)(open As Action, steps As Action(Of T))
+        Run(open, DialogResult.Yes, Sub(d)
+                                        If TypeOf d Is T Then
+                                            d.BeginInvoke(Sub()
+                                                              steps(DirectCast(d, T))
+                                                              d.Close()
+                                                          End Sub)
+                                        Else
+                                            d.DialogResult = DialogResult.Yes
+                                        End If
+                                    End Sub)
+    End Sub
+
+    ''' <summary>InDialog for the dialog a StockDetails button opens.</summary>
+    Private Sub FromListing(Of T As Form)(button As Func(Of StockDetails, Button), steps As Action(Of T))
         Dim f As New StockDetails
         f.Show()
-        Run(Sub() Fire(button(f), "Click"), DialogResult.Yes, Sub(d)
-                                                                  If TypeOf d Is T Then
-                                                                      d.BeginInvoke(Sub()
-                                                                                        steps(DirectCast(d, T))
-                                                                                        d.Close()
-                                                                                    End Sub)
-                                                                  Else
-                                                                      d.DialogResult = DialogResult.Yes
-                                                                  End If
-                                                              End Sub)
+        InDialog(Sub() Fire(button(f), "Click"), steps)
         f.Close()
     End Sub
 
@@ -82,14 +87,22 @@ Public Class StockTests
 
     <Fact>
     Public Sub ShowStockListsInStockBalesWithRateAndAmountAndExportsThem()
-        Dim f = Listing(Nothing)
-        Assert.Equal({"T14OS|T14-1|T14Q|T14D|T14C|6.1x9|Rect|6.0800|0|0.0000", "T14OS|T14-2|T14Q|T14D|T14C|6.1x9|Rect|6.0800|100|608.0000", "|||||||||", "|Total |2|||||12.1600||608.0000"}, Rows(f.ListView1))
-        Fire(f.btnprinttoexcel, "Click")
+        Dim p As New Purchasecarpet
+        p.Show()
+        Dim seen As String() = Nothing
+        InDialog(Of StockDetails)(Sub() Fire(p.Button6, "Click"), Sub(f)
+                                                                      Fire(f.btnShowAllStock, "Click")
+                                                                      f.cmbqlty.Text = "T14Q"
+                                                                      Fire(f.Button4, "Click")
+                                                                      seen = Rows(f.ListView1)
+                                                                      Fire(f.btnprinttoexcel, "Click")
+                                                                  End Sub)
+        p.Close()
+        Assert.Equal({"T14OS|T14-1|T14Q|T14D|T14C|6.1x9|Rect|6.0800|0|0.0000", "T14OS|T14-2|T14Q|T14D|T14C|6.1x9|Rect|6.0800|100|608.0000", "|||||||||", "|Total |2|||||12.1600||608.0000"}, seen)
         Dim text = Report("AllFinishedStock_")
         Assert.Contains("All Finished Stock", text)
         Assert.Contains(String.Join(vbTab, "2", "T14OS", "T14-2", "T14Q", "T14D", "T14C", "6.1x9", "Rect", "6.0800", "100", "608.0000"), text)
         Assert.Contains(String.Join(vbTab, "", "", "Total ", "2", "", "", "", "", "12.1600", "", "608.0000"), text)
-        f.Close()
     End Sub
 
     <Fact>
@@ -112,7 +125,7 @@ Public Class StockTests
     <Fact>
     Public Sub StockDetailShowsTheCarpetInEachStock()
         Dim seen As String() = Nothing
-        InDialog(Of StockDetail)(Function(f) f.Button5, Sub(d)
+        FromListing(Of StockDetail)(Function(f) f.Button5, Sub(d)
                                                              d.txtcarpetno.Text = "T14-4"
                                                              Fire(d.Button1, "Click")
                                                              seen = Rows(d.ListView1)
@@ -123,7 +136,7 @@ Public Class StockTests
     <Fact>
     Public Sub EditStockUpdatesAndDeletesTheCarpetsRow()
         Dim found As String = ""
-        InDialog(Of Edit_Stock)(Function(f) f.Button2, Sub(d)
+        FromListing(Of Edit_Stock)(Function(f) f.Button2, Sub(d)
                                                             d.txtcarpetno.Text = "T14-5"
                                                             Fire(d.Button1, "Click")
                                                             found = d.lblstock.Text & "|" & d.txtsiz.Text & "|" & d.chkinstock.Checked
@@ -142,13 +155,13 @@ Public Class StockTests
     <Fact>
     Public Sub QualityWiseReportCountsInStockPiecesAndArea()
         Dim seen As String() = Nothing
-        InDialog(Of finished_QltyWise_report)(Function(f) f.Button7, Sub(d) seen = Rows(d.ListView1))
+        FromListing(Of finished_QltyWise_report)(Function(f) f.Button7, Sub(d) seen = Rows(d.ListView1))
         Assert.Contains("T14Q|2|109.5", seen)
     End Sub
 
     <Fact>
     Public Sub AllStocksByCarpetNoWithRawTempAndTheTickedFinishingProcess()
-        InDialog(Of StockReport)(Function(f) f.Button6, Sub(r)
+        FromListing(Of StockReport)(Function(f) f.Button6, Sub(r)
                                                              r.CheckBox10.Checked = True
                                                              r.CheckBox12.Checked = True
                                                              r.CheckBox11.Checked = True
