@@ -137,10 +137,8 @@ Partial Public Class material_ordr_agnst_req
                 cmd.Parameters.AddWithValue("@v7", listview1.Items(i).SubItems(3).Text)
                 cmd.Parameters.AddWithValue("@v8", listview1.Items(i).SubItems(2).Text)
                 cmd.Parameters.AddWithValue("@v9", listview1.Items(i).SubItems(6).Text)
-                ' Invoice no and unit come from the form, not the row, so every saved row gets the
-                ' values on screen at save time.
-                cmd.Parameters.AddWithValue("@v10", txtrefno.Text)
-                cmd.Parameters.AddWithValue("@v11", cmbtype.Text)
+                cmd.Parameters.AddWithValue("@v10", listview1.Items(i).SubItems(4).Text)
+                cmd.Parameters.AddWithValue("@v11", listview1.Items(i).SubItems(5).Text)
                 cmd.Parameters.AddWithValue("@v12", listview1.Items(i).SubItems(7).Text)
                 cmd.Parameters.AddWithValue("@v13", listview1.Items(i).SubItems(8).Text)
                 cmd.Parameters.AddWithValue("@v14", listview1.Items(i).SubItems(9).Text)

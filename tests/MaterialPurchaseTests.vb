@@ -34,12 +34,11 @@ Public Class MaterialPurchaseTests
         f.txtqnty.Text = "12.5"
         f.txtgst.Text = "10"
         Run(Sub() Fire(f.btnupdate, "Click"))
-        Dim row = Sql("select quantity, total from purchasematerial where chno='99901'").Rows(0)
-        Assert.Equal("12.5|68.75", row(0) & "|" & row(1))
+        Assert.Equal("12.5 68.75", Lines("select quantity, total from purchasematerial where chno='99901'"))
         Assert.Equal("102.5|102.5", Stock())
         f.ListView1.Items(0).Selected = True
         Run(Sub() Fire(f.btndelete, "Click"), DialogResult.Yes)
-        Assert.Equal(0, Sql("select * from purchasematerial where chno='99901'").Rows.Count)
+        Assert.Equal("", Lines("select * from purchasematerial where chno='99901'"))
         Assert.Equal("90|90", Stock())
         f.Close()
         Assert.Equal("", purchno)
@@ -146,6 +145,30 @@ Public Class MaterialPurchaseTests
         Assert.EndsWith("UP 09", Shown(g.ReportViewer4, "dat").Split("|"c)(0))
         g.Close()
     End Sub
+    <Fact>
+    Public Sub OrderLinesKeepTheirOwnUnitAndRefNo()
+        OrderSheet()
+        lognam = "T9USER"
+        Dim f As New material_ordr_agnst_req
+        f.Show()
+        f.txtid.SelectedItem = "T9SUP"
+        f.cmbodno.Text = "T9IPO"
+        f.cmbcatgry.SelectedItem = "T9CAT"
+        For Each u In {"Pcs", "Kgs", "Ltr"}
+            f.cmbmaterial.SelectedItem = "T9WOOL"
+            f.cmbtype.Text = u
+            f.txtrefno.Text = "MR" & u
+            f.txtqnty.Text = "1"
+            Run(Sub() Fire(f.btnadd, "Click"))
+        Next
+        f.listview1.Items(2).Selected = True
+        Fire(f.btnremove, "Click")
+        Dim slip = f.txtchallan.Text
+        Run(Sub() Fire(f.btnsave, "Click"))
+        Assert.Equal("T9WOOL T9W Pcs MRPcs|T9WOOL T9W Kgs MRKgs", Lines("select material, submaterial, type, refno from placematorder where slipno=@p0", slip))
+        f.Close()
+    End Sub
+
     ' Order 901 of 12 T9WOOL (code T9W, category T9CAT) at 250 from T9SUP against T9IPO.
     Private Sub PlacedOrder()
         OrderSheet()
