@@ -137,10 +137,8 @@ Partial Public Class material_ordr_agnst_req
                 cmd.Parameters.AddWithValue("@v7", listview1.Items(i).SubItems(3).Text)
                 cmd.Parameters.AddWithValue("@v8", listview1.Items(i).SubItems(2).Text)
                 cmd.Parameters.AddWithValue("@v9", listview1.Items(i).SubItems(6).Text)
-                ' Invoice no and unit come from the form, not the row, so every saved row gets the
-                ' values on screen at save time.
-                cmd.Parameters.AddWithValue("@v10", txtrefno.Text)
-                cmd.Parameters.AddWithValue("@v11", cmbtype.Text)
+                cmd.Parameters.AddWithValue("@v10", listview1.Items(i).SubItems(4).Text)
+                cmd.Parameters.AddWithValue("@v11", listview1.Items(i).SubItems(5).Text)
                 cmd.Parameters.AddWithValue("@v12", listview1.Items(i).SubItems(7).Text)
                 cmd.Parameters.AddWithValue("@v13", listview1.Items(i).SubItems(8).Text)
                 cmd.Parameters.AddWithValue("@v14", listview1.Items(i).SubItems(9).Text)
@@ -197,7 +195,7 @@ Partial Public Class material_ordr_agnst_req
             ' flag starts as Nothing, which for Boolean is False, so a pair with no rows counts as
             ' new.
             If flag = False Then
-                str = "insert into materials  values(@material,@submaterial,@stock,@unit)"
+                str = "insert into materials (material,submaterial,quantity,type) values(@material,@submaterial,@stock,@unit)"
                 cmd = New MySqlCommand(str, con)
                 cmd.Parameters.AddWithValue("@material", listview1.Items(cnt).Text)
                 cmd.Parameters.AddWithValue("@submaterial", listview1.Items(cnt).SubItems(1).Text)
@@ -235,6 +233,14 @@ Partial Public Class material_ordr_agnst_req
             flag = False
         Next
     End Function
+    Private Sub btnremove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnremove.Click
+        If listview1.SelectedItems.Count = 0 Then
+            MsgBox("Please select perticular record", MsgBoxStyle.Information, "NO any selected data")
+        Else
+            listview1.SelectedItems(0).Remove()
+            q = q - 1
+        End If
+    End Sub
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
         Me.Close()
     End Sub
