@@ -150,7 +150,7 @@ CREATE TABLE IF NOT EXISTS contractor (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (DebitCreditMaterials missing)
+-- DebitCreditMaterials (slipno and challan = the issue slip, idtype = order no)
 CREATE TABLE IF NOT EXISTS creditmaterial (
   id VARCHAR(255) NOT NULL DEFAULT '',
   slipno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1103,7 +1103,7 @@ CREATE TABLE IF NOT EXISTS mapissu (
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issuematerial2.8 (9 values; the 4-value insert in Issuematerial2.6 does not fit)
+-- Issuematerial2.8 and .6 (9 values)
 CREATE TABLE IF NOT EXISTS mapno (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   slipno VARCHAR(255) NOT NULL DEFAULT '',

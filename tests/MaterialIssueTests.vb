@@ -52,6 +52,7 @@ Public Class MaterialIssueTests
     Private Function IssueScreen() As Issuematerial2
         Dim main As New prntrec
         Fire(main.IssueMaterialToolStripMenuItem, "Click")
+        main.Dispose()
         Dim f = My.Forms.Issuematerial2
         f.txtslipno.Text = "T10S"
         Fire(f.Button9, "Click")
@@ -77,6 +78,28 @@ Public Class MaterialIssueTests
         Assert.Equal("T10W|T10-OS|T10S|" & gp & "|T10CAT|T10WOOL|48|L10", String.Join("|", row.ItemArray))
         Assert.Equal("52|100", Stock())
         Assert.Equal(CStr(gp + 1), f.txtinvoice.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UnknownMaterialIsCreatedDuplicateAskedAndLotWiseIssueLowersTheLot()
+        Slip()
+        Sql("delete from materials where material='T10NEW'")
+        Dim f = IssueScreen()
+        f.cmbmaterial.Text = "T10NEW" : f.cmbsubmaterial.Text = "T10SUB" : f.txtqnty.Text = "1"
+        Run(Sub() Fire(f.btnAdd, "Click"))
+        Assert.Equal("T10SUB|0|Kg. |", String.Join("|", Sql("select submaterial, quantity, type, code from materials where material='T10NEW'").Rows(0).ItemArray))
+        Said.Clear()
+        Run(Sub() Fire(f.btnAdd, "Click"), DialogResult.No)
+        Assert.Contains("already Exists", String.Join(" ", Said))
+        f.ListView1save.Items(0).Selected = True
+        Fire(f.btnremove, "Click")
+        Assert.Equal(0, f.ListView1save.Items.Count)
+        f.CheckBox2.Checked = True
+        f.cmbmaterial.Text = "T10CAT" : f.cmbsubmaterial.Text = "T10WOOL" : f.txtcolor.Text = "L10" : f.txtqnty.Text = "5"
+        Run(Sub() Fire(f.btnAdd, "Click"))
+        Run(Sub() Fire(f.btnissue, "Click"))
+        Assert.Equal("100|95", Stock())
         f.Close()
     End Sub
 
@@ -152,5 +175,237 @@ Public Class MaterialIssueTests
         Next
         Assert.Equal({"Creatematerial", "Editissuematerials", "Material_report", "Form7", "MessageBoxForm", "DebitCreditMaterials"}, names)
         Assert.False(f.Visible)
+    End Sub
+    <Fact>
+    Public Sub ReturnIsSavedAgainstTheSlipAndAddsStockBack()
+        Slip()
+        Issued()
+        Dim main As New prntrec
+        Fire(main.ReturnMaterialToolStripMenuItem, "Click")
+        main.Dispose()
+        Dim f = My.Forms.DebitCreditMaterials
+        f.cmbid.SelectedIndex = f.cmbid.Items.IndexOf("T10W")
+        f.cmbslip.SelectedIndex = f.cmbslip.Items.IndexOf("T10S")
+        Assert.Equal("T10-OS", f.cmbordno.Text)
+        f.cmbmaterial.SelectedIndex = f.cmbmaterial.Items.IndexOf("T10CAT")
+        f.cmbsubmaterial.Text = "T10WOOL"
+        f.cmbdate.Value = New Date(2026, 4, 5)
+        f.txtqnty.Text = "2.5"
+        f.txtremarks.Text = "L10"
+        Run(Sub() Fire(f.btnsave, "Click"))
+        Assert.Equal("T10W|T10S|05/04/2026|T10CAT|T10WOOL|2.5|L10|T10-OS|T10S", String.Join("|", Sql("select * from creditmaterial where id='T10W'").Rows(0).ItemArray))
+        Assert.Equal("102.5|102.5", Stock())
+        Assert.Equal({"05/04/2026|T10CAT|T10WOOL|2.5|L10|T10-OS"}, Rows(f.ListView1))
+        f.Close()
+        Dim g = IssueScreen()
+        Assert.Equal({"T10CAT|T10WOOL|48.0|102.50|12.50|2.50"}, Rows(g.ListView4))
+        g.ListView4.Items(0).Selected = True
+        Assert.Equal("38.000", g.txtqnty.Text)
+        g.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReturnLinesAreEditedAndDeleted()
+        Slip()
+        Sql("insert into creditmaterial values ('T10W','T10S','05/04/2026','T10CAT','T10WOOL',2.5,'L10','T10-OS','T10S'), ('T10W','T10S','06/04/2026','T10CAT','T10WOOL',1,'L10','T10-OS','T10S')")
+        Dim f As New Edit_Credit_Mat
+        f.Show()
+        f.cmbid.SelectedIndex = f.cmbid.Items.IndexOf("T10W")
+        f.cmbslip.SelectedIndex = f.cmbslip.Items.IndexOf("T10S")
+        Assert.Equal(2, f.ListView1.Items.Count)
+        f.ListView1.Items(0).Selected = True
+        Assert.Equal("T10CAT|2.5|05/04/2026", f.txtmaterial.Text & "|" & f.txtqnty.Text & "|" & f.txtdate.Text)
+        f.txtqnty.Text = "3"
+        Run(Sub() Fire(f.btnupdate, "Click"), DialogResult.Yes)
+        f.ListView1.Items(1).Selected = True
+        Run(Sub() Fire(f.btndelete, "Click"), DialogResult.Yes)
+        Assert.Equal({"T10CAT|T10WOOL|3|05/04/2026|L10|T10-OS"}, Rows(f.ListView1))
+        Assert.Equal(1, Sql("select * from creditmaterial where id='T10W'").Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub IssuedLinesAreEditedAfterAdminUnlock()
+        Slip()
+        Issued()
+        Sql("insert into issuedmaterial values ('T10W','T10-OS','T10S','9101','02/04/2026','T10CAT','T10GOLD',1,'','5',0)")
+        Sql("delete from users where username='T10ADMIN'")
+        Sql("insert into users values ('T10ADMIN','t10pw','ADMIN')")
+        Dim f As New Editissuematerials
+        f.Show()
+        f.cmbslip.Text = "T10S"
+        Fire(f.cmbslip, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal("T10W", f.cmbid.Text)
+        Assert.Equal(2, f.ListView1save.Items.Count)
+        Assert.False(f.btnissue.Enabled Or f.btndelete.Enabled)
+        Fire(f.Button1, "Click")
+        f.txtusername.Text = "T10ADMIN"
+        f.txtpassword.Text = "t10pw"
+        Fire(f.Button17, "Click")
+        Assert.True(f.btnissue.Enabled And f.btndelete.Enabled)
+        f.ListView1save.Items(0).Selected = True
+        f.txtqnty.Text = "10"
+        Run(Sub() Fire(f.btnissue, "Click"), DialogResult.Yes)
+        f.CheckBox1.Checked = True
+        f.TextBox1.Text = "9102"
+        Run(Sub() Fire(f.btnissue, "Click"), DialogResult.Yes)
+        f.CheckBox1.Checked = False
+        Fire(f.cmbslip, "KeyDown", New KeyEventArgs(Keys.Enter))
+        f.ListView1save.Items(1).Selected = True
+        Run(Sub() Fire(f.btndelete, "Click"), DialogResult.Yes)
+        Assert.Equal({"T10WOOL|10|9102"}, Sql("select submaterial, quantity, challan from issuedmaterial where id='T10W'").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        Dim opened = ""
+        Run(Sub() Fire(f.Button32, "Click"), onDialog:=Sub(d)
+                                                             opened = d.GetType().Name
+                                                             d.Close()
+                                                         End Sub)
+        Assert.Equal("Edit_Credit_Mat", opened)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StockStatementTotalsPurchasesIssuesAndReturns()
+        Slip()
+        Issued()
+        Sql("delete from purchasematerial where material='T10CAT'")
+        Sql("insert into purchasematerial (dat,name,material,submaterial,quantity,rate,chno) values ('01/04/2026','T10SUP','T10CAT','T10WOOL',40,5,'T10P1')")
+        Sql("insert into creditmaterial values ('T10W','T10S','05/04/2026','T10CAT','T10WOOL',2.5,'L10','T10-OS','T10S')")
+        Dim main As New prntrec
+        Fire(main.MaterialStockToolStripMenuItem, "Click")
+        main.Dispose()
+        Dim f = My.Forms.StatementOfMat
+        f.cmbmaterial.Text = "T10CAT"
+        Fire(f.btnshow, "Click")
+        Assert.Equal({"T10CAT|T10WOOL|Kg.|40|12.5|2.5|100"}, Rows(f.ListView1))
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub RegisterShowsIssuesReturnsAndPurchasesAndTheBalance()
+        Slip()
+        Issued()
+        Sql("delete from purchasematerial where material='T10CAT'")
+        Sql("insert into purchasematerial (dat,name,material,submaterial,quantity,rate,chno) values ('01/04/2026','T10SUP','T10CAT','T10WOOL',40,5,'T10P1')")
+        Sql("insert into creditmaterial values ('T10W','T10S','05/04/2026','T10CAT','T10WOOL',2.5,'L10','T10-OS','T10S')")
+        Dim main As New prntrec
+        Dim bySlip As String() = Nothing, byDate As String() = Nothing, balance As String() = Nothing
+        Run(Sub() Fire(main.IssueMaterialToolStripMenuItem1, "Click"), onDialog:=Sub(d)
+                                                                               Dim r = DirectCast(d, Material_report)
+                                                                               r.cmbslp.Text = "T10S"
+                                                                               Fire(r.Button30, "Click")
+                                                                               bySlip = Rows(r.ListView3)
+                                                                               Fire(r.Button20, "Click")
+                                                                               r.cmbslp.Text = ""
+                                                                               r.Datfrom.Value = New Date(2026, 4, 1)
+                                                                               r.Datto.Value = New Date(2026, 4, 30)
+                                                                               Fire(r.Button30, "Click")
+                                                                               byDate = Rows(r.ListView3)
+                                                                               r.Close()
+                                                                           End Sub)
+        Assert.Equal({"9101|02/04/2026|T10CAT / L10|T10WOOL|12.500|0.000|T10-OS|T10W|T10S", "Total.|1 Issued Items|||12.500||||",
+                      "T10S|05/04/2026|T10CAT / L10|T10WOOL|0.000|2.5|L10|T10W|T10S", "Total.|1 Returne Items||||2.500|||"}, bySlip)
+        Assert.Equal("9101| 02/04/2026| T10CAT / L10| T10WOOL|12.500|0.000|T10-OS|T10W|T10S", Report(" Mat_Report_")(10))
+        Assert.Contains("9101|02/04/2026|T10CAT / L10|T10WOOL|12.5|0.00|T10-OS|T10W|T10S", byDate)
+        Assert.Contains("T10S|05/04/2026|T10CAT / L10|T10WOOL|0.00|2.5|-|T10W|T10S", byDate)
+        Run(Sub() Fire(main.MaterialConsumptionToolStripMenuItem, "Click"), onDialog:=Sub(d)
+                                                                                    Dim c = DirectCast(d, material_consumption)
+                                                                                    c.cmbid.SelectedIndex = c.cmbid.Items.IndexOf("T10W")
+                                                                                    Fire(c.btnshow, "Click")
+                                                                                    balance = Rows(c.ListView1)
+                                                                                    c.Close()
+                                                                                End Sub)
+        Assert.Equal({"T10CAT|T10WOOL|12.5|2.5|10.000"}, balance)
+        main.Dispose()
+    End Sub
+    <Fact>
+    Public Sub PurchaseLedgerRunsTheBalancePrintsAndRewritesStock()
+        Slip()
+        Issued()
+        Sql("delete from purchasematerial where material='T10CAT'")
+        Sql("insert into purchasematerial (dat,name,material,submaterial,quantity,rate,chno) values ('01/04/2026','T10SUP','T10CAT','T10WOOL',40,5,'T10P1')")
+        Sql("insert into creditmaterial values ('T10W','T10S','05/04/2026','T10CAT','T10WOOL',2.5,'L10','T10-OS','T10S')")
+        Dim main As New prntrec
+        Fire(main.Dlegr, "Click")
+        main.Dispose()
+        Dim f = My.Forms.Material_Purchase_and_Issue_Report
+        f.cmbitem.Text = "T10CAT"
+        f.cmbsubitem.Text = "T10WOOL"
+        f.Datfrom.Value = New Date(2026, 4, 1)
+        f.Datto.Value = New Date(2026, 4, 30)
+        f.CheckBox3.Checked = True
+        Fire(f.Button7, "Click")
+        Dim ledger = {"01/04/2026|T10P1|T10SUP#T10WOOL|0.000|40|0|0|0|0|40.000", "02/04/2026|9101|T10W#T10WOOL|40.000|0|0|12.5|0|0|27.500",
+                      "05/04/2026|T10S|T10W#T10WOOL|27.500|0|0|0|0|2.5|30.000", "30/04/2026|Total|T10CAT|--|--|12.5|--|42.5|--|30.000"}
+        Assert.Equal(ledger, Rows(f.ListView1))
+        Assert.Equal("T10CAT|T10WOOL|30|Kg.|T10W|5|2|5101|5", String.Join("|", Sql("select * from materials where material='T10CAT'").Rows.Cast(Of DataRow).Single().ItemArray))
+        Fire(f.Button1, "Click")
+        Dim xl = Report(" Mat_Pur_")
+        Assert.Equal("|||Opn.Bal.|Pur.Qnt.|Dyg.Iss.|Weav.Iss.|Dyg.Rec.|Weav.Rec.|Clos.Bal.", xl(6))
+        Assert.Equal(ledger, xl.Skip(7).ToArray())
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub DyerLedgersRunIssuesAgainstReceipts()
+        Sql("delete from dyngissu where item='T10YARN'")
+        Sql("delete from dyngrec where item='T10YARN'")
+        Sql("insert into dyngissu values ('T10DYR','03/04/2026','T10G1','T10YARN','T10BLUE',20,'','','T10-OS','','')")
+        Sql("insert into dyngrec values ('T10DYR','T10G1','08/04/2026','T10C1','T10PO','T10YARN','T10BLUE','0.5',18,18,'','','T10-OS')")
+        Sql("delete from dyngissu2 where item='T10YARN'")
+        Sql("delete from dyngrec2 where item='T10YARN'")
+        Sql("insert into dyngissu2 values ('T10DYR','04/04/2026','T10G2','T10YARN','T10BLUE',10,'','','T10-OS','')")
+        Sql("insert into dyngrec2 values ('T10DYR','T10G2','09/04/2026','T10C2','','T10YARN','T10BLUE','0',9,9,'','')")
+        Dim main As New prntrec
+        Fire(main.Dlegr, "Click")
+        main.Dispose()
+        Dim f = My.Forms.Material_Purchase_and_Issue_Report
+        f.RadioButton2.Checked = True
+        f.cmbitem.Text = "T10YARN"
+        f.cmbsubitem.Text = "T10BLUE"
+        f.Datfrom.Value = New Date(2026, 4, 1)
+        f.Datto.Value = New Date(2026, 4, 30)
+        Fire(f.Button7, "Click")
+        Assert.Equal({"03/04/2026|T10G1|T10DYR|T10-OS|20|0|20.000|Dr.", "08/04/2026|T10C1|T10YARN # 0.5|T10PO|0|18|2.000|Dr.", "30/04/2026|Total|T10YARN|--|20|18|2.000|Dr."}, Rows(f.ListView1))
+        f.RadioButton3.Checked = True
+        f.cmbitem.Text = "T10YARN"
+        f.cmbsubitem.Text = "T10BLUE"
+        Fire(f.Button7, "Click")
+        Assert.Equal({"04/04/2026|T10G2|T10DYR|0.000|10|0|10.000|Dr.", "09/04/2026|T10C2|T10DYR # 0|10.000|0|9|1.000|Dr.", "30/04/2026|Total|T10YARN|--|10|9|1.000|Dr."}, Rows(f.ListView1))
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub StockSummaryByQualityAndSizeChart()
+        Sql("delete from finishedstock where baleno like 'T10B%'")
+        Sql("delete from purchase where baleno like 'T10B%'")
+        Sql("delete from sizescale where msize='T10M'")
+        Sql("insert into finishedstock (osno, baleno, quality, design, siz, color, instock, len, recdat) values ('T10-PO','T10B1','T10PQ','T10PD','5x8','T10IVORY',1,'F','03/04/2026'), ('T10-PO','T10B2','T10PQ','T10PD','5x8','T10NAVY',1,'F','04/04/2026'), ('T10-PO','T10B3','T10PQ','T10PD','5x8','T10NAVY',0,'F','04/04/2026')")
+        Sql("insert into purchase (baleno, rate, remarks) values ('T10B1',100,50), ('T10B2',100,50), ('T10B3',100,50)")
+        Sql("insert into sizescale values ('5x8','T10M','T10Y')")
+        Dim reg As New Bazar_Regester
+        Dim qualities As String() = Nothing, designs As String = "", colours As String = "", summary As String = "", chart As String() = Nothing
+        Run(Sub() Fire(reg.Button5, "Click"), onDialog:=Sub(d)
+                                                              Dim r = DirectCast(d, pur_report)
+                                                              qualities = r.cmbqlity.Items.Cast(Of String).ToArray()
+                                                              r.Datfrom.Value = New Date(2026, 4, 1)
+                                                              r.Datto.Value = New Date(2026, 4, 30)
+                                                              r.cmbqlity.SelectedIndex = r.cmbqlity.Items.IndexOf("T10PQ")
+                                                              designs = String.Join("|", r.cmbdegn.Items.Cast(Of String))
+                                                              r.cmbdegn.SelectedIndex = 0
+                                                              colours = String.Join("|", r.cmbcolor.Items.Cast(Of String))
+                                                              r.cmbdegn.Text = ""
+                                                              r.cmbcolor.Text = ""
+                                                              Fire(r.Button3, "Click")
+                                                              summary = String.Join("|", CType(r.BindingSource.DataSource, List(Of classPayReport)).Select(Function(x) x.Pcs & ";" & x.Area & ";" & x.GrossAmount & ";" & x.NetAmount & ";" & x.AvgRate))
+                                                              r.CheckBox5.Checked = True
+                                                              r.cmbsize.Text = "T10M"
+                                                              Fire(r.Button3, "Click")
+                                                              chart = Rows(r.ListView)
+                                                              Fire(r.Button1, "Click")
+                                                              r.Close()
+                                                          End Sub)
+        Assert.Contains("T10PQ", qualities)
+        Assert.Equal("T10PD / T10IVORY|T10NAVY", designs & " / " & colours)
+        Assert.Equal("2;80.00;8000.00;7900.00;98.75", summary)
+        Assert.Equal({"T10M|1|1|2"}, chart)
+        Assert.Equal({"Size|T10IVORY|T10NAVY|Tot.Color: 2", "T10M|1|1|2"}, Report(" stock_chart_qnty_").Skip(3).ToArray())
+        reg.Dispose()
     End Sub
 End Class
