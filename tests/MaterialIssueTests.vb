@@ -347,12 +347,12 @@ Public Class MaterialIssueTests
     Public Sub DyerLedgersRunIssuesAgainstReceipts()
         Sql("delete from dyngissu where item='T10YARN'")
         Sql("delete from dyngrec where item='T10YARN'")
-        Sql("insert into dyngissu values ('T10DYR','03/04/2026','T10G1','T10YARN','T10BLUE',20,'','','T10-OS','','')")
-        Sql("insert into dyngrec values ('T10DYR','T10G1','08/04/2026','T10C1','T10PO','T10YARN','T10BLUE','0.5',18,18,'','','T10-OS')")
+        Sql("insert into dyngissu values ('T10DYR','03/04/2026','9151','T10YARN','T10BLUE',20,'T10 ROAD','10/04/2026','T10-OS','','5')")
+        Sql("insert into dyngrec values ('T10DYR','9151','08/04/2026','9152','T10PO','T10YARN','T10BLUE','0.5',18,18,'5','','T10-OS')")
         Sql("delete from dyngissu2 where item='T10YARN'")
         Sql("delete from dyngrec2 where item='T10YARN'")
-        Sql("insert into dyngissu2 values ('T10DYR','04/04/2026','T10G2','T10YARN','T10BLUE',10,'','','T10-OS','')")
-        Sql("insert into dyngrec2 values ('T10DYR','T10G2','09/04/2026','T10C2','','T10YARN','T10BLUE','0',9,9,'','')")
+        Sql("insert into dyngissu2 values ('T10DYR','04/04/2026','9153','T10YARN','T10BLUE',10,'T10 ROAD','10/04/2026','T10-OS','')")
+        Sql("insert into dyngrec2 values ('T10DYR','9153','09/04/2026','9154','','T10YARN','T10BLUE','0',9,9,'5','')")
         Dim main As New prntrec
         Fire(main.Dlegr, "Click")
         main.Dispose()
@@ -363,12 +363,12 @@ Public Class MaterialIssueTests
         f.Datfrom.Value = New Date(2026, 4, 1)
         f.Datto.Value = New Date(2026, 4, 30)
         Fire(f.Button7, "Click")
-        Assert.Equal({"03/04/2026|T10G1|T10DYR|T10-OS|20|0|20.000|Dr.", "08/04/2026|T10C1|T10YARN # 0.5|T10PO|0|18|2.000|Dr.", "30/04/2026|Total|T10YARN|--|20|18|2.000|Dr."}, Rows(f.ListView1))
+        Assert.Equal({"03/04/2026|9151|T10DYR|T10-OS|20|0|20.000|Dr.", "08/04/2026|9152|T10YARN # 0.5|T10PO|0|18|2.000|Dr.", "30/04/2026|Total|T10YARN|--|20|18|2.000|Dr."}, Rows(f.ListView1))
         f.RadioButton3.Checked = True
         f.cmbitem.Text = "T10YARN"
         f.cmbsubitem.Text = "T10BLUE"
         Fire(f.Button7, "Click")
-        Assert.Equal({"04/04/2026|T10G2|T10DYR|0.000|10|0|10.000|Dr.", "09/04/2026|T10C2|T10DYR # 0|10.000|0|9|1.000|Dr.", "30/04/2026|Total|T10YARN|--|10|9|1.000|Dr."}, Rows(f.ListView1))
+        Assert.Equal({"04/04/2026|9153|T10DYR|0.000|10|0|10.000|Dr.", "09/04/2026|9154|T10DYR # 0|10.000|0|9|1.000|Dr.", "30/04/2026|Total|T10YARN|--|10|9|1.000|Dr."}, Rows(f.ListView1))
         f.Close()
     End Sub
     <Fact>
@@ -376,16 +376,18 @@ Public Class MaterialIssueTests
         Sql("delete from finishedstock where baleno like 'T10B%'")
         Sql("delete from purchase where baleno like 'T10B%'")
         Sql("delete from sizescale where msize='T10M'")
-        Sql("insert into finishedstock (osno, baleno, quality, design, siz, color, instock, len, recdat) values ('T10-PO','T10B1','T10PQ','T10PD','5x8','T10IVORY',1,'F','03/04/2026'), ('T10-PO','T10B2','T10PQ','T10PD','5x8','T10NAVY',1,'F','04/04/2026'), ('T10-PO','T10B3','T10PQ','T10PD','5x8','T10NAVY',0,'F','04/04/2026')")
-        Sql("insert into purchase (baleno, rate, remarks) values ('T10B1',100,50), ('T10B2',100,50), ('T10B3',100,50)")
+        For Each p In {"T10B1|T10IVORY|1|03", "T10B2|T10NAVY|1|04", "T10B3|T10NAVY|0|04"}.Select(Function(x) x.Split("|"c))
+            Sql("insert into finishedstock values ('T10-PO',@p0,'T10PQ','T10PD','5x8',@p1,'RECT',@p2,'F','','',@p3,'1')", p(0), p(1), p(2), p(3) & "/06/2026")
+            Sql("insert into purchase values ('T10-PO',@p1,'9171',@p0,'T10SUP','T10PQ','T10PD','5x8','RED',100,'F',50,'RECT','T10 ROAD','3','26','1')", p(0), p(3) & "/06/2026")
+        Next
         Sql("insert into sizescale values ('5x8','T10M','T10Y')")
         Dim reg As New Bazar_Regester
         Dim qualities As String() = Nothing, designs As String = "", colours As String = "", summary As String = "", chart As String() = Nothing
         Run(Sub() Fire(reg.Button5, "Click"), onDialog:=Sub(d)
                                                               Dim r = DirectCast(d, pur_report)
                                                               qualities = r.cmbqlity.Items.Cast(Of String).ToArray()
-                                                              r.Datfrom.Value = New Date(2026, 4, 1)
-                                                              r.Datto.Value = New Date(2026, 4, 30)
+                                                              r.Datfrom.Value = New Date(2026, 6, 1)
+                                                              r.Datto.Value = New Date(2026, 6, 30)
                                                               r.cmbqlity.SelectedIndex = r.cmbqlity.Items.IndexOf("T10PQ")
                                                               designs = String.Join("|", r.cmbdegn.Items.Cast(Of String))
                                                               r.cmbdegn.SelectedIndex = 0
