@@ -53,8 +53,8 @@ Partial Public Class Issueorder2
         End If
 
         CisSht = CisWs.Worksheets("sheet1")
-        CisSht.Cells(1, 1) = components.CompanyNam
-        CisSht.Cells(2, 1) = components.CompanyAddress1
+        CisSht.Cells(1, 1) = TORVAVIK.components.CompanyNam
+        CisSht.Cells(2, 1) = TORVAVIK.components.CompanyAddress1
 
 
         CisSht.Cells(7, 2) = " " & Me.cmbid.Text
@@ -62,7 +62,7 @@ Partial Public Class Issueorder2
 
         Dim kiirs, cuuststr, deldtr As String
         kiirs = "select dat,dd,osno from issueorder where id=@id and slipno=@slipno"
-        Dim cam6 As New MySqlCommand(kiirs, components.con)
+        Dim cam6 As New MySqlCommand(kiirs, TORVAVIK.components.con)
         cam6.Parameters.AddWithValue("@id", Me.cmbid.Text)
         cam6.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
         Dim dar7 As MySqlDataReader = cam6.ExecuteReader
@@ -79,7 +79,7 @@ Partial Public Class Issueorder2
         CisSht.Cells(7, 7) = "Del.Date: " & deldtr
         dar7.Close()
         Dim cs2 As String = "select street,mobile from contractor where Cid=@cid"
-        Dim cam12 As New MySqlCommand(cs2, components.con)
+        Dim cam12 As New MySqlCommand(cs2, TORVAVIK.components.con)
         cam12.Parameters.AddWithValue("@cid", Me.cmbid.Text)
         Dim dar3 As MySqlDataReader = cam12.ExecuteReader
         ' Only the street is written to the sheet.
@@ -91,7 +91,7 @@ Partial Public Class Issueorder2
         dar3.Close()
 
         kiirs = "select osno,tno,quantity,len,startbale,endbale,paymode from issueorder where id=@id and slipno=@slipno"
-        Dim cam0 As New MySqlCommand(kiirs, components.con)
+        Dim cam0 As New MySqlCommand(kiirs, TORVAVIK.components.con)
         cam0.Parameters.AddWithValue("@id", Me.cmbid.Text)
         cam0.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
         Dim dar2 As MySqlDataReader = cam0.ExecuteReader
@@ -111,9 +111,9 @@ Partial Public Class Issueorder2
             Dim yno As Integer = dar2.GetString(1)
             re_alytr = dar2.GetString(0)
             ' MySQL Connector allows only one open reader per connection, and dar2 keeps
-            ' components.con busy. So each nested query level uses its own connection: con1 for
+            ' TORVAVIK.components.con busy. So each nested query level uses its own connection: con1 for
             ' line details, con2 for material settings and con3 for requirements.
-            components.con1.Open()
+            TORVAVIK.components.con1.Open()
             ' Both queries share one parameter set below, so all four parameters are added
             ' whichever query is used.
             If Me.RadioButton6.Checked = True Then
@@ -121,7 +121,7 @@ Partial Public Class Issueorder2
             Else
                 kiirs = "select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno"
             End If
-            Dim cms0 As New MySqlCommand(kiirs, components.con1)
+            Dim cms0 As New MySqlCommand(kiirs, TORVAVIK.components.con1)
             cms0.Parameters.AddWithValue("@osno", re_alytr)
             cms0.Parameters.AddWithValue("@tno", dar2.GetString(1))
             cms0.Parameters.AddWithValue("@wf", yno)
@@ -155,23 +155,23 @@ Partial Public Class Issueorder2
                     calculateArea(dar2.GetString(6), "Piece")
                 End If
 
-                ' Line area is quantity times the per-piece area read from components.cAREA. For
+                ' Line area is quantity times the per-piece area read from TORVAVIK.components.cAREA. For
                 ' example, 3 pieces × 24 gives 72.
-                CisSht.Cells(l, 6) = dar2.GetString(2) * Convert.ToDouble(components.cAREA) & " " & mq
-                coss1 = coss1 + dar2.GetString(2) * Convert.ToDouble(components.cAREA)
-                sqft = sqft + Convert.ToDouble(components.cAREA) * dar2.GetDouble(2)
+                CisSht.Cells(l, 6) = dar2.GetString(2) * Convert.ToDouble(TORVAVIK.components.cAREA) & " " & mq
+                coss1 = coss1 + dar2.GetString(2) * Convert.ToDouble(TORVAVIK.components.cAREA)
+                sqft = sqft + Convert.ToDouble(TORVAVIK.components.cAREA) * dar2.GetDouble(2)
 
                 ' con2 is opened once per printed line and closed in the Finally below. Opening a
                 ' connection that is already open throws, so every path through this block must
                 ' leave con2 closed.
-                components.con2.Open()
+                TORVAVIK.components.con2.Open()
                 If Me.RadioButton7.Checked = True Then
                     kiirs = "select * from sheetdetails where quality=@quality and design=@design and color=@color"
                 Else
                     kiirs = "select * from sheetdetails where quality=@quality and design=@design"
                 End If
 
-                Dim ncm2 As New MySqlCommand(kiirs, components.con2)
+                Dim ncm2 As New MySqlCommand(kiirs, TORVAVIK.components.con2)
                 ncm2.Parameters.AddWithValue("@quality", gots0.GetString(0))
                 ncm2.Parameters.AddWithValue("@design", gots0.GetString(1))
                 ncm2.Parameters.AddWithValue("@color", gots0.GetString(2))
@@ -186,7 +186,7 @@ Partial Public Class Issueorder2
                     kiirs = "select quantity,material,submaterial from materialsetting2 where quality=@quality and design=@design"
                 End If
 
-                Dim ncm1 As New MySqlCommand(kiirs, components.con2)
+                Dim ncm1 As New MySqlCommand(kiirs, TORVAVIK.components.con2)
                 ncm1.Parameters.AddWithValue("@quality", gots0.GetString(0))
                 ncm1.Parameters.AddWithValue("@design", gots0.GetString(1))
                 ncm1.Parameters.AddWithValue("@color", gots0.GetString(2))
@@ -196,13 +196,13 @@ Partial Public Class Issueorder2
                     newlist10.Add(ndt1.GetString(2))
                 End While
                 ndt1.Close()
-                components.con2.Close()
-                components.con2.Open()
+                TORVAVIK.components.con2.Close()
+                TORVAVIK.components.con2.Open()
                 ' Unlike the queries above, this sum always filters by color, whatever
                 ' RadioButton7 says.
                 kiirs = "select sum(quantity) from materialsetting2 where quality=@quality and design=@design and color=@color "
 
-                Dim ncm As New MySqlCommand(kiirs, components.con2)
+                Dim ncm As New MySqlCommand(kiirs, TORVAVIK.components.con2)
                 ncm.Parameters.AddWithValue("@quality", gots0.GetString(0))
                 ncm.Parameters.AddWithValue("@design", gots0.GetString(1))
                 ncm.Parameters.AddWithValue("@color", gots0.GetString(2))
@@ -223,7 +223,7 @@ Partial Public Class Issueorder2
 
                 Finally
                     ndt.Close()
-                    components.con2.Close()
+                    TORVAVIK.components.con2.Close()
                 End Try
                 l = l + 1
 
@@ -236,11 +236,11 @@ Partial Public Class Issueorder2
                 Else
                     newlist5.Add(gots0.GetString(2))
                 End If
-                newlist3.Add(dar2.GetString(2) * Convert.ToDouble(components.cAREA))
+                newlist3.Add(dar2.GetString(2) * Convert.ToDouble(TORVAVIK.components.cAREA))
             End While
             gots0.Close()
 
-            components.con1.Close()
+            TORVAVIK.components.con1.Close()
         End While
         dar2.Close()
         CisSht.Cells(l, 4) = "Total"
@@ -308,10 +308,10 @@ Partial Public Class Issueorder2
         ' newlist10, newlist11 and newlist3 are rebuilt here as material, submaterial, make_color
         ' and required quantity.
         For a = 0 To cuulist.Count - 1
-            components.con3.Open()
+            TORVAVIK.components.con3.Open()
             Dim reqtys As Decimal = 0
             st2 = "select quantity,material,submaterial,make_color from materialsetting2 where quality=@quality and design=@design and color=@color"
-            cmbb = New MySqlCommand(st2, components.con3)
+            cmbb = New MySqlCommand(st2, TORVAVIK.components.con3)
             cmbb.Parameters.AddWithValue("@quality", essarea(a))
             cmbb.Parameters.AddWithValue("@design", cuulist(a))
             cmbb.Parameters.AddWithValue("@color", cislist(a))
@@ -336,7 +336,7 @@ Partial Public Class Issueorder2
 
             End While
             dar.Close()
-            components.con3.Close()
+            TORVAVIK.components.con3.Close()
         Next
         clist.Clear()
         Dim kq1 As Decimal = 0
@@ -449,7 +449,7 @@ Partial Public Class Issueorder2
                     ' Issued quantity is summed over every matching issuedmaterial row. Rows whose
                     ' value does not convert are skipped.
                     Dim kiirs4 As String = "select quantity from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slipno and id=@id"
-                    Dim cms4 As New MySqlCommand(kiirs4, components.con)
+                    Dim cms4 As New MySqlCommand(kiirs4, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
@@ -474,7 +474,7 @@ Partial Public Class Issueorder2
                 Try
                     ' Returns are stored against challan, which holds the same slip number.
                     Dim kiirs1 As String = "select quantity from creditmaterial where material=@material and submaterial=@submaterial and challan=@challan and id=@id"
-                    Dim cms4 As New MySqlCommand(kiirs1, components.con)
+                    Dim cms4 As New MySqlCommand(kiirs1, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@challan", cmbchallan.Text)
@@ -523,7 +523,7 @@ Partial Public Class Issueorder2
                     ' In the colour layout, issued and returned rows are matched on remarks
                     ' against make_color.
                     Dim kiirs4 As String = "select quantity from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slipno and id=@id and remarks=@remarks"
-                    Dim cms4 As New MySqlCommand(kiirs4, components.con)
+                    Dim cms4 As New MySqlCommand(kiirs4, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
@@ -546,7 +546,7 @@ Partial Public Class Issueorder2
                 End Try
                 Try
                     Dim kiirs1 As String = "select quantity from creditmaterial where material=@material and submaterial=@submaterial and challan=@challan and id=@id and remarks=@remarks"
-                    Dim cms4 As New MySqlCommand(kiirs1, components.con)
+                    Dim cms4 As New MySqlCommand(kiirs1, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@challan", cmbchallan.Text)
@@ -594,7 +594,7 @@ Partial Public Class Issueorder2
         l = l + 3
         CisSht.Cells(l, 1) = "Signature Of Supplier & Date"
         CisSht.Cells(l, 3) = "Signature of App. Authorety"
-        CisSht.Cells(l, 7) = "For " & components.CompanyNam
+        CisSht.Cells(l, 7) = "For " & TORVAVIK.components.CompanyNam
 
         ' Excel is made visible before saving, so the user sees the workbook even if the save
         ' fails.

@@ -809,4 +809,241 @@ Partial Public Class Issueorder2
     End Sub
 
 
+    Private Sub Issueorder2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' list: slip lines put the tno in column 12, the order in 13, the issue date in 14 and
+        ' the due date in 15 (see LoadOrderData).
+        For Each h As String In New String() {"Qnty", "Bale No", "Shape", "Quality", "Design", "Colour", "Issue Size", "Size", "Remarks", "Rate", "Rate By", "Incentive", "Avg.Wt.", "T.No", "Order No", "Del.Date"}
+            list.Columns.Add(h, 80)
+        Next
+        For Each h As String In New String() {"Qnty", "Bale No", "Shape", "Quality", "Design", "Colour", "Issue Size", "Size", "Remarks", "Rate", "Std.Size", "Incentive", "Avg.Wt.", "T.No", "Order No", "Gucchi Rate", "Unit"}
+            List1.Columns.Add(h, 80)
+        Next
+        panelprint.Visible = False
+        loadAll()
+        LoadOrders()
+        Dim cmdid As New MySqlCommand("select distinct(cid) from contractor order by cid", con)
+        Dim dr As MySqlDataReader = cmdid.ExecuteReader
+        While dr.Read
+            txtId.Items.Add(dr.GetString(0))
+            cmbid.Items.Add(dr.GetString(0))
+            cmbid.AutoCompleteCustomSource.Add(dr.GetString(0))
+        End While
+        dr.Close()
+    End Sub
+
+    Function LoadOrders()
+        Try
+            txtordersheet.Items.Clear()
+            Dim cmdda As New MySqlCommand("select distinct(osno) from ordersheet order by osno", con)
+            Dim dr As MySqlDataReader = cmdda.ExecuteReader()
+            While dr.Read
+                txtordersheet.Items.Add(dr.GetString(0))
+                txtordersheet.AutoCompleteCustomSource.Add(dr.GetString(0))
+            End While
+            dr.Close()
+        Catch ex As Exception
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Fills list with the issued lines of the slip in txtSlipNo (an existing slip, or the slip a
+    ''' sub job order is split from), or else with the lines of the order in txtordersheet (of
+    ''' every order in that colour or design with CheckBox3 / CheckBox5) that are not issued yet.
+    ''' </summary>
+    Function LoadOrderData()
+        list.Items.Clear()
+        Dim cmd As MySqlCommand
+        Dim dr As MySqlDataReader
+        Dim r As Integer = 0
+        If isSlipNo Or cbSubJobOrder.Checked Then
+            cmd = New MySqlCommand("select o.quantity, o.startbale, o.endbale, d.quality, d.ph, d.wp, o.paymode, o.mapsiz, d.rate, o.len, d.knots, o.tno, o.osno, o.dat, o.dd from issueorder o, isudetails d where o.slipno=@slipno and d.id=o.id and d.osno=o.osno and d.slipno=o.slipno and d.wf=o.tno", con)
+            cmd.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
+            dr = cmd.ExecuteReader
+            While dr.Read
+                list.Items.Add(dr.GetString(0))
+                list.Items(r).SubItems.Add(dr.GetString(1) & "-" & dr.GetString(2))
+                list.Items(r).SubItems.Add("")
+                For c As Integer = 3 To 7
+                    list.Items(r).SubItems.Add(dr.GetString(c))
+                Next
+                list.Items(r).SubItems.Add("")
+                For c As Integer = 8 To 14
+                    list.Items(r).SubItems.Add(dr.GetString(c))
+                Next
+                r = r + 1
+            End While
+            dr.Close()
+            Exit Function
+        End If
+        If txtordersheet.Text = "" Then Exit Function
+        Dim unit As String = ""
+        Dim str As String = "select quantity - isueqnty, startbale, isueqnty, endbale, shape, quality, design, color, siz, remarks, avgwt, tno, osno from sheetdetails where osno=@osno order by tno"
+        If CheckBox3.Checked Then
+            str = str.Replace("where osno=", "where color=")
+        ElseIf CheckBox5.Checked Then
+            str = str.Replace("where osno=", "where design=")
+        Else
+            cmd = New MySqlCommand("select dat, buyercode, pono, len from ordersheet where osno=@osno", con)
+            cmd.Parameters.AddWithValue("@osno", txtordersheet.Text)
+            dr = cmd.ExecuteReader
+            While dr.Read
+                lblOrderDate.Text = "Order Date : " & dr.GetString(0)
+                lblBuyerCode.Text = "Buyer Code : " & dr.GetString(1)
+                lblPoNo.Text = "P. O. No. : " & dr.GetString(2)
+                unit = dr.GetString(3)
+            End While
+            dr.Close()
+        End If
+        If unit = "M" Then
+            RadioButton1.Checked = True
+        ElseIf unit = "F" Then
+            RadioButton2.Checked = True
+        ElseIf unit = "Y" Then
+            RadioButton5.Checked = True
+        ElseIf unit = "I" Then
+            RadioButton4.Checked = True
+        ElseIf unit = "P" Then
+            rbPcs.Checked = True
+        End If
+        cmd = New MySqlCommand(str, con)
+        cmd.Parameters.AddWithValue("@osno", txtordersheet.Text)
+        dr = cmd.ExecuteReader
+        While dr.Read
+            If dr.GetValue(0) > 0 Then
+                ' The pending pieces carry on from the last issued bale of the line.
+                list.Items.Add(dr.GetString(0))
+                list.Items(r).SubItems.Add(Val(dr.GetString(1)) + dr.GetValue(2) & "-" & dr.GetString(3))
+                For c As Integer = 4 To 8
+                    list.Items(r).SubItems.Add(dr.GetString(c))
+                Next
+                list.Items(r).SubItems.Add(dr.GetString(8))
+                list.Items(r).SubItems.Add(dr.GetString(9))
+                list.Items(r).SubItems.Add("0.00")
+                list.Items(r).SubItems.Add(If(unit = "P", "Pieces", "Per Square"))
+                list.Items(r).SubItems.Add("0.00")
+                For c As Integer = 10 To 12
+                    list.Items(r).SubItems.Add(dr.GetString(c))
+                Next
+                r = r + 1
+            End If
+        End While
+        dr.Close()
+        ' Khap size: the weaving size set for the standard size in sizesetting.
+        If rbkhap.Checked Then
+            con1.Open()
+            For Each item As ListViewItem In list.Items
+                cmd = New MySqlCommand("select khap from sizesetting where ms=@ms", con1)
+                cmd.Parameters.AddWithValue("@ms", item.SubItems(7).Text)
+                dr = cmd.ExecuteReader
+                While dr.Read
+                    item.SubItems(6).Text = dr.GetString(0)
+                End While
+                dr.Close()
+            Next
+            con1.Close()
+        End If
+    End Function
+
+    Private Sub txtordersheet_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtordersheet.SelectedIndexChanged
+        isSlipNo = False
+        LoadOrderData()
+    End Sub
+
+    Private Sub txtordersheet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtordersheet.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            isSlipNo = False
+            LoadOrderData()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' An existing slip number shows the slip's issued lines, for editing, deleting or a sub job
+    ''' order.
+    ''' </summary>
+    Private Sub txtSlipNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSlipNo.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            Dim sid As String = ""
+            Dim cmd As New MySqlCommand("select id from issueorder where slipno=@slipno", con)
+            cmd.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
+            Dim dr As MySqlDataReader = cmd.ExecuteReader
+            While dr.Read
+                sid = dr.GetString(0)
+            End While
+            dr.Close()
+            isSlipNo = sid <> ""
+            If isSlipNo Then
+                txtId.Text = sid
+                LoadOrderData()
+            End If
+        End If
+    End Sub
+
+    Private Sub list_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles list.SelectedIndexChanged
+        For Each idx As Integer In list.SelectedIndices
+            listFirstBale = Val(list.Items(idx).SubItems(1).Text)
+            pre_CarpetNo = listFirstBale
+            quality = list.Items(idx).SubItems(3).Text
+            design = list.Items(idx).SubItems(4).Text
+            color = list.Items(idx).SubItems(5).Text
+            txtmastersize.Text = list.Items(idx).SubItems(7).Text
+            tnoVar = list.Items(idx).SubItems(13).Text
+        Next
+    End Sub
+
+    Private Sub txtId_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.SelectedIndexChanged
+        Dim cmd As New MySqlCommand("select nam, street, city, mobile from contractor where cid=@cid", con)
+        cmd.Parameters.AddWithValue("@cid", txtId.Text)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            lblName.Text = "Name : " & dr.GetString(0)
+            lblAddrss.Text = dr.GetString(1) & " " & dr.GetString(2)
+            lblContact.Text = "Contact : " & dr.GetString(3)
+        End While
+        dr.Close()
+    End Sub
+
+    Private Sub txtqnt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtqnt.TextChanged
+        For Each idx As Integer In list.SelectedIndices
+            list.Items(idx).Text = txtqnt.Text
+        Next
+    End Sub
+
+    Private Sub txtComission_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtComission.TextChanged
+        For Each idx As Integer In list.SelectedIndices
+            list.Items(idx).SubItems(11).Text = txtComission.Text
+        Next
+    End Sub
+
+    Private Sub cbSubJobOrder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSubJobOrder.CheckedChanged
+        LoadOrderData()
+    End Sub
+
+    Private Sub btnadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnadd.Click
+        AddToIssueList()
+    End Sub
+
+    Private Sub list_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles list.DoubleClick
+        If isSlipNo Then
+            Panel19.Visible = True
+        End If
+    End Sub
+
+    Private Sub btnPclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPclose.Click
+        Panel19.Visible = False
+    End Sub
+
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        panelprint.Visible = True
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim frm As New issueorderReport
+        frm.ShowDialog()
+        frm.Focus()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+
 End Class

@@ -209,7 +209,7 @@ Partial Public Class Issueorder2
         Try
             ' The three issue inserts take effect one by one. If a later one fails, the earlier
             ' rows stay and the message at 288 is shown.
-            Dim id As String = "insert into issueorder values(@id,@osno,@isudate,@qnty,@tno,@slipno,@unit,@strtbale,@endbale,@ddate,@size)"
+            Dim id As String = "insert into issueorder values(@id,@osno,@isudate,@qnty,@tno,@slipno,@unit,@strtbale,@endbale,@ddate,@size,@size,@typ,0,0)"
             Dim cmdst As MySqlCommand = New MySqlCommand(id, con)
             cmdst.Parameters.AddWithValue("@id", txtId.Text)
             cmdst.Parameters.AddWithValue("@osno", txtordersheet.Text)
@@ -222,6 +222,7 @@ Partial Public Class Issueorder2
             cmdst.Parameters.AddWithValue("@endbale", CStr(en))
             cmdst.Parameters.AddWithValue("@ddate", ddat.Text)
             cmdst.Parameters.AddWithValue("@size", txtsize.Text)
+            cmdst.Parameters.AddWithValue("@typ", cmbtyp.Text)
             cmdst.ExecuteNonQuery()
             Dim nyeh As String = "insert into isudetails values(@id,@osno,@slipno,@quality,@design,@color,@tno,@rate,@comission)"
             Dim cmdstm As MySqlCommand = New MySqlCommand(nyeh, con)

@@ -189,7 +189,7 @@ Partial Public Class Issueorder2
                 startBale = startBale + 1
             Next
             Try
-                Squery = "insert into issueorder values(@id, @osno, @idate, @qty, @tno, @subjob, @unit, @fromtag, @totag, @ddate, @val6)"
+                Squery = "insert into issueorder values(@id, @osno, @idate, @qty, @tno, @subjob, @unit, @fromtag, @totag, @ddate, @val6, @val10, @typ, 0, 0)"
                 cmd = New MySqlCommand(Squery, con)
                 cmd.Parameters.AddWithValue("@id", txtId.Text)
                 cmd.Parameters.AddWithValue("@osno", List1.Items(i).SubItems(14).Text)
@@ -202,6 +202,8 @@ Partial Public Class Issueorder2
                 cmd.Parameters.AddWithValue("@totag", CStr(startBale))
                 cmd.Parameters.AddWithValue("@ddate", ddat.Text)
                 cmd.Parameters.AddWithValue("@val6", List1.Items(i).SubItems(6).Text)
+                cmd.Parameters.AddWithValue("@val10", List1.Items(i).SubItems(10).Text)
+                cmd.Parameters.AddWithValue("@typ", cmbtyp.Text)
                 cmd.ExecuteNonQuery()
 
                 'receive heet entry in  isudetails according to job worders

@@ -69,7 +69,7 @@ Partial Public Class Issueorder2
             qstr = "update sheetdetails set isueqnty=@isueqnty where osno=@osno and tno=@tno"
             cmdr11 = New MySqlCommand(qstr, con)
             cmdr11.Parameters.AddWithValue("@isueqnty", initialno)
-            cmdr11.Parameters.AddWithValue("@osno", txtordersheet.Text)
+            cmdr11.Parameters.AddWithValue("@osno", List1.Items(i).SubItems(14).Text)
             cmdr11.Parameters.AddWithValue("@tno", List1.Items(i).SubItems(13).Text)
             cmdr11.ExecuteNonQuery()
 
@@ -344,7 +344,7 @@ Partial Public Class Issueorder2
     End Sub
 
     Private Sub btnValidate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnValidate.Click
-
+        ValidateGuchi()
     End Sub
     ''' <summary>
     ''' The three lists are rebuilt in step from checked rows only. Index n in each describes the

@@ -447,7 +447,7 @@ Partial Public Class Issueorder2
 
                 ' Only orders whose column 9 date passes both CheckGreaterMonth tests, against the
                 ' fixed start date and against today, are checked for return.
-                If components.CheckGreaterMonth("01/04/2010", dread.GetValue(9)) And components.CheckGreaterMonth(dread.GetValue(9), Format(Date.Today, "dd/MM/yyyy")) Then
+                If TORVAVIK.components.CheckGreaterMonth("01/04/2010", dread.GetValue(9)) And TORVAVIK.components.CheckGreaterMonth(dread.GetValue(9), Format(Date.Today, "dd/MM/yyyy")) Then
 
                     ch = dread.GetString(7) & "-" & dread.GetString(8)
                     isexist = False
@@ -531,7 +531,7 @@ Partial Public Class Issueorder2
         Dim dr As DialogResult = MsgBox("Are you sure to Go?", MsgBoxStyle.YesNo, "Conformation")
 
         If dr = Windows.Forms.DialogResult.Yes Then
-            Dim frm As New Issuematerial
+            Dim frm As New Issuematerial2
             frm.ShowDialog()
             frm.Focus()
         End If

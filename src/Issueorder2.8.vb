@@ -182,7 +182,7 @@ Partial Public Class Issueorder2
                         ' Piece-rated orders (unit code P) also match the rate on size; area-rated
                         ' orders match on quality and design only.
                         If material = "P" Then
-                            dor3 = "select distinct(weavingrate) from isumasterrate where qlty=@qlty and design=@design and size=@size and  id=@id and slipno=@slipno"
+                            dor3 = "select distinct(weavingrate) from isumasterrate where qlty=@qlty and design=@design and siz=@size and  id=@id and slipno=@slipno"
                         Else
                             dor3 = "select distinct(weavingrate) from isumasterrate where qlty=@qlty and design=@design and  id=@id and slipno=@slipno"
                         End If

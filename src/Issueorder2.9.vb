@@ -144,7 +144,7 @@ Partial Public Class Issueorder2
                         ' Only piece-priced rows ("P") narrow the rate by size, taken from rd1
                         ' column 6. Other units match on quality, design, id and slip alone.
                         If size = "P" Then
-                            sql = "select distinct(weavingrate) from isumasterrate where qlty=@qlty and design=@design and size=@size and " & _
+                            sql = "select distinct(weavingrate) from isumasterrate where qlty=@qlty and design=@design and siz=@size and " & _
                                         " id=@id and slipno=@slipno"
                         Else
                             sql = "select distinct(weavingrate) from isumasterrate where qlty=@qlty and design=@design and " & _

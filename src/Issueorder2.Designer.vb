@@ -1615,6 +1615,7 @@ Partial Class Issueorder2
         '
         'list
         '
+        Me.list.CheckBoxes = True
         Me.list.Dock = System.Windows.Forms.DockStyle.Fill
         Me.list.FullRowSelect = True
         Me.list.GridLines = True

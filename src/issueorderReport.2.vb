@@ -65,7 +65,7 @@ Partial Public Class issueorderReport
         End Try
     End Function
     Function loadRecord() As Boolean
-        Dim s As String = "select osno,dat from issueorder where slpino=@slipno and id=@id"
+        Dim s As String = "select osno,dat from issueorder where slipno=@slipno and id=@id"
         Dim cmd As MySqlCommand = New MySqlCommand(s, con)
         cmd.Parameters.AddWithValue("@slipno", Me.cmbSlip.Text)
         cmd.Parameters.AddWithValue("@id", Me.txtId.Text)

@@ -299,4 +299,124 @@ Partial Public Class issueorderReport
         list.Items(j).SubItems.Add(totu)
     End Function
 
+    ''' <summary>
+    ''' The listing of showDataidos for the order in txtOrder over every contractor: one row per
+    ''' lot (tno), then a blank row and a totals row.
+    ''' </summary>
+    Function showDatall() As Boolean
+        list.Items.Clear()
+        Dim lot As New List(Of String)
+        Dim cmd As New MySqlCommand("select distinct(tno) from issueorder where osno=@osno", con)
+        cmd.Parameters.AddWithValue("@osno", txtOrder.Text)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            lot.Add(dr.GetString(0))
+        End While
+        dr.Close()
+        Dim ktpcsin, ktpcs, totalyd As Decimal
+        Dim pnt, totpcs, tothPcnt As Integer
+        For i As Integer = 0 To lot.Count - 1
+            Dim tpcssin, tpcs As Integer
+            Dim ktupcs As Decimal = 0
+            Dim s As String = ""
+            sz = ""
+            cmd = New MySqlCommand("select quantity, len, paymode from issueorder where osno=@osno and tno=@tno", con)
+            cmd.Parameters.AddWithValue("@osno", txtOrder.Text)
+            cmd.Parameters.AddWithValue("@tno", lot(i))
+            dr = cmd.ExecuteReader
+            While dr.Read
+                tpcssin += dr.GetValue(0)
+                s = dr.GetString(1)
+                If sz = "" Then sz = dr.GetString(2)
+            End While
+            dr.Close()
+            cmd = New MySqlCommand("select quantity, weight from recieved where osno=@osno and tno=@tno", con)
+            cmd.Parameters.AddWithValue("@osno", txtOrder.Text)
+            cmd.Parameters.AddWithValue("@tno", lot(i))
+            dr = cmd.ExecuteReader
+            While dr.Read
+                tpcs += dr.GetValue(0)
+                ktupcs += dr.GetValue(1)
+            End While
+            dr.Close()
+            If s = "M" Then
+                calculateArea(sz, "Meter")
+                s = "Sq.Mtr"
+            ElseIf s = "F" Then
+                calculateArea(sz, "Feet")
+                s = "Sq.Ft"
+            ElseIf s = "Y" Then
+                calculateArea(sz, "Yard")
+                s = "Sq.Yrd"
+            ElseIf s = "I" Then
+                calculateArea(sz, "Inch")
+                s = "Sq.Inch"
+            Else
+                calculateArea(sz, "Piece")
+                s = "Piece"
+            End If
+            If ChkalMtr.Checked Then
+                If s = "Sq.Ft" Then
+                    cAREA = Format(cAREA, "0.000") / 9 * 0.836
+                ElseIf s = "Sq.Inch" Then
+                    cAREA = Format(cAREA, "0.000") / 1296 * 0.836
+                ElseIf s = "Sq.Yrd" Then
+                    cAREA = Format(cAREA, "0.000") * 0.836
+                End If
+                If s <> "Piece" Then s = "Sq.Mtr"
+            End If
+            If chkalYd.Checked Then
+                If s = "Sq.Mtr" Then
+                    cAREA = Format(cAREA, "0.00") * 1.196
+                ElseIf s = "Sq.Ft" Then
+                    cAREA = Format(cAREA, "0.00") / 9
+                ElseIf s = "Sq.Inch" Then
+                    cAREA = Format(cAREA, "0.00") / 1296
+                End If
+            End If
+            cAREA = Format(cAREA, "0.000")
+            cmd = New MySqlCommand("select design, color, quality from sheetdetails where osno=@osno and tno=@tno", con)
+            cmd.Parameters.AddWithValue("@osno", txtOrder.Text)
+            cmd.Parameters.AddWithValue("@tno", lot(i))
+            dr = cmd.ExecuteReader
+            dr.Read()
+            list.Items.Add(txtOrder.Text)
+            list.Items(i).SubItems.Add(dr.GetString(0))
+            list.Items(i).SubItems.Add(dr.GetString(1))
+            list.Items(i).SubItems.Add(sz)
+            list.Items(i).SubItems.Add(dr.GetString(2))
+            dr.Close()
+            Dim total As Decimal = Format(cAREA * tpcssin, "0.00")
+            Dim totalk As Decimal = Format(cAREA * tpcs, "0.00")
+            list.Items(i).SubItems.Add(total)
+            list.Items(i).SubItems.Add(tpcssin)
+            list.Items(i).SubItems.Add(tpcs)
+            list.Items(i).SubItems.Add(tpcssin - tpcs)
+            list.Items(i).SubItems.Add(ktupcs)
+            list.Items(i).SubItems.Add(Format(If(totalk = 0, 0, ktupcs / totalk), "0.00"))
+            ktpcsin += total
+            ktpcs += totalk
+            pnt += tpcssin
+            totpcs += tpcs
+            tothPcnt += tpcssin - tpcs
+            totalyd += ktupcs
+        Next
+        list.Items.Add("")
+        For k As Integer = 1 To 10
+            list.Items(list.Items.Count - 1).SubItems.Add("")
+        Next
+        Dim j As Integer = list.Items.Count
+        list.Items.Add("")
+        list.Items(j).SubItems.Add("")
+        list.Items(j).SubItems.Add("")
+        list.Items(j).SubItems.Add("")
+        list.Items(j).SubItems.Add("Total: ")
+        list.Items(j).SubItems.Add(ktpcsin)
+        list.Items(j).SubItems.Add(pnt)
+        list.Items(j).SubItems.Add(totpcs)
+        list.Items(j).SubItems.Add(tothPcnt)
+        list.Items(j).SubItems.Add(totalyd)
+        list.Items(j).SubItems.Add(Format(If(ktpcs = 0, 0, totalyd / ktpcs), "0.00"))
+    End Function
+
 End Class

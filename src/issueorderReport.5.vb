@@ -132,9 +132,9 @@ Partial Public Class issueorderReport
             excel.Application.Visible = True
             Try
                 ' Underscores replace the separators because slashes and colons are not allowed in
-                ' Windows file names. A failed save is swallowed here, with no message and no
-                ' releases.
-                workbook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label1.Text & "_" & Format(Date.Now, "d_M_yyyy h_m"))
+                ' Windows file names (also the "/" of the title). A failed save is swallowed here,
+                ' with no message and no releases.
+                workbook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label1.Text.Replace("/", "_") & "_" & Format(Date.Now, "d_M_yyyy h_m"))
 
                 releaseObject(excel)
                 releaseObject(workbook)

@@ -90,7 +90,7 @@ Partial Public Class issueorderReport
             End While
             rd2.Close()
 
-            For x = 0 To tno_list.Count - 1
+            For x As Integer = 0 To tno_list.Count - 1
                 If cmbSlip.Text <> "" Then
 
                     selct2 = "select quantity from issueorder where  id=@id and tno=@tno and osno=@osno and slipno =@slipno"
@@ -127,7 +127,7 @@ Partial Public Class issueorderReport
                 isu_qnty.Add(quant)
             Next
 
-            For x = 0 To tno_list.Count - 1
+            For x As Integer = 0 To tno_list.Count - 1
                 selct2 = "select quality,design,color,siz from sheetdetails where osno=@osno and tno=@tno"
                 cmd2 = New MySqlCommand(selct2, con)
                 cmd2.Parameters.AddWithValue("@osno", ord_list(y))
@@ -253,7 +253,7 @@ Partial Public Class issueorderReport
 
             Next
 
-            For x = 0 To tno_list.Count - 1
+            For x As Integer = 0 To tno_list.Count - 1
                 Try
                     ListView1.Items.Add(quality_list(x))
                     ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(design_list(x))

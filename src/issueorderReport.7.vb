@@ -532,4 +532,12 @@ Partial Public Class issueorderReport
 
         End If
     End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.Close()
+    End Sub
+
+    Private Sub cmbSlip_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbSlip.SelectedIndexChanged
+        loadAllRecord()
+    End Sub
 End Class

@@ -118,8 +118,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Close()
         End Sub
 
-        ' Paths in the program are written with "\"; off Windows they become "/".
+        ' Paths in the program are written with "\"; off Windows they become "/". Windows drops a
+        ' trailing dot from a file name ("x.xls." is "x.xls").
         Friend Shared Function MapPath(p As String) As String
+            p = p.TrimEnd("."c)
             If System.IO.Path.DirectorySeparatorChar <> "\"c Then Return p.Replace("\", "/")
             Return p
         End Function

@@ -1,4 +1,4 @@
 ' Placeholder until the real class comes into the build; delete this file then.
-Public Class Issueorder2
+Public Class setupmode
     Inherits Form
 End Class

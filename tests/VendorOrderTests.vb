@@ -1,0 +1,282 @@
+Imports System.IO
+
+''' <summary>Vendor (weaving) issue orders: Issueorder2, Issueorder, issueorderReport and the slip prints.</summary>
+Public Class VendorOrderTests
+    ' Order osno: 10 pieces of Q7 / D7 / colour, size 5x8 in feet, line tno 1 (bales 1-10); weaver W7.
+    Private Sub MakeOrder(osno As String, Optional colour As String = "Red")
+        Start()
+        For Each t In {"ordersheet", "sheetdetails", "issueorder", "isudetails", "isumasterrate", "isumatrate", "recieved", "orderoptions2"}
+            Sql("delete from " & t & " where osno=@p0", osno)
+        Next
+        Sql("insert into ordersheet (osno, dat, buyercode, totqnty, len, pono) values (@p0, '01/06/2026', 'B7', 10, 'F', 'PO7')", osno)
+        Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, tno, startbale, endbale, quality) values (@p0, '5x8', 'D7', 'Rect', @p1, 10, 1, '1', '10', 'Q7')", osno, colour)
+        Sql("delete from contractor where cid='W7'")
+        Sql("insert into contractor (cid, nam, street, city, mobile) values ('W7', 'Weaver Seven', 'Mill St', 'Bhadohi', '98')")
+    End Sub
+
+    ' Slip of 4 pieces (bales 1-4) of the order's line, issued to W7.
+    Private Sub MakeSlip(osno As String, slip As String, Optional unit As String = "F")
+        Sql("insert into issueorder values ('W7', @p0, '01/06/2026', 4, '1', @p1, @p2, '1', '4', '10/06/2026', '5x8', '5x8', 'Weaving', 0, 0)", osno, slip, unit)
+        Sql("insert into isudetails values ('W7', @p0, @p1, 'Q7', 'D7', 'Red', '1', '25', '2')", osno, slip)
+        Sql("insert into isumasterrate values ('W7', @p0, @p1, '25', '0', '2', 'Q7 ', 'D7', '5x8')", osno, slip)
+        Sql("update sheetdetails set isueqnty=4 where osno=@p0", osno)
+        Sql("update ordersheet set issueqnty=4 where osno=@p0", osno)
+    End Sub
+
+    Private Function OpenIssue(Optional f As Issueorder2 = Nothing) As Issueorder2
+        f = If(f, New Issueorder2)
+        f.Show()
+        f.txtId.SelectedItem = "W7"
+        Return f
+    End Function
+
+    Private Sub Pick(f As Issueorder2, osno As String, slip As String, qty As String)
+        f.txtSlipNo.Text = slip
+        f.txtordersheet.SelectedItem = osno
+        f.list.Items(0).Selected = True
+        f.txtqnt.Text = qty
+        Fire(f.txtqnt, "LostFocus")
+        f.txtrate.Text = "12.50"
+    End Sub
+
+    Private Sub Enter(c As Control)
+        Fire(c, "KeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub IssuesOrderLinesToAWeaverOnASlip()
+        MakeOrder("T7-A")
+        Sql("delete from issueorder where slipno='7701'")
+        Dim f = OpenIssue()
+        Pick(f, "T7-A", "7701", "3")
+        Assert.Equal("1-3", f.list.Items(0).SubItems(1).Text)
+        Fire(f.btnadd, "Click")
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Dim o = Sql("select id, quantity, tno, len, startbale, endbale, paymode, mapsiz, mapshad from issueorder where slipno='7701'")
+        Assert.Equal("W7|3|1|F|1|3|5x8|5x8|Weaving", String.Join("|", o.Rows(0).ItemArray))
+        Assert.Equal("12.50", Sql("select rate from isudetails where slipno='7701'").Rows(0)(0))
+        Assert.Equal(3.0, Sql("select isueqnty from sheetdetails where osno='T7-A'").Rows(0)(0))
+        Assert.Equal(3.0, Sql("select issueqnty from ordersheet where osno='T7-A'").Rows(0)(0))
+        Assert.Contains(Said, Function(s) s.Contains("Order Issued Successfully"))
+    End Sub
+
+    <Fact>
+    Public Sub IssueByColourCountsTheIssueOnEachLinesOwnOrder()
+        MakeOrder("T7-C", "Teal7")
+        Sql("delete from issueorder where slipno='7706'")
+        Dim f = OpenIssue()
+        f.CheckBox3.Checked = True
+        Pick(f, "Teal7", "7706", "2")
+        Fire(f.btnadd, "Click")
+        Assert.Equal("T7-C", f.List1.Items(0).SubItems(14).Text)
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Assert.Equal(2.0, Sql("select isueqnty from sheetdetails where osno='T7-C'").Rows(0)(0))
+        Assert.Equal("T7-C", Sql("select osno from issueorder where slipno='7706'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub GucchiRatesOfTheCheckedLinesAreSavedWithTheSlip()
+        MakeOrder("T7-G")
+        Sql("delete from isumatrate where slipno='7707'")
+        Sql("delete from materialsetting where quality='Q7'")
+        Sql("insert into materialsetting (quality, design, color, material, submaterial, quantity) values ('Q7', 'D7', 'Red', 'Wool', 'Wool 7s', 1)")
+        Dim f = OpenIssue()
+        Pick(f, "T7-G", "7707", "2")
+        f.list.Items(0).Checked = True
+        Fire(f.btnValidate, "Click")
+        Assert.Equal("Wool 7s", f.listGucchi.Items(0).Text)
+        f.listGucchi.Items(0).Selected = True
+        f.txtGucchiRate.Text = "5"
+        Fire(f.btnadd, "Click")
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Assert.Equal("Wool 7s|5", String.Join("|", Sql("select submaterial, rate from isumatrate where slipno='7707'").Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub SplitsPiecesOfASlipToASubJobOrder()
+        MakeOrder("T7-S")
+        Sql("delete from issueorder where slipno in ('7702', '770201')")
+        MakeSlip("T7-S", "7702")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7702"
+        Enter(f.txtSlipNo)
+        f.cbSubJobOrder.Checked = True
+        f.txtSubJobOrder.Text = "770201"
+        f.list.Items(0).Selected = True
+        f.txtqnt.Text = "1"
+        Fire(f.btnadd, "Click")
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Assert.Equal("1|1|1|5x8|Weaving", String.Join("|", Sql("select quantity, startbale, endbale, mapsiz, mapshad from issueorder where slipno='770201'").Rows(0).ItemArray))
+        Assert.Equal(3.0, Sql("select quantity from issueorder where slipno='7702'").Rows(0)(0))
+        Assert.Equal(1, Sql("select * from isudetails where slipno='770201'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub IssuesWithoutAnOrderSheet()
+        MakeOrder("T7-W")
+        Sql("delete from ordersheet where osno='T7-W'")
+        Sql("delete from sheetdetails where osno='T7-W'")
+        Dim f = CType(OpenIssue(New Issueorder), Issueorder)
+        Assert.True(f.Pnlissuorder.Visible)
+        f.txtordersheet.Text = "T7-W"
+        f.txtSlipNo.Text = "7705"
+        f.txtquality.Text = "Q7" : f.txtdesign.Text = "D7" : f.txtcolor.Text = "Red" : f.txtsize.Text = "5x8" : f.txtshape.Text = "Rect"
+        f.txtqunt.Text = "2" : f.txttno.Text = "1" : f.strtbal.Text = "11" : f.endbal.Text = "12"
+        Run(Sub() Fire(f.btnsav, "Click"), DialogResult.Yes)
+        Assert.Equal(2.0, Sql("select totqnty from ordersheet where osno='T7-W'").Rows(0)(0))
+        Assert.Equal(2.0, Sql("select isueqnty from sheetdetails where osno='T7-W'").Rows(0)(0))
+        Assert.Equal("W7|2|11|12|5x8|Weaving", String.Join("|", Sql("select id, quantity, startbale, endbale, paymode, mapshad from issueorder where osno='T7-W'").Rows(0).ItemArray))
+        Assert.Equal(1, Sql("select * from isumasterrate where osno='T7-W'").Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeletesAnIssuedLineOnlyWhileNothingIsReceived()
+        MakeOrder("T7-D")
+        MakeSlip("T7-D", "7704")
+        Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity) values ('W7', 'T7-D', '7704', '1', '10/06/2026', 1)")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7704"
+        Enter(f.txtSlipNo)
+        f.list.Items(0).Selected = True
+        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Fire(f.list, "DoubleClick")
+        Assert.True(f.Panel19.Visible)
+        Run(Sub() Fire(f.btnPdelete, "Click"), DialogResult.Yes)
+        Assert.Contains(Said, Function(s) s.Contains("Carpet Already Received"))
+        Assert.Equal(1, Sql("select * from issueorder where slipno='7704'").Rows.Count)
+        Sql("delete from recieved where osno='T7-D'")
+        Run(Sub() Fire(f.btnPdelete, "Click"), DialogResult.Yes)
+        Assert.Equal(0, Sql("select * from issueorder where slipno='7704'").Rows.Count)
+        Assert.Equal(0, Sql("select * from isudetails where slipno='7704'").Rows.Count)
+        Assert.Equal(0.0, Sql("select isueqnty from sheetdetails where osno='T7-D'").Rows(0)(0))
+        Assert.Equal(0.0, Sql("select issueqnty from ordersheet where osno='T7-D'").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    ' Piece-rated slip: the weaving rate is matched on the size too.
+    <Fact>
+    Public Sub PrintsTheJobSlipWithItsMaterialRequirement()
+        MakeOrder("T7-P")
+        Sql("delete from issueorder where slipno='7703'")
+        MakeSlip("T7-P", "7703", "P")
+        Sql("delete from materialsetting2 where quality='Q7'")
+        Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity, lentype, color, make_color, wastage) values ('Q7', 'D7', 'Wool', 'Wool 7s', 2, 'Sq.Yrd', 'Red', 'Red', 0.1)")
+        Dim f = OpenIssue()
+        Fire(f.btnPrint, "Click")
+        f.cmbchallan.Text = "7703"
+        Fire(f.Button12, "Click")
+        Dim p = My.Forms.frmVendorOrdersheetIssueOrder2
+        Dim rows = CType(p.repVendorOrderSheetBindingSource.DataSource, List(Of repVendorOrderSheet))
+        Assert.Equal("W7|Job Order No.: 7703|4|25", rows(0).PersonName.Split(" "c)(0) & "|" & rows(0).SlipNo & "|" & rows(0).IssueQuantity & "|" & rows(0).Rate)
+        Dim mats = CType(p.repMaterialRequirementBindingSource.DataSource, List(Of repMaterialRequirement))
+        Assert.Equal("Wool 7s", mats(0).SubMaterial)
+        Assert.Equal(1, CType(p.ReportViewer1.Controls("repVendorOrderSheet"), DataGridView).Rows.Count)
+        p.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub IssueOrderPrintFromTheMainWindowShowsTheSlip()
+        MakeOrder("T7-R")
+        Sql("delete from issueorder where slipno='7708'")
+        MakeSlip("T7-R", "7708")
+        prntt = 1
+        My.Forms.Issuorder_Prnt.Show()
+        prntt = 0
+        Dim f = My.Forms.Issuorder_Prnt
+        Assert.True(f.panelprint.Visible)
+        f.cmbchallan.Text = "7708"
+        f.chkprntdgn.Checked = True
+        Fire(f.Button12, "Click")
+        Dim d = Application.OpenForms.OfType(Of Form50).Single()
+        Dim g = CType(d.ReportViewer1.Controls(0), DataGridView)
+        Assert.Equal("D7|Q7|Red|5x8|4", String.Join("|", CType(g.Rows(0).DataBoundItem, DataRowView).Row.ItemArray))
+        d.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExcelJobSlipIsWritten()
+        MakeOrder("T7-X")
+        Sql("delete from issueorder where slipno='7709'")
+        MakeSlip("T7-X", "7709")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7709"
+        Dim before = Date.Now.AddSeconds(-1)
+        f.printfinIssueOrder()
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Dim file = New DirectoryInfo(dir).GetFiles(" Issuorder_report-_*").Where(Function(x) x.LastWriteTime >= before).Single()
+        Dim text = IO.File.ReadAllText(file.FullName)
+        Assert.Contains(" 7709", text)
+        Assert.Contains("Order No: T7-X", text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheContractorsWithTheMostProduction()
+        MakeOrder("T7-M")
+        Sql("delete from issueorder where slipno='7710'")
+        MakeSlip("T7-M", "7710")
+        Dim f = OpenIssue()
+        f.CheckBox6.Checked = True
+        Dim w7 = f.ListView1.Items.Cast(Of ListViewItem).Single(Function(x) x.Text = "W7")
+        Assert.True(CInt(w7.SubItems(1).Text) >= 4)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OpensTheFormsItNavigatesTo()
+        Start()
+        Dim f = OpenIssue()
+        Dim opened As New List(Of String)
+        Dim note As Action(Of Form) = Sub(d)
+                                          If d.GetType().Assembly Is GetType(Issueorder2).Assembly Then opened.Add(d.GetType().Name)
+                                          d.DialogResult = DialogResult.Yes
+                                      End Sub
+        Run(Sub() Fire(f.Button3, "Click"), , note)
+        Run(Sub() Fire(f.Button7, "Click"), , note)
+        Run(Sub() f.CheckBox9.Checked = True, , note)
+        Assert.Equal({"issueorderReport", "Issuematerial2", "Issueorder"}, opened.ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ContractorBalanceByWeaverOrderAndByOrderAlone()
+        MakeOrder("T7-B")
+        Sql("delete from issueorder where slipno in ('7711', '7712')")
+        MakeSlip("T7-B", "7711")
+        Sql("insert into issueorder values ('W7b', 'T7-B', '02/06/2026', 2, '1', '7712', 'F', '5', '6', '10/06/2026', '5x8', '5x8', 'Weaving', 0, 0)")
+        Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity, weight) values ('W7', 'T7-B', '7711', '1', '10/06/2026', 1, 8)")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W7"
+        f.txtOrder.Text = "T7-B"
+        Fire(f.Button3, "Click")
+        Dim row = Function(i As Integer) String.Join("|", f.list.Items(i).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+        Assert.Equal("T7-B|D7|Red|5x8|Q7|14.86|4|1|3|8|2.15", row(0))
+        f.txtId.Text = ""
+        Fire(f.Button3, "Click")
+        Assert.Equal("T7-B|D7|Red|5x8|Q7|22.30|6|1|5|8|2.15", row(0))
+        Assert.Equal("||||Total: |22.30|6|1|5|8|2.15", row(2))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ContractorBalancePrintsToExcel()
+        MakeOrder("T7-E")
+        Sql("delete from issueorder where slipno='7713'")
+        MakeSlip("T7-E", "7713")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W7"
+        f.txtOrder.Text = "T7-E"
+        Fire(f.Button3, "Click")
+        Dim before = Date.Now.AddSeconds(-1)
+        Fire(f.Button1, "Click")
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Dim file = New DirectoryInfo(dir).GetFiles("Issue _ Receive*").Where(Function(x) x.LastWriteTime >= before).Single()
+        Assert.Contains("T7-E" & vbTab & "D7" & vbTab & "Red" & vbTab & "5x8" & vbTab & "Q7", IO.File.ReadAllText(file.FullName))
+        f.Dispose()
+    End Sub
+End Class
