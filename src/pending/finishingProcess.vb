@@ -1,4 +1,4 @@
 ' Placeholder until the real class comes into the build; delete this file then.
-Public Class Form7
+Public Class finishingProcess
     Inherits Form
 End Class
