@@ -104,7 +104,7 @@ Public Class VendorOrderTests
         f.txtSubJobOrder.Text = "770201"
         f.list.Items(0).Selected = True
         f.txtqnt.Text = "1"
-        Fire(f.btnadd, "Click")
+        Run(Sub() Fire(f.btnadd, "Click"), DialogResult.Yes)
         Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
         Assert.Equal("1|1|1|5x8|Weaving", String.Join("|", Sql("select quantity, startbale, endbale, mapsiz, mapshad from issueorder where slipno='770201'").Rows(0).ItemArray))
         Assert.Equal(3.0, Sql("select quantity from issueorder where slipno='7702'").Rows(0)(0))
