@@ -37,7 +37,7 @@ CREATE TABLE IF NOT EXISTS buyerrate (
   length VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.3 (15 values; Invice.11 also reads 15-17, which do not exist)
+-- PakingList.3 (15 values; read back by PakingList.3 and Invice.11)
 CREATE TABLE IF NOT EXISTS buyertemplates (
   buyercode VARCHAR(255) NOT NULL DEFAULT '',
   exporter VARCHAR(1000) NOT NULL DEFAULT '',
@@ -150,7 +150,7 @@ CREATE TABLE IF NOT EXISTS contractor (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (DebitCreditMaterials missing)
+-- DebitCreditMaterials (slipno and challan = the issue slip, idtype = order no)
 CREATE TABLE IF NOT EXISTS creditmaterial (
   id VARCHAR(255) NOT NULL DEFAULT '',
   slipno VARCHAR(255) NOT NULL DEFAULT '',
@@ -716,7 +716,7 @@ CREATE TABLE IF NOT EXISTS finishingtype2 (
   tablename VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details2 finishing issue bill)
+-- Map_Details2 (Sale Item bill)
 CREATE TABLE IF NOT EXISTS finiss (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -740,7 +740,7 @@ CREATE TABLE IF NOT EXISTS finiss (
   adjustment VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details2)
+-- Map_Details2 (Finishing Bill)
 CREATE TABLE IF NOT EXISTS finiss2 (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1075,7 +1075,7 @@ CREATE TABLE IF NOT EXISTS knotrec (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS map (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -1085,7 +1085,7 @@ CREATE TABLE IF NOT EXISTS map (
   mapno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS mapissu (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1097,13 +1097,13 @@ CREATE TABLE IF NOT EXISTS mapissu (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issuematerial2.8 (9 values; the 4-value insert in Issuematerial2.6 does not fit)
+-- Issuematerial2.8 and .6 (9 values)
 CREATE TABLE IF NOT EXISTS mapno (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   slipno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1117,7 +1117,7 @@ CREATE TABLE IF NOT EXISTS mapno (
   UNIQUE KEY (mapno)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS maporder (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1129,13 +1129,13 @@ CREATE TABLE IF NOT EXISTS maporder (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS maprec (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1147,13 +1147,13 @@ CREATE TABLE IF NOT EXISTS maprec (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details missing)
+-- Map_Details
 CREATE TABLE IF NOT EXISTS mapretweav (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1165,7 +1165,7 @@ CREATE TABLE IF NOT EXISTS mapretweav (
   color VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
   pcs VARCHAR(255) NOT NULL DEFAULT '',
-  shape VARCHAR(255) NOT NULL DEFAULT '',
+  maptype VARCHAR(255) NOT NULL DEFAULT '',
   remarks VARCHAR(255) NOT NULL DEFAULT '',
   unit VARCHAR(255) NOT NULL DEFAULT '',
   ordno VARCHAR(255) NOT NULL DEFAULT ''
@@ -1447,7 +1447,7 @@ CREATE TABLE IF NOT EXISTS payments (
 -- material_ordr_agnst_req
 CREATE TABLE IF NOT EXISTS placematorder (
   odate VARCHAR(20) NOT NULL DEFAULT '',
-  slipno VARCHAR(255) NOT NULL DEFAULT '',
+  slipno INT NOT NULL DEFAULT 0,
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
   material VARCHAR(255) NOT NULL DEFAULT '',
@@ -1766,7 +1766,7 @@ CREATE TABLE IF NOT EXISTS users (
   type VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code (Map_Details2 weaving bill)
+-- Map_Details2 (Debit Note)
 CREATE TABLE IF NOT EXISTS wasrec (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',

@@ -19,9 +19,9 @@ Partial Public Class material_ordr_agnst_req
     ''' <summary>
     ''' These lists run in parallel, with one entry per tno of the selected order sheet.
     ''' </summary>
-    Dim tno_list, isu_qnty As List(Of String)
-    Dim quality_list, design_list, color_list, size_list, area_list As List(Of String)
-    Dim catgry As String
+    Dim tno_list As New List(Of String), isu_qnty As New List(Of String)
+    Dim quality_list As New List(Of String), design_list As New List(Of String), color_list As New List(Of String), size_list As New List(Of String), area_list As New List(Of String)
+    Dim catgry As Boolean
     Private Sub material_ordr_agnst_req_Load(ByVal sender As System.Object,
                                              ByVal e As System.EventArgs) Handles MyBase.Load
         ' The combos are filled first and the requirement panel is hidden before category and
@@ -48,8 +48,8 @@ Partial Public Class material_ordr_agnst_req
                 cmbmaterial.Items.Add(myreader.GetString(0))
                 cmbmaterial.AutoCompleteCustomSource.Add(myreader.GetString(0))
             Loop
-            cmbmaterial.Text = myreader.GetString(0)
             myreader.Close()
+            cmbmaterial.Text = cmbmaterial.Items(cmbmaterial.Items.Count - 1)
         Catch ex As Exception
 
         End Try
@@ -309,8 +309,7 @@ Partial Public Class material_ordr_agnst_req
             Next
 
         Next
-        ' catgry is converted to Boolean here. When it is true, Calculate2 builds the
-        ' requirement instead of Calculate.
+        ' When a category was picked, Calculate2 builds the requirement instead of Calculate.
         If catgry Then
             Call Calculate2()
         Else
@@ -360,10 +359,10 @@ Partial Public Class material_ordr_agnst_req
             ' RadioButton2 picks the materialsetting2 table instead of materialsetting, for
             ' both the colour match and the fallback without colour.
             If RadioButton2.Checked Then
-                str = "select * from materialsetting2 where quality=@quality and design=@design and color=@color"
+                str = "select *, categery from materialsetting2 where quality=@quality and design=@design and color=@color"
 
             Else
-                str = "select * from materialsetting where quality=@quality and design=@design and color=@color"
+                str = "select *, categery from materialsetting where quality=@quality and design=@design and color=@color"
             End If
             cmd = New MySql.Data.MySqlClient.MySqlCommand(str, con)
             cmd.Parameters.AddWithValue("@quality", ListView4.Items(i).Text)
@@ -382,8 +381,9 @@ Partial Public Class material_ordr_agnst_req
                 ' 0.25 × 48 = 12.000.
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
 
-                ' Column 11 of each setting row is collected in read order, and each total row
-                ' later takes its m_value from this list by position.
+                ' Column 11 (categery, named after the visible columns) of each setting row is
+                ' collected in read order, and each total row later takes its m_value from this
+                ' list by position.
                 m_list1.Add(myreader.GetValue(11))
                 flag = False
                 ' index is 0 only before the first key is stored. After that, a key is added
@@ -410,10 +410,10 @@ Partial Public Class material_ordr_agnst_req
                 myreader.Close()
                 flag1 = False
                 If RadioButton2.Checked Then
-                    str = "select * from materialsetting2 where quality=@quality and design=@design"
+                    str = "select *, categery from materialsetting2 where quality=@quality and design=@design"
 
                 Else
-                    str = "select * from materialsetting where quality=@quality and design=@design"
+                    str = "select *, categery from materialsetting where quality=@quality and design=@design"
                 End If
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(str, con)
                 cmd.Parameters.AddWithValue("@quality", ListView4.Items(i).Text)
@@ -424,6 +424,7 @@ Partial Public Class material_ordr_agnst_req
                     ListView3.Items.Add(myreader.GetValue(2))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(myreader.GetValue(3))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
+                    m_list1.Add(myreader.GetValue(11))
 
                     flag = False
                     If index = 0 Then
