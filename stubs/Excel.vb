@@ -120,8 +120,10 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' Paths in the program are written with "\"; off Windows they become "/".
         ' On a system with "/" paths, "\" becomes "/", and a folder or file not found as written is
-        ' matched without regard to case, as Windows does.
+        ' matched without regard to case, as Windows does. Windows drops a trailing dot from a file
+        ' name ("x.xls." is "x.xls").
         Friend Shared Function MapPath(p As String) As String
+            p = p.TrimEnd("."c)
             If System.IO.Path.DirectorySeparatorChar = "\"c Then Return p
             Dim parts() As String = p.Replace("\", "/").Split("/"c)
             Dim result As String = parts(0)
