@@ -381,7 +381,7 @@ Partial Public Class Issuematerial2
             sqllen = "select len from issueorder where osno=@osno and tno=@tno and slipno=@slipno and id=@id"
             strsql = New MySqlCommand(sqllen, con)
             strsql.Parameters.AddWithValue("@osno", orderfnd(k))
-            strsql.Parameters.AddWithValue("@tno", tno_list(i))
+            strsql.Parameters.AddWithValue("@tno", tno_list(0))
             strsql.Parameters.AddWithValue("@slipno", txtslipno.Text)
             strsql.Parameters.AddWithValue("@id", txtissueto.Text)
             Dim sqlrdr As MySqlDataReader

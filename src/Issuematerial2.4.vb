@@ -88,7 +88,7 @@ Partial Public Class Issuematerial2
         sql = "select len from issueorder where osno=@osno and tno=@tno and id=@id"
         cmd = New MySqlCommand(sql, con)
         cmd.Parameters.AddWithValue("@osno", txtordno.Text)
-        cmd.Parameters.AddWithValue("@tno", tno_list(i))
+        cmd.Parameters.AddWithValue("@tno", tno_list(0))
         cmd.Parameters.AddWithValue("@id", txtissueto.Text)
         reader = cmd.ExecuteReader
         reader.Read()

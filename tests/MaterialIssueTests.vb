@@ -73,6 +73,8 @@ Public Class MaterialIssueTests
         f.txtcolor.Text = "L10"
         Run(Sub() Fire(f.btnAdd, "Click"))
         Assert.Equal({"T10CAT|T10WOOL|48.000|L10|"}, Rows(f.ListView1save))
+        Fire(f.Button9, "Click")
+        Assert.Equal(1, f.ListView4.Items.Count)
         Run(Sub() Fire(f.btnissue, "Click"))
         Dim row = Sql("select id, osno, slipno, challan, material, submaterial, quantity, remarks from issuedmaterial where id='T10W'").Rows.Cast(Of DataRow).Single()
         Assert.Equal("T10W|T10-OS|T10S|" & gp & "|T10CAT|T10WOOL|48|L10", String.Join("|", row.ItemArray))
