@@ -157,7 +157,7 @@ Public Class Form76
         Dim str2 As String
         Dim rd, rd1, rd2 As MySqlDataReader
 
-        Dim discount As Integer
+        Dim discount As Decimal
         Dim price, amount, amt As Decimal
         paymentamount = 0
         balanceamount = 0
@@ -174,8 +174,7 @@ Public Class Form76
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(6)) 'qty
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(5)) 'unit
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(7)) 'price
-            ' Column 6 is held in discount, an Integer, so a fractional value is rounded before it
-            ' is multiplied by column 7.
+            ' Column 6 (quantity) is held in discount and multiplied by column 7.
             discount = rd.GetString(6)
             price = rd.GetString(7)
             ' A discount that cannot be read is treated as 0 for the line total.
@@ -332,13 +331,13 @@ Public Class Form76
         End If
 
         ' totalbalance is the invoice's purchase total, recomputed the same way as in
-        ' showoutstanding. Each sum is rounded to an Integer on assignment.
-        Dim totalbalance As Integer
+        ' showoutstanding, less the payments already made on it.
+        Dim totalbalance As Decimal
         totalbalance = 0
         Dim cmd, cmd1a As MySqlCommand
         Dim str, str1a As String
         Dim rd, rd1a As MySqlDataReader
-        Dim discount As Integer
+        Dim discount As Decimal
         Dim price, amount, amt As Decimal
         str = "Select * from miscpur where party=@party and invoice=@invoice"
         cmd = New MySqlCommand(str, con)
@@ -357,6 +356,15 @@ Public Class Form76
             totalbalance = totalbalance + amt
         End While
         rd.Close()
+        str1a = "Select * from miscpayment where name=@name and inno=@inno"
+        cmd1a = New MySqlCommand(str1a, con)
+        cmd1a.Parameters.AddWithValue("@name", partname.Text)
+        cmd1a.Parameters.AddWithValue("@inno", chno.Text)
+        rd1a = cmd1a.ExecuteReader
+        While rd1a.Read
+            totalbalance = totalbalance - rd1a.GetString(2)
+        End While
+        rd1a.Close()
         ' The amount text is converted to a number for this comparison, so non-numeric text throws
         ' here.
         If TextBox3.Text <= totalbalance Then

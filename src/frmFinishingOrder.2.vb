@@ -78,9 +78,9 @@ Partial Public Class frmFinishingOrder
         Dim cmd As New MySqlCommand(sqlstr, con)
         Dim dr As MySqlDataReader
         dr = cmd.ExecuteReader()
-        ' Only cmbFinId is cleared. If this runs again, cmbReceivedBy and both autocomplete
-        ' sources get the IDs a second time.
+        ' Refresh runs this again: both lists are cleared, the autocomplete sources keep old IDs.
         Me.cmbFinId.Items.Clear()
+        Me.cmbReceivedBy.Items.Clear()
         While dr.Read
             cmbFinId.Items.Add(dr.GetValue(0))
             Me.cmbReceivedBy.Items.Add(dr.GetValue(0))
@@ -117,9 +117,9 @@ Partial Public Class frmFinishingOrder
         Dim cmd As New MySqlCommand(sqlstr, con)
         Dim dr As MySqlDataReader
         dr = cmd.ExecuteReader()
-        ' Only cmbOrderSheet is cleared. If this runs again, cmbIPONo and both autocomplete
-        ' sources get the numbers a second time.
+        ' Refresh runs this again: both lists are cleared, the autocomplete sources keep old numbers.
         Me.cmbOrderSheet.Items.Clear()
+        Me.cmbIPONo.Items.Clear()
         While dr.Read
             Me.cmbOrderSheet.Items.Add(dr.GetValue(0))
             Me.cmbIPONo.Items.Add(dr.GetValue(0))

@@ -255,7 +255,7 @@ Partial Public Class frmFinishingOrder
         Me.txtPenalty.Text = 0
     End Sub
 
-    Private Sub lvOrderSheet_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvOrderSheet_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvOrderSheet.DoubleClick
         AddForIssue()
     End Sub
 
@@ -448,11 +448,11 @@ Partial Public Class frmFinishingOrder
     End Function
 
     ''' <summary>
-    ''' Same lookup as GetFinishingTableName, but against finishingtype and with the prefix
-    ''' "fRecieve".
+    ''' Same lookup as GetFinishingTableName (the process lists come from finishingtype2), with the
+    ''' prefix "fRecieve".
     ''' </summary>
     Function GetFinishingRecieveTableName(ByVal FinishingName As String) As String
-        Dim q As String = "select tablename from finishingtype where finishingname=@finishingname"
+        Dim q As String = "select tablename from finishingtype2 where finishingname=@finishingname"
         Dim cmd As New MySqlCommand(q, con)
         cmd.Parameters.AddWithValue("@finishingname", FinishingName)
         Dim a As String

@@ -610,4 +610,162 @@ Start:
 
 	End Sub
 
+	''' <summary>
+	''' Puts the next number in the box: the issue challan (txtChallanNo, Finishi table of the issue
+	''' process) or the receive slip (txtSlipNo, fRecieve table of the receive process).
+	''' </summary>
+	Public Sub max_chno(ByVal kind As ChallanOf)
+		Dim qry As String
+		If kind = ChallanOf.Issue Then
+			qry = "select max(challan+0) from " & GetFinishingTableName(lbFinishingProcess.Text)
+		Else
+			qry = "select max(slipno+0) from " & GetFinishingRecieveTableName(lbRFinishingProcess.Text)
+		End If
+		Dim cmd As New MySqlCommand(qry, TORVAVIK.components.con)
+		Dim n As Object = cmd.ExecuteScalar()
+		If IsDBNull(n) Then n = 0
+		If kind = ChallanOf.Issue Then
+			txtChallanNo.Text = n + 1
+		Else
+			txtSlipNo.Text = n + 1
+		End If
+	End Sub
+
+	Private Sub lbFinishingProcess_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbFinishingProcess.SelectedIndexChanged
+		max_chno(ChallanOf.Issue)
+		If cmbOrderSheet.Text <> "" Then LoadOrderSheetDetail()
+	End Sub
+
+	''' <summary>
+	''' Shows the lines of the issue challan in txtChallanNo, or of the receive slip in txtSlipNo,
+	''' as repOutwardChallan rows in the report viewer. Ordered quantity is the order line's;
+	''' the balance is what is still to issue (or to receive) on it in this process.
+	''' </summary>
+	Public Sub print_challan(ByVal kind As ChallanOf)
+		Dim process, tbl, qtycol, unit As String
+		' Positions in the table row of: number, date, osno, tno, id, size, quantity, remarks,
+		' party challan (Finishi: challan ... payment term; fRecieve: slipno ... challanno).
+		Dim c() As Integer
+		If kind = ChallanOf.Issue Then
+			process = lbFinishingProcess.Text
+			tbl = GetFinishingTableName(process)
+			qtycol = "isuqnty"
+			c = New Integer() {0, 5, 1, 2, 3, 7, 8, 10, 12}
+		Else
+			process = lbRFinishingProcess.Text
+			tbl = GetFinishingRecieveTableName(process)
+			qtycol = "qunatity"
+			c = New Integer() {0, 2, 3, 4, 8, 6, 5, 7, 1}
+		End If
+		Try
+			Dim t As New DataTable
+			Dim cmd As New MySqlCommand("select * from " & tbl & " where " & If(kind = ChallanOf.Issue, "challan", "slipno") & "=@no", TORVAVIK.components.con)
+			cmd.Parameters.AddWithValue("@no", If(kind = ChallanOf.Issue, txtChallanNo.Text, txtSlipNo.Text))
+			t.Load(cmd.ExecuteReader)
+			If t.Rows.Count = 0 Then
+				MsgBox("Challan not found!")
+				Exit Sub
+			End If
+			Dim rows As New List(Of repOutwardChallan)
+			For Each r As DataRow In t.Rows
+				Dim rep As New repOutwardChallan
+				rep.CompanyName = CompanyNam
+				rep.Address = CompanyAddress1
+				rep.OutwardChallanNo = r(c(0))
+				rep.ChallanDate = r(c(1))
+				rep.OutwardDate = r(c(1))
+				rep.IpoJobOrderNo = r(c(2))
+				rep.TNO = r(c(3))
+				rep.Size = r(c(5))
+				rep.DispatchQty = r(c(6))
+				rep.Remarks = r(c(7))
+				rep.PartyChallanNo = r(c(8))
+				rep.Process = process
+				cmd = New MySqlCommand("select nam from finisher where fid=@fid", TORVAVIK.components.con)
+				cmd.Parameters.AddWithValue("@fid", r(c(4)))
+				rep.DispatchTo = r(c(4)) & " " & cmd.ExecuteScalar()
+				Dim d As New DataTable
+				cmd = New MySqlCommand("select quality,design,color,quantity,(select sum(" & qtycol & ") from " & tbl & " where osno=@osno and tno=@tno) from sheetdetails where osno=@osno and tno=@tno", TORVAVIK.components.con)
+				cmd.Parameters.AddWithValue("@osno", r(c(2)))
+				cmd.Parameters.AddWithValue("@tno", r(c(3)))
+				d.Load(cmd.ExecuteReader)
+				If d.Rows.Count > 0 Then
+					rep.ItemNo = d.Rows(0)(0) & " " & d.Rows(0)(1)
+					rep.Color = d.Rows(0)(2)
+					rep.OrderQty = d.Rows(0)(3)
+					rep.BalanceQty = d.Rows(0)(3) - d.Rows(0)(4)
+				End If
+				' The issue row keeps its unit; a receive slip takes the unit shown on screen.
+				unit = If(kind = ChallanOf.Issue, r(4), cmbratein.Text)
+				rep.Len = unit
+				If calculateArea(rep.Size, unit) Then rep.Area = cAREA * rep.DispatchQty
+				rows.Add(rep)
+			Next
+			Dim f As New Form With {.Text = "Challan " & rows(0).OutwardChallanNo, .Size = New Size(1000, 500)}
+			Dim rv As New Microsoft.Reporting.WinForms.ReportViewer With {.Dock = DockStyle.Fill}
+			f.Controls.Add(rv)
+			rv.LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "repOutwardChallan", .Value = rows})
+			rv.RefreshReport()
+			f.ShowDialog()
+		Catch ex As Exception
+			MsgBox(ex.Message)
+		End Try
+	End Sub
+
+	Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+		print_challan(ChallanOf.Issue)
+	End Sub
+
+	Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+		print_challan(ChallanOf.Recieve)
+	End Sub
+
+	Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+		Dim f As New Finishingtype0
+		f.TypeTable = "finishingtype2"
+		f.ShowDialog()
+	End Sub
+
+	Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+		Dim f As New Finisher
+		f.ShowDialog()
+	End Sub
+
+	Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+		Dim f As New Finishing_Rate
+		f.ShowDialog()
+	End Sub
+
+	''' <summary>
+	''' Reloads the processes, order sheets and finishers (after Create Process / Create Id) and
+	''' empties both lists.
+	''' </summary>
+	Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+		ClearListView()
+		ClearTextFields()
+		frmFinishingOrder_Load(Nothing, Nothing)
+	End Sub
+
+	Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+		lod_data()
+	End Sub
+
+	''' <summary>
+	''' Receive side: the job (challan) numbers of the chosen IPO in the receive process.
+	''' </summary>
+	Private Sub cmbIPONo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbIPONo.SelectedIndexChanged
+		If lbRFinishingProcess.SelectedIndex <= -1 Then
+			MsgBox("Please select a finishing process!")
+			Exit Sub
+		End If
+		Dim cmd As New MySqlCommand("select distinct(challan) from " & GetFinishingTableName(lbRFinishingProcess.Text) & " where osno=@osno", TORVAVIK.components.con)
+		cmd.Parameters.AddWithValue("@osno", cmbIPONo.Text)
+		Dim rdr As MySqlDataReader = cmd.ExecuteReader
+		cmbChallan.Items.Clear()
+		While rdr.Read
+			cmbChallan.Items.Add(rdr.GetValue(0))
+		End While
+		rdr.Close()
+	End Sub
+
 End Class

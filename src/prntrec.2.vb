@@ -784,4 +784,16 @@ Partial Public Class prntrec
         f.ShowDialog()
         f.Focus()
     End Sub
+
+    Private Sub FinishingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FinishingToolStripMenuItem.Click
+        Dim f As New frmFinishingOrder
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub PersonsReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PersonsReportToolStripMenuItem.Click
+        Dim f As New Form76
+        f.ShowDialog()
+        f.Focus()
+    End Sub
 End Class

@@ -137,7 +137,8 @@ Public Class MainWindowTests
         Dlegr Material_Purchase_and_Issue_Report, OrderToolStripMenuItem Map_Details, ReceiveToolStripMenuItem1 Map_Details,
         PurchaseCarpetToolStripMenuItem Purchasecarpet, SellCarpetToolStripMenuItem PakingList,
         IssueOrderToolStripMenuItem issueorderReport, IssueMaterialToolStripMenuItem1 Material_report,
-        MaterialConsumptionToolStripMenuItem material_consumption, AllOrderToolStripMenuItem Allorder"
+        MaterialConsumptionToolStripMenuItem material_consumption, AllOrderToolStripMenuItem Allorder,
+        FinishingToolStripMenuItem frmFinishingOrder, PersonsReportToolStripMenuItem Form76"
 
     <Fact>
     Public Sub EveryMenuItemAndButtonOpensItsForm()
