@@ -166,7 +166,8 @@ Public Class FinishingOrderTests
         Sql("delete from finishedstock where quality='Q13B'")
         Sql("delete from purchase where quality='Q13B'")
         Sql("insert into finishedstock (baleno,quality,design,siz,instock) values('T13B1','Q13B','D13B','6x9',1),('T13B2','Q13B','D13B','6x9',0)")
-        Sql("insert into purchase (baleno,quality,design,siz,color,shape) values('T13B1','Q13B','D13B','6x9','GOLD',''),('T13B2','Q13B','D13B','6x9','GOLD','')")
+        Sql("insert into purchase values('OS13','01/04/2026','131',@p0,'T13SUP','Q13B','D13B','6x9','GOLD',10,'F',0,'','','0','26','1')", "T13B1")
+        Sql("insert into purchase values('OS13','01/04/2026','131',@p0,'T13SUP','Q13B','D13B','6x9','GOLD',10,'F',0,'','','0','26','1')", "T13B2")
         Dim f = Barcodes()
         f.CheckBox1.Checked = True
         f.cmbsz.Text = "6x9"
