@@ -795,6 +795,12 @@ Partial Public Class prntrec
         f.Focus()
     End Sub
 
+    Private Sub ReceiveToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ReceiveToolStripMenuItem2.Click
+        Dim f As New Bazar_Regester
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
     Private Sub PersonsReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PersonsReportToolStripMenuItem.Click
         Dim f As New Form76
         f.ShowDialog()

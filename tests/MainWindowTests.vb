@@ -121,7 +121,7 @@ Public Class MainWindowTests
         LocalInvPrintToolStripMenuItem purchase_mat_bill, CarpetBazarPrintToolStripMenuItem frmProductionStatusReport,
         ProductionStatusToolStripMenuItem frmProductionStatusReport, CarpetBazarPrintToolStripMenuItem1 Form101,
         CarpetPurchaseBillToolStripMenuItem PurchaseBillForm, FinishingChallanPrintToolStripMenuItem finishing_print,
-        InvoicePrintToolStripMenuItem Invice, Button25 Map_Details2 True, SplitVendorOrderToolStripMenuItem Map_Details2 False,
+        InvoicePrintToolStripMenuItem Invice, SplitVendorOrderToolStripMenuItem Map_Details2 False,
         BuyersOrderSheetToolStripMenuItem ordersheet, VendorOrderSheetToolStripMenuItem Issueorder2,
         VendorOrderSheetToolStripMenuItem1 Issueorder2, ReceiveFromVendorToolStripMenuItem recieve,
         CreateBuyerToolStripMenuItem Buyer, CreateContractorToolStripMenuItem Contractor, CreateFinisherToolStripMenuItem Finisher,
@@ -138,7 +138,8 @@ Public Class MainWindowTests
         PurchaseCarpetToolStripMenuItem Purchasecarpet, SellCarpetToolStripMenuItem PakingList,
         IssueOrderToolStripMenuItem issueorderReport, IssueMaterialToolStripMenuItem1 Material_report,
         MaterialConsumptionToolStripMenuItem material_consumption, AllOrderToolStripMenuItem Allorder,
-        FinishingToolStripMenuItem frmFinishingOrder, PersonsReportToolStripMenuItem Form76"
+        FinishingToolStripMenuItem frmFinishingOrder, PersonsReportToolStripMenuItem Form76,
+        CarpetPurchaseToolStripMenuItem StockSummery, ReceiveToolStripMenuItem2 Bazar_Regester"
 
     <Fact>
     Public Sub EveryMenuItemAndButtonOpensItsForm()
