@@ -125,7 +125,7 @@ Partial Public Class Issueorder2
                     ry.SerialNo = serial
                     ry.CompanyName = CompanyNam & " ; " & compgst & " ; " & compmail & " ; " & compmob
                     ry.CompanyAddress = CompanyAddress1
-                    ry.IssueQuality = dr.GetString(4) & " - " & dr2.GetString(2)
+                    ry.IssueQuality = dr.GetString(4) & " - " & dr.GetString(5)
                     ry.IssueDesign = dr2.GetString(1) & " - " & dr2.GetString(2)
                     ry.Color = dr.GetString(6)
                     ry.PersonName = cmbid.Text & " ; " & lbladrs.Text & " ; " & lblmob.Text

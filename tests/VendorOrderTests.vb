@@ -168,7 +168,7 @@ Public Class VendorOrderTests
         Fire(f.Button12, "Click")
         Dim p = My.Forms.frmVendorOrdersheetIssueOrder2
         Dim rows = CType(p.repVendorOrderSheetBindingSource.DataSource, List(Of repVendorOrderSheet))
-        Assert.Equal("W7|Job Order No.: 7703|4|25", rows(0).PersonName.Split(" "c)(0) & "|" & rows(0).SlipNo & "|" & rows(0).IssueQuantity & "|" & rows(0).Rate)
+        Assert.Equal("W7|Job Order No.: 7703|1 - 4|4|25", rows(0).PersonName.Split(" "c)(0) & "|" & rows(0).SlipNo & "|" & rows(0).IssueQuality & "|" & rows(0).IssueQuantity & "|" & rows(0).Rate)
         Dim mats = CType(p.repMaterialRequirementBindingSource.DataSource, List(Of repMaterialRequirement))
         Assert.Equal("Wool 7s", mats(0).SubMaterial)
         Assert.Equal(1, CType(p.ReportViewer1.Controls("repVendorOrderSheet"), DataGridView).Rows.Count)
