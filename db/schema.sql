@@ -278,7 +278,7 @@ CREATE TABLE IF NOT EXISTS finisher (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- finishingProcess.11 (col 1 is quality; finishingProcess.5 says qulty)
+-- finishingProcess.5, .11, .13
 CREATE TABLE IF NOT EXISTS finisherrate (
   fid VARCHAR(255) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',

@@ -11,10 +11,7 @@ Partial Public Class finishingProcess
 
 #Region "editing and updating record"
 
-    Private len2 As String
-    Private rate1 As Double
     Private lenoption As String
-    Private suboption As String
     ''' <summary>
     ''' The For Each leaves indedit holding the last selected index, and updateEdit later uses it to
     ''' find the row to update.
@@ -56,16 +53,13 @@ Partial Public Class finishingProcess
             txtlen2Edit.Text = listEdit.Items(indedit).SubItems(8).Text
             txtRate1Edit.Text = listEdit.Items(indedit).SubItems(9).Text
             txtRate2Edit.Text = listEdit.Items(indedit).SubItems(10).Text
-            txtremarksEdit.Text = listEdit.Items(indedit).SubItems(11).Text
+            txtremarksEdit.Text = listEdit.Items(indedit).SubItems(12).Text
             sendDateToDTP(listEdit.Items(indedit).SubItems(11).Text)
             datdueEdit.Value = New Date(strYEAR, strMONTH, strDATE)
         Next
     End Sub
 
     Private lenoptionec As String
-    Private rateec1 As Double
-    Private rateec2 As Double
-    Private lenec2 As String
     ''' <summary>
     ''' Only the branch taken writes these fields. The others keep what an earlier call left, and
     ''' updateEdit sends all of them. The check boxes are tested before rbSquireEdit, so ticked
@@ -133,7 +127,7 @@ Partial Public Class finishingProcess
         showedit()
     End Function
 
-    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         updateEdit()
     End Sub
 #End Region
@@ -342,7 +336,7 @@ Partial Public Class finishingProcess
 #End Region
 
 #Region "keydown issue"
-    Private Sub ComboBox1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ComboBox1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox1.KeyDown
         If e.KeyCode = Keys.Enter Then
             issue_fin()
         End If

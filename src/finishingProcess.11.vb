@@ -408,7 +408,7 @@ Partial Public Class finishingProcess
 
     End Function
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim as1 As String
         If RadioButton7.Checked = True Then
             fill_rate = Nothing
@@ -512,7 +512,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
 
         remove_list()
         ' Disabled after removal until another action turns it back on.

@@ -10,7 +10,7 @@ Partial Public Class finishingProcess
     Dim indexlistview1 As ListView.SelectedIndexCollection
     Dim indexlistview2 As ListView.SelectedIndexCollection
     Dim indexoflist, irec, totalrec_count, indexofreclist As Integer 'indexoflist used to identify the selected index item for removing item from the list
-    Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         Dim indexlist As Integer
         Dim img As String
         Dim index As ListView.SelectedIndexCollection = Me.ListView1.SelectedIndices
@@ -38,7 +38,7 @@ Partial Public Class finishingProcess
         End Try
     End Sub
 
-    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         Button13.Enabled = True
     End Sub
     Function remove_list() As Boolean
@@ -67,7 +67,7 @@ Partial Public Class finishingProcess
         Next
     End Function
 
-    Private Sub ComboBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ComboBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox2.KeyDown
         If e.KeyCode = Keys.Enter Then
             ComboBox1.Text = ""
             ' ComboBox1 is cleared before load_data runs.
@@ -77,7 +77,7 @@ Partial Public Class finishingProcess
         End If
     End Sub
 
-    Private Sub ComboBox2_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox2.Leave
         Try
             ComboBox2.Text = Trim(ComboBox2.Text).ToUpper
         Catch ex As Exception
@@ -125,7 +125,7 @@ Partial Public Class finishingProcess
 
     End Function
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
 
         ' Nothing is written unless TextBox4 has a value.
         If TextBox4.Text <> "" Then
@@ -168,7 +168,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         remove_rec_list()
         ' Stays disabled until a new selection in ListView2 enables it again.
         Button14.Enabled = False
@@ -331,7 +331,7 @@ Partial Public Class finishingProcess
 
     End Function
 
-    Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
         Button14.Enabled = True
     End Sub
 End Class

@@ -325,6 +325,8 @@ Partial Public Class finishingProcess
                     ListView1.Items(iissue).SubItems(11).Text = "finishedstock"
                 ElseIf listFin.Items(idclick).Text = "Temp Stock" Then
                     ListView1.Items(iissue).SubItems(11).Text = "tempstock"
+                ElseIf listFin.Items(idclick).Text = "Finishing Stock" Then
+                    ListView1.Items(iissue).SubItems(11).Text = "finishingstock"
                 End If
 
             Next

@@ -434,7 +434,7 @@ last:
     Private Sub gbLenSub_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gbLenSub.Enter
 
     End Sub
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim su As New Sizesetting
         su.ShowDialog()
         su.Focus()

@@ -14,7 +14,7 @@ Partial Public Class finishingProcess
     ''' stock, finishing, tempstock and packingdetail tables per carpet. Each statement runs on its
     ''' own with no transaction, so an exception mid-loop leaves earlier carpets already changed.
     ''' </summary>
-    Private Sub Button17_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button17.Click
         ' At least one action box must be ticked; the statement built later depends on it.
         If CheckBox3.Checked = False And CheckBox4.Checked = False And CheckBox5.Checked = False Then
             MsgBox("Please Cheked Chekbox For Receive or Delete Carpet .")
@@ -171,7 +171,7 @@ Partial Public Class finishingProcess
             If CheckBox4.Checked = True Then
                 str2 = "delete from " & tbl_nm & " where baleno=@baleno and instock=1"
             ElseIf CheckBox3.Checked = True Then
-                str2 = "update " & tbl_nm & " set instock=0,rdat=@rdat,penalty=@penalty,rate1=@rate1,len2=@len2,lenoption=@lenoption where baleno=@baleno and instock=1"
+                str2 = "update " & tbl_nm & " set instock=0,rdat=@rdat,penalty=@penalty,rate1=@rate1,len2=@len2,remarks=@remarks where baleno=@baleno and instock=1"
             ElseIf CheckBox5.Checked = True Then
                 str2 = "delete from " & tbl_nm & " where baleno=@baleno and instock=0"
             End If
@@ -185,7 +185,7 @@ Partial Public Class finishingProcess
                 cmd.Parameters.AddWithValue("@penalty", ListView2.Items(k).SubItems(12).Text)
                 cmd.Parameters.AddWithValue("@rate1", ListView2.Items(k).SubItems(10).Text)
                 cmd.Parameters.AddWithValue("@len2", ListView2.Items(k).SubItems(7).Text)
-                cmd.Parameters.AddWithValue("@lenoption", ListView2.Items(k).SubItems(8).Text)
+                cmd.Parameters.AddWithValue("@remarks", ListView2.Items(k).SubItems(8).Text)
             End If
             cmd.ExecuteNonQuery()
 
@@ -257,7 +257,7 @@ Partial Public Class finishingProcess
     ''' Writes the entered size, rates and length option into the last ListView1 row, looks up the
     ''' finishing rate and refreshes the area total.
     ''' </summary>
-    Private Sub cmblenopt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmblenopt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmblenopt.KeyDown
         Dim kk As Double
 
         If cmblenopt.Visible = True Then
@@ -331,7 +331,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         Dim pe As New FinishingBalance
         pe.ShowDialog()
         pe.Focus()
@@ -365,7 +365,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub TextBox4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyDown
         If e.KeyCode = Keys.Enter Then
             TextBox2.Focus()
         End If
@@ -374,7 +374,7 @@ Partial Public Class finishingProcess
     ''' <summary>
     ''' Only letters are blocked; digits, punctuation and control keys pass.
     ''' </summary>
-    Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
@@ -409,7 +409,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub TextBox3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox3.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtRate1.Focus()
         End If
@@ -418,7 +418,7 @@ Partial Public Class finishingProcess
     ''' <summary>
     ''' A size may contain only digits, X or x, a dot and backspace, e.g. 5x8 or 5.6X8.2.
     ''' </summary>
-    Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
         If e.KeyChar = "X" Or e.KeyChar = "x" Or e.KeyChar = "." Or IsNumeric(e.KeyChar) Or e.KeyChar = vbBack Then
             e.Handled = False
         Else
@@ -440,7 +440,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub Button12_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Button12_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Button12.KeyDown
         If e.KeyCode = Keys.Enter Then
             ComboBox1.Focus()
         End If

@@ -361,7 +361,7 @@ Partial Public Class finishingProcess
     ''' Picks a loader from which of order, type and item code are filled in. A finishing type is
     ''' always required. With no type, nothing is loaded.
     ''' </summary>
-    Private Sub Button30_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button30_Click(sender As System.Object, e As System.EventArgs) Handles Button30.Click
         trec = 0
         If cmbodrno.Text <> "" And cmbfntyp.Text <> "" And cmbid.Text = "" Then
             lod_by_odr_type()

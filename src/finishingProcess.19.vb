@@ -254,11 +254,11 @@ Partial Public Class finishingProcess
 
     End Function
 
-    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
         Me.Close()
     End Sub
 
-    Private Sub Button20_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button20_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
         prnt_details()
     End Sub
 
@@ -375,11 +375,11 @@ Partial Public Class finishingProcess
         End Try
 
     End Function
-    Private Sub Button33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button33.Click
         Panel17.Visible = False
     End Sub
 
-    Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button34.Click
         Dim f As New OrderIssRecReport
         f.ShowDialog()
         f.Focus()
@@ -403,13 +403,13 @@ Partial Public Class finishingProcess
     ''' Writes into subitem 10 of the last ListView1 row, so ListView1 must hold at least one row
     ''' with 11 or more subitems.
     ''' </summary>
-    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox6.SelectedIndexChanged
         Dim i As Integer = 0
         i = ListView1.Items.Count - 1
         ListView1.Items(i).SubItems(10).Text = ComboBox6.Text
     End Sub
 
-    Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button35.Click
         Dim f As New Finishingtype0()
         f.Show()
     End Sub

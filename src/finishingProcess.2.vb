@@ -252,6 +252,7 @@ Partial Public Class finishingProcess
             Dim cmd As New MySqlCommand(selQry, con)
             readerFin = cmd.ExecuteReader()
             While readerFin.Read()
+                Me.cmbFinId.Items.Add(readerFin.GetValue(0))
                 Me.cmbFinRec.Items.Add(readerFin.GetValue(0))
                 Me.cmbFinRec.AutoCompleteCustomSource.Add(readerFin.GetString(0))
                 Me.cmbFinEdit.Items().Add(readerFin.GetValue(0))

@@ -9,7 +9,6 @@ Partial Public Class finishingProcess
     Friend WithEvents Label31 As System.Windows.Forms.Label
 
     Dim index As ListView.SelectedIndexCollection
-    Dim tablName As String
     Private Sub listFin_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles listFin.MouseClick
 
         ' Selected stage rows are shown pink and all others white. Only a mouse click repaints

@@ -5,10 +5,7 @@ Partial Public Class finishingProcess
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
 
-    Dim fill_rate As Decimal
-    Dim rate_found As Boolean
     Dim bal As String
-    Dim fi_type As String
 
     'To Find balno.'
     Public Function ras() As Boolean

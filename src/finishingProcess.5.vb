@@ -203,7 +203,7 @@ Partial Public Class finishingProcess
                 If FinsrRat.Checked = False Then
                     q = "select * from finishingrate where qulty=@qulty and fintype=@fintype "
                 Else
-                    q = "select * from finisherrate where qulty=@qulty and fid=@fid and fintype=@fintype "
+                    q = "select * from finisherrate where quality=@qulty and fid=@fid and fintype=@fintype "
                 End If
                 Dim cmd_f As New MySqlCommand(q, CON)
                 cmd_f.Parameters.AddWithValue("@qulty", ListView1.Items(n - 1).SubItems(2).Text)
@@ -212,8 +212,9 @@ Partial Public Class finishingProcess
                 cmd_f.Parameters.AddWithValue("@fintype", If(fi_type, ""))
                 Dim rd_f As MySqlDataReader = cmd_f.ExecuteReader()
                 While rd_f.Read()
-                    ' If several rate rows match, the last one read wins.
-                    rt = rd_f.GetString(4)
+                    ' If several rate rows match, the last one read wins. The rate is column 4 of
+                    ' finishingrate and column 3 of finisherrate.
+                    rt = rd_f.GetString(If(FinsrRat.Checked, 3, 4))
                 End While
                 rd_f.Close()
                 ' Area is worked out again from the row's own size (column 6) and unit (column
@@ -397,12 +398,10 @@ Partial Public Class finishingProcess
                     Dim fr As MySqlCommand
                     Dim f1 As MySqlDataReader
                     Dim ss As String
-                    ' In this branch CheckBox2, rather than FinsrRat, picks between finisherrate
-                    ' and finishingrate.
-                    If CheckBox2.Checked = False Then
+                    If FinsrRat.Checked = False Then
                         ss = "select * from finishingrate where qulty=@qulty and fintype=@fintype "
                     Else
-                        ss = "select * from finisherrate where qulty=@qulty and fid=@fid and fintype=@fintype "
+                        ss = "select * from finisherrate where quality=@qulty and fid=@fid and fintype=@fintype "
                     End If
                     fr = New MySqlCommand(ss, CON)
                     fr.Parameters.AddWithValue("@qulty", ListView1.Items(n - 1).SubItems(2).Text)
@@ -410,7 +409,7 @@ Partial Public Class finishingProcess
                     fr.Parameters.AddWithValue("@fintype", If(fi_type, ""))
                     f1 = fr.ExecuteReader()
                     While f1.Read()
-                        rt = f1.GetString(4)
+                        rt = f1.GetString(If(FinsrRat.Checked, 3, 4))
                     End While
                     f1.Close()
                     calculateArea(ListView1.Items(n - 1).SubItems(6).Text, ListView1.Items(n - 1).SubItems(10).Text)

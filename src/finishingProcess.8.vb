@@ -4,7 +4,6 @@ Partial Public Class finishingProcess
     Inherits System.Windows.Forms.Form
 
     Dim finn_typ2 As String
-    Dim rate2 As Double
     Dim tableRec As String
     Dim indrec As Integer
     Dim indexrec As ListView.SelectedIndexCollection
@@ -14,9 +13,6 @@ Partial Public Class finishingProcess
     Dim indexissurec As ListView.SelectedIndexCollection
     Dim tableRecIsu As String
     Dim lenoptionRec As String
-    Dim raterec1 As Double
-    Dim raterec2 As Double
-    Dim lenrec2 As String
 
     Friend WithEvents ListView2 As System.Windows.Forms.ListView
 

@@ -324,7 +324,7 @@ Partial Public Class finishingProcess
     ''' Looks up the finisher by fid; columns 1, 2 and 9 feed the name, branch and contact labels.
     ''' The length group is shown even when no finisher is found.
     ''' </summary>
-    Private Sub cmbFinEdit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbFinEdit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbFinEdit.SelectedIndexChanged
         Dim dr2 As MySqlDataReader
         Dim sq2 As String = "select * from finisher where fid=@fid"
         Try
@@ -347,7 +347,7 @@ Partial Public Class finishingProcess
     ''' <summary>
     ''' Whole pricing needs only a single rate, so the length fields are hidden.
     ''' </summary>
-    Private Sub rbWholeEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbWholeEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbWholeEdit.CheckedChanged
         If rbWholeEdit.Checked = True Then
             lbrateEdit.Visible = True
             txtRate1Edit.Visible = True
@@ -363,7 +363,7 @@ Partial Public Class finishingProcess
     ''' <summary>
     ''' Running pricing shows both length fields and both rate fields.
     ''' </summary>
-    Private Sub rbRunningEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbRunningEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbRunningEdit.CheckedChanged
         If rbRunningEdit.Checked = True Then
             lbrateEdit.Visible = True
             txtRate1Edit.Visible = True
@@ -376,7 +376,7 @@ Partial Public Class finishingProcess
         End If
     End Sub
 
-    Private Sub rbSquireEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbSquireEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbSquireEdit.CheckedChanged
         If rbWholeEdit.Checked = True Then
             lbrateEdit.Visible = True
             txtRate1Edit.Visible = False
@@ -407,11 +407,11 @@ Partial Public Class finishingProcess
         Me.Close()
     End Sub
 
-    Private Sub btncloseEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btncloseEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncloseEdit.Click
         panelEdit.Visible = False
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Dim count As Integer
         Dim i As Integer = 0
         count = 0
@@ -458,7 +458,6 @@ Partial Public Class finishingProcess
                     listEdit.Items(a).SubItems.Add(dr5.GetValue(0))
                     listEdit.Items(a).SubItems.Add(dr5.GetValue(1))
                     listEdit.Items(a).SubItems.Add(dr5.GetValue(6))
-                    MsgBox(dr5.GetValue(7))
                     listEdit.Items(a).SubItems.Add(dr5.GetValue(7))
                     listEdit.Items(a).SubItems.Add(dr5.GetValue(8))
                     listEdit.Items(a).SubItems.Add(dr5.GetValue(9))

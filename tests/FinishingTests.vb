@@ -1,0 +1,205 @@
+Imports System.IO
+
+''' <summary>
+''' finishingProcess (main window "&amp;Finishing"): issue stock carpets to a finisher, receive
+''' them back, stock transfer, move between processes, and its reports and challan print.
+''' Rows use keys starting T12; types T12 WASH / T12 CLIP use the run-time tables finishing9 / 10.
+''' </summary>
+Public Class FinishingTests
+    Sub New()
+        Start()
+        For Each t In {"rawstock", "finishedstock", "tempstock", "finishing9", "finishing10"}
+            Sql("delete from " & t & " where baleno like 'T12%'")
+        Next
+        Sql("delete from finishingtype where finishingname like 'T12%'")
+        Sql("delete from finishingrate where fintype like 'T12%'")
+        Sql("delete from finisherrate where fid like 'T12%'")
+        Sql("delete from finisher where fid like 'T12%'")
+        Sql("insert into finishingtype values ('T12 WASH', '9'), ('T12 CLIP', '10')")
+        Sql("insert into finisher (fid, nam, street, city) values ('T12F', 'Washer', 'Mill Road', 'Bhadohi')")
+        Sql("insert into finishingrate values ('T12 WASH', 'T12Q', 'T12D', 'F', '10')")
+        Said.Clear()
+    End Sub
+
+    ''' <summary>A carpet in rawstock (unit F, size 5x8), in stock or not.</summary>
+    Sub Carpet(no As String, Optional instock As Integer = 1)
+        Sql("insert into rawstock values ('T12-O', @p0, 'T12Q', 'T12D', '5x8', 'RED', 'R', @p1, 'F', '', 'rem', '01/01/2026', '1')", no, instock)
+    End Sub
+
+    ''' <summary>A carpet issued to T12F under challan 7 (finishing9 = T12 WASH, rate 10, area 40).</summary>
+    Sub Issued(no As String, Optional table As String = "finishing9", Optional instock As Integer = 1)
+        Carpet(no, 0)
+        Sql("insert into " & table & " values ('T12-O', 'T12F', @p0, @p1, 'F', 'rem', '02/03/2026', 7, 'Whole Area', '---', '5x8', '40', '10', '0', '---', '0', '20/03/2026')", no, instock)
+    End Sub
+
+    Function Open() As finishingProcess
+        Dim f As New finishingProcess
+        f.Show()
+        Return f
+    End Function
+
+    Sub Pick(list As ListView, text As String)
+        list.Items.Cast(Of ListViewItem).First(Function(x) x.Text = text).Selected = True
+    End Sub
+
+    Sub Enter(box As Control, text As String)
+        box.Text = text
+        Fire(box, "KeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub IssueByCarpetNumberSavesTheChallanAndTakesCarpetsOutOfStock()
+        Carpet("T12-C1") : Carpet("T12-C2")
+        Dim challan = Val(Sql("select max(challan) from finishing9").Rows(0)(0).ToString()) + 1
+        Dim f = Open()
+        Pick(f.listIssue, "T12 WASH")
+        Assert.Equal(challan.ToString(), f.txtChallanNo.Text)
+        f.cmbFinId.Text = "T12F"
+        Enter(f.ComboBox1, "T12-C1")
+        Enter(f.ComboBox1, "T12-C2")
+        Assert.Equal(2, f.ListView1.Items.Count)
+        f.ListView1.Items(1).Selected = True
+        Fire(f.Button13, "Click")
+        Run(Sub() Fire(f.btnIssue, "Click"), DialogResult.Yes)
+        f.Close()
+        Dim r = Sql("select id, instock, challan, rate1, rdat, osno from finishing9 where baleno like 'T12%'")
+        Assert.Equal(1, r.Rows.Count)
+        Assert.Equal({"T12F", "1", challan.ToString(), "10", "---", "T12-O"}, r.Rows(0).ItemArray.Select(Function(x) x.ToString()))
+        Assert.Equal("0", Sql("select instock from rawstock where baleno='T12-C1'").Rows(0)(0).ToString())
+        Assert.Equal("1", Sql("select instock from rawstock where baleno='T12-C2'").Rows(0)(0).ToString())
+    End Sub
+
+    <Fact>
+    Public Sub IssueTakesTheFinishersOwnRateAndNeedsAType()
+        Carpet("T12-C1")
+        Sql("insert into finisherrate values ('T12F', 'T12Q', 'T12D', '12.5', 'F', 'T12 WASH')")
+        Dim f = Open()
+        f.cmbFinId.Text = "T12F"
+        Run(Sub() Enter(f.ComboBox1, "T12-C1"))
+        Assert.Equal(0, f.ListView1.Items.Count)
+        Assert.Contains("Please Select Finishing Type", Said.Last())
+        Pick(f.listIssue, "T12 WASH")
+        f.FinsrRat.Checked = True
+        Enter(f.ComboBox1, "T12-C1")
+        f.Close()
+        Assert.Equal("12.5", f.ListView1.Items(0).SubItems(8).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ReceiveByCarpetNumberClosesTheIssueAndPutsTheCarpetInTempStock()
+        Issued("T12-C3")
+        Dim f = Open()
+        f.TabControl1.SelectedIndex = 1
+        Pick(f.listFinRec, "T12 WASH")
+        Assert.Contains("T12-C3", f.listMainRec.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Enter(f.ComboBox2, "T12-C3")
+        f.TextBox4.Text = "5"
+        Fire(f.Button15, "Click")
+        Run(Sub() Fire(f.Button17, "Click"), DialogResult.Yes)
+        f.Close()
+        Dim r = Sql("select instock, rdat, penalty from finishing9 where baleno='T12-C3'").Rows(0)
+        Assert.Equal({"0", DateTime.Today.ToString("dd/MM/yyyy"), "5"}, r.ItemArray.Select(Function(x) x.ToString()))
+        Assert.Equal("1", Sql("select instock from tempstock where baleno='T12-C3'").Rows(0)(0).ToString())
+    End Sub
+
+    <Fact>
+    Public Sub ReturnDeletesTheIssueAndPutsTheCarpetBackInStock()
+        Issued("T12-C3")
+        Dim f = Open()
+        Pick(f.listFinRec, "T12 WASH")
+        f.CheckBox4.Checked = True
+        Enter(f.ComboBox2, "T12-C3")
+        Run(Sub() Fire(f.Button17, "Click"), DialogResult.Yes)
+        f.Close()
+        Assert.Equal(0, Sql("select * from finishing9 where baleno='T12-C3'").Rows.Count)
+        Assert.Contains("Returne", Said.Last())
+    End Sub
+
+    <Fact>
+    Public Sub StockTransferMovesCarpetsFromRawToFinishedStock()
+        Carpet("T12-C4")
+        Dim f = Open()
+        f.CheckBox2.Checked = True
+        Assert.True(f.btnSendToStock.Visible)
+        Pick(f.listFin, "Raw Stock")
+        Enter(f.ComboBox1, "T12-C4")
+        Fire(f.btnSendToStock, "Click")
+        Run(Sub() Fire(f.btnSend, "Click"), DialogResult.Yes)
+        f.Close()
+        Assert.Equal("0", Sql("select instock from rawstock where baleno='T12-C4'").Rows(0)(0).ToString())
+        Assert.Equal("1", Sql("select instock from finishedstock where baleno='T12-C4'").Rows(0)(0).ToString())
+    End Sub
+
+    <Fact>
+    Public Sub MoveToAnotherProcessCarriesTheIssueOver()
+        Issued("T12-C5")
+        Sql("insert into finishing10 (osno, id, baleno, instock, challan) values ('T12-O', 'T12F', 'T12-C5', 0, 3)")
+        Dim f = Open()
+        Pick(f.listFinRec, "T12 WASH")
+        f.listMainRec.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T12-C5").Checked = True
+        Fire(f.btnMoveTo, "Click")
+        f.cmbMoveTo.SelectedItem = "T12 CLIP"
+        Run(Sub() Fire(f.btnMove, "Click"))
+        f.Close()
+        Assert.Equal(0, Sql("select * from finishing9 where baleno='T12-C5'").Rows.Count)
+        Assert.Equal(1, Sql("select * from finishing10 where baleno='T12-C5' and instock=1 and challan=7").Rows.Count)
+    End Sub
+
+    Function All(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    ''' <summary>Opens a report from its button and returns its list after Show.</summary>
+    Function Report(button As Button, fill As Action(Of Form)) As String()
+        Dim rows As String() = Nothing
+        Run(Sub() Fire(button, "Click"), onDialog:=Sub(d)
+                                                        fill(d)
+                                                        Fire(All(d).OfType(Of Button).First(Function(b) b.Text = "&Show"), "Click")
+                                                        Dim lv = All(d).OfType(Of ListView).First()
+                                                        rows = lv.Items.Cast(Of ListViewItem).Select(Function(x) String.Join("|", x.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToArray()
+                                                        d.Close()
+                                                    End Sub)
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub ReportsShowTheIssuedAndReceivedCarpets()
+        Issued("T12-C6")
+        Issued("T12-C7", instock:=0)
+        Sql("update finishing9 set rdat='05/03/2026' where baleno='T12-C7'")
+        Dim f = Open()
+        Dim bal = Report(f.Button19, Sub(d) CType(d, FinishingBalance).cmbType.Text = "T12 WASH")
+        Assert.Contains("T12 WASH|T12F|T12-C6|T12-O|02/03/2026|7|20/03/2026|5x8", bal)
+        Assert.DoesNotContain(bal, Function(x) x.Contains("T12-C7"))
+        Dim ord = Report(f.Button34, Sub(d) CType(d, OrderIssRecReport).cmbOrder.Text = "T12-O")
+        Assert.Contains("T12 WASH|T12-C7|T12F|7|02/03/2026|5x8|40|05/03/2026|0|Received", ord)
+        Dim iss = Report(f.Button18, Sub(d)
+                                         Dim r = CType(d, iss_rec_report)
+                                         r.cmbType.Text = "T12 WASH"
+                                         r.Datfrom.Value = New Date(2026, 3, 1)
+                                         r.Datto.Value = New Date(2026, 3, 31)
+                                     End Sub)
+        Assert.Contains("T12-C7|T12-O|T12F|7|02/03/2026|05/03/2026|5x8|40|10|0|400.00", iss)
+        Dim po = Report(f.Button37, Sub(d) CType(d, Finishing_Report_PO_Wise).cmbOrder.Text = "T12-O")
+        Assert.Contains("T12 WASH|2|1|1", po)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ChallanPrintWritesTheChallanLines()
+        Issued("T12-C8")
+        Dim f = Open()
+        Fire(f.Button41, "Click")
+        f.cbFinishgType.SelectedItem = "T12 WASH"
+        f.cbFinisherId.SelectedItem = "T12F"
+        Assert.Contains("7", f.cbChallanNo.Items.Cast(Of String))
+        f.cbChallanNo.Text = "7"
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Dim before = Directory.GetFiles(dir, "finishing_challan_7_*")
+        Fire(f.Button40, "Click")
+        f.Close()
+        Dim written = Directory.GetFiles(dir, "finishing_challan_7_*").Except(before).Single()
+        Dim text = File.ReadAllText(written)
+        Assert.Contains("1" & vbTab & "T12-C8" & vbTab & "T12-O" & vbTab & "T12Q" & vbTab & "T12D" & vbTab & "RED" & vbTab & "5x8" & vbTab & "40" & vbTab & "10" & vbTab & "400.00", text)
+    End Sub
+End Class
