@@ -190,15 +190,15 @@ Partial Public Class finishingProcess
             cmd.ExecuteNonQuery()
 
 
-            ' On return or delete the carpet is put back in stock. rawstock is tried only when the
-            ' tempstock update throws, not when it matches zero rows.
+            ' On return or delete the carpet is put back in stock: tempstock, or rawstock when the
+            ' tempstock update fails or, on return, finds no row.
             If CheckBox3.Checked = False Then
                 Try
                     Dim sj As Object = "update tempstock set instock = 1  where baleno=@baleno and instock = 0 and osno =@osno"
                     Dim dese As New MySqlCommand(sj, con)
                     dese.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
                     dese.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
-                    Call dese.ExecuteNonQuery()
+                    If dese.ExecuteNonQuery() = 0 And CheckBox4.Checked = True Then Throw New Exception("not in tempstock")
                 Catch ex As Exception
                     Dim sj As Object = "update rawstock set instock = 1  where baleno=@baleno and instock = 0 and osno =@osno"
                     Dim dese As New MySqlCommand(sj, con)

@@ -38,6 +38,15 @@ Public Class FinishingTests
         Return f
     End Function
 
+    ''' <summary>The Recieve tab with T12 WASH picked and finisher T12F's name chosen.</summary>
+    Function OpenReceive() As finishingProcess
+        Dim f = Open()
+        f.TabControl1.SelectedIndex = 1
+        Pick(f.listFinRec, "T12 WASH")
+        f.cmbFinRec.Text = "Washer"
+        Return f
+    End Function
+
     Sub Pick(list As ListView, text As String)
         list.Items.Cast(Of ListViewItem).First(Function(x) x.Text = text).Selected = True
     End Sub
@@ -70,27 +79,25 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
-    Public Sub IssueTakesTheFinishersOwnRateAndNeedsAType()
+    Public Sub IssueNeedsATypeAndTakesACarpetOnce()
         Carpet("T12-C1")
-        Sql("insert into finisherrate values ('T12F', 'T12Q', 'T12D', '12.5', 'F', 'T12 WASH')")
         Dim f = Open()
         f.cmbFinId.Text = "T12F"
         Run(Sub() Enter(f.ComboBox1, "T12-C1"))
         Assert.Equal(0, f.ListView1.Items.Count)
         Assert.Contains("Please Select Finishing Type", Said.Last())
         Pick(f.listIssue, "T12 WASH")
-        f.FinsrRat.Checked = True
         Enter(f.ComboBox1, "T12-C1")
+        Run(Sub() Enter(f.ComboBox1, "T12-C1"))
         f.Close()
-        Assert.Equal("12.5", f.ListView1.Items(0).SubItems(8).Text)
+        Assert.Equal(1, f.ListView1.Items.Count)
+        Assert.Contains("This Carpet already selected", Said.Last())
     End Sub
 
     <Fact>
     Public Sub ReceiveByCarpetNumberClosesTheIssueAndPutsTheCarpetInTempStock()
         Issued("T12-C3")
-        Dim f = Open()
-        f.TabControl1.SelectedIndex = 1
-        Pick(f.listFinRec, "T12 WASH")
+        Dim f = OpenReceive()
         Assert.Contains("T12-C3", f.listMainRec.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
         Enter(f.ComboBox2, "T12-C3")
         f.TextBox4.Text = "5"
@@ -105,13 +112,13 @@ Public Class FinishingTests
     <Fact>
     Public Sub ReturnDeletesTheIssueAndPutsTheCarpetBackInStock()
         Issued("T12-C3")
-        Dim f = Open()
-        Pick(f.listFinRec, "T12 WASH")
+        Dim f = OpenReceive()
         f.CheckBox4.Checked = True
         Enter(f.ComboBox2, "T12-C3")
         Run(Sub() Fire(f.Button17, "Click"), DialogResult.Yes)
         f.Close()
         Assert.Equal(0, Sql("select * from finishing9 where baleno='T12-C3'").Rows.Count)
+        Assert.Equal("1", Sql("select instock from rawstock where baleno='T12-C3'").Rows(0)(0).ToString())
         Assert.Contains("Returne", Said.Last())
     End Sub
 
@@ -134,8 +141,7 @@ Public Class FinishingTests
     Public Sub MoveToAnotherProcessCarriesTheIssueOver()
         Issued("T12-C5")
         Sql("insert into finishing10 (osno, id, baleno, instock, challan) values ('T12-O', 'T12F', 'T12-C5', 0, 3)")
-        Dim f = Open()
-        Pick(f.listFinRec, "T12 WASH")
+        Dim f = OpenReceive()
         f.listMainRec.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T12-C5").Checked = True
         Fire(f.btnMoveTo, "Click")
         f.cmbMoveTo.SelectedItem = "T12 CLIP"
@@ -186,6 +192,25 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
+    Public Sub ReportTabListsTheIssuesOfATypeAndPrintsThem()
+        Issued("T12-C9")
+        Dim f = Open()
+        f.TabControl1.SelectedIndex = 2
+        f.cmbfntyp.Text = "T12 WASH"
+        f.Datfrom.Value = New Date(2026, 3, 1)
+        f.Datto.Value = New Date(2026, 3, 31)
+        Fire(f.Button30, "Click")
+        Dim row = f.ListView3.Items.Cast(Of ListViewItem).Single(Function(x) x.SubItems(1).Text = "T12-C9")
+        Assert.Equal("02/03/2026|T12-C9|T12Q|T12D|RED|5x8", String.Join("|", row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(6).Select(Function(x) x.Text)))
+        Dim before = Directory.GetFiles(XlReport, "fin_details_*")
+        Run(Sub() Fire(f.Button20, "Click"))
+        f.Close()
+        Assert.Contains("T12-C9", File.ReadAllText(Directory.GetFiles(XlReport, "fin_details_*").Except(before).Single()))
+    End Sub
+
+    ReadOnly XlReport As String = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+
+    <Fact>
     Public Sub ChallanPrintWritesTheChallanLines()
         Issued("T12-C8")
         Dim f = Open()
@@ -193,13 +218,16 @@ Public Class FinishingTests
         f.cbFinishgType.SelectedItem = "T12 WASH"
         f.cbFinisherId.SelectedItem = "T12F"
         Assert.Contains("7", f.cbChallanNo.Items.Cast(Of String))
-        f.cbChallanNo.Text = "7"
-        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
-        Dim before = Directory.GetFiles(dir, "finishing_challan_7_*")
-        Fire(f.Button40, "Click")
         f.Close()
-        Dim written = Directory.GetFiles(dir, "finishing_challan_7_*").Except(before).Single()
-        Dim text = File.ReadAllText(written)
+        Fire(My.Forms.prntrec.FinishingChallanPrintToolStripMenuItem, "Click")
+        Dim p = My.Forms.finishing_print
+        p.cmbType.SelectedItem = "T12 WASH"
+        p.cmbId.SelectedItem = "T12F"
+        p.cmbChallan.SelectedItem = "7"
+        Dim before = Directory.GetFiles(XlReport, "finishing_challan_7_*")
+        Run(Sub() Fire(p.btnPrint, "Click"))
+        p.Close()
+        Dim text = File.ReadAllText(Directory.GetFiles(XlReport, "finishing_challan_7_*").Except(before).Single())
         Assert.Contains("1" & vbTab & "T12-C8" & vbTab & "T12-O" & vbTab & "T12Q" & vbTab & "T12D" & vbTab & "RED" & vbTab & "5x8" & vbTab & "40" & vbTab & "10" & vbTab & "400.00", text)
     End Sub
 End Class
