@@ -988,7 +988,7 @@ CREATE TABLE IF NOT EXISTS issuedmaterial (
   PRIMARY KEY (sno)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4.saveData, recieve.12 (15 values; the 11-value inserts in Issueorder2.3/.13 do not fit)
+-- Issueorder2.4.saveData, .3 (sub job), .13 (without order sheet), recieve.12 (15 values)
 CREATE TABLE IF NOT EXISTS issueorder (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1036,7 +1036,7 @@ CREATE TABLE IF NOT EXISTS isudetails (
   knots VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4/.3/.13, recieve.12 (col 8 is siz; Issueorder2.8/.9 say size)
+-- Issueorder2.4/.3/.13, recieve.12 (col 8 is siz)
 CREATE TABLE IF NOT EXISTS isumasterrate (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
