@@ -819,6 +819,7 @@ Partial Public Class Issueorder2
             List1.Columns.Add(h, 80)
         Next
         panelprint.Visible = False
+        listGuchhiHidden.Visible = False
         loadAll()
         LoadOrders()
         Dim cmdid As New MySqlCommand("select distinct(cid) from contractor order by cid", con)
