@@ -141,9 +141,10 @@ Partial Public Class Issueorder2
 
 
         Dim strPic As String = qual + "_" + desg + "_" + sz
-        ' If no picture file exists, the previous image stays shown.
+        ' If no picture file exists, the previous image stays shown. The file is read through the
+        ' file system (not handed to the image library by name), so its path works on any system.
         Try
-            PictureBox2.Image = Image.FromFile(GetImageDir() + strPic + ".img")
+            PictureBox2.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GetImageDir() + strPic + ".img")))
         Catch ex As Exception
         End Try
 

@@ -61,6 +61,20 @@ Public Class VendorOrderTests
     End Sub
 
     <Fact>
+    Public Sub DoubleClickShowsTheCarpetPicture()
+        MakeOrder("T7-P")
+        Dim f = OpenIssue()
+        Pick(f, "T7-P", "7709", "1")
+        Dim png As New MemoryStream
+        Dim b As New Drawing.Bitmap(3, 2)
+        b.Save(png, Drawing.Imaging.ImageFormat.Png)
+        File.WriteAllBytes(GetImageDir() & "Q7_D7_" & f.list.Items(0).SubItems(5).Text & ".img", png.ToArray())
+        Fire(f.list, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+        Assert.Equal(3, f.PictureBox2.Image.Width)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub IssueByColourCountsTheIssueOnEachLinesOwnOrder()
         MakeOrder("T7-C", "Teal7")
         Sql("delete from issueorder where slipno='7706'")
