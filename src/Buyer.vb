@@ -61,6 +61,8 @@ Public Class Buyer
 
             MsgBox("Record saved sucessfully", MsgBoxStyle.Information, "Saved")
             ListView1.Items.Clear()
+            i = 0
+            s = 0
             clear()
             btnattechimages.Focus()
 
@@ -100,7 +102,8 @@ Public Class Buyer
         Try
             ListView1.Items.Add(txtquality.Text)
             ' Items(i) must be the row just added, so i has to equal Items.Count before the Add.
-            ' btnremove, btnremoveall and Data_listRate keep i in step with the list.
+            ' btnremove, btnremoveall, Data_listRate, add_data and Delete_data keep i in step
+            ' with the list.
             ListView1.Items(i).SubItems.Add(txtdesign.Text)
             ' The rate is kept as text with two decimals, so "12.5" becomes "12.50".
             ' Convert.ToDecimal parses with the current culture.
@@ -514,6 +517,8 @@ Public Class Buyer
             btnattechimages.Focus()
             clear()
             ListView1.Items.Clear()
+            i = 0
+            s = 0
 
         Catch ex As Exception
             MsgBox("Error while delete record", MsgBoxStyle.Information, "Error")

@@ -48,7 +48,7 @@ Module components
     Public Buyer_OSNO As String
     Public Tot_pcs As Integer
     Public size_setting As String
-    Public lognam As String
+    Public lognam As String = ""
     Public user As String
     Public pwd As String
     Public Contractor_Id As String

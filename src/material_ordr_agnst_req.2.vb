@@ -488,7 +488,7 @@ Partial Public Class material_ordr_agnst_req
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("")
             Dim placed_qnty As New Decimal
             Try
-                Dim str5 As String = "select sum(qunatity) from placematorder where material=@material and submaterial=@submaterial and osno=@osno"
+                Dim str5 As String = "select sum(qunatity) from placematorder where categery=@material and material=@submaterial and osno=@osno"
                 Dim cmd1 As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(str5, con)
                 cmd1.Parameters.AddWithValue("@material", c_qnty)
                 cmd1.Parameters.AddWithValue("@submaterial", m_qnty)

@@ -178,8 +178,8 @@ Partial Public Class material_ordr_agnst_req
             Try
                 Dim str5 As String
                 ' Quantity already ordered against this order number for the same material and
-                ' submaterial.
-                str5 = "select sum(qunatity) from placematorder where material=@material and submaterial=@submaterial and osno=@osno"
+                ' submaterial, which an order line keeps as its category and material.
+                str5 = "select sum(qunatity) from placematorder where categery=@material and material=@submaterial and osno=@osno"
                 Dim str6 As New MySqlCommand(str5, con)
                 str6.Parameters.AddWithValue("@material", marr)
                 str6.Parameters.AddWithValue("@submaterial", farr)

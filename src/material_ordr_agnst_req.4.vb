@@ -21,17 +21,16 @@ Partial Public Class material_ordr_agnst_req
 
             txtqnty.Text = ""
             If cmbcatgry.Text = "" Then
-                ' A category the user has already chosen is kept. The row's column 4 is used only
+                ' A category the user has already chosen is kept. The row's column 1 is used only
                 ' when the box is empty.
-                cmbcatgry.Text = ListView2.Items(k).SubItems.Item(4).Text
+                cmbcatgry.Text = ListView2.Items(k).SubItems.Item(1).Text
             End If
-            ' Row columns used here are 0 quantity, 1 material and 2 code. They feed lod_ratGst as
-            ' submaterial and code.
+            ' Row columns used here are 0 quantity, 1 material (the category) and 2 sub material
+            ' (the item), as the material settings hold them. Choosing the item fills its codes
+            ' and picks the first; lod_ratGst then reads category, item and code.
             txtqnty.Text = ListView2.Items(k).SubItems.Item(0).Text
 
-            cmbmaterial.Text = ListView2.Items(k).SubItems.Item(1).Text
-
-            cmbsubmat.Text = ListView2.Items(k).SubItems.Item(2).Text
+            cmbmaterial.Text = ListView2.Items(k).SubItems.Item(2).Text
             Try
                 lod_ratGst()
             Catch ex As Exception

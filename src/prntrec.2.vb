@@ -806,4 +806,58 @@ Partial Public Class prntrec
         f.ShowDialog()
         f.Focus()
     End Sub
+
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Dim f As New dataentry
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub CompleteOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompleteOrderToolStripMenuItem.Click
+        Dim f As New Order_Tally
+        f.ShowDialog()
+        f.Focus()
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        MsgBox(Label2.Text, MsgBoxStyle.Information, Me.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the database server; a blank answer or Cancel leaves the connection as it is.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click, ApplicationSettingToolStripMenuItem.Click
+        Dim adrs As String = InputBox("Server Address", Me.Text, ServerAddress)
+        If adrs = "" Then Exit Sub
+        ServerAddress = adrs
+        ConnectToDatabase()
+        ComboBox1_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Switches to the company whose name is typed (one of CompanyNameList), as ConnectToDatabase2
+    ''' sets the default one; an unknown name or Cancel leaves the company as it is.
+    ''' </summary>
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click, CompanyOptionsToolStripMenuItem.Click
+        Dim k As Integer = CompanyNameList.IndexOf(LCase(InputBox("Company Name" & vbCrLf & String.Join(vbCrLf, CompanyNameList), Me.Text, CompanyNam)))
+        If k = -1 Then Exit Sub
+        isdefault = IsDefaultList(k)
+        CompanyID = CompanyIDList(k)
+        Dim cmd As New MySqlCommand("select * from company where id=@id", mysqlcon)
+        cmd.Parameters.AddWithValue("@id", CompanyID)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            CompanyNam = dr.GetValue(0)
+            CompanyAddress1 = dr.GetValue(1)
+            CompanyYear = dr.GetValue(11)
+            compmob = dr("mobile")
+            compmail = dr("email")
+            compgst = dr("gstno")
+        End While
+        dr.Close()
+        ' When the company's database is missing, SetCompanyDbData2 shows its message and con stays
+        ' closed, so the lists are reloaded only on an open connection.
+        SetCompanyDbData2()
+        If con.State = ConnectionState.Open Then ComboBox1_SelectedIndexChanged(sender, e)
+    End Sub
 End Class

@@ -139,7 +139,8 @@ Public Class MainWindowTests
         IssueOrderToolStripMenuItem issueorderReport, IssueMaterialToolStripMenuItem1 Material_report,
         MaterialConsumptionToolStripMenuItem material_consumption, AllOrderToolStripMenuItem Allorder,
         FinishingToolStripMenuItem frmFinishingOrder, PersonsReportToolStripMenuItem Form76,
-        CarpetPurchaseToolStripMenuItem StockSummery, ReceiveToolStripMenuItem2 Bazar_Regester"
+        CarpetPurchaseToolStripMenuItem StockSummery, ReceiveToolStripMenuItem2 Bazar_Regester,
+        CompleteOrderToolStripMenuItem Order_Tally"
 
     <Fact>
     Public Sub EveryMenuItemAndButtonOpensItsForm()
@@ -162,6 +163,68 @@ Public Class MainWindowTests
             If opened IsNot Nothing AndAlso Not opened.IsDisposed Then Run(Sub() opened.Close())
         Next
         Assert.Empty(wrong)
+        main.Dispose()
+    End Sub
+
+    ' Answers an InputBox: types the text and presses OK.
+    Private Function Answer(text As String) As Action(Of Form)
+        Return Sub(d)
+                   d.Controls.OfType(Of TextBox).Single().Text = text
+                   CType(d.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub ConfigurationReconnectsToTheServerGiven()
+        Dim f = MainWindowWithOrders("T3B")
+        f.ListView1.Items.Clear()
+        Run(Sub() Fire(f.Button3, "Click"), onDialog:=Answer("127.0.0.1"))
+        Assert.Equal("127.0.0.1|Open", con.DataSource & "|" & con.State.ToString())
+        Assert.Contains("T3B|T3-1|01/03/2026|10|4|6|F|30/04/2026", Rows(f.ListView1))
+        ConnectToDatabase2()
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CompanyOptionSwitchesToTheCompanysOwnDatabase()
+        Start()
+        Sql("delete from mysql.company where name='T20 Branch'")
+        Sql("insert into mysql.company (name, address, year) values ('T20 Branch', 'Mill Road', '2030-31')")
+        Dim db As String = "carpet_" & Sql("select id from mysql.company where name='T20 Branch'").Rows(0)(0)
+        Sql("create database " & db)
+        For Each t In {"ordersheet", "sheetdetails", "finishedstock"}
+            Sql("create table " & db & "." & t & " like carpet." & t)
+        Next
+        Sql("insert into " & db & ".ordersheet (osno, dat, buyercode, totqnty, issueqnty, len, dd) values ('T20-1','01/03/2026','T20B',8,2,'F','30/04/2026')")
+        ConnectToDatabase2()
+        Dim main = My.Forms.prntrec ' the window whose header SetCompanyName writes
+        Try
+            Run(Sub() Fire(main.CompanyOptionsToolStripMenuItem, "Click"), onDialog:=Answer("T20 Branch"))
+            Assert.Equal("N " & db, isdefault & " carpet_" & CompanyID)
+            Assert.Equal("T20 Branch|Mill Road|2030-31", main.lblCompanyName.Text & "|" & main.lblCompanyAddress.Text & "|" & main.lblyear.Text)
+            Assert.Equal("T20B|T20-1|01/03/2026|8|2|6|F|30/04/2026", Rows(main.ListView1)(0))
+        Finally
+            Sql("drop database " & db)
+            Sql("delete from mysql.company where name='T20 Branch'")
+            ConnectToDatabase2()
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DataEntryOpensTheCostingSheet()
+        Start()
+        Dim main As New prntrec
+        Dim costing As Form = Nothing
+        Run(Sub() Fire(main.Button6, "Click"), onDialog:=
+            Sub(d)
+                If TypeOf d Is dataentry Then Run(Sub() Fire(DirectCast(d, dataentry).Button2, "Click"), onDialog:=Sub(c)
+                                                                                                        costing = c
+                                                                                                        c.Close()
+                                                                                                    End Sub)
+                d.Close()
+            End Sub)
+        Assert.IsType(Of Ind_Orderdetail)(costing)
         main.Dispose()
     End Sub
 End Class

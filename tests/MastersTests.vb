@@ -54,8 +54,8 @@ Public Class MastersTests
 
     <Fact>
     Public Sub CreateBuyerSavesTheBuyerWithItsRateList()
-        Sql("delete from buyer where bcode='TM-B1'")
-        Sql("delete from buyerrate where bcode='TM-B1'")
+        Sql("delete from buyer where bcode in ('TM-B1','TM-B5')")
+        Sql("delete from buyerrate where bcode in ('TM-B1','TM-B5')")
         Dim img As String = IO.Path.Combine(IO.Path.GetTempPath(), "tm-b1.png")
         Using bmp As New Bitmap(2, 2)
             bmp.Save(img)
@@ -72,9 +72,15 @@ Public Class MastersTests
                      Next
                      Assert.Equal(img, b.PictureBox1.ImageLocation)
                      Fire(b.btnsave, "Click")
+                     ' a second buyer saved in the same window keeps its rate
+                     b.txtbcode.Text = "TM-B5" : b.txtname.Text = "Second Buyer" : b.txtstreet.Text = "2 Low St"
+                     b.txtquality.Text = "Q2" : b.txtdesign.Text = "D3" : b.txtrate.Text = "7" : b.txtlen.Text = "6x9"
+                     Fire(b.btnAddToList, "Click")
+                     Fire(b.btnsave, "Click")
                  End Sub)
         Assert.Equal({"Test Buyer|1 High St|UK|GSTX|" & img}, Col("select bname,street,country,workphone,imgloc from buyer where bcode='TM-B1'"))
         Assert.Equal({"Q1|D1|12.50|5x8", "Q1|D2|10.00|4x6"}, Col("select quality,design,rate,length from buyerrate where bcode='TM-B1' order by design"))
+        Assert.Equal({"Q2|D3|7.00|6x9"}, Col("select quality,design,rate,length from buyerrate where bcode='TM-B5'"))
         Assert.Contains(Said, Function(s) s.Contains("This rate already added"))
     End Sub
 

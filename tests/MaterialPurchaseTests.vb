@@ -81,8 +81,8 @@ Public Class MaterialPurchaseTests
         f.Close()
     End Sub
 
-    ' IPO T9IPO: 4 pieces of T9Q/T9D/T9C 200x300 (6 sq.m each), set to use 0.5 a sq.m of item
-    ' T9WOOL code T9W (as the order form reads settings); supplier T9SUP; no orders or purchases.
+    ' IPO T9IPO: 4 pieces of T9Q/T9D/T9C 200x300 (6 sq.m each), set (as MaterialSetting saves it)
+    ' to use 0.5 a sq.m of T9CAT / T9WOOL; supplier T9SUP; no orders or purchases.
     Private Sub OrderSheet()
         Material()
         Sql("delete from ordersheet where osno='T9IPO'")
@@ -90,7 +90,7 @@ Public Class MaterialPurchaseTests
         Sql("delete from sheetdetails where osno='T9IPO'")
         Sql("insert into sheetdetails (osno,tno,quality,design,color,siz,maxissuebale,quantity) values ('T9IPO',1,'T9Q','T9D','T9C','200x300','M',4)")
         Sql("delete from materialsetting2 where quality='T9Q'")
-        Sql("insert into materialsetting2 (quality,design,color,material,submaterial,quantity) values ('T9Q','T9D','T9C','T9WOOL','T9W',0.5)")
+        Sql("insert into materialsetting2 (quality,design,color,material,submaterial,quantity) values ('T9Q','T9D','T9C','T9CAT','T9WOOL',0.5)")
         Sql("delete from contractor where cid='T9SUP'")
         Sql("insert into contractor (cid,nam,street,type,officeph,pin) values ('T9SUP','Test Yarns','Mill Lane','Yarn Supplier','UP 09','201301')")
         Sql("delete from placematorder where osno='T9IPO'")
@@ -99,10 +99,8 @@ Public Class MaterialPurchaseTests
 
     ' Places an order of qnty at rate 250 for the picked requirement row; returns its slip number.
     Private Function PlaceOrder(f As material_ordr_agnst_req, qnty As String) As String
-        lognam = "T9USER"
         f.txtid.SelectedItem = "T9SUP"
         f.cmbodno.Text = "T9IPO"
-        f.cmbcatgry.SelectedItem = "T9CAT"
         f.ListView2.Items(0).Selected = True
         f.txtrefno.Text = "MR1"
         f.txtqnty.Text = qnty
@@ -130,11 +128,11 @@ Public Class MaterialPurchaseTests
         Dim f = My.Forms.material_ordr_agnst_req
         f.cmbodno.Text = "T9IPO"
         Fire(f.cmbodno, "KeyDown", New KeyEventArgs(Keys.Enter))
-        Assert.Equal("12.000 T9WOOL T9W 0 ", Row(f.ListView2, 0))
+        Assert.Equal("12.000 T9CAT T9WOOL 0 ", Row(f.ListView2, 0))
         Dim slip = PlaceOrder(f, "12.000")
         Assert.Equal("T9SUP T9IPO T9WOOL T9W 12 250 T9CAT UP 09", Lines("select id, osno, material, submaterial, qunatity, rate, categery, remarks1 from placematorder where slipno=@p0", slip))
         Fire(f.cmbodno, "KeyDown", New KeyEventArgs(Keys.Enter))
-        Assert.Equal("0.000 T9WOOL T9W 12", Row(f.ListView2, 0))
+        Assert.Equal("0.000 T9CAT T9WOOL 12", Row(f.ListView2, 0))
         f.Close()
         Dim g As New Gatepass
         g.Show()
@@ -148,7 +146,6 @@ Public Class MaterialPurchaseTests
     <Fact>
     Public Sub OrderLinesKeepTheirOwnUnitAndRefNo()
         OrderSheet()
-        lognam = "T9USER"
         Dim f As New material_ordr_agnst_req
         f.Show()
         f.txtid.SelectedItem = "T9SUP"
