@@ -530,11 +530,10 @@ Partial Public Class Issueorder2
 
     ''' <summary>
     ''' A size passes if it is empty of "x", or if it has exactly one "x" and each side has at most
-    ''' one ".". "4.5x6" passes, "4x6x2" and "4..5x6" fail, and "46" passes. The empty check reads
-    ''' txtsize.Text, not strSize.
+    ''' one ".". "4.5x6" passes, "4x6x2" and "4..5x6" fail, and "46" passes. An empty size fails.
     ''' </summary>
     Function check_size(ByVal strSize As String) As Boolean
-        If txtsize.Text = "" Then
+        If strSize = "" Then
             MsgBox("Please Enter Valid Size!", MsgBoxStyle.Critical, "Size Error")
             Return False
         End If
@@ -650,7 +649,7 @@ Partial Public Class Issueorder2
 
     End Sub
 
-    Private Sub txtsize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtsize.KeyPress
+    Private Sub txtsize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtsize.KeyPress, txtissuesize.KeyPress
         ' Chr(8) is backspace. It is let through so the field can still be edited.
         If CStr(e.KeyChar) = "X" Or CStr(e.KeyChar) = "x" Or CStr(e.KeyChar) = "." Or IsNumeric(e.KeyChar) Or CStr(e.KeyChar) = Chr(8) Then
             e.Handled = False
@@ -973,6 +972,7 @@ Partial Public Class Issueorder2
             End While
             dr.Close()
             isSlipNo = sid <> ""
+            btnupdate.Enabled = isSlipNo
             If isSlipNo Then
                 txtId.Text = sid
                 LoadOrderData()
@@ -1046,6 +1046,181 @@ Partial Public Class Issueorder2
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
+    End Sub
+
+    Private Sub txtId_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtId.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtId_SelectedIndexChanged(sender, e)
+            dt.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The due date follows the issue date and the days (txtddt is the hidden text twin of ddat).
+    ''' </summary>
+    Private Sub txtdays_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdays.TextChanged, txtddt.TextChanged, ddat.ValueChanged
+        ddat.Value = DateAdd(DateInterval.Day, Val(txtdays.Text), dt.Value)
+    End Sub
+
+    Private Sub ddat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddat.KeyDown, txtddt.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtordersheet.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A typed order (not a loaded slip) lists its lines, as Enter does.
+    ''' </summary>
+    Private Sub txtordersheet_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtordersheet.LostFocus
+        If Not isSlipNo Then LoadOrderData()
+    End Sub
+
+    Private Sub list_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles list.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtqnt.Focus()
+        End If
+    End Sub
+
+    Private Sub txtissuesize_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtissuesize.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtrate.Focus()
+        End If
+    End Sub
+
+    Private Sub txtComission_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtComission.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            btnadd.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A typed issue or standard size is checked as the order panel's size is; a blank box keeps
+    ''' the line's own size.
+    ''' </summary>
+    Private Sub txtissuesize_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtissuesize.LostFocus, txtmastersize.LostFocus
+        If sender.Text <> "" Then check_size(sender.Text)
+    End Sub
+
+    Private Sub txtPqnty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPqnty.TextChanged
+        For Each idx As Integer In list.SelectedIndices
+            list.Items(idx).Text = txtPqnty.Text
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The Materials tab shows what the chosen issue line is expected to consume.
+    ''' </summary>
+    Private Sub List1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List1.SelectedIndexChanged
+        For Each idx As Integer In List1.SelectedIndices
+            listMaterials.Items.Clear()
+            transferMaterials(List1.Items(idx).SubItems(3).Text, List1.Items(idx).SubItems(4).Text, List1.Items(idx).SubItems(5).Text)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the address picker that lists the weaver ids of a street (ComboBox1) and the Gucchi
+    ''' rate tab.
+    ''' </summary>
+    Private Sub btnShowId_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowId.Click
+        ComboBox1.Items.Clear()
+        Dim cmd As New MySqlCommand("select distinct(street) from contractor order by street", con)
+        Dim dr As MySqlDataReader = cmd.ExecuteReader
+        While dr.Read
+            ComboBox1.Items.Add(dr.GetString(0))
+        End While
+        dr.Close()
+        Label25.Visible = True
+        ComboBox1.Visible = True
+        TabControl.SelectedTab = tabGucchi
+    End Sub
+
+    ''' <summary>
+    ''' The weaver's issued and received pieces, order by order (the P.O. balance of this id).
+    ''' </summary>
+    Private Sub btnfulldetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfulldetails.Click
+        Dim frm As New issueorderReport
+        frm.txtId.Text = txtId.Text
+        frm.show()
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Writes line r of the slip in txtSlipNo (found by its tno, order and due date, columns 12, 13
+    ''' and 15) back with due date dd, contractor id and slip slip: isumasterrate (which has no tno,
+    ''' so its row is the one of the line's quality, design and size), issueorder and isudetails,
+    ''' and the change of its quantity on sheetdetails.isueqnty and ordersheet.issueqnty.
+    ''' </summary>
+    Function UpdateIssuedLine(ByVal r As ListViewItem, ByVal dd As String, ByVal id As String, ByVal slip As String) As Boolean
+        Dim bale As String() = r.SubItems(1).Text.Split("-")
+        Dim cmd As New MySqlCommand("select quantity from issueorder where slipno=@slipno and tno=@tno and osno=@osno and dd=@olddd", con)
+        cmd.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
+        cmd.Parameters.AddWithValue("@tno", r.SubItems(12).Text)
+        cmd.Parameters.AddWithValue("@osno", r.SubItems(13).Text)
+        cmd.Parameters.AddWithValue("@olddd", r.SubItems(15).Text)
+        cmd.Parameters.AddWithValue("@diff", Val(r.Text) - cmd.ExecuteScalar())
+        cmd.Parameters.AddWithValue("@qty", r.Text)
+        cmd.Parameters.AddWithValue("@startbale", bale(0))
+        cmd.Parameters.AddWithValue("@endbale", bale(bale.Length - 1))
+        cmd.Parameters.AddWithValue("@quality", r.SubItems(3).Text)
+        cmd.Parameters.AddWithValue("@design", r.SubItems(4).Text)
+        cmd.Parameters.AddWithValue("@color", r.SubItems(5).Text)
+        cmd.Parameters.AddWithValue("@siz", r.SubItems(6).Text)
+        cmd.Parameters.AddWithValue("@rate", r.SubItems(9).Text)
+        cmd.Parameters.AddWithValue("@len", r.SubItems(10).Text)
+        cmd.Parameters.AddWithValue("@knots", r.SubItems(11).Text)
+        cmd.Parameters.AddWithValue("@dat", r.SubItems(14).Text)
+        cmd.Parameters.AddWithValue("@dd", dd)
+        cmd.Parameters.AddWithValue("@id", id)
+        cmd.Parameters.AddWithValue("@slip", slip)
+        For Each q As String In New String() {
+            "update sheetdetails set isueqnty=isueqnty+@diff where osno=@osno and tno=@tno",
+            "update ordersheet set issueqnty=issueqnty+@diff where osno=@osno",
+            "update isumasterrate m, isudetails d, issueorder o set m.id=@id, m.slipno=@slip, m.weavingrate=@rate, m.comission=@knots, m.qlty=concat(@quality, ' '), m.design=@design, m.siz=@siz where o.slipno=@slipno and o.tno=@tno and o.osno=@osno and o.dd=@olddd and d.slipno=o.slipno and d.osno=o.osno and d.wf=o.tno and m.slipno=o.slipno and m.osno=o.osno and m.qlty=d.quality and m.design=d.ph and m.siz=o.paymode",
+            "update issueorder set id=@id, slipno=@slip, quantity=@qty, startbale=@startbale, endbale=@endbale, len=@len, dat=@dat, dd=@dd, paymode=@siz where slipno=@slipno and tno=@tno and osno=@osno and dd=@olddd",
+            "update isudetails set id=@id, slipno=@slip, quality=@quality, ph=@design, wp=@color, rate=@rate, knots=@knots where slipno=@slipno and wf=@tno and osno=@osno"}
+            cmd.CommandText = q
+            cmd.ExecuteNonQuery()
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Update of the edit panel: the picked line (ind) takes the panel's quantity, bale, size,
+    ''' rate, unit, incentive and dates, and with CheckBox10 the contractor in txtnam and the slip
+    ''' in txtslp.
+    ''' </summary>
+    Private Sub btnPupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPupdate.Click
+        If MsgBox("Are you sure to Update This Carpet?", MsgBoxStyle.YesNo, "Update Data") = MsgBoxResult.No Then
+            Exit Sub
+        End If
+        Dim r As ListViewItem = list.Items(ind)
+        r.Text = txtPqnty.Text
+        r.SubItems(1).Text = txtpBale.Text
+        r.SubItems(6).Text = chgsiz.Text
+        r.SubItems(9).Text = txtPrate.Text
+        r.SubItems(10).Text = lenth.Text
+        r.SubItems(11).Text = txtPremarks.Text
+        r.SubItems(14).Text = datfrom.Text
+        If CheckBox10.Checked Then
+            UpdateIssuedLine(r, datto.Text, txtnam.Text, txtslp.Text)
+        Else
+            UpdateIssuedLine(r, datto.Text, txtId.Text, txtSlipNo.Text)
+        End If
+        r.SubItems(15).Text = datto.Text
+        Panel19.Visible = False
+        MsgBox("Data Updated Successfully ", MsgBoxStyle.Information)
+    End Sub
+
+    ''' <summary>
+    ''' Update of the loaded slip: every line in list, as edited in the boxes above it, is written
+    ''' back.
+    ''' </summary>
+    Private Sub btnupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnupdate.Click
+        If Not isSlipNo Then Exit Sub
+        For Each r As ListViewItem In list.Items
+            UpdateIssuedLine(r, r.SubItems(15).Text, txtId.Text, txtSlipNo.Text)
+        Next
+        MsgBox("Data Updated Successfully ", MsgBoxStyle.Information)
     End Sub
 
 End Class

@@ -556,8 +556,8 @@ Partial Public Class Issueorder2
 
     ''' <summary>
     ''' Acts only while isSlipNo is True. Column 0 fills four quantity boxes, and subitem indexes 1,
-    ''' 6, 9, 10 and 11 must match the list's column layout. With several rows selected, the last
-    ''' one wins.
+    ''' 6, 9, 10, 11, 14 and 15 must match the list's column layout. With several rows selected,
+    ''' the last one wins.
     ''' </summary>
     Private Sub list_MouseClick(sender As Object, e As MouseEventArgs) Handles list.MouseClick
         If isSlipNo = True Then
@@ -573,6 +573,8 @@ Partial Public Class Issueorder2
                 txtPremarks.Text = list.Items(idx).SubItems.Item(11).Text
                 chgsiz.Text = list.Items(idx).SubItems.Item(6).Text
                 lenth.Text = list.Items(idx).SubItems.Item(10).Text
+                datfrom.Text = list.Items(idx).SubItems.Item(14).Text
+                datto.Text = list.Items(idx).SubItems.Item(15).Text
             Next
 
         End If

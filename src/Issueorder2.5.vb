@@ -136,6 +136,8 @@ Partial Public Class Issueorder2
                     qntType = "P"
                 End If
 
+                ' A sub job order keeps its parent line's own unit (list column 10 of a slip).
+                If cbSubJobOrder.Checked Then qntType = list.Items(i).SubItems(10).Text
                 List1.Items(r).SubItems.Add(qntType)
 
                 Dim tempRate As Decimal

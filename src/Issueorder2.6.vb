@@ -25,7 +25,7 @@ Partial Public Class Issueorder2
     End Sub
 
 
-    Private Sub txtPrate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPrate.KeyPress
+    Private Sub txtPrate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPrate.KeyPress, txtPqnty.KeyPress, txtqnt.KeyPress, txtrate.KeyPress, txtComission.KeyPress
         ' Only letters are blocked; digits, punctuation and Backspace still pass, and pasted text
         ' does not go through KeyPress.
         If Char.IsLetter(e.KeyChar) Then

@@ -120,9 +120,86 @@ Public Class VendorOrderTests
         f.txtqnt.Text = "1"
         Run(Sub() Fire(f.btnadd, "Click"), DialogResult.Yes)
         Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
-        Assert.Equal("1|1|1|5x8|Weaving", String.Join("|", Sql("select quantity, startbale, endbale, mapsiz, mapshad from issueorder where slipno='770201'").Rows(0).ItemArray))
+        Assert.Equal("1|1|1|5x8|Weaving|F", String.Join("|", Sql("select quantity, startbale, endbale, mapsiz, mapshad, len from issueorder where slipno='770201'").Rows(0).ItemArray))
         Assert.Equal(3.0, Sql("select quantity from issueorder where slipno='7702'").Rows(0)(0))
         Assert.Equal(1, Sql("select * from isudetails where slipno='770201'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub UpdatesAnIssuedLineFromItsEditPanel()
+        MakeOrder("T7-U")
+        Sql("delete from issueorder where slipno='7714'")
+        MakeSlip("T7-U", "7714")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7714"
+        Enter(f.txtSlipNo)
+        f.list.Items(0).Selected = True
+        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Fire(f.list, "DoubleClick")
+        f.txtPqnty.Text = "3"
+        f.txtpBale.Text = "1-3"
+        f.txtPrate.Text = "30"
+        Run(Sub() Fire(f.btnPupdate, "Click"), DialogResult.Yes)
+        Assert.Equal("3|1|3|10/06/2026", String.Join("|", Sql("select quantity, startbale, endbale, dd from issueorder where slipno='7714'").Rows(0).ItemArray))
+        Assert.Equal("30", Sql("select rate from isudetails where slipno='7714'").Rows(0)(0))
+        Assert.Equal("30", Sql("select weavingrate from isumasterrate where slipno='7714'").Rows(0)(0))
+        Assert.Equal(3.0, Sql("select isueqnty from sheetdetails where osno='T7-U'").Rows(0)(0))
+        Assert.Equal(3.0, Sql("select issueqnty from ordersheet where osno='T7-U'").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UpdateWritesBackTheEditedLinesOfALoadedSlip()
+        MakeOrder("T7-V")
+        Sql("delete from issueorder where slipno='7716'")
+        MakeSlip("T7-V", "7716")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7716"
+        Enter(f.txtSlipNo)
+        Assert.True(f.btnupdate.Enabled)
+        f.list.Items(0).Selected = True
+        f.txtrate.Text = "40"
+        f.txtissuesize.Text = "5.2x8"
+        Run(Sub() Fire(f.btnupdate, "Click"))
+        Assert.Equal("4|5.2x8", String.Join("|", Sql("select quantity, paymode from issueorder where slipno='7716'").Rows(0).ItemArray))
+        Assert.Equal("40", Sql("select rate from isudetails where slipno='7716'").Rows(0)(0))
+        Assert.Equal("40|5.2x8", String.Join("|", Sql("select weavingrate, siz from isumasterrate where slipno='7716'").Rows(0).ItemArray))
+        f.Close()
+    End Sub
+
+    ' Weaver W7H has this one slip only.
+    <Fact>
+    Public Sub FullDetailsShowTheWeaversIssuedAndReceivedPieces()
+        MakeOrder("T7-H")
+        Sql("delete from issueorder where slipno='7715'")
+        MakeSlip("T7-H", "7715")
+        Sql("update issueorder set id='W7H' where slipno='7715'")
+        Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity) values ('W7H', 'T7-H', '7715', '1', '10/06/2026', 1)")
+        Sql("delete from contractor where cid='W7H'")
+        Sql("insert into contractor (cid) values ('W7H')")
+        Dim f = OpenIssue()
+        f.txtId.SelectedItem = "W7H"
+        Dim rows As New List(Of String)
+        Run(Sub() Fire(f.btnfulldetails, "Click"), , Sub(d)
+                                                          For Each it As ListViewItem In CType(d, issueorderReport).list.Items
+                                                              rows.Add(String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+                                                          Next
+                                                          d.Close()
+                                                      End Sub)
+        Assert.Equal("7715|D7|Red|5x8|Q7|14.88|4|1|3|0|0.00", rows(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ShowIdListsTheWeaversOfAStreet()
+        MakeOrder("T7-I")
+        Dim f = OpenIssue()
+        Fire(f.btnShowId, "Click")
+        Assert.True(f.ComboBox1.Visible)
+        f.ComboBox1.SelectedItem = "Mill St"
+        Assert.Contains("W7", f.txtId.Items.Cast(Of Object).Select(Function(x) x.ToString()))
+        Assert.Same(f.tabGucchi, f.TabControl.SelectedTab)
+        f.Close()
     End Sub
 
     <Fact>
