@@ -425,7 +425,7 @@ Partial Public Class Purchasecarpet
 
     End Sub
 
-    Private Sub cmbsiz_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbsiz.KeyPress
+    Private Sub cmbsiz_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbsiz.KeyPress, cmbstdsiz.KeyPress
         ' Only digits, X or x, a dot and backspace get through, which is enough for sizes such as
         ' 5x8 or 2.5X3.5. Spaces and all other characters are blocked.
         If e.KeyChar = "X" Or e.KeyChar = "x" Or e.KeyChar = "." Or IsNumeric(e.KeyChar) Or e.KeyChar = vbBack Then
@@ -452,7 +452,10 @@ Partial Public Class Purchasecarpet
     End Sub
 
 
-    Private Sub cmbsiz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbsiz.SelectedIndexChanged
+    ' A pick from a master list needs nothing more: the text is the value (the size's area follows its TextChanged).
+    Private Sub cmbsiz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbsiz.SelectedIndexChanged, _
+            cmbquality.SelectedIndexChanged, cmbdesign.SelectedIndexChanged, cmbcolor.SelectedIndexChanged, cmbShape.SelectedIndexChanged, _
+            cmbyearcod.SelectedIndexChanged, cmbstdsiz.SelectedIndexChanged, cmbPsize.SelectedIndexChanged, cmbPcolor.SelectedIndexChanged
 
     End Sub
     Public Function show_msize()
@@ -534,10 +537,13 @@ Partial Public Class Purchasecarpet
     Private Sub txtpanelty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtpanelty.LostFocus
     End Sub
 
-    Private Sub txtpanelty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtpanelty.TextChanged
+    ' These boxes feed no other value, so a change of their text needs nothing.
+    Private Sub txtpanelty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtpanelty.TextChanged, _
+            txtorderno.TextChanged, txtchallan.TextChanged, cmbdat.ValueChanged, txtcarpetno.TextChanged, txtweight.TextChanged, _
+            txtqntt.TextChanged, txtbalance.TextChanged, txtremark.TextChanged
 
     End Sub
-    Private Sub txtpanelty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtpanelty.KeyPress
+    Private Sub txtpanelty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtpanelty.KeyPress, txtremarks.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
@@ -550,7 +556,7 @@ Partial Public Class Purchasecarpet
         End If
     End Sub
 
-    Private Sub txtorderno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtorderno.KeyPress
+    Private Sub txtorderno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtorderno.KeyPress, cmbPcolor.KeyPress
     End Sub
 
     Private Sub txtchallan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtchallan.KeyPress
@@ -605,7 +611,7 @@ Partial Public Class Purchasecarpet
 
     End Sub
 
-    Private Sub Panel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint
+    Private Sub Panel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint, Panel4.Paint
 
     End Sub
 End Class

@@ -1006,7 +1006,7 @@ Partial Class Purchasecarpet
         'cmbPcolor
         '
         Me.cmbPcolor.FormattingEnabled = True
-        Me.cmbPcolor.Location = New System.Drawing.Point(246, 80)
+        Me.cmbPcolor.Location = New System.Drawing.Point(65, 83)
         Me.cmbPcolor.Name = "cmbPcolor"
         Me.cmbPcolor.Size = New System.Drawing.Size(97, 21)
         Me.cmbPcolor.TabIndex = 4
@@ -1063,7 +1063,7 @@ Partial Class Purchasecarpet
         'cmbPsize
         '
         Me.cmbPsize.FormattingEnabled = True
-        Me.cmbPsize.Location = New System.Drawing.Point(65, 83)
+        Me.cmbPsize.Location = New System.Drawing.Point(246, 80)
         Me.cmbPsize.Name = "cmbPsize"
         Me.cmbPsize.Size = New System.Drawing.Size(97, 21)
         Me.cmbPsize.TabIndex = 3

@@ -50,6 +50,21 @@ Public Class CarpetPurchaseTests
         Return f
     End Function
 
+    ' The purchase form with carpet 16905 (Q16 / D16 / NAVY16, 5x8 feet at 10, penalty 15) in its list, picked into
+    ' the carpet panel by a double-click.
+    Private Function Picked() As Purchasecarpet
+        Bill()
+        Dim f As New Purchasecarpet
+        f.Show()
+        f.txtnameid.Text = "T16SUP" : f.radfeet.Checked = True
+        f.txtcarpetno.Text = "16905" : f.cmbquality.Text = "Q16" : f.cmbdesign.Text = "D16" : f.cmbcolor.Text = "NAVY16"
+        f.cmbsiz.Text = "5x8" : f.txtrate.Text = "10" : f.txtremarks.Text = "15"
+        Run(Sub() Fire(f.btnaddlist, "Click"))
+        f.ListView1.Items(0).Selected = True
+        Fire(f.ListView1, "DoubleClick")
+        Return f
+    End Function
+
     <Fact>
     Public Sub PurchaseEntryAddsConsecutiveCarpetsAndSavesPurchaseAndStock()
         Bill()
@@ -243,5 +258,58 @@ Public Class CarpetPurchaseTests
                      rows.Select(Function(r) String.Join("|", r.SerialNo, r.Merchant, r.VendorName, r.JobOrderNo, r.OrderQty, r.QtyMfdUnFinish, r.QtyBalUnFinish)).ToArray())
         f.Close()
         main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CarpetPanelUpdatesThePickedCarpetsRow()
+        Dim f = Picked()
+        Assert.True(f.Panel12.Visible)
+        Assert.Equal("Q16|D16|5x8|NAVY16|10.00", String.Join("|", f.cmbPquality.Text, f.cmbPdesign.Text, f.cmbPsize.Text, f.cmbPcolor.Text, f.txtPrate.Text))
+        f.cmbPsize.Text = "6x9" : f.cmbPcolor.Text = "RED16" : f.txtPrate.Text = "20"
+        Fire(f.btnPupdate, "Click")
+        Assert.Equal({"16905|Q16|D16|6x9|RED16|54.00|20.00|1080.00|No||15|1065|23|--"}, Rows(f.ListView1))
+        Assert.False(f.Panel12.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CarpetPanelDeletesThePickedCarpet()
+        Dim f = Picked()
+        Fire(f.btnPdelete, "Click")
+        Assert.Equal(0, f.ListView1.Items.Count)
+        Assert.False(f.Panel12.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UnitOptionWorksTheAreaOutAgain()
+        Dim f As New Purchasecarpet
+        f.Show()
+        f.radfeet.Checked = True
+        f.cmbsiz.Text = "5x8"
+        Assert.Equal("40.00", f.txtarea.Text)
+        f.Rdyard.Checked = True
+        Assert.Equal("4.44", f.txtarea.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LoadImageShowsTheDesignPictureOfTheEntry()
+        Dim png As New MemoryStream
+        Using b As New Drawing.Bitmap(4, 4)
+            b.Save(png, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllBytes(GetImageDir() & "Q16_D16_NAVY16.img", png.ToArray())
+        Dim f As New Purchasecarpet
+        f.Show()
+        f.cmbquality.Text = "Q16" : f.cmbdesign.Text = "D16" : f.cmbcolor.Text = "NAVY16"
+        Dim shown As String = Nothing
+        Run(Sub() Fire(f.Button4, "Click"), onDialog:=Sub(d)
+                                                         Dim p = CType(d, Form47)
+                                                         shown = p.Label1.Text & "|" & (p.PictureBox1.Image IsNot Nothing)
+                                                         d.Close()
+                                                     End Sub)
+        Assert.Equal("Quality : Q16   Design : D16   Colour : NAVY16|True", shown)
+        f.Close()
     End Sub
 End Class
