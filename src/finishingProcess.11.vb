@@ -408,7 +408,7 @@ Partial Public Class finishingProcess
 
     End Function
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click, Button42.Click
         Dim as1 As String
         If RadioButton7.Checked = True Then
             fill_rate = Nothing

@@ -297,6 +297,7 @@ Partial Public Class finishingProcess
             End If
             ' The processed row is removed whether or not the block above failed.
             lishMain.Items.RemoveAt(0)
+            dat.RemoveAt(0)
         Next
 last:
     End Function

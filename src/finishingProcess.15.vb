@@ -374,7 +374,7 @@ Partial Public Class finishingProcess
     ''' <summary>
     ''' Only letters are blocked; digits, punctuation and control keys pass.
     ''' </summary>
-    Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
+    Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress, TextBox7.KeyPress, TextBox8.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
         End If
@@ -418,7 +418,7 @@ Partial Public Class finishingProcess
     ''' <summary>
     ''' A size may contain only digits, X or x, a dot and backspace, e.g. 5x8 or 5.6X8.2.
     ''' </summary>
-    Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
+    Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress, ComboBox10.KeyPress, ComboBox15.KeyPress
         If e.KeyChar = "X" Or e.KeyChar = "x" Or e.KeyChar = "." Or IsNumeric(e.KeyChar) Or e.KeyChar = vbBack Then
             e.Handled = False
         Else

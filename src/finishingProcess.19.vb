@@ -458,7 +458,7 @@ Partial Public Class finishingProcess
         f.Focus()
     End Sub
 
-    Private Sub Button38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button38.Click
+    Private Sub Button38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button38.Click, Button44.Click
         Me.Close()
         Dim f As New finishingProcess
         f.ShowDialog()

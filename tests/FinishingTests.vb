@@ -230,4 +230,52 @@ Public Class FinishingTests
         Dim text = File.ReadAllText(Directory.GetFiles(XlReport, "finishing_challan_7_*").Except(before).Single())
         Assert.Contains("1" & vbTab & "T12-C8" & vbTab & "T12-O" & vbTab & "T12Q" & vbTab & "T12D" & vbTab & "RED" & vbTab & "5x8" & vbTab & "40" & vbTab & "10" & vbTab & "400.00", text)
     End Sub
+
+    <Fact>
+    Public Sub IssueQntyWiseAddsTheFirstCarpetsOfTheQualityChosen()
+        Carpet("T12-C1") : Carpet("T12-C2") : Carpet("T12-C3")
+        Sql("update rawstock set quality='T12R' where baleno='T12-C2'")
+        Dim f = Open()
+        Pick(f.listIssue, "T12 WASH")
+        f.cmbFinId.Text = "T12F"
+        Pick(f.listFin, "Raw Stock")
+        f.RadioButton7.Checked = True
+        Enter(f.ComboBox9, "T12Q")
+        Assert.Equal({"T12-C1", "T12-C3"}, f.lishMain.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).OrderBy(Function(x) x))
+        f.TextBox7.Text = "1"
+        Fire(f.Button42, "Click")
+        f.Close()
+        Assert.Equal(1, f.ListView1.Items.Count)
+        Assert.Equal(1, f.lishMain.Items.Count)
+        Assert.NotEqual(f.ListView1.Items(0).Text, f.lishMain.Items(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub SortOrdersTheStockListByDate()
+        Carpet("T12-C1") : Carpet("T12-C2") : Carpet("T12-C3")
+        Sql("update rawstock set recdat=case baleno when 'T12-C1' then '05/02/2026' when 'T12-C2' then '20/01/2026' else '01/03/2025' end where baleno like 'T12%'")
+        Dim f = Open()
+        f.RadioButton7.Checked = True
+        Enter(f.ComboBox9, "T12Q")
+        f.sb.Text = "Date"
+        Fire(f.btnSort, "Click")
+        f.Close()
+        Assert.Equal({"T12-C3", "T12-C2", "T12-C1"}, f.lishMain.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+    End Sub
+
+    <Fact>
+    Public Sub ReceiveQntyWiseShowsTheOrderChosenAndAddsItsFirstCarpets()
+        Issued("T12-C3") : Issued("T12-C4") : Issued("T12-C5") : Issued("T12-C6")
+        Sql("update finishing9 set osno='T12-P' where baleno='T12-C5'")
+        Sql("update finishing9 set id='T12G' where baleno='T12-C6'")
+        Dim f = OpenReceive()
+        f.RadioButton3.Checked = True
+        Enter(f.ComboBox14, "T12-O")
+        Assert.Equal({"T12-C3", "T12-C4"}, f.listMainRec.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        f.TextBox8.Text = "1"
+        Fire(f.Button43, "Click")
+        f.Close()
+        Assert.Equal("T12-C3", f.ListView2.Items.Cast(Of ListViewItem).Single().Text)
+        Assert.Equal("T12-C4", f.listMainRec.Items.Cast(Of ListViewItem).Single().Text)
+    End Sub
 End Class
