@@ -185,6 +185,10 @@ Partial Public Class Map_Details2
         End If
     End Sub
 
+    Private Sub txtid_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtid.SelectedIndexChanged
+        cmbstat.Focus()
+    End Sub
+
     ''' <summary>
     ''' Enter works out the amount: pieces x rate, times the area of the size (in T.Area) when the
     ''' rate is per Yard, Meter or Feet.
@@ -195,6 +199,10 @@ Partial Public Class Map_Details2
             txtamt.Text = Val(txtqnty.Text) * Val(cmbrat.Text) * If(cmbratin.Text = "Kg." Or cmbclr.Text = "", 1, Val(cmbclr.Text))
             txtamt.Focus()
         End If
+    End Sub
+
+    Private Sub cmbsipto_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbsipto.SelectedIndexChanged
+        cmbsipto_KeyDown(sender, New KeyEventArgs(Keys.Enter))
     End Sub
 
     ''' <summary>

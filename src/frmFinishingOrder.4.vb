@@ -751,6 +751,14 @@ Start:
 	End Sub
 
 	''' <summary>
+	''' A picked job order (issue challan) is loaded as Search does.
+	''' </summary>
+	Private Sub cmbJobOrderNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbJobOrderNo.SelectedIndexChanged
+		txtChallanNo.Text = cmbJobOrderNo.Text
+		lod_data()
+	End Sub
+
+	''' <summary>
 	''' Receive side: the job (challan) numbers of the chosen IPO in the receive process.
 	''' </summary>
 	Private Sub cmbIPONo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbIPONo.SelectedIndexChanged

@@ -312,9 +312,56 @@ Partial Public Class purchasematerial
         End If
     End Sub
 
+    ''' <summary>A picked order slip brings the unit and rate the item was ordered at.</summary>
+    Private Sub cmbOrdno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOrdno.SelectedIndexChanged
+        lod_ratGst()
+    End Sub
+
     Private Sub cmbstt_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbstt.KeyDown
         If e.KeyCode = Keys.Enter Then
             btnadd.Focus()
+        End If
+    End Sub
+
+    Private Sub cmbstt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbstt.SelectedIndexChanged
+        btnadd.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Opening stock entry (as in Purchasecarpet): challan 0, IPO "OPN STK", 01/04/2023, supplier
+    ''' "OPENING STOCK", locked; unticking clears them and unlocks.
+    ''' </summary>
+    Private Sub Chkopnstk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chkopnstk.CheckedChanged
+        If Chkopnstk.Checked = True Then
+            txtchallan.Text = "0"
+            cmbosno.Text = "OPN STK"
+            cmbdate.Text = "01/04/2023"
+            txtid.Text = "OPENING STOCK"
+            txtchallan.Enabled = False
+            cmbosno.Enabled = False
+            txtid.Enabled = False
+        Else
+            txtchallan.Text = ""
+            cmbosno.Text = ""
+            cmbdate.Text = CStr(System.DateTime.Today)
+            txtid.Text = ""
+            txtchallan.Enabled = True
+            cmbosno.Enabled = True
+            cmbdate.Enabled = True
+            txtid.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>All Sq.Mtr / All Sq.Yd: ticking one clears the other (as in Issuematerial2).</summary>
+    Private Sub ChkalMtr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkalMtr.CheckedChanged
+        If ChkalMtr.Checked = True Then
+            chkalYd.Checked = False
+        End If
+    End Sub
+
+    Private Sub chkalYd_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkalYd.CheckedChanged
+        If chkalYd.Checked = True Then
+            ChkalMtr.Checked = False
         End If
     End Sub
 

@@ -205,6 +205,25 @@ Public Class MaterialPurchaseTests
         f.Close()
     End Sub
     <Fact>
+    Public Sub OpeningStockEntrySavedAsOpeningStock()
+        Material()
+        Sql("delete from purchasematerial where name='OPENING STOCK' and material='T9CAT'")
+        Fire(My.Forms.prntrec.MaterialPurchaseToolStripMenuItem, "Click")
+        Dim f = My.Forms.purchasematerial
+        f.Chkopnstk.Checked = True
+        f.cmbmaterial.Text = "T9CAT"
+        f.cmbsubmat.SelectedItem = "T9WOOL"
+        f.cmblot.Text = "L1"
+        f.txtqnty.Text = "20"
+        f.txtinvno.Text = "OPN"
+        Run(Sub() Fire(f.btnadd, "Click"))
+        Run(Sub() Fire(f.btnsave, "Click"))
+        Assert.Equal("01/04/2023 0 OPN STK 20", Lines("select dat, chno, orderno, quantity from purchasematerial where name='OPENING STOCK' and material='T9CAT'"))
+        Assert.Equal("120|120", Stock())
+        f.Close()
+        Sql("delete from purchasematerial where name='OPENING STOCK' and material='T9CAT'")
+    End Sub
+    <Fact>
     Public Sub MaterialBillsShownInViewer()
         Sql("delete from contractor where cid in ('T9SUP','T9WV')")
         Sql("insert into contractor (cid,nam,street,type,aliasname) values ('T9SUP','Test Yarns','Mill Lane','Yarn Supplier','TY'), ('T9WV','Test Weaver','Loom Street','','TW')")
