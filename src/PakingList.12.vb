@@ -214,7 +214,10 @@ Partial Public Class PakingList
         End If
     End Sub
 
-    Private Sub rbnWithoutStock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnWithoutStock.Click
+    ''' <summary>
+    ''' Without Stock (the hidden option or the box over the entry strip): the stock list is emptied.
+    ''' </summary>
+    Private Sub rbnWithoutStock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnWithoutStock.Click, Onlysiz.Click
         stocks.Items.Clear()
         cmbccno.Items.Clear()
     End Sub
@@ -250,6 +253,13 @@ Partial Public Class PakingList
         If e.KeyCode = Keys.Enter Then
             txtlen.Focus()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The size is mirrored into the Without Stock panel's P.Size, as the carpet no. is into txtcno.
+    ''' </summary>
+    Private Sub txtsize_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsize.LostFocus, txtsize.SelectedIndexChanged
+        txtsizz.Text = txtsize.Text
     End Sub
 
     Private Sub Button8_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Button8.KeyDown
@@ -506,6 +516,19 @@ Partial Public Class PakingList
             load_data()
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' By B. Order: the chosen order sheet's lines with the quantity still to pack.
+    ''' </summary>
+    Private Sub cmbosno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbosno.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            loadRawRecvStock()
+        End If
+    End Sub
+
+    Private Sub cmbosno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbosno.SelectedIndexChanged
+        loadRawRecvStock()
     End Sub
 
     Private Sub TextBox1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown

@@ -32,6 +32,98 @@ Partial Public Class PakingList
 
     End Sub
 
+    Private Sub txtnameid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtnameid.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtchallan.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Another supplier: the next challan no. is proposed again for his bill.
+    ''' </summary>
+    Private Sub txtnameid_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtnameid.SelectedIndexChanged
+        MaxChallan()
+    End Sub
+
+    Private Sub txtchallan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtchallan.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtsizz.Focus()
+        End If
+    End Sub
+
+    Private Sub txtsizz_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtsizz.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtsizz_LostFocus(sender, e)
+            cmbstdsiz.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' P.Size is the size packed, as Save Pur.+ Pack. takes it.
+    ''' </summary>
+    Private Sub txtsizz_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsizz.LostFocus, txtsizz.SelectedIndexChanged
+        txtsize.Text = txtsizz.Text
+    End Sub
+
+    ''' <summary>
+    ''' Sizes take only digits, X or x, a dot and backspace (as Purchasecarpet's size box).
+    ''' </summary>
+    Private Sub txtsizz_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtsizz.KeyPress, cmbstdsiz.KeyPress
+        If e.KeyChar = "X" Or e.KeyChar = "x" Or e.KeyChar = "." Or IsNumeric(e.KeyChar) Or e.KeyChar = vbBack Then
+            e.Handled = False
+        Else
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub cmbstdsiz_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbstdsiz.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            cmbln.Focus()
+        End If
+    End Sub
+
+    Private Sub txtcno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcno.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            cmbdat.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The panel's carpet no. is the one Save Pur.+ Pack. buys and packs.
+    ''' </summary>
+    Private Sub txtcno_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtcno.TextChanged
+        txtcarpetno.Text = txtcno.Text
+    End Sub
+
+    Private Sub cmbdat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbdat.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            txtratt.Focus()
+        End If
+    End Sub
+
+    Private Sub txtratt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtratt.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            TextBox4.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The panel's rate is the packed carpet's, as Save Pur.+ Pack. takes it.
+    ''' </summary>
+    Private Sub txtratt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtratt.TextChanged
+        txtRate.Text = txtratt.Text
+    End Sub
+
+    ''' <summary>
+    ''' So is its order no., while the panel shows (Load sets the box to 0).
+    ''' </summary>
+    Private Sub TextBox4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox4.TextChanged
+        If Panel15.Visible Then
+            txtOrderNo.Text = TextBox4.Text
+            Txtchgordr.Text = TextBox4.Text
+        End If
+    End Sub
+
     Private Sub cmbcolr_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbcolr.SelectedIndexChanged
 
     End Sub

@@ -57,6 +57,28 @@ Partial Public Class StockSummery
         f.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Quality / Const. / Design / Size Wise: the summary is shown again in the grouping just chosen
+    ''' (not while the designer sets Quality Wise before the form is shown).
+    ''' </summary>
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, RadioButton2.CheckedChanged
+        If sender.Checked And Me.Visible Then
+            Button2_Click(sender, e)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Close and Show light up while the mouse rests on them.
+    ''' </summary>
+    Private Sub Button1_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.MouseHover, Button2.MouseHover
+        sender.BackColor = Color.LightSteelBlue
+    End Sub
+
+    Private Sub Button1_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.MouseLeave, Button2.MouseLeave
+        sender.ResetBackColor()
+        sender.UseVisualStyleBackColor = True
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
 

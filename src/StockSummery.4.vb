@@ -176,7 +176,8 @@ Partial Public Class StockSummery
 
                                 ' A row whose column 0 equals OPNSTK counts as one unit of
                                 ' opening stock. Any other row counts as one purchased unit.
-                                If dr.GetString(0) = OPNSTK Or dr.GetString(0) = OPNSTK Then
+                                ' Me.OPNSTK: the local counter opnstk would hide the field.
+                                If dr.GetString(0) = Me.OPNSTK Or dr.GetString(0) = Me.OPNSTK Then
                                     opnstk = opnstk + 1
                                 Else
 
@@ -187,7 +188,7 @@ Partial Public Class StockSummery
                             ' Without the date box, only rows that pass CheckGreaterMonth
                             ' against the financial year start date1 are counted.
                             If CheckGreaterMonth(date1, dr.GetString(11)) = True Then
-                                If dr.GetString(0) = OPNSTK Or dr.GetString(0) = OPNSTK Then
+                                If dr.GetString(0) = Me.OPNSTK Or dr.GetString(0) = Me.OPNSTK Then
                                     opnstk = opnstk + 1
                                 Else
 

@@ -211,6 +211,39 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub WithoutStockEmptiesTheStockListAndOpensThePurchasePanel()
+        Stock("PKT-N", 1)
+        Dim f = Opened()
+        Try
+            Fire(f.rdFinishedStock, "Click")
+            Assert.NotEqual(0, f.stocks.Items.Count)
+            Fire(f.Onlysiz, "Click")
+            Assert.True(f.Panel15.Visible)
+            Assert.Equal(0, f.stocks.Items.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ByOrderListsTheOrderSheetLinesStillToPack()
+        Sql("delete from ordersheet where osno='PKT-BO'")
+        Sql("delete from sheetdetails where osno='PKT-BO'")
+        Sql("delete from packingdetail where orderno='PKT-BO'")
+        Sql("insert into ordersheet (osno) values ('PKT-BO')")
+        Sql("insert into sheetdetails (osno, quality, design, color, siz, shape, quantity, tno, startbale, endbale) values ('PKT-BO','PKT-Q','PKT-D','RED','5x8','Rect',4,1,'101','104')")
+        Sql("insert into packingdetail (baleno, quality, carpetno, quantity, orderno, packinglistno, tno) values ('1','PKT-Q','101',1,'PKT-BO','PKT-BO','1')")
+        Dim f = Opened()
+        Try
+            f.RadioButton7.Checked = True
+            f.cmbosno.SelectedItem = "PKT-BO"
+            Assert.Equal({"101-104|PKT-Q|PKT-D|RED|5x8|3|PKT-BO|-|Rect|1"}, f.stocks.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EditorsUpdateAndDeleteSavedPackingRows()
         Saved("990003", "PKT-INV-3", "PKT-E", 2)
         Dim f = Opened()

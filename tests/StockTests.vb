@@ -278,4 +278,46 @@ Public Class StockTests
         Assert.Equal("T14Q|0|3|1|1;0|1|4860", String.Join("|", {"Design", "Opstock", "Purqnty", "SaleQnty", "ProdQnty", "CloseStock", "StockVal"}.Select(cell)))
         f.Close()
     End Sub
+
+    ''' <summary>
+    ''' The stock summary of quality T14Q after ticking the given options in turn (each shows it again):
+    ''' Qlty|Design|heading of its first row.
+    ''' </summary>
+    Private Function Summary(ParamArray ticks() As Func(Of StockSummery, RadioButton)) As String
+        Fire(New prntrec().CarpetPurchaseToolStripMenuItem, "Click")
+        Dim f = My.Forms.StockSummery
+        f.cmbgrade.SelectedItem = "T14Q"
+        For Each t In ticks
+            t(f).Checked = True
+        Next
+        Dim row = DirectCast(f.ReportViewer1.Controls(0), DataGridView).Rows(0)
+        Summary = String.Join("|", {"Qlty", "Design", "Companyad"}.Select(Function(c) row.Cells(c).Value.ToString()))
+        f.Close()
+    End Function
+
+    <Fact>
+    Public Sub DesignWiseShowsTheSummaryByColour()
+        Dim s = Summary(Function(f) f.CheckBox1)
+        Assert.StartsWith("T14C|T14Q|", s)
+        Assert.Contains(";Design Wise Stock Summery Of Grade T14Q", s)
+    End Sub
+
+    <Fact>
+    Public Sub SizeWiseShowsTheSummaryBySize()
+        Dim s = Summary(Function(f) f.RadioButton2)
+        Assert.StartsWith("6.1x9|T14Q|", s)
+        Assert.Contains(";Size Wise Stock Summery Of Grade T14Q", s)
+    End Sub
+
+    <Fact>
+    Public Sub ConstWiseShowsTheSummaryByQuality()
+        Assert.StartsWith("1|T14Q|", Summary(Function(f) f.CheckBox2))
+    End Sub
+
+    <Fact>
+    Public Sub QualityWiseShowsTheSummaryByQualityAgain()
+        Dim s = Summary(Function(f) f.CheckBox1, Function(f) f.RadioButton1)
+        Assert.StartsWith("1|T14Q|", s)
+        Assert.Contains(";Class Wise Stock Summery Of Grade T14Q", s)
+    End Sub
 End Class
