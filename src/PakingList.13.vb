@@ -313,7 +313,7 @@ Partial Public Class PakingList
 
     End Sub
 
-    Private Sub cmbcomp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbcomp.SelectedIndexChanged
+    Private Sub cmbcomp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbcomp.SelectedIndexChanged, cmbstdsiz.SelectedIndexChanged
 
     End Sub
 
@@ -321,7 +321,7 @@ Partial Public Class PakingList
 
     End Sub
 
-    Private Sub txtcd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcd.TextChanged
+    Private Sub txtcd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcd.TextChanged, txtchallan.TextChanged, cmbdat.ValueChanged
 
     End Sub
 End Class

@@ -1111,19 +1111,19 @@ NextBranch:
                             ' "Design", separated by ';'. Companynm below gets ";Construction "
                             ' appended the same way. The title only reflects whether chkAllStock
                             ' is checked; it changes no total.
-                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery ( All of Total Stock )   Date : " & Format(Date.Today, "dd/MM/yyyyy") + ";" + "Design"
+                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery ( All of Total Stock )   Date : " & Format(Date.Today, "dd/MM/yyyy") + ";" + "Design"
 
                         Else
 
-                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery ( All of Current Stock )    Date : " & Format(Date.Today, "dd/MM/yyyyy") + ";" + "Design"
+                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery ( All of Current Stock )    Date : " & Format(Date.Today, "dd/MM/yyyy") + ";" + "Design"
 
                         End If
                     Else
                         If chkAllStock.Checked = True Then
-                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery Of Grade " + cmbgrade.Text + " ( All of Total Stock )  Date :" & Format(Date.Today, "dd/MM/yyyyy") + ";" + "Design"
+                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery Of Grade " + cmbgrade.Text + " ( All of Total Stock )  Date :" & Format(Date.Today, "dd/MM/yyyy") + ";" + "Design"
 
                         Else
-                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery Of Grade " + cmbgrade.Text + "  ( All of Current Stock ) Date :" & Format(Date.Today, "dd/MM/yyyyy") + ";" + "Design"
+                            obj5.Companyad = CompanyAddress1 + ";Design Wise Stock Summery Of Grade " + cmbgrade.Text + "  ( All of Current Stock ) Date :" & Format(Date.Today, "dd/MM/yyyy") + ";" + "Design"
 
                         End If
 

@@ -1178,15 +1178,15 @@ JUMPBRANCH:
                     ' only when a filter is set.
                     If ComboBox1.Text = "" And cmbgrade.Text = "" Then
                         If chkAllStock.Checked Then
-                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery ( All of Total Stock )   Date : " + Format(Date.Today, "dd/MM/yyyyy") & ";Size"
+                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery ( All of Total Stock )   Date : " + Format(Date.Today, "dd/MM/yyyy") & ";Size"
                         Else
-                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery ( All of Current Stock )    Date : " + Format(Date.Today, "dd/MM/yyyyy") & ";Size"
+                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery ( All of Current Stock )    Date : " + Format(Date.Today, "dd/MM/yyyy") & ";Size"
                         End If
                     Else
                         If chkAllStock.Checked Then
-                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery Of Grade " & cmbgrade.Text & " ( All of Total Stock )  Date :" + Format(Date.Today, "dd/MM/yyyyy") & ";Size"
+                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery Of Grade " & cmbgrade.Text & " ( All of Total Stock )  Date :" + Format(Date.Today, "dd/MM/yyyy") & ";Size"
                         Else
-                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery Of Grade " & cmbgrade.Text & "  ( All of Current Stock ) Date :" + Format(Date.Today, "dd/MM/yyyyy") & ";Size"
+                            ds.Companyad = CompanyAddress1 + ";Size Wise Stock Summery Of Grade " & cmbgrade.Text & "  ( All of Current Stock ) Date :" + Format(Date.Today, "dd/MM/yyyy") & ";Size"
                         End If
                     End If
 
