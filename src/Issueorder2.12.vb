@@ -1022,6 +1022,7 @@ Partial Public Class Issueorder2
 
     Private Sub btnadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnadd.Click
         AddToIssueList()
+        Button2.Enabled = List1.Items.Count > 0
     End Sub
 
     Private Sub list_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles list.DoubleClick

@@ -51,6 +51,7 @@ Public Class VendorOrderTests
         Pick(f, "T7-A", "7701", "3")
         Assert.Equal("1-3", f.list.Items(0).SubItems(1).Text)
         Fire(f.btnadd, "Click")
+        Assert.True(f.Button2.Enabled)
         Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
         Dim o = Sql("select id, quantity, tno, len, startbale, endbale, paymode, mapsiz, mapshad from issueorder where slipno='7701'")
         Assert.Equal("W7|3|1|F|1|3|5x8|5x8|Weaving", String.Join("|", o.Rows(0).ItemArray))
