@@ -1006,7 +1006,7 @@ Partial Class Purchasecarpet
         'cmbPcolor
         '
         Me.cmbPcolor.FormattingEnabled = True
-        Me.cmbPcolor.Location = New System.Drawing.Point(65, 83)
+        Me.cmbPcolor.Location = New System.Drawing.Point(246, 80)
         Me.cmbPcolor.Name = "cmbPcolor"
         Me.cmbPcolor.Size = New System.Drawing.Size(97, 21)
         Me.cmbPcolor.TabIndex = 4
@@ -1016,7 +1016,7 @@ Partial Class Purchasecarpet
         Me.Label28.AutoSize = True
         Me.Label28.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label28.ForeColor = System.Drawing.Color.AliceBlue
-        Me.Label28.Location = New System.Drawing.Point(23, 83)
+        Me.Label28.Location = New System.Drawing.Point(196, 82)
         Me.Label28.Name = "Label28"
         Me.Label28.Size = New System.Drawing.Size(36, 13)
         Me.Label28.TabIndex = 48
@@ -1063,7 +1063,7 @@ Partial Class Purchasecarpet
         'cmbPsize
         '
         Me.cmbPsize.FormattingEnabled = True
-        Me.cmbPsize.Location = New System.Drawing.Point(246, 80)
+        Me.cmbPsize.Location = New System.Drawing.Point(65, 83)
         Me.cmbPsize.Name = "cmbPsize"
         Me.cmbPsize.Size = New System.Drawing.Size(97, 21)
         Me.cmbPsize.TabIndex = 3
@@ -1073,7 +1073,7 @@ Partial Class Purchasecarpet
         Me.Label31.AutoSize = True
         Me.Label31.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label31.ForeColor = System.Drawing.Color.AliceBlue
-        Me.Label31.Location = New System.Drawing.Point(196, 82)
+        Me.Label31.Location = New System.Drawing.Point(23, 83)
         Me.Label31.Name = "Label31"
         Me.Label31.Size = New System.Drawing.Size(31, 13)
         Me.Label31.TabIndex = 40
