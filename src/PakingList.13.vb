@@ -39,10 +39,11 @@ Partial Public Class PakingList
     End Sub
 
     ''' <summary>
-    ''' Another supplier: the next challan no. is proposed again for his bill.
+    ''' A supplier picked moves on to the challan no., as Enter does (the challan no. proposed does
+    ''' not depend on the supplier).
     ''' </summary>
     Private Sub txtnameid_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtnameid.SelectedIndexChanged
-        MaxChallan()
+        txtchallan.Focus()
     End Sub
 
     Private Sub txtchallan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtchallan.KeyDown
