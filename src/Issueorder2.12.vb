@@ -1059,8 +1059,17 @@ Partial Public Class Issueorder2
     ''' <summary>
     ''' The due date follows the issue date and the days (txtddt is the hidden text twin of ddat).
     ''' </summary>
-    Private Sub txtdays_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdays.TextChanged, txtddt.TextChanged, ddat.ValueChanged
+    Private Sub txtdays_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdays.TextChanged, txtddt.TextChanged
         ddat.Value = DateAdd(DateInterval.Day, Val(txtdays.Text), dt.Value)
+    End Sub
+
+    ''' <summary>
+    ''' A picked due date sets the days from the issue date, so both stay in step; a date that the
+    ''' days already give leaves the days as typed.
+    ''' </summary>
+    Private Sub ddat_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddat.ValueChanged
+        Dim days As Long = DateDiff(DateInterval.Day, dt.Value.Date, ddat.Value.Date)
+        If days <> Val(txtdays.Text) Then txtdays.Text = days
     End Sub
 
     Private Sub ddat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddat.KeyDown, txtddt.KeyDown
@@ -1139,9 +1148,10 @@ Partial Public Class Issueorder2
     ''' The weaver's issued and received pieces, order by order (the P.O. balance of this id).
     ''' </summary>
     Private Sub btnfulldetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfulldetails.Click
+        If txtId.Text = "" Then Exit Sub
         Dim frm As New issueorderReport
         frm.txtId.Text = txtId.Text
-        frm.show()
+        frm.show() ' issueorderReport's own loader of the id's orders, not Form.Show
         frm.ShowDialog()
     End Sub
 
@@ -1204,6 +1214,7 @@ Partial Public Class Issueorder2
         r.SubItems(14).Text = datfrom.Text
         If CheckBox10.Checked Then
             UpdateIssuedLine(r, datto.Text, txtnam.Text, txtslp.Text)
+            list.Items.RemoveAt(ind)
         Else
             UpdateIssuedLine(r, datto.Text, txtId.Text, txtSlipNo.Text)
         End If

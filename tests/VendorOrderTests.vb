@@ -150,6 +150,45 @@ Public Class VendorOrderTests
     End Sub
 
     <Fact>
+    Public Sub MovedLineLeavesTheListSoUpdateDoesNotCountItAgain()
+        MakeOrder("T7-M")
+        Sql("delete from issueorder where slipno in ('7717', '7718')")
+        MakeSlip("T7-M", "7717")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7717"
+        Enter(f.txtSlipNo)
+        f.list.Items(0).Selected = True
+        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Fire(f.list, "DoubleClick")
+        f.CheckBox10.Checked = True
+        f.txtnam.Text = "W7"
+        f.txtslp.Text = "7718"
+        Run(Sub() Fire(f.btnPupdate, "Click"), DialogResult.Yes)
+        Assert.Equal(0, f.list.Items.Count)
+        Run(Sub() Fire(f.btnupdate, "Click"))
+        f.Close()
+        Assert.Equal("7718", Sql("select slipno from issueorder where osno='T7-M'").Rows(0)(0))
+        Assert.Equal(4.0, Sql("select isueqnty from sheetdetails where osno='T7-M'").Rows(0)(0))
+        Assert.Equal(4.0, Sql("select issueqnty from ordersheet where osno='T7-M'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub PickedDueDateSetsTheDaysAndIsSaved()
+        MakeOrder("T7-Z")
+        Sql("delete from issueorder where slipno='7719'")
+        Dim f = OpenIssue()
+        f.dt.Value = New Date(2026, 6, 1)
+        f.txtdays.Text = "10"
+        f.ddat.Value = New Date(2026, 6, 25)
+        Assert.Equal("24", f.txtdays.Text)
+        Pick(f, "T7-Z", "7719", "3")
+        Fire(f.btnadd, "Click")
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        f.Close()
+        Assert.Equal("25/06/2026", Sql("select dd from issueorder where slipno='7719'").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub UpdateWritesBackTheEditedLinesOfALoadedSlip()
         MakeOrder("T7-V")
         Sql("delete from issueorder where slipno='7716'")
