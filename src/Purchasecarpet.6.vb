@@ -154,6 +154,11 @@ Partial Public Class Purchasecarpet
 
     ' Shows the design picture of the quality / design / colour entered (Form47, where a picture can be loaded).
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If cmbquality.Text = "" Or cmbdesign.Text = "" Then
+            MsgBox("Please Fill quality,Design", MsgBoxStyle.Exclamation, "Define quality, Design")
+            cmbquality.Focus()
+            Exit Sub
+        End If
         Aq = Trim(cmbquality.Text)
         Ad = Trim(cmbdesign.Text)
         Ac = Trim(cmbcolor.Text)
@@ -195,6 +200,12 @@ Partial Public Class Purchasecarpet
 
     ' Writes the panel back into the carpet's row; area, amount and net are worked out again as Add does.
     Private Sub btnPupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPupdate.Click
+        If cmbPsize.Text = "" Then
+            MsgBox("Size Field is Empty", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Require Field Exception")
+            cmbPsize.Focus()
+            Exit Sub
+        End If
+        If check_size(cmbPsize.Text) = False Then Exit Sub
         Dim itm As ListViewItem = ListView1.Items(ind)
         For Each unit As RadioButton In GroupBox1.Controls
             If unit.Checked = True Then calculateArea(cmbPsize.Text, unit.Text)
