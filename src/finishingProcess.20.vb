@@ -184,12 +184,32 @@ Partial Public Class finishingProcess
     ''' </summary>
     Private Sub btnSort_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSort.Click
         Dim col As Integer = Array.IndexOf(New String() {"C.No", "OS No", "Quality", "Design", "Colour", "Size"}, sb.Text)
-        Dim rows = lishMain.Items.Cast(Of ListViewItem).Zip(dat, Function(x, d) New With {.x = x, .d = d}).OrderBy(Function(r) If(col < 0, String.Join("", r.d.Split("/").Reverse()), r.x.SubItems(col).Text)).ToList()
+        Dim rows As New List(Of ListViewItem)
+        Dim dats As New List(Of String)
+        Dim keys As New List(Of String)
+        For i As Integer = 0 To lishMain.Items.Count - 1
+            Dim key As String
+            If col < 0 Then
+                Dim parts() As String = dat(i).Split("/")
+                Array.Reverse(parts)
+                key = String.Join("", parts)
+            Else
+                key = lishMain.Items(i).SubItems(col).Text
+            End If
+            ' The row goes after every row whose key is not greater, so equal keys keep their order.
+            Dim j As Integer = keys.Count
+            While j > 0 AndAlso String.Compare(keys(j - 1), key) > 0
+                j = j - 1
+            End While
+            keys.Insert(j, key)
+            rows.Insert(j, lishMain.Items(i))
+            dats.Insert(j, dat(i))
+        Next
         lishMain.Items.Clear()
         dat.Clear()
-        For Each r In rows
-            lishMain.Items.Add(r.x)
-            dat.Add(r.d)
+        For i As Integer = 0 To rows.Count - 1
+            lishMain.Items.Add(rows(i))
+            dat.Add(dats(i))
         Next
     End Sub
 
@@ -202,6 +222,11 @@ Partial Public Class finishingProcess
     ''' list, each as Enter in ComboBox2 adds one.
     ''' </summary>
     Private Sub Button46_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button46.Click
+        If ComboBox19.Text = "" Then
+            MsgBox("Please Select To Carpet No")
+            ComboBox19.Focus()
+            Exit Sub
+        End If
         Dim first As String = ComboBox2.Text
         For Each it As ListViewItem In listMainRec.Items
             If String.Compare(it.Text, first, True) >= 0 And String.Compare(it.Text, ComboBox19.Text, True) <= 0 Then

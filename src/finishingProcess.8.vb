@@ -29,6 +29,8 @@ Partial Public Class finishingProcess
         Call showrec()
         Call show_rec_carpetno()
         Button46.Enabled = True
+        ComboBox19.Enabled = True
+        Label70.Enabled = True
         ' Pink marks the selected type so it stays visible after the list loses focus.
         For i = 0 To listFinRec.Items.Count - 1
             If listFinRec.Items(i).Selected = True Then
@@ -50,16 +52,21 @@ Partial Public Class finishingProcess
         Call showrec()
         Call show_rec_carpetno()
         Button46.Enabled = True
+        ComboBox19.Enabled = True
+        Label70.Enabled = True
     End Sub
     ''' <summary>
-    ''' This copies carpet numbers from listMainRec, so it must run after showrec has filled that
-    ''' list.
+    ''' This copies carpet numbers from listMainRec into ComboBox2 and the range's "To" (ComboBox19),
+    ''' so it must run after showrec has filled that list.
     ''' </summary>
     Public Function show_rec_carpetno() As Boolean
         ComboBox2.Items.Clear()
+        ComboBox19.Items.Clear()
         For i = 0 To listMainRec.Items.Count - 1
             ComboBox2.Items.Add(listMainRec.Items(i).Text)
             ComboBox2.AutoCompleteCustomSource.Add(listMainRec.Items(i).Text)
+            ComboBox19.Items.Add(listMainRec.Items(i).Text)
+            ComboBox19.AutoCompleteCustomSource.Add(listMainRec.Items(i).Text)
         Next
     End Function
     ''' <summary>

@@ -264,6 +264,21 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
+    Public Sub ReceiveRangeAddsTheCarpetsUpToTheToChosen()
+        Issued("T12-C3") : Issued("T12-C4") : Issued("T12-C5")
+        Dim f = OpenReceive()
+        Assert.True(f.ComboBox19.Enabled)
+        Assert.Contains("T12-C5", f.ComboBox19.Items.Cast(Of String))
+        f.ComboBox2.Text = "T12-C3"
+        Run(Sub() Fire(f.Button46, "Click"))
+        Assert.Contains("Please Select To Carpet No", Said.Last())
+        f.ComboBox19.Text = "T12-C4"
+        Fire(f.Button46, "Click")
+        f.Close()
+        Assert.Equal({"T12-C3", "T12-C4"}, f.ListView2.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+    End Sub
+
+    <Fact>
     Public Sub ReceiveQntyWiseShowsTheOrderChosenAndAddsItsFirstCarpets()
         Issued("T12-C3") : Issued("T12-C4") : Issued("T12-C5") : Issued("T12-C6")
         Sql("update finishing9 set osno='T12-P' where baleno='T12-C5'")
