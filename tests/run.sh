@@ -2,7 +2,8 @@
 # Installs what is missing (Debian's mono-devel, mariadb-server, xvfb), starts the database, builds the
 # program and its tests, and runs the tests under Xvfb in a day-first culture, one test class per run.
 # Mono's drawing library (libgdiplus) now and then aborts the process with a double free in its font
-# code; a class whose run ends in such a native crash is run once more.
+# code, or throws from a form's finalizer after the tests end; a class whose run ends in such a crash is
+# run once more.
 set -e
 cd "$(dirname "$0")/.."
 missing=""
@@ -21,7 +22,7 @@ for class in $(grep -ho '^Public Class [A-Za-z]*Tests' tests/*.vb | cut -d' ' -f
       >/tmp/tests-$class.log 2>&1
     rc=$?
     set -e
-    grep -q 'Native Crash Reporting' /tmp/tests-$class.log && [ $attempt = 1 ] && { echo "$class: native crash, run again"; continue; }
+    grep -qE 'Native Crash Reporting|Finalization of domain' /tmp/tests-$class.log && [ $attempt = 1 ] && { echo "$class: native crash, run again"; continue; }
     break
   done
   grep -E '\[FAIL\]|^ +(Assert|Expected|Actual|[A-Za-z.]+Exception)' /tmp/tests-$class.log | head -40
