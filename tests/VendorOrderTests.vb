@@ -30,6 +30,17 @@ Public Class VendorOrderTests
         Return f
     End Function
 
+    ' Slip slip loaded for W7, its first line picked into the edit panel (Panel19).
+    Private Function OpenEditPanel(slip As String) As Issueorder2
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = slip
+        Enter(f.txtSlipNo)
+        f.list.Items(0).Selected = True
+        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Fire(f.list, "DoubleClick")
+        Return f
+    End Function
+
     Private Sub Pick(f As Issueorder2, osno As String, slip As String, qty As String)
         f.txtSlipNo.Text = slip
         f.txtordersheet.SelectedItem = osno
@@ -131,12 +142,7 @@ Public Class VendorOrderTests
         MakeOrder("T7-U")
         Sql("delete from issueorder where slipno='7714'")
         MakeSlip("T7-U", "7714")
-        Dim f = OpenIssue()
-        f.txtSlipNo.Text = "7714"
-        Enter(f.txtSlipNo)
-        f.list.Items(0).Selected = True
-        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-        Fire(f.list, "DoubleClick")
+        Dim f = OpenEditPanel("7714")
         f.txtPqnty.Text = "3"
         f.txtpBale.Text = "1-3"
         f.txtPrate.Text = "30"
@@ -154,12 +160,7 @@ Public Class VendorOrderTests
         MakeOrder("T7-M")
         Sql("delete from issueorder where slipno in ('7717', '7718')")
         MakeSlip("T7-M", "7717")
-        Dim f = OpenIssue()
-        f.txtSlipNo.Text = "7717"
-        Enter(f.txtSlipNo)
-        f.list.Items(0).Selected = True
-        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-        Fire(f.list, "DoubleClick")
+        Dim f = OpenEditPanel("7717")
         f.CheckBox10.Checked = True
         f.txtnam.Text = "W7"
         f.txtslp.Text = "7718"
@@ -266,12 +267,7 @@ Public Class VendorOrderTests
         MakeOrder("T7-D")
         MakeSlip("T7-D", "7704")
         Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity) values ('W7', 'T7-D', '7704', '1', '10/06/2026', 1)")
-        Dim f = OpenIssue()
-        f.txtSlipNo.Text = "7704"
-        Enter(f.txtSlipNo)
-        f.list.Items(0).Selected = True
-        Fire(f.list, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-        Fire(f.list, "DoubleClick")
+        Dim f = OpenEditPanel("7704")
         Assert.True(f.Panel19.Visible)
         Run(Sub() Fire(f.btnPdelete, "Click"), DialogResult.Yes)
         Assert.Contains(Said, Function(s) s.Contains("Carpet Already Received"))
