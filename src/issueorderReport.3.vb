@@ -242,9 +242,10 @@ Partial Public Class issueorderReport
                     rd2.Close()
                     i = i + 1
                 Next
-                ' Moves the outer reader on by count rows, the issueorder rows already summed for
-                ' this osno, so they do not start another group.
-                For q = 0 To count - 1
+                ' The outer reader already stands on the first of the count rows summed for this
+                ' osno; reading count - 1 more moves it past the rest of them, so the loop's next
+                ' Read starts the next osno.
+                For q = 0 To count - 2
                     rd.Read()
                 Next
             Loop

@@ -211,10 +211,13 @@ Public Class VendorOrderTests
     ' Weaver W7H has this one slip only.
     <Fact>
     Public Sub FullDetailsShowTheWeaversIssuedAndReceivedPieces()
-        MakeOrder("T7-H")
-        Sql("delete from issueorder where slipno='7715'")
-        MakeSlip("T7-H", "7715")
-        Sql("update issueorder set id='W7H' where slipno='7715'")
+        ' Three order sheets, one slip line each, for the same weaver.
+        For Each s In {"1", "2", "3"}
+            MakeOrder(If(s = "1", "T7-H", "T7-H" & s))
+            Sql("delete from issueorder where slipno=@p0", "77" & s & "5")
+            MakeSlip(If(s = "1", "T7-H", "T7-H" & s), "77" & s & "5")
+        Next
+        Sql("update issueorder set id='W7H' where slipno in ('7715', '7725', '7735')")
         Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity) values ('W7H', 'T7-H', '7715', '1', '10/06/2026', 1)")
         Sql("delete from contractor where cid='W7H'")
         Sql("insert into contractor (cid) values ('W7H')")
@@ -228,6 +231,8 @@ Public Class VendorOrderTests
                                                           d.Close()
                                                       End Sub)
         Assert.Equal("7715|D7|Red|5x8|Q7|14.88|4|1|3|0|0.00", rows(0))
+        Assert.Contains(rows, Function(r) r.StartsWith("7725|"))
+        Assert.Contains(rows, Function(r) r.StartsWith("7735|"))
         f.Close()
     End Sub
 
