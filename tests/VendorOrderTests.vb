@@ -208,14 +208,14 @@ Public Class VendorOrderTests
         f.Close()
     End Sub
 
-    ' Weaver W7H has this one slip only.
+    ' Weaver W7H has one slip line on each of three order sheets.
     <Fact>
     Public Sub FullDetailsShowTheWeaversIssuedAndReceivedPieces()
-        ' Three order sheets, one slip line each, for the same weaver.
         For Each s In {"1", "2", "3"}
-            MakeOrder(If(s = "1", "T7-H", "T7-H" & s))
-            Sql("delete from issueorder where slipno=@p0", "77" & s & "5")
-            MakeSlip(If(s = "1", "T7-H", "T7-H" & s), "77" & s & "5")
+            Dim osno = If(s = "1", "T7-H", "T7-H" & s), slip = "77" & s & "5"
+            MakeOrder(osno)
+            Sql("delete from issueorder where slipno=@p0", slip)
+            MakeSlip(osno, slip)
         Next
         Sql("update issueorder set id='W7H' where slipno in ('7715', '7725', '7735')")
         Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity) values ('W7H', 'T7-H', '7715', '1', '10/06/2026', 1)")
