@@ -91,6 +91,7 @@ Partial Public Class Bazar_Regester
             cmd3.Parameters.AddWithValue("@osno", cmbOrderSheetNo.Text)
             cmd3.Parameters.AddWithValue("@recdate", ds3.Item(j))
             rd3 = cmd3.ExecuteReader
+            Try
             Do While rd3.Read
                 Dim sumamount As Decimal = 0
                 Dim totalweavingwages As Decimal = 0
@@ -148,9 +149,9 @@ Partial Public Class Bazar_Regester
                     ' open reader at a time, so these lookups run on con1. Each block opens and
                     ' closes con1 so the next row can open it again.
                     con1.Open()
-                    Dim sumtana As String
-                    Dim sumsilk As String
-                    Dim sumother As String
+                    Dim sumtana As String = Nothing
+                    Dim sumsilk As String = Nothing
+                    Dim sumother As String = Nothing
                     q1 = "select * from isudetails where osno=@osno and wf=@wf order by ph, wp"
                     cmd31 = New MySqlCommand(q1, con1)
                     cmd31.Parameters.AddWithValue("@osno", rd3.GetString(1))
@@ -247,7 +248,10 @@ Partial Public Class Bazar_Regester
                     con1.Close()
                 End Try
                 count2 = count2 + 1
-            Loop : rd3.Close()
+            Loop
+            Finally
+                rd3.Close()
+            End Try
         Next
     End Function
 
