@@ -232,12 +232,12 @@ Partial Public Class Bazar_Regester
                     End While
 
 
-                    damt = Format(area * msurq.GetString(0) * nqty - weavingrate - dis, "0.00")
+                    damt = Format(area * ListView4.Items(j).SubItems(16).Text * nqty - weavingrate - dis, "0.00")
 
                     dis = 0
                     ' Column 17 starts empty, so appending gives area × quantity × rate, e.g. 2.50
                     ' × 4 × 150 = 1500.00.
-                    ListView4.Items(j).SubItems(17).Text &= Format(area * nqty * msurq.GetString(0), "0.00")
+                    ListView4.Items(j).SubItems(17).Text &= Format(area * nqty * ListView4.Items(j).SubItems(16).Text, "0.00")
                     ' Clears the zero rate placeholder added earlier.
                     ListView4.Items(j).SubItems(18).Text = ""
 
@@ -411,6 +411,8 @@ Partial Public Class Bazar_Regester
                     calculateArea(lod_rd.GetString(11), "Yard")
                 ElseIf lod_rd.GetString(13) = "F" Then
                     calculateArea(lod_rd.GetString(11), "Feet")
+                Else
+                    calculateArea(lod_rd.GetString(11), "Feet")
                 End If
                 area = Format(cAREA, "0.00")
 
@@ -487,15 +489,15 @@ Partial Public Class Bazar_Regester
                     End While
                     ' ext_mtr is a percentage taken from gross less tamt. Example: gross 2.50 × 4
                     ' × 150 = 1500, tamt 100, ext_mtr 5 gives damt 70.00.
-                    damt = Format((area * nqty * msurq.GetString(0) - tamt) / 100 * ext_mtr, "0.00")
+                    damt = Format((area * nqty * ListView2.Items(j).SubItems(11).Text - tamt) / 100 * ext_mtr, "0.00")
                     ' Continuing the example, amo = 1500 - 100 - 70 = 1330.00.
-                    amo = Format(area * nqty * msurq.GetString(0) - tamt - damt, "0.00")
+                    amo = Format(area * nqty * ListView2.Items(j).SubItems(11).Text - tamt - damt, "0.00")
                     ' ext_length is a percentage of amo stored in an Integer, so it is rounded:
                     ' 1330 / 100 × 2 = 26.60 becomes 27.
                     cutty = Format((amo / 100) * ext_length, "0.00")
 
 
-                    ListView2.Items(j).SubItems(12).Text = Format(area * nqty * msurq.GetString(0), "0.00")
+                    ListView2.Items(j).SubItems(12).Text = Format(area * nqty * ListView2.Items(j).SubItems(11).Text, "0.00")
                     ListView2.Items(j).SubItems(13).Text = tamt
                     ListView2.Items(j).SubItems(14).Text = damt
 
