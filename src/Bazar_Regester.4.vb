@@ -125,6 +125,13 @@ Partial Public Class Bazar_Regester
             End Try
         Catch ex As Exception
             MsgBox("Error in Retriving data/Please Select Record in Text Field", MsgBoxStyle.Information, "Error")
+            If Not ExcelApp.Visible Then
+                ExcelBook.Close(False)
+                ExcelApp.Quit()
+            End If
+            releaseObject(ExcelApp)
+            releaseObject(ExcelBook)
+            releaseObject(ExcelSheet)
         End Try
     End Function
 
@@ -263,7 +270,9 @@ Partial Public Class Bazar_Regester
             ' 10 gets the carton sum, column 11 the quantity sum and column 15 the weight sum.
             ctn = ctn + (ListView1.Items.Item(i).SubItems(9).Text)
             qty = qty + (ListView1.Items.Item(i).SubItems(10).Text)
-            wght = wght + (ListView1.Items.Item(i).SubItems(14).Text)
+            If ListView1.Items.Item(i).SubItems.Count > 14 Then
+                wght = wght + (ListView1.Items.Item(i).SubItems(14).Text)
+            End If
         Next
 
         ' Row already points one past the last data row. With 3 items, data fills rows 6 to 8 and
@@ -273,15 +282,18 @@ Partial Public Class Bazar_Regester
         ExcelSheet.Cells(Row, 15) = wght
         ExcelApp.Application.Visible = True
         Try
-            ' This name includes the date and a 12-hour time, so a morning run and an evening run
-            ' at the same clock time get different names only through the date. If the save
-            ' throws, the fallback name Bazarpur_B is used.
-            ExcelBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazar_pur" & Format(DateTime.Now, "dd_MM_yyyy_hh_mm_ss"))
+            ' This name includes the date and a 24-hour time, so only two saves in the same second
+            ' share it. If the save throws, the fallback name Bazarpur_B is used.
+            ExcelBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazar_pur" & Format(DateTime.Now, "dd_MM_yyyy_HH_mm_ss"))
             releaseObject(ExcelApp)
             releaseObject(ExcelBook)
             releaseObject(ExcelSheet)
         Catch ex As Exception
-            ExcelBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazarpur_B")
+            Try
+                ExcelBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazarpur_B")
+            Catch ex2 As Exception
+                MsgBox(ex2.Message, MsgBoxStyle.Information, "Error")
+            End Try
             releaseObject(ExcelApp)
             releaseObject(ExcelBook)
             releaseObject(ExcelSheet)
