@@ -19,7 +19,14 @@ Partial Public Class Bazar_Regester
 
 
         Dim x1 As New Microsoft.Office.Interop.Excel.Application
-        Dim x2 As Microsoft.Office.Interop.Excel.Workbook = x1.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_sale.xls")
+        Dim x2 As Microsoft.Office.Interop.Excel.Workbook
+        Try
+            x2 = x1.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_sale.xls")
+        Catch
+            x1.Quit()
+            releaseObject(x1)
+            Throw
+        End Try
         Dim x3 As Microsoft.Office.Interop.Excel.Worksheet = x2.Worksheets("sheet1")
         With x3
             .Cells(1, 1) = CompanyNam
@@ -96,7 +103,7 @@ Partial Public Class Bazar_Regester
         ' name.
         Try
             ''Try to save as to XL_Report 
-            x2.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazar_pur" & Format(DateTime.Now, "dd_MM_yyyy_hh_mm_ss"))
+            x2.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazar_pur" & Format(DateTime.Now, "dd_MM_yyyy_HH_mm_ss"))
 
             releaseObject(x1)
             releaseObject(x2)
@@ -104,10 +111,13 @@ Partial Public Class Bazar_Regester
         Catch ex As Exception
             ''Excution will go to here
             ''For case which file may open or any other can try 
-            x2.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazarpur_B")
-            releaseObject(x1)
-            releaseObject(x2)
-            releaseObject(x3)
+            Try
+                x2.SaveAs(Application.StartupPath & "\Common Files\XL_report\Bazarpur_B")
+            Finally
+                releaseObject(x1)
+                releaseObject(x2)
+                releaseObject(x3)
+            End Try
         End Try
     End Function
     ''' <summary>
