@@ -112,7 +112,7 @@ Partial Public Class Bazar_Regester
                     If cmbid.Text = "" And cmbOrderSheetNo.Text = "" Then
                         sql = "select * from packingdetail2 where pdat=@pdat"
                     ElseIf cmbid.Text <> "" And cmbOrderSheetNo.Text = "" Then
-                        sql = "select * from packingdetail2 where packinglistno=@packinglistno"
+                        sql = "select * from packingdetail2 where packinglistno=@packinglistno and pdat=@pdat"
                     ElseIf cmbid.Text = "" And cmbOrderSheetNo.Text <> "" Then
                         sql = "select * from packingdetail2 where orderno=@orderno and  pdat=@pdat"
                     ElseIf cmbid.Text <> "" And cmbOrderSheetNo.Text <> "" Then
@@ -122,7 +122,7 @@ Partial Public Class Bazar_Regester
                     If cmbid.Text = "" And cmbOrderSheetNo.Text = "" Then
                         sql = "select * from packingdetail where pdat=@pdat"
                     ElseIf cmbid.Text <> "" And cmbOrderSheetNo.Text = "" Then
-                        sql = "select * from packingdetail where packinglistno=@packinglistno"
+                        sql = "select * from packingdetail where packinglistno=@packinglistno and pdat=@pdat"
                     ElseIf cmbid.Text = "" And cmbOrderSheetNo.Text <> "" Then
                         sql = "select * from packingdetail where orderno=@orderno and  pdat=@pdat"
                     ElseIf cmbid.Text <> "" And cmbOrderSheetNo.Text <> "" Then
@@ -135,6 +135,7 @@ Partial Public Class Bazar_Regester
             cmd.Parameters.AddWithValue("@orderno", cmbOrderSheetNo.Text)
             cmd.Parameters.AddWithValue("@pdat", pdat(j))
             dr = cmd.ExecuteReader
+            Try
 
             While dr.Read = True
                 ListView3.Items.Add(dr.GetString(17))
@@ -150,6 +151,7 @@ Partial Public Class Bazar_Regester
                 ListView3.Items(cnt).SubItems.Add("1")
                 ' calculateArea puts its result in cAREA, which is read on the next lines. The
                 ' unit code in column 6 picks the measure used for the size in column 4.
+                cAREA = 0
                 If dr.GetString(6) = "M" Then
                     calculateArea(dr.GetString(4), "Meter")
                 ElseIf dr.GetString(6) = "Y" Then
@@ -167,7 +169,8 @@ Partial Public Class Bazar_Regester
                 ListView3.Items(cnt).SubItems.Add(Format((dr.GetString(12) * area), "0.00"))
 
                 ListView3.Items(cnt).SubItems.Add(dr.GetString(0))
-                Dim pord As Decimal
+                Dim pord As Decimal = 0
+                cAREA = 0
                 Dim unit1 As String
                 Try
 
@@ -214,7 +217,7 @@ Partial Public Class Bazar_Regester
 
                 Catch ex As Exception
                     con1.Close()
-                    dr1.Close()
+                    If dr1 IsNot Nothing Then dr1.Close()
                 End Try
                 Dim pcal As Decimal = 0
                 Dim area1 As Decimal = 0
@@ -226,7 +229,9 @@ Partial Public Class Bazar_Regester
                 ListView3.Items(cnt).SubItems.Add(pcal)
                 cnt += 1
             End While
-            dr.Close()
+            Finally
+                dr.Close()
+            End Try
         Next
     End Function
 
