@@ -31,6 +31,7 @@ Public Class EDIT_DYG_REC
     End Function
 
     Private Sub cmbchno_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbchno.SelectedIndexChanged
+        Dim obj As MySqlDataReader = Nothing
         Try
             Dim query_name As String
             If RadioButton1.Checked Then
@@ -42,14 +43,16 @@ Public Class EDIT_DYG_REC
 
             Dim cmd As New MySqlCommand(query_name, con)
             cmd.Parameters.AddWithValue("@chno", cmbchno.Text)
-            Dim obj As MySqlDataReader = cmd.ExecuteReader
+            obj = cmd.ExecuteReader
             While obj.Read()
                 cmbname.Text = obj.GetString(0)
-                cmbchno.AutoCompleteCustomSource.Add(obj.GetString(0))
+                cmbname.AutoCompleteCustomSource.Add(obj.GetString(0))
             End While
             obj.Close()
         Catch ex As Exception
-
+            If obj IsNot Nothing AndAlso Not obj.IsClosed Then obj.Close()
+            cmbname.Text = ""
+            MsgBox("Error while loading name", MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
@@ -116,6 +119,11 @@ Public Class EDIT_DYG_REC
             If cmbchno.Text = Nothing Or cmbname.Text = Nothing Then
                 MsgBox("There are some blank fields!", MsgBoxStyle.Exclamation, "Blank fileds")
             Else
+                If listview1.SelectedIndices.Count = 0 Then
+                    MsgBox("Please select a record to update!", MsgBoxStyle.Exclamation, "Blank fileds")
+                    Exit Function
+                End If
+                i = listview1.SelectedIndices(0)
                 If MsgBox("Are you sure to update record", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Function
 
                 ' when a record is updated, its item quantity is updated in the database too
@@ -179,6 +187,7 @@ Public Class EDIT_DYG_REC
     End Function
 
     Function loaddata_list() As Boolean
+        Dim excuteredr As MySqlDataReader = Nothing
         Try
             Dim values As Integer = 0
             listview1.Items.Clear()
@@ -194,7 +203,7 @@ Public Class EDIT_DYG_REC
             cmd.Parameters.AddWithValue("@chno", cmbchno.Text)
             cmd.Parameters.AddWithValue("@dyrname", cmbname.Text)
 
-            Dim excuteredr As MySqlDataReader = cmd.ExecuteReader
+            excuteredr = cmd.ExecuteReader
             While excuteredr.Read()
 
                 listview1.Items.Add(excuteredr.GetString(0))
@@ -203,13 +212,14 @@ Public Class EDIT_DYG_REC
                 listview1.Items(values).SubItems.Add(excuteredr.GetString(3))
                 listview1.Items(values).SubItems.Add(excuteredr.GetString(4))
                 listview1.Items(values).SubItems.Add(excuteredr.GetString(5))
-                listview1.Items(values).SubItems.Add(excuteredr.GetString(6))
+                If Not excuteredr.IsDBNull(6) Then listview1.Items(values).SubItems.Add(excuteredr.GetString(6))
                 values = values + 1
 
             End While
             excuteredr.Close()
         Catch ex As Exception
-
+            If excuteredr IsNot Nothing AndAlso Not excuteredr.IsClosed Then excuteredr.Close()
+            MsgBox("Error while loading data", MsgBoxStyle.Critical, "Error")
         End Try
     End Function
 
@@ -231,6 +241,11 @@ Public Class EDIT_DYG_REC
             If cmbchno.Text = Nothing Or cmbname.Text = Nothing Then
                 MsgBox("There are some blank fields!", MsgBoxStyle.Exclamation, "Blank fileds")
             Else
+                If listview1.SelectedIndices.Count = 0 Then
+                    MsgBox("Please select a record to delete!", MsgBoxStyle.Exclamation, "Blank fileds")
+                    Exit Function
+                End If
+                i = listview1.SelectedIndices(0)
                 If MsgBox("Are you sure to delete record", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Function
 
                 Try
