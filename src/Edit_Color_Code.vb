@@ -36,12 +36,13 @@ Public Class Edit_Color_Code
             ' connection clears it so the second ExecuteReader can run.
             con.Close()
             con.Open()
+            ListView1.Items.Clear()
+            Dim reader As MySqlDataReader = Nothing
 
             Try
                 Dim query As String
                 query = "select * from color_code order by color"
                 Dim dta As New MySqlCommand(query, con)
-                Dim reader As MySqlDataReader
                 reader = dta.ExecuteReader
                 Dim count As Integer
                 count = 0
@@ -56,7 +57,8 @@ Public Class Edit_Color_Code
                 End While
                 reader.Close()
             Catch ex1 As Exception
-
+                If reader IsNot Nothing Then reader.Close()
+                MsgBox("Error while load data", MsgBoxStyle.Critical, "Error")
             End Try
 
         End Try
@@ -77,6 +79,9 @@ Public Class Edit_Color_Code
             MsgBox("No data selected for update or some data are blank!", vbExclamation, "Blank Fields")
             Exit Function
 
+        ElseIf ListView1.SelectedIndices.Count = 0 Then
+            MsgBox("No data selected for update!", vbExclamation, "Blank Fields")
+            Exit Function
         ElseIf MsgBox("Are you sure to update data!", MsgBoxStyle.YesNo, "Update") = MsgBoxResult.No Then
             Exit Function
         End If
@@ -132,13 +137,16 @@ Public Class Edit_Color_Code
         ElseIf txtcolor.Text = Nothing Or txtcode.Text = Nothing Then
             MsgBox("No data selected for delete or some data are blank!", vbExclamation, "Blank Fields")
             Exit Function
+        ElseIf ListView1.SelectedIndices.Count = 0 Then
+            MsgBox("No data selected for delete!", vbExclamation, "Blank Fields")
+            Exit Function
         ElseIf MsgBox("Are you sure to delete data!", MsgBoxStyle.YesNo, "Delete") = MsgBoxResult.No Then
             Exit Function
         End If
         Try
             Dim cmd As New MySqlCommand
-            ' The delete matches on the current text box values, not the selected row, so editing
-            ' colour or code first changes which row is deleted.
+            ' The delete matches on the selected row's list values, not the text boxes, so editing
+            ' colour or code first does not change which row is deleted.
             Dim query As String = "delete from color_code where color = @color and code = @code"
             If IsOrderSaveToAllCompanies Then
                 For i As Integer = 0 To CompanyIDList.Count - 1 Step 1
@@ -162,8 +170,8 @@ Public Class Edit_Color_Code
         End Try
     End Function
     Private Sub AddDeleteParameters(ByVal cmd As MySqlCommand)
-        cmd.Parameters.AddWithValue("@color", txtcolor.Text)
-        cmd.Parameters.AddWithValue("@code", txtcode.Text)
+        cmd.Parameters.AddWithValue("@color", ListView1.Items.Item(ind).Text)
+        cmd.Parameters.AddWithValue("@code", ListView1.Items.Item(ind).SubItems(1).Text)
     End Sub
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
