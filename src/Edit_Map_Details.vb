@@ -129,7 +129,7 @@ Public Class Edit_Map_Details
                 End If
                 j = j + 1
             Catch ex As Exception
-                rdr.Close()
+                j = listview1.Items.Count
             End Try
         End While
         rdr.Close()
@@ -140,7 +140,8 @@ Public Class Edit_Map_Details
     End Sub
 
     Public Function load_chno() As Boolean
-        ' Any failure leaves the list as far as it got, with no message.
+        ' Any failure leaves the list as far as it got and shows a message.
+        Dim rdr As MySqlDataReader = Nothing
         Try
             ' Items are cleared but AutoCompleteCustomSource is not, so suggestions collect
             ' challan numbers from every kind loaded in the session.
@@ -155,7 +156,6 @@ Public Class Edit_Map_Details
             Else
                 s = "select distinct(gpno) from finrec order by gpno"
             End If
-            Dim rdr As MySqlDataReader
             Dim cmd As MySqlCommand
             cmd = New MySqlCommand(s, con)
             rdr = cmd.ExecuteReader
@@ -165,7 +165,8 @@ Public Class Edit_Map_Details
             End While
             rdr.Close()
         Catch ex As Exception
-
+            If rdr IsNot Nothing Then rdr.Close()
+            MsgBox("Error while loading Challan No", MsgBoxStyle.Information, "Error")
         End Try
     End Function
 
@@ -316,9 +317,9 @@ Public Class Edit_Map_Details
             If RadioButton1.Checked = True Then
                 sql = "delete from wasrec where gpno=@gpno"
             ElseIf RadioButton3.Checked = True Then
-                sql = "delete from finiss where gpno=@gpno and id = @id and cno = @cno and dat = @dat and qulty = @qulty and design = @design and color = @color and siz = @siz"
+                sql = "delete from finiss where gpno=@gpno and id = @id and sno = @cno and dat = @dat and qulty = @qulty and design = @design and color = @color and siz = @siz"
             ElseIf RadioButton4.Checked = True Then
-                sql = "delete from finiss2 where gpno=@gpno and id = @id and cno = @cno and dat = @dat and qulty = @qulty and design = @design and color = @color and siz = @siz"
+                sql = "delete from finiss2 where gpno=@gpno and id = @id and sno = @cno and dat = @dat and qulty = @qulty and design = @design and color = @color and siz = @siz"
             Else
                 sql = "delete from finrec where gpno=@gpno"
             End If
@@ -355,21 +356,24 @@ Public Class Edit_Map_Details
         Dim sql As String
         Dim cmd As MySqlCommand
         Dim rat As New Decimal
-        ' Converted before the command is built; empty or non-numeric text throws here and no row
+        ' Converted before the command is built; empty or non-numeric text stops here and no row
         ' is changed.
-        rat = txtrat.Text
+        If Not Decimal.TryParse(txtrat.Text, rat) Then
+            MsgBox("Please enter a valid Rate", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Blank fileds")
+            Exit Function
+        End If
         If RadioButton1.Checked = True Then
             ' wasrec and finrec find the row by challan, id, S.No and the old colour; finiss and
             ' finiss2 by challan, id, sno, old date and old quality. For those two the colour box
-            ' is written to deldt. Quantity is written only for finiss (pcs), amount only for
-            ' finiss and finiss2 (issqnt).
-            sql = "update wasrec set dat=@dat,qulty=@qulty,design=@design,color=@color,siz=@siz,rate=@rate,remarks=@remarks where gpno = @gpno and id = @id and cno = @cno and color = @oldcolor"
+            ' is written to deldt. Quantity, amount and remarks are written only for finiss (pcs,
+            ' issqnt, remarks).
+            sql = "update wasrec set dat=@dat,qulty=@qulty,design=@design,color=@color,siz=@siz,rate=@rate where gpno = @gpno and id = @id and cno = @cno and color = @oldcolor"
         ElseIf RadioButton3.Checked = True Then
             sql = "update finiss set dat=@dat,qulty=@qulty,design=@design,deldt=@color,siz=@siz,rate=@rate,remarks=@remarks,pcs=@pcs,issqnt=@issqnt where gpno = @gpno and id = @id and sno = @cno and dat = @olddat and qulty = @oldqulty"
         ElseIf RadioButton4.Checked = True Then
-            sql = "update finiss2 set dat=@dat,qulty=@qulty,design=@design,deldt=@color,siz=@siz,rate=@rate,remarks=@remarks,issqnt=@issqnt where gpno = @gpno and id = @id and sno = @cno and dat = @olddat and qulty = @oldqulty"
+            sql = "update finiss2 set dat=@dat,qulty=@qulty,design=@design,deldt=@color,siz=@siz,rate=@rate where gpno = @gpno and id = @id and sno = @cno and dat = @olddat and qulty = @oldqulty"
         Else
-            sql = "update finrec set dat=@dat,qulty=@qulty,design=@design,color=@color,siz=@siz,rate=@rate,remarks=@remarks where gpno = @gpno and id = @id and cno = @cno and color = @oldcolor"
+            sql = "update finrec set dat=@dat,qulty=@qulty,design=@design,color=@color,siz=@siz,rate=@rate where gpno = @gpno and id = @id and cno = @cno and color = @oldcolor"
         End If
 
 
