@@ -4,8 +4,8 @@ Public Class Edit_Map_Details2
     Dim index As ListView.SelectedIndexCollection
     ''' <summary>
     ''' Form-level row index, set by the For Each in listview1_SelectedIndexChanged. update_map and
-    ''' delete_data read it to find the row whose original values form the WHERE clause. It stays 0
-    ''' until a row is picked, and the local i inside lodchno does not touch it.
+    ''' delete_data set it from the selected row and read it to find the row whose original values
+    ''' form the WHERE clause; the local i inside lodchno does not touch it.
     ''' </summary>
     Dim i As Integer
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
@@ -89,12 +89,12 @@ Public Class Edit_Map_Details2
     ''' cleared first so a number from the previous table does not stay in the box.
     ''' </summary>
     Function load_chno() As Boolean
+        Dim dr As MySqlDataReader = Nothing
         Try
             cmbchno.Items.Clear()
             cmbchno.Text = ""
             cmbchno.AutoCompleteCustomSource.Clear()
             Dim cmd As MySqlCommand
-            Dim dr As MySqlDataReader
             Dim sql As String
             If RadioButton1.Checked = True Then
                 sql = "select distinct(gpno) from maporder order by gpno"
@@ -121,7 +121,7 @@ Public Class Edit_Map_Details2
             ' else.
             dr.Close()
         Catch ex As Exception
-
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Function
 
@@ -131,9 +131,9 @@ Public Class Edit_Map_Details2
     ''' ids, the last row read wins.
     ''' </summary>
     Private Sub cmbchno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbchno.SelectedIndexChanged
+        Dim dr As MySqlDataReader = Nothing
         Try
             Dim cmd As MySqlCommand
-            Dim dr As MySqlDataReader
             Dim sql As String
             If RadioButton1.Checked = True Then
                 sql = "select id from maporder where gpno=@gpno"
@@ -159,7 +159,7 @@ Public Class Edit_Map_Details2
             End While
             dr.Close()
         Catch ex As Exception
-
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Sub
 
@@ -227,6 +227,11 @@ Public Class Edit_Map_Details2
 
             Else
                 Dim s As String
+                If listview1.SelectedIndices.Count = 0 Then
+                    MsgBox("Please select a record!", MsgBoxStyle.Exclamation, "Blank fileds")
+                    Exit Function
+                End If
+                i = listview1.SelectedIndices(0)
                 If MsgBox("Are you sure to delete record", vbYesNo) = vbNo Then
                     Exit Function
                 End If
@@ -272,8 +277,8 @@ Public Class Edit_Map_Details2
                         cmd1.Parameters.AddWithValue("@mapno", listview1.Items(i).SubItems(9).Text)
                         cmd1.ExecuteNonQuery()
                     End If
-                    ' Reloading rebuilds the list, so i may point at a different row until the
-                    ' user selects again.
+                    ' Reloading rebuilds the list and clears the selection, so the next delete or
+                    ' update needs a row selected again.
                     lodchno()
                     MsgBox("Record Deleted successfully", MsgBoxStyle.Information, "Deleted")
                     Call clear_Data()
@@ -294,6 +299,11 @@ Public Class Edit_Map_Details2
             Else
 
                 Dim s As String
+                If listview1.SelectedIndices.Count = 0 Then
+                    MsgBox("Please select a record!", MsgBoxStyle.Exclamation, "Blank fileds")
+                    Exit Function
+                End If
+                i = listview1.SelectedIndices(0)
                 If MsgBox("Are you sure to update record", vbYesNo) = vbNo Then
                     Exit Function
                 End If
@@ -363,6 +373,7 @@ Public Class Edit_Map_Details2
                     MsgBox("Record updated successfully", MsgBoxStyle.Information, "Updated")
                     Call clear_Data()
                 Catch ex As Exception
+                    MsgBox("Error while Update data", MsgBoxStyle.Information, "Updated")
                 End Try
             End If
         End If
