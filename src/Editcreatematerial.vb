@@ -31,6 +31,7 @@ Public Class Editcreatematerial
             Dim com As MySqlCommand = New MySqlCommand(query, con)
             Dim reader As MySqlDataReader
             reader = com.ExecuteReader
+            Try
             Dim x As Integer
             x = 0
             ' x tracks the index of the item just added. This works because the list is cleared
@@ -55,7 +56,9 @@ Public Class Editcreatematerial
                 ListView1.Items(x).SubItems.Add(reader.GetValue(8))
                 x = x + 1
             End While
-            reader.Close()
+            Finally
+                reader.Close()
+            End Try
         Catch ex As Exception
 
         End Try
@@ -69,7 +72,7 @@ Public Class Editcreatematerial
     ''' </summary>
     Public Function update_Data() As Boolean
 
-        If ListView1.Items.Count = 0 Then
+        If ListView1.Items.Count = 0 Or ListView1.SelectedIndices.Count = 0 Then
             MsgBox(" There are No data selected for update!", MsgBoxStyle.Exclamation, "Blank Fields")
         Else
             If RadioButton1.Checked = True Then
@@ -153,7 +156,7 @@ Public Class Editcreatematerial
 
         If ListView1.Items.Count = 0 Then
             MsgBox(" There are No data selected for Delete!", MsgBoxStyle.Exclamation, "Blank Fields")
-        ElseIf txtmat.Text = Nothing Or txtqnty.Text = Nothing Then
+        ElseIf txtmat.Text = Nothing Or (RadioButton1.Checked = True And txtqnty.Text = Nothing) Then
             MsgBox("No data selected for delete or some data are blank!", MsgBoxStyle.Exclamation, "Blank Fields")
 
         Else
