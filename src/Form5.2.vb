@@ -79,6 +79,7 @@ Partial Public Class Form5
                     cmds.Parameters.AddWithValue("@submaterial", cmbcolr.Text)
 
                     Dim rs As MySqlDataReader = cmds.ExecuteReader()
+                    Try
                     While rs.Read
                         If RadioButton1.Checked = True Or RadioButton5.Checked = True Then
                             ' An issue takes the sent quantity out of stock and a receipt adds the
@@ -92,10 +93,12 @@ Partial Public Class Form5
                         End If
                         rum = True
                     End While
-
+                    Finally
                     rs.Close()
-                    ' With no matching row, a new materials row is created in "Kg." with txtactqnt
-                    ' as its quantity, in every mode. The five trailing columns start at zero.
+                    End Try
+                    ' With no matching row, a new materials row is created in "Kg." holding txtactqnt
+                    ' in receive modes, or zero less txtrecqnt in issue modes. The five trailing
+                    ' columns start at zero.
                     If rum = True Then
 
                         Try
@@ -107,13 +110,18 @@ Partial Public Class Form5
                             cm.Parameters.AddWithValue("@submaterial", cmbcolr.Text)
                             cm.ExecuteNonQuery()
                         Catch ex As Exception
+                            Throw
                         End Try
                     Else
 
                         Try
 
 
-                            totquant = txtactqnt.Text * 1
+                            If RadioButton1.Checked = True Or RadioButton5.Checked = True Then
+                                totquant = 0 - (txtrecqnt.Text * 1)
+                            Else
+                                totquant = txtactqnt.Text * 1
+                            End If
                             Dim st_unit As String = "Kg."
                             Dim str As String = "insert into materials values(@material,@submaterial,@quantity,@unit,0,0,0,0,0)"
                             Dim cm As New MySqlCommand(str, con)
@@ -124,10 +132,12 @@ Partial Public Class Form5
                             cm.ExecuteNonQuery()
 
                         Catch ex As Exception
+                            Throw
                         End Try
                     End If
 
                 Catch ex As Exception
+                    Throw
                 End Try
 
             Next
@@ -657,8 +667,8 @@ Partial Public Class Form5
             End While
             ' This preselects the first entry. With no rows, Items(0) throws, the Catch swallows
             ' it, and the text stays empty.
-            cmbsubitm.Text = cmbsubitm.Items.Item(0)
             rs1.Close()
+            cmbsubitm.Text = cmbsubitm.Items.Item(0)
         Catch ex As Exception
 
         End Try
