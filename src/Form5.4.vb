@@ -244,7 +244,7 @@ Partial Public Class Form5
             Loop
             reader.Close()
         Catch ex As Exception
-
+            reader.Close()
         End Try
     End Function
 
@@ -255,6 +255,7 @@ Partial Public Class Form5
 
         Try
             ComboBox3.Items.Clear()
+            ComboBox3.AutoCompleteCustomSource.Clear()
             Dim cmd8 As MySqlCommand
             Dim qry8 As String
             ' Fills ComboBox3 with the distinct pass numbers (pchno) for the dyer in TextBox2.
@@ -270,7 +271,7 @@ Partial Public Class Form5
             Loop
             reader8.Close()
         Catch ex As Exception
-            reader8.Close()
+            If reader8 IsNot Nothing Then reader8.Close()
             Try
                 reader8.Close()
             Catch ex1 As Exception
@@ -330,7 +331,7 @@ Partial Public Class Form5
             Loop
             reader.Close()
         Catch
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
 
         '----------------------------------------odr manager --------------------------------------------'
@@ -347,7 +348,7 @@ Partial Public Class Form5
             Loop
             reader.Close()
         Catch
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
 
         '------------------------------------len --------------------------------------------------------'
@@ -364,7 +365,7 @@ Partial Public Class Form5
             Loop
             reader.Close()
         Catch
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
         For cnt As Integer = 0 To ListView2.Items.Count - 1
             Dim click As Boolean = False
@@ -386,7 +387,7 @@ Partial Public Class Form5
                 Loop
                 reader.Close()
             Catch
-                reader.Close()
+                If reader IsNot Nothing Then reader.Close()
             End Try
             wSheet.Cells(row, 2) = " " & ListView2.Items(cnt).Text
             wSheet.Cells(row, 3) = " " & ListView2.Items(cnt).SubItems(1).Text
@@ -405,7 +406,7 @@ Partial Public Class Form5
                 reader.Close()
 
             Catch
-                reader.Close()
+                If reader IsNot Nothing Then reader.Close()
             End Try
 
             ' qnty_wast is read in parallel with ListView2: entry cnt must exist for every list
@@ -429,7 +430,7 @@ Partial Public Class Form5
                 Loop
                 reader.Close()
             Catch
-                reader.Close()
+                If reader IsNot Nothing Then reader.Close()
             End Try
             row = row + 1
 
@@ -452,7 +453,10 @@ Partial Public Class Form5
             releaseObject(wBook)
             releaseObject(wSheet)
         Catch e As Exception
-
+            MsgBox("The report could not be saved: " & e.Message, MsgBoxStyle.Critical, "Save Failed")
+            releaseObject(xlApp)
+            releaseObject(wBook)
+            releaseObject(wSheet)
         End Try
     End Function
     ''' <summary>
