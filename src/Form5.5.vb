@@ -11,11 +11,12 @@ Partial Public Class Form5
         DateTimePicker1.Focus()
         Try
             ' Closing and then reopening leaves con open whatever state it was in. A failure here
-            ' is ignored.
+            ' is reported and nothing is listed.
             Global.TORVAVIK.components.con.Close()
             Global.TORVAVIK.components.con.Open()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Connection error")
+            Exit Function
         End Try
         If RadioButton2.Checked = True Then
             If cmbprogm.Text = vbNullString Then
@@ -84,13 +85,19 @@ Partial Public Class Form5
                         End Try
 
                         ' TextBox2 and cmbordno end up holding the values from the last row read.
-                        cmbordno.Text = rd1.GetString(8)
+                        Try
+                            cmbordno.Text = rd1.GetString(8)
+                        Catch ex As Exception
+
+                        End Try
                         i = i + 1
                     Loop
                     rd1.Close()
 
                 Catch ex As Exception
                     rd1.Close()
+                    Global.TORVAVIK.components.con2.Close()
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Issue list incomplete")
                 End Try
 
             End If
