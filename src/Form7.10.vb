@@ -22,6 +22,7 @@ Partial Public Class Form7
         Dim excelapp As New Excel.Application
         Dim xlWorkbook As Excel.Workbook = excelapp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel" & "\Report Open PO Balance3.xls")
         Dim xlWorksheet As Excel.Worksheet = CType(xlWorkbook.Worksheets("sheet1"), Excel.Worksheet)
+        Try
         ' x is the sheet row, not the column. Data starts at row 5, under the headings written to
         ' row 4.
         Dim x As Integer = 5    'starting printing coloumn
@@ -103,11 +104,11 @@ Partial Public Class Form7
 
                                 ' These five lists run in parallel: the same index gives the
                                 ' order, size, quality, design and colour of one combination.
+                                lis5.Add(ds2.GetString(0))
                                 lis1.Add(isue.Item(i))
                                 lis11.Add(ds1.GetString(0))
                                 lis2b.Add(lis3.Item(i))
                                 lis4.Add(ds.GetString(0))
-                                lis5.Add(ds2.GetString(0))
 
 
                             Loop
@@ -316,6 +317,14 @@ Partial Public Class Form7
                 x = x + 1
             Next
         Next
+        Catch
+            xlWorkbook.Close(False)
+            excelapp.Quit()
+            releaseObject(excelapp)
+            releaseObject(xlWorkbook)
+            releaseObject(xlWorksheet)
+            Throw
+        End Try
         excelapp.Visible = True
         Try
             ' The time stamp in the name gives each run its own file, so the template opened above
