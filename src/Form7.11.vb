@@ -32,6 +32,7 @@ Partial Public Class Form7
         Dim xws1 As Excel.Worksheet
         Dim temparr As List(Of String) = New List(Of String)
         Dim xlPath As String = Application.StartupPath + "\Common Files\ReportToExcel\Report Open PO Balance3.xls"
+        Try
         xlw1 = xls1.Workbooks.Open(xlPath)
         xws1 = xlw1.Worksheets("sheet1")
         Dim line As Integer = 5
@@ -132,6 +133,7 @@ Partial Public Class Form7
                 Catch ex As Exception
                     readr1.Close()
                     con1.Close()
+                    con2.Close()
                 End Try
             End While
             reader.Close()
@@ -167,15 +169,16 @@ Partial Public Class Form7
             Try
                 dat1 = reader.GetString(0)
             Catch ex As Exception
+                dat1 = ""
             End Try
-            ' dat is expected as day/month/year split by slashes. It is rebuilt as month,day,year,
-            ' and the string-to-Date conversion follows the current culture.
-            datespace = dat1.Split("/")
-            dat2 = datespace(0)
-            dat3 = datespace(1)
-            Dim dat4 As String = datespace(2)
-            dt = (dat3 + "," + dat2 + "," + dat4)
+            ' dat is expected as day/month/year split by slashes. It is rebuilt as month/day/year
+            ' and read with the invariant culture, whatever the machine's culture.
             Try
+                datespace = dat1.Split("/")
+                dat2 = datespace(0)
+                dat3 = datespace(1)
+                Dim dat4 As String = datespace(2)
+                dt = Date.Parse(dat3 + "/" + dat2 + "/" + dat4, System.Globalization.CultureInfo.InvariantCulture)
                 osdate = CDate(dt)
                 Dim difference As System.TimeSpan = DateTime.Today.Subtract(osdate)
                 ' Age in whole days up to today. If parsing fails, days keeps the previous row's
@@ -192,6 +195,7 @@ Partial Public Class Form7
             xws1.Cells(line, 5) = ("'" + siz(i))
             xws1.Cells(line, 6) = ("'" + oo(i))
             xws1.Cells(line, 7) = (" " + reader.GetString(0))
+            Dim ddat As String = reader.GetString(1)
             reader.Close()
             xws1.Cells(line, 8) = (tqunt)
             ' emp keeps the ordered quantity so the balances below can use it after tqunt is
@@ -304,7 +308,7 @@ Partial Public Class Form7
                 ' Packing balance is ordered minus packed. For example, 100 ordered and 75 packed
                 ' gives 25.
                 xws1.Cells(line, 15) = (emp - dor)
-                xws1.Cells(line, 16) = (" " + dat1)
+                xws1.Cells(line, 16) = (" " + ddat)
                 line = line + 1
             Next
         Next
@@ -319,5 +323,13 @@ Partial Public Class Form7
         Catch ex As Exception
         End Try
 
+        Catch ex As Exception
+            If xlw1 IsNot Nothing Then xlw1.Close(False)
+            xls1.Quit()
+            releaseObject(xls1)
+            releaseObject(xlw1)
+            releaseObject(xws1)
+            Throw
+        End Try
     End Function
 End Class
