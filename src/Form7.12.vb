@@ -225,9 +225,10 @@ Partial Public Class Form7
 
             End Try
 
-            ' qntywse is not reset between tno values, so the total carries over from one tno to
-            ' the next. The value written back for a later tno includes the earlier ones.
+            ' qntywse sums the issued quantity over all tno values. The value written back for
+            ' each tno is that tno's own total.
             For e As Integer = 0 To lst311.Count - 1
+                Dim tnoqnty As Integer = 0
 
                 str = "select quantity from  issueorder where osno=@osno and tno=@tno"
                 cmd4 = New MySqlCommand(str, con)
@@ -235,22 +236,23 @@ Partial Public Class Form7
                 cmd4.Parameters.AddWithValue("@tno", lst311(e))
                 rdr4 = cmd4.ExecuteReader
                 While (rdr4.Read())
-                    qntywse = qntywse + rdr4.GetString(0)   ' arding qty
+                    tnoqnty = tnoqnty + rdr4.GetString(0)   ' arding qty
                 End While
                 rdr4.Close()
+                qntywse = qntywse + tnoqnty
                 ' When CheckBox2 is ticked, the report also writes the issued quantity back to
                 ' sheetdetails. A zero issue also sets recqnty to 0.
                 If CheckBox2.Checked = True Then
                     Dim qry7 As String = "update sheetdetails set isueqnty=@isueqnty where osno=@osno and tno=@tno"
                     Dim cmd7 As New MySqlCommand(qry7, con)
-                    cmd7.Parameters.AddWithValue("@isueqnty", CStr(qntywse))
+                    cmd7.Parameters.AddWithValue("@isueqnty", CStr(tnoqnty))
                     cmd7.Parameters.AddWithValue("@osno", lst1(i))
                     cmd7.Parameters.AddWithValue("@tno", lst311(e))
                     cmd7.ExecuteNonQuery()
-                    If qntywse = 0 Then
+                    If tnoqnty = 0 Then
                         Dim qry6 As String = "update sheetdetails set recqnty=@recqnty where osno=@osno and tno=@tno"
                         Dim cmd6 As New MySqlCommand(qry6, con)
-                        cmd6.Parameters.AddWithValue("@recqnty", CStr(qntywse))
+                        cmd6.Parameters.AddWithValue("@recqnty", CStr(tnoqnty))
                         cmd6.Parameters.AddWithValue("@osno", lst1(i))
                         cmd6.Parameters.AddWithValue("@tno", lst311(e))
                         cmd6.ExecuteNonQuery()
@@ -383,11 +385,11 @@ Partial Public Class Form7
             End While
             rdr4.Close()
         Next
-        ' totlwdth is not reset per row, so columns 10 and 11 show a running area total across all
-        ' rows so far.
+        ' totlwdth is reset per row, so columns 10 and 11 show the area of that row only.
         Dim totlwdth As Decimal = 0.0
         Dim totlqntymtk As Decimal = 0.0
         For i = 0 To lst11.Count - 1
+            totlwdth = 0
 
 
             Dim Unit As String
@@ -409,8 +411,8 @@ Partial Public Class Form7
             dleveryDate = rdr4.GetString(0)
             Unit = rdr4.GetString(1)
             lenthord = rdr4.GetString(2)
-            Cutin = rdr4.GetValue(3)
-            Dim Recievdate As String = rdr4.GetValue(4)
+            Cutin = rdr4.GetValue(3).ToString()
+            Dim Recievdate As String = rdr4.GetValue(4).ToString()
             Dim buyerco As String = rdr4.GetValue(5)
             rdr4.Close()
             Dim osno_qnty As Integer = 0
@@ -467,12 +469,13 @@ Partial Public Class Form7
             ' was read, and an empty string is sent instead.
             cmd4.Parameters.AddWithValue("@tno", If(tulsno, ""))
             rdr4 = cmd4.ExecuteReader
+            brnch = ""
             Try
                 While (rdr4.Read())
                     Exit While
                 End While
                 ' If orderoptions has no row, GetString throws and the catch closes the reader.
-                ' brnch then keeps the value from the previous row or the previous run.
+                ' brnch then stays empty for this row.
                 brnch = rdr4.GetString(0)
                 rdr4.Close()
             Catch ex As Exception
