@@ -106,6 +106,7 @@ Partial Public Class Form7
                                 colr.Add(dr2.GetString(0))
                             End While
                         Catch ex As Exception
+                            Throw
                         Finally
                             dr2.Close()
                             con2.Close()
@@ -116,6 +117,8 @@ Partial Public Class Form7
                 Catch ex As Exception
                     dr21.Close()
                     con1.Close()
+                    dr1.Close()
+                    Throw
                 End Try
             End While
             dr1.Close()
@@ -136,12 +139,19 @@ Partial Public Class Form7
             cmd1.Parameters.AddWithValue("@design", dsign(i))
             cmd1.Parameters.AddWithValue("@siz", sizz(i))
             dr1 = cmd1.ExecuteReader
-            While dr1.Read
-                ' The quantity text is converted to Integer implicitly, so a non-numeric value
-                ' throws here.
-                ot = ot + dr1.GetString(0)
-            End While
-            dr1.Close()
+            Try
+                While dr1.Read
+                    ' The quantity text is converted to Integer implicitly, so a non-numeric value
+                    ' throws here.
+                    ot = ot + dr1.GetString(0)
+                End While
+            Catch ex As Exception
+                wb.Close(False)
+                appxel.Quit()
+                Throw
+            Finally
+                dr1.Close()
+            End Try
             ' totqty is never set before this, so it starts at the Integer default of 0 and runs
             ' across all rows.
             totqty = totqty + ot
@@ -326,8 +336,7 @@ Partial Public Class Form7
             blntot = itot
             itot = 0
 
-            ' An error here leaves tno partly filled or empty, so the issued figure may cover
-            ' fewer lot numbers.
+            ' An error here closes the reader and is passed on to the caller.
             Try
                 bal = "select distinct(tno) from  sheetdetails where osno=@osno and quality=@quality and design=@design "
                 cmd1 = New MySql.Data.MySqlClient.MySqlCommand(bal, con)
@@ -340,7 +349,8 @@ Partial Public Class Form7
                 End While
                 dr1.Close()
             Catch ex As Exception
-
+                If dr1 IsNot Nothing AndAlso Not dr1.IsClosed Then dr1.Close()
+                Throw
             End Try
             ' Issued is summed over every issueorder row of each tno found for this quality and
             ' design.
