@@ -398,7 +398,7 @@ Partial Public Class Form7
                 objWorkSheet.Cells(row, col + 10) = "ON LOOM"
                 objWorkSheet.Cells(row, col + 11) = myreader10.GetString(1)
                 objWorkSheet.Cells(row, col + 12) = myreader10.GetString(3)
-                row = row + 1
+                row = ro + 1
 
 
                 myreader10.Close()
@@ -426,8 +426,8 @@ Partial Public Class Form7
 
                 If found = True Then
 
-                    objWorkSheet.Cells(row, col + 10) = "READY"
-                    objWorkSheet.Cells(row, col + 13) = myreader22.GetString(0)
+                    objWorkSheet.Cells(rws, col + 10) = "READY"
+                    objWorkSheet.Cells(rws, col + 13) = myreader22.GetString(0)
 
 
                 End If
