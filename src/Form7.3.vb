@@ -67,6 +67,7 @@ Partial Public Class Form7
 
             scom = New MySqlCommand(sql, con)
             scom.Parameters.AddWithValue("@osno", sno(k))
+            Try
             srec = scom.ExecuteReader
             Do While srec.Read
                 slipstatus = False
@@ -82,7 +83,7 @@ Partial Public Class Form7
                 srec1 = scom1.ExecuteReader
 
                 Do While srec1.Read
-
+                    Exit Do
                 Loop
                 xlssheet1.Cells(i, 1) = j
                 xlssheet1.Cells(i, 2) = srec1.GetString(1)
@@ -184,6 +185,13 @@ Partial Public Class Form7
 
             Loop
             srec.Close()
+            Finally
+                If srec IsNot Nothing Then srec.Close()
+                If srec1 IsNot Nothing Then srec1.Close()
+                If srec2 IsNot Nothing Then srec2.Close()
+                con1.Close()
+                con2.Close()
+            End Try
         Next
         ' The file name carries the time down to the second. Two reports saved in the same second
         ' get the same name.
@@ -427,7 +435,7 @@ Partial Public Class Form7
             Loop
             ssrec.Close()
         Catch ex As Exception
-            ssrec.Close()
+            If ssrec IsNot Nothing Then ssrec.Close()
 
         End Try
 
@@ -437,6 +445,7 @@ Partial Public Class Form7
     ''' </summary>
     Public Function osnobycod()
         txtodrno.Items.Clear()
+        txtodrno.AutoCompleteCustomSource.Clear()
 
         Dim sscom As New MySqlCommand
         Dim ssrec As MySqlDataReader
@@ -455,7 +464,7 @@ Partial Public Class Form7
             ssrec.Close()
 
         Catch ex As Exception
-            ssrec.Close()
+            If ssrec IsNot Nothing Then ssrec.Close()
 
         End Try
 
