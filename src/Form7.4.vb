@@ -82,6 +82,7 @@ Partial Public Class Form7
         End While
         rdr2.Close()
 
+        Try
         For z = 0 To reclist.Count - 1
             cq = "select * from  sheetdetails where osno=@osno"
             cmd = New MySqlCommand(cq, con)
@@ -106,6 +107,7 @@ Partial Public Class Form7
                     rdr1 = cmd1.ExecuteReader
 
                     While rdr1.Read
+                        Exit While
                     End While
 
                     excelsheet.Cells(j, 1) = k
@@ -160,6 +162,19 @@ Partial Public Class Form7
 
             rdr2.Close()
         Next
+        Catch ex As Exception
+            If rdr1 IsNot Nothing Then rdr1.Close()
+            If rdr3 IsNot Nothing Then rdr3.Close()
+            rdr2.Close()
+            con1.Close()
+            con2.Close()
+            excelworkBook.Close(False)
+            excelapp.Quit()
+            releaseObject(excelsheet)
+            releaseObject(excelworkBook)
+            releaseObject(excelapp)
+            Throw
+        End Try
 
         temp = 0
         j = 5
@@ -210,8 +225,6 @@ Partial Public Class Form7
 
                                 Else
                                     k = k + 1
-
-                                    z = z + 1
                                 End If
                             Next
 
@@ -293,7 +306,6 @@ Partial Public Class Form7
                                 If (temp = 1 Or x = temp) Then
 
                                 Else
-                                    z = z + 1
                                     k = k + 1
                                 End If
                                 j = j + 1
@@ -382,9 +394,8 @@ Partial Public Class Form7
 
                                         j = j + 1
 
-                                        If (temp = 1 Or x = temp) Then
+                                        If (x = startshadeno + temp - 1) Then
                                         Else
-                                            z = z + 1
                                             k = k + 1
                                         End If
 
@@ -412,6 +423,7 @@ Partial Public Class Form7
 
                 Next
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         Next
 
