@@ -65,9 +65,7 @@ Partial Public Class Form7
                 cmd1.Parameters.AddWithValue("@osno", txtodrno.Text)
                 Dim reader1 As MySqlDataReader
                 reader1 = cmd1.ExecuteReader
-                While reader1.Read
-
-                End While
+                reader1.Read()
                 xlWorkSheet.Cells(row, 1) = loomno
                 xlWorkSheet.Cells(row, 2) = reader1.GetString(1)
                 xlWorkSheet.Cells(row, 3) = txtodrno.Text
@@ -129,6 +127,7 @@ ss1:
 
 
             For i As Integer = aa(0) To aa(aa.Count - 1)
+                If Not aa.Contains(i) Then Continue For
                 flag = False
                 Dim beno As String = ""
                 lm = 0
@@ -191,6 +190,7 @@ l1:
             Try
 
                 For i As Integer = aa(0) To aa(aa.Count - 1)
+                    If Not aa.Contains(i) Then Continue For
                     flag = False
                     st = 0
                     strti = 0
@@ -220,6 +220,7 @@ ss3:
                         con2.Close()
                     End Try
                     ' Zero means no issue starts at this bale, so the received lookup is skipped.
+                    Try
                     If (st <> 0 And strti <> 0) Then
                         con2.Open()
 
@@ -261,6 +262,9 @@ l2:
                         row = row + 1
                     End If
 
+                    Catch ex As Exception
+                        row = row + 1
+                    End Try
                     reader2.Close()
                     con2.Close()
 
@@ -277,6 +281,7 @@ l2:
 
 
                 For i As Integer = aa(0) To aa(aa.Count - 1)
+                    If Not aa.Contains(i) Then Continue For
                     strtbalno = 0
                     endbaleno_t = 0
 
@@ -335,13 +340,14 @@ ss6:
                                         ' keep "----".
                                         xlWorkSheet.Cells(row, 16) = 0
                                         row += 1
-                                        If lm = 1 Or ik = lm Then
+                                        If ik = strtbalno + lm - 1 Then
                                             GoTo l3
                                         End If
                                         i = i + 1
 l3:
                                     Else
                                         row = row + 1
+                                        If ik <> strtbalno + lm - 1 Then i = i + 1
                                     End If
                                     reader2.Close()
                                     con3.Close()
@@ -381,7 +387,10 @@ l3:
             releaseObject(xlWorkSheet)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            releaseObject(xlApp)
+            releaseObject(xlWorkBook)
+            releaseObject(xlWorkSheet)
         End Try
 
 
