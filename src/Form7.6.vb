@@ -19,9 +19,15 @@ Partial Public Class Form7
         Dim excel As New Microsoft.Office.Interop.Excel.Application
         Dim mybook As Microsoft.Office.Interop.Excel.Workbook
         Dim mysheet As Microsoft.Office.Interop.Excel.Worksheet
-        ' The template is opened without a Try, so a missing file ends check with an exception
+        ' If the template cannot be opened, Excel is closed and the exception ends check
         ' before anything is written.
-        mybook = excel.Workbooks.Open(Application.StartupPath + "\Common Files\ReportToExcel\Ordbal_reportII.xls")
+        Try
+            mybook = excel.Workbooks.Open(Application.StartupPath + "\Common Files\ReportToExcel\Ordbal_reportII.xls")
+        Catch ex As Exception
+            excel.Quit()
+            releaseObject(excel)
+            Throw
+        End Try
         mysheet = mybook.Worksheets("sheet1")
 
         mysheet.Cells(1, 1) = CompanyNam
@@ -42,6 +48,7 @@ Partial Public Class Form7
         cmd = New MySqlCommand(connectionstring, con)
         cmd.Parameters.AddWithValue("@osno", txtodrno.Text)
         dr = cmd.ExecuteReader
+        Try
         While dr.Read
             ' Column 9 is the first bale number and column 10 the last, inclusive. For example, 11
             ' and 15 give five rows.
@@ -57,8 +64,7 @@ Partial Public Class Form7
                 cmd1 = New MySqlCommand(connectionstring1, con1)
                 cmd1.Parameters.AddWithValue("@osno", txtodrno.Text)
                 dr1 = cmd1.ExecuteReader
-                While dr1.Read
-                End While
+                dr1.Read()
                 mysheet.Cells(m, 1) = qty1
                 mysheet.Cells(m, 2) = dr1.GetString(1)
                 mysheet.Cells(m, 3) = txtodrno.Text
@@ -98,7 +104,11 @@ Partial Public Class Form7
                 con2.Close()
             Next
         End While
-        dr.Close()
+        Finally
+            dr.Close()
+            con1.Close()
+            con2.Close()
+        End Try
         'pending
         n = 0
         Try
@@ -302,7 +312,7 @@ Partial Public Class Form7
                                         ' 16. Other rows keep "----".
                                         mysheet.Cells(m, 16) = 0
                                         m = m + 1
-                                        If n = 1 Or x = n Then
+                                        If n = 1 Or x = endbaleno Then
                                         Else
                                             k = k + 1
                                         End If
@@ -339,12 +349,14 @@ Partial Public Class Form7
         excel.Application.Visible = True
         Try
             ' Saving under a timestamped name leaves the template unchanged. If SaveAs throws, the
-            ' error is swallowed and the COM objects are not released.
+            ' error is shown and the COM objects are still released.
             mybook.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
             releaseObject(excel)
             releaseObject(mybook)
             releaseObject(mysheet)
-        Catch ex As Exception
         End Try
 
     End Function
