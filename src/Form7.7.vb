@@ -92,7 +92,7 @@ Partial Public Class Form7
                     reader2.Close()
                     con2.Close()
                 Catch ex As Exception
-                    reader2.Close()
+                    If reader2 IsNot Nothing Then reader2.Close()
                     con2.Close()
                 End Try
                 If ((toquant1 <> 0) And (totlbaleissue <> 0)) Then
@@ -121,7 +121,7 @@ Partial Public Class Form7
                 reader1 = cmd1.ExecuteReader
 
                 While reader1.Read
-
+                    Exit While
                 End While
 
                 ws.Cells(rowIndex, 1) = CInt(i)
@@ -203,6 +203,8 @@ Partial Public Class Form7
 
                     toquant1 = 0
                     totlbaleissue = 0
+                    recvdate = "-----"
+                    iss_daye = 1
                     Try
                         con2.Open()
                         sts = "select distinct(startbale),endbale from  issueorder where osno=@osno  and startbale='" & CStr(i) & "'"
@@ -286,8 +288,9 @@ Partial Public Class Form7
                 rowIndex = rowIndex + 1
                 readdate1 = ""
                 day = False
-                ' Failures here are swallowed. issqty is not reset before this lookup, so it keeps
-                ' its earlier value when no row is read.
+                ' Failures here are swallowed. issqty is reset before this lookup, so it stays 0
+                ' when no row is read.
+                issqty = 0
                 Try
 
                     con1.Open()
@@ -330,14 +333,14 @@ Partial Public Class Form7
                             ws.Cells(rowIndex, 12) = issdat
                             ws.Cells(rowIndex, 13) = issid
                             ws.Cells(rowIndex, 14) = recvdate
-                            ws.Cells(rowIndex, 15) = totlbale1
+                            ws.Cells(rowIndex, 15) = If(iss_daye = 0, CObj(totlbale1), "-----")
                             ws.Cells(rowIndex, 16) = iss_daye
                         Else
                             ws.Cells(rowIndex, 11) = stage
                             ws.Cells(rowIndex, 12) = issdat
                             ws.Cells(rowIndex, 13) = issid
                             ws.Cells(rowIndex, 14) = recvdate
-                            ws.Cells(rowIndex, 15) = totlbale1
+                            ws.Cells(rowIndex, 15) = If(iss_daye = 0, CObj(totlbale1), "-----")
                             ws.Cells(rowIndex, 16) = iss_daye
                         End If
                         rowIndex = rowIndex + 1
