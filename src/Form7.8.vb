@@ -87,10 +87,10 @@ Partial Public Class Form7
                                 ' These four lists are parallel. Index k1 in lis1, lis3, lis5 and
                                 ' lis11 is one quality, design, size and colour combination, so
                                 ' all four must be added together.
+                                lis11.Add(dr2.GetString(0))
                                 lis5.Add(dr1.GetString(0))
                                 lis1.Add(lis2(k))
                                 lis3.Add(dr.GetString(0))
-                                lis11.Add(dr2.GetString(0))
                             End While
                         Catch ex As Exception
                         Finally
@@ -149,12 +149,11 @@ Partial Public Class Form7
             dr = cmd.ExecuteReader
             ' Only the first ordersheet row for the order is used. dat goes to column 7 and dd
             ' goes to column 14.
-            While dr.Read
-                Exit While
-            End While
-            da = dr.GetString(1)
+            If dr.Read Then
+                da = dr.GetString(1)
 
-            oSheet.Cells(rowindex, 7) = " " & dr.GetString(0)
+                oSheet.Cells(rowindex, 7) = " " & dr.GetString(0)
+            End If
             dr.Close()
             oSheet.Cells(rowindex, 8) = p
             m = p
@@ -191,7 +190,9 @@ Partial Public Class Form7
                 End While
                 dr.Close()
             Catch ex As Exception
-
+                Throw
+            Finally
+                dr.Close()
             End Try
 
             For i As Integer = 0 To lis6.Count - 1
@@ -219,15 +220,15 @@ Partial Public Class Form7
                     cmd1.Parameters.AddWithValue("@tno", lis6(i))
                     cmd1.ExecuteNonQuery()
                 End If
+                m1 = m1 + p
 
             Next
 
-            oSheet.Cells(rowindex, 9) = p
+            oSheet.Cells(rowindex, 9) = m1
 
-            m1 = m1 + p
             count = 0
             ' Pending is ordered minus issued. For example, 120 ordered and 45 issued gives 75.
-            count = m - p
+            count = m - m1
 
             oSheet.Cells(rowindex, 10) = count
             unipoc = 0
@@ -266,12 +267,13 @@ Partial Public Class Form7
             ' The timestamp in the file name gives each run its own file instead of overwriting an
             ' earlier report.
             oWB.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
             releaseObject(oXL)
             releaseObject(oWB)
             releaseObject(oSheet)
-
-        Catch ex As Exception
-
         End Try
 
     End Function
