@@ -106,8 +106,8 @@ Partial Public Class Form7
 
 
         Next
-        ' tqt is reset only here, not per design, so the area written on each row is the running
-        ' total up to and including that design.
+        ' tqt is also reset per design, so the area written on each row is that design's own
+        ' area.
         tqt = 0
         ta = 0
         tisy = 0
@@ -115,6 +115,7 @@ Partial Public Class Form7
         For i = 0 To deslist.Count - 1
 
             tq = 0
+            tqt = 0
             str = "select dat,dd,len,issuedat,recievedat,buyercode from  ordersheet where osno=@osno "
             com = New MySqlCommand(str, con)
             com.Parameters.AddWithValue("@osno", oslist.Item(i))
@@ -182,8 +183,8 @@ Partial Public Class Form7
             com.Parameters.AddWithValue("@tno", If(de, ""))
 
             rslt = com.ExecuteReader
-            ' If no orderoptions row exists, GetString throws and the catch only closes the
-            ' reader, so brnch keeps the value from the previous design.
+            ' If no orderoptions row exists, GetString throws and the catch closes the reader
+            ' and clears brnch for this design.
             Try
                 Do While rslt.Read = True
                     Exit Do
@@ -194,6 +195,7 @@ Partial Public Class Form7
                 rslt.Close()
             Catch ex As Exception
                 rslt.Close()
+                brnch = ""
             End Try
             xlSht.Cells(rn, 1) = (i + 1)
             xlSht.Cells(rn, 2) = (buyr)
@@ -325,9 +327,9 @@ Partial Public Class Form7
                 Try
                     Do While q.Read = True
                         con2.Open()
-                        ' Distinct is over the colour and tno pair, so a colour with several tno
-                        ' values is listed once per tno.
-                        str = "select distinct(color),tno from  sheetdetails where siz=@siz and osno=@osno and quality=@quality and design=@design"
+                        ' Distinct is over the colour only, so a colour with several tno
+                        ' values is listed once.
+                        str = "select distinct(color) from  sheetdetails where siz=@siz and osno=@osno and quality=@quality and design=@design"
 
 
                         cm = New MySqlCommand(str, con2)
@@ -341,10 +343,10 @@ Partial Public Class Form7
                             Do While rit.Read = True
                                 ' The four lists stay aligned by index: size, quality, design and
                                 ' colour of one report entry.
+                                coloflist.Add(rit.GetString(0))
                                 srlist.Add(q.GetString(0))
                                 qlylist.Add(qlylist1.Item(i))
                                 deslist.Add(rs.GetString(0))
-                                coloflist.Add(rit.GetString(0))
                             Loop
                         Catch ex As Exception
 
@@ -404,16 +406,16 @@ Partial Public Class Form7
             Dim yr As String = rng
             Dim tdate As String
             Dim sp() As String
-            ' dat is stored as day/month/year and is reordered to month,day,year before CDate.
+            ' dat is stored as day/month/year and is reordered to month/day/year, then parsed with the invariant culture.
             sp = yr.Split("/")
             Dim ps1 As String = sp(0)
             Dim ms1 As String = sp(1)
             Dim ys1 As String = sp(2)
-            tdate = ms1 & "," & ps1 & "," & ys1
+            tdate = ms1 & "/" & ps1 & "/" & ys1
             Dim d1 As Date
             Dim tkt, odt As Date
             Dim tdif As TimeSpan
-            d1 = CDate(tdate)
+            d1 = Date.Parse(tdate, System.Globalization.CultureInfo.InvariantCulture)
             Try
                 odt = d1
                 tkt = System.DateTime.Today
