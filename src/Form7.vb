@@ -79,6 +79,7 @@ Partial Public Class Form7
                     cmd1.Parameters.AddWithValue("@osno", odrno.Item(rcount))
                     Dim mr As MySqlDataReader = cmd1.ExecuteReader
                     While mr.Read
+                        Exit While
                     End While
                     xlWorkSheet1.Cells(row1, 1) = bale2
                     xlWorkSheet1.Cells(row1, 2) = mr.GetString(1)
@@ -281,6 +282,7 @@ Partial Public Class Form7
                 cmd1.Parameters.AddWithValue("@osno", txtodrno.Text)
                 Dim mr As MySqlDataReader = cmd1.ExecuteReader
                 While mr.Read
+                    Exit While
                 End While
                 xlWorkSheet1.Cells(row1, 1) = bale2
                 xlWorkSheet1.Cells(row1, 2) = mr.GetString(1)
