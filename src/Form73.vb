@@ -13,6 +13,7 @@ Public Class Form73
         Dim oxl_New As Microsoft.Office.Interop.Excel.Application = Nothing
         Dim owb_New As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim osheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Try
 
         ' RadioButton5 and RadioButton6 sit directly on the form, so label size is chosen apart
         ' from the source choice in GroupBox1. The small label prints every startbale in the typed
@@ -41,7 +42,7 @@ Public Class Form73
                     Dim Desc As String
                     Dim dsgn As String = Nothing
 
-                    dsgn = r.GetValue(4)
+                    dsgn = r.GetValue(4).ToString()
                     ' An empty shape prints as Rectangle. The leading space separates it from the
                     ' caption.
                     If dsgn = "" Then
@@ -157,7 +158,7 @@ Public Class Form73
 
                     dsgn = r.GetValue(3)
                     Dim shape As String = Nothing
-                    shape = r.GetValue(6)
+                    shape = r.GetValue(6).ToString()
                     If shape = "" Then
                         shape = " Rectangle"
                     Else
@@ -216,8 +217,12 @@ Public Class Form73
             copy = 0
         End If
         ' The Excel objects exist only if one of the branches above ran, and both need
-        ' RadioButton4 checked. Excel is made visible and never quit, so the filled sheet stays
-        ' open for the user to print.
+        ' RadioButton4 checked. When the sheet is filled, Excel is made visible and not quit, so
+        ' the filled sheet stays open for the user to print.
+        If oxl_New Is Nothing Then
+            MsgBox("Nothing To Print For The Selected Options")
+            Return False
+        End If
         oxl_New.Application.Visible = True
         ' The copy is saved under a new name built from the range and a timestamp, so the template
         ' file on disk is left unchanged. Underscores stand in for the / and : characters that
@@ -226,6 +231,14 @@ Public Class Form73
         releaseObject(oxl_New)
         releaseObject(owb_New)
         releaseObject(osheet)
+        Catch ex As Exception
+            If oxl_New IsNot Nothing Then
+                oxl_New.DisplayAlerts = False
+                oxl_New.Quit()
+                releaseObject(oxl_New)
+            End If
+            Throw
+        End Try
     End Function
 
 #End Region
@@ -279,7 +292,7 @@ Public Class Form73
                 Dim Item As String = Nothing
                 Dim shape As String = Nothing
 
-                shape = r1.GetValue(5)
+                shape = r1.GetValue(5).ToString()
                 If shape = "" Then
                     shape = " Rectangle"
                 Else
@@ -389,6 +402,7 @@ Public Class Form73
                 PrintBales2()
 
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
 
         Else
@@ -397,12 +411,13 @@ Public Class Form73
 
             Try
                 ' The text boxes are converted to Long on this call. Blank or non-numeric text
-                ' throws before PrintBales starts, and the empty Catch ends the print with no
-                ' message. The big-label branch does not use these values for its numbers, but
+                ' throws before PrintBales starts, and the Catch shows the error and ends the
+                ' print. The big-label branch does not use these values for its numbers, but
                 ' they must still convert.
                 PrintBales(bfrom.Text, bto.Text)
 
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
 
         End If
