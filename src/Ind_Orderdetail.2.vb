@@ -46,9 +46,12 @@ Partial Class Ind_Orderdetail
             cmd.Parameters.AddWithValue("@repchg", Me.txtreprngrat.Text)
             cmd.Parameters.AddWithValue("@finchg", Me.txtfinisngrat.Text)
             cmd.Parameters.AddWithValue("@design", Me.txtdesgnno.Text)
-            ' The count of affected rows is not read, so the success message below also appears
+            ' The count of matched rows is read, so the success message below does not appear
             ' when no row matched the four keys.
-            cmd.ExecuteNonQuery()
+            If cmd.ExecuteNonQuery() = 0 Then
+                MsgBox("Unable to update")
+                Exit Sub
+            End If
 
         Catch ex As Exception
             ' Any exception gives the same message. Its details are discarded, and Exit Sub keeps
