@@ -62,6 +62,7 @@ Partial Public Class Invice
         Dim cmd3 As MySql.Data.MySqlClient.MySqlCommand
         Dim _listPayReport As List(Of classPayReport)
         Dim qualq As New List(Of String)
+        Dim doneCarpets As New List(Of String)
         Dim RangeCnt3 As Excel.Range
         Dim metarialType As String
         ml = 0
@@ -167,6 +168,9 @@ Partial Public Class Invice
                         name = CDec(A2)
                         xtarea = CDec(tstringx)
                     End If
+                    If name = 0 Then
+                        name = CDec(A2)
+                    End If
 
                     ' The first dimension rounds differently. 0–6 keep the whole part, 7–11 add 1,
                     ' and 12 or more keep the whole part. For example, "5.8x8.5" becomes "8.6 X
@@ -226,8 +230,8 @@ Partial Public Class Invice
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     ' This retries once on a reopened connection. A second failure leaves through
-                    ' the outer catch, which ends the read loop, so the remaining carpets are not
-                    ' staged.
+                    ' the outer catch, which ends the read loop and shows the error, so no
+                    ' sheet is built from a partial set.
                     con1.Close()
                     con1.Open()
                     qry2 = "insert into stdsiz2 values(@v1,@v2,@v3,@v4,@v5)"
@@ -245,6 +249,9 @@ Partial Public Class Invice
             dr1.Close()
         Catch ex As Exception
             dr1.Close()
+            con1.Close()
+            MsgBox(ex.Message)
+            Exit Function
         End Try
         pcsstring_ttl = 0
         tarea_ttl = 0
@@ -296,6 +303,7 @@ Partial Public Class Invice
             dr2 = cmd2.ExecuteReader()
             ' dr2 keeps con busy while each group is read, and a MySQL connection allows only one
             ' open reader. That is why the nested reads go through con2 and con1.
+            Try
             While dr2.Read()
                 ssize = dr2.GetString(0)
                 con2.Open()
@@ -315,6 +323,8 @@ Partial Public Class Invice
                 ' listed twice is counted twice.
                 While dr.Read
                     bt = False
+                    If doneCarpets.Contains(dr.GetString(0)) Then Continue While
+                    doneCarpets.Add(dr.GetString(0))
 
                     con1.Open()
 
@@ -400,6 +410,14 @@ Partial Public Class Invice
                 xlWorkSheet.Cells(r, 6) = amt
                 r = r + 1
             End While
+            Catch ex As Exception
+                dr1.Close()
+                con1.Close()
+                If dr IsNot Nothing Then dr.Close()
+                con2.Close()
+                dr2.Close()
+                Throw
+            End Try
             dr2.Close()
             ' A subtotal is written after each quality. metarialType holds the quality of the last
             ' group read, or is empty if that group found no carpets.
@@ -540,6 +558,7 @@ Partial Public Class Invice
             End If
 
         Catch ex As Exception
+            MsgBox("Buyer Detail could not be read: " & ex.Message, MsgBoxStyle.Exclamation, "Data Not Found!")
         Finally
             dr.Close()
         End Try
