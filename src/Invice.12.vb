@@ -25,6 +25,7 @@ Partial Public Class Invice
         cmd0.Parameters.AddWithValue("@PackingListNo", Pac_No)
         cmd0.Parameters.AddWithValue("@BuyerCode", buyer_code)
         dr0 = cmd0.ExecuteReader
+        Try
         ' Only the first matching row is used, because of the Exit While below. If no row matches,
         ' the copy is saved with the template's cells unchanged.
         While dr0.Read
@@ -65,7 +66,7 @@ Partial Public Class Invice
                 ' A failed buyer lookup only leaves the buyer cells blank. The packing fields
                 ' below are still written.
                 con1.Close()
-                dr5.Close()
+                If dr5 IsNot Nothing Then dr5.Close()
             End Try
             'ProductInfo
             tx.Text = dr0.GetString(18)
@@ -104,7 +105,16 @@ Partial Public Class Invice
             Next
             Exit While
         End While
-        dr0.Close()
+        Catch ex As Exception
+            excelworkbook.Close(False)
+            ExcelObj.Quit()
+            releaseObject(excelworksheet)
+            releaseObject(excelworkbook)
+            releaseObject(ExcelObj)
+            Throw
+        Finally
+            dr0.Close()
+        End Try
 
         Try
             ' The name changes only once a minute, so a second print within the same minute
@@ -153,7 +163,7 @@ Partial Public Class Invice
             End While
             dr5.Close()
         Catch ex As Exception
-            dr5.Close()
+            If dr5 IsNot Nothing Then dr5.Close()
         End Try
 
         Dim ExcelObj As Excel.Application = New Excel.ApplicationClass
@@ -165,6 +175,7 @@ Partial Public Class Invice
         cmd0.Parameters.AddWithValue("@PackingListNo", Pac_No)
         cmd0.Parameters.AddWithValue("@BuyerCode", buyer_code)
         dr0 = cmd0.ExecuteReader
+        Try
         While dr0.Read
             Bk_Instr = dr0.GetString(4)
             'Invoice Date
@@ -221,7 +232,16 @@ Partial Public Class Invice
             Next
             Exit While
         End While
-        dr0.Close()
+        Catch ex As Exception
+            excelworkbook.Close(False)
+            ExcelObj.Quit()
+            releaseObject(excelworksheet)
+            releaseObject(excelworkbook)
+            releaseObject(ExcelObj)
+            Throw
+        Finally
+            dr0.Close()
+        End Try
         ' This runs after dr0.Close(), so it can reuse con.
         Try
 
@@ -324,7 +344,7 @@ Partial Public Class Invice
 
             tx.Text = dr0.GetString(16)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(14 + r1, 1) = dr0.GetString(4)
+                excelworksheet.Cells(14 + r1, 1) = tx.Lines(r1).ToString
             Next
 
         End While
