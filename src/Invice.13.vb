@@ -55,6 +55,7 @@ Partial Public Class Invice
         ' The reader holds the shared connection, which cannot run another command until the
         ' reader is closed.
         rdr1 = SQuerry.ExecuteReader
+        Try
         While (rdr1.Read() = True)
             ' Columns are read by position from select *, so the packinginfo column order must
             ' stay fixed. GetString throws if the column holds NULL.
@@ -80,6 +81,15 @@ Partial Public Class Invice
 
 
         End While
+        Catch
+            rdr1.Close()
+            oBooK.Close(False)
+            oExcel.Quit()
+            releaseObject(oExcel)
+            releaseObject(oBooK)
+            releaseObject(oSheet)
+            Throw
+        End Try
         rdr1.Close()
 
         Try
@@ -134,6 +144,7 @@ Partial Public Class Invice
         SQuerry.Parameters.AddWithValue("@PacNo", If(Pac_No, ""))
         SQuerry.Parameters.AddWithValue("@BuyerCode", If(buyer_code, ""))
         rdr1 = SQuerry.ExecuteReader
+        Try
         While (rdr1.Read() = True)
             strcli = rdr1.GetString(4)
             tp.Text = strcli
@@ -157,6 +168,15 @@ Partial Public Class Invice
 
 
         End While
+        Catch
+            rdr1.Close()
+            oBooK.Close(False)
+            oExcel.Quit()
+            releaseObject(oExcel)
+            releaseObject(oBooK)
+            releaseObject(oSheet)
+            Throw
+        End Try
         rdr1.Close()
 
         Try
@@ -203,6 +223,7 @@ Partial Public Class Invice
         SQuerry.Parameters.AddWithValue("@PacNo", If(Pac_No, ""))
         SQuerry.Parameters.AddWithValue("@BuyerCode", If(buyer_code, ""))
         rdr1 = SQuerry.ExecuteReader
+        Try
         While (rdr1.Read() = True)
             strcli = rdr1.GetString(4)
             tp.Text = strcli
@@ -226,6 +247,15 @@ Partial Public Class Invice
 
 
         End While
+        Catch
+            rdr1.Close()
+            oBooK.Close(False)
+            oExcel.Quit()
+            releaseObject(oExcel)
+            releaseObject(oBooK)
+            releaseObject(oSheet)
+            Throw
+        End Try
         rdr1.Close()
 
         Try
