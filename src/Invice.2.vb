@@ -65,8 +65,12 @@ Partial Public Class Invice
             excelsheet.Cells(25, 5) = "EURO"
         End Try
 
-        Dim units As String = l.GetString(5)
-        l.Close()
+        Dim units As String = ""
+        Try
+            units = l.GetString(5)
+        Finally
+            l.Close()
+        End Try
 
         sql = "select * from packinginfo where packingListNo=@packingListNo"
         command = New MySqlCommand(sql, con)
@@ -225,7 +229,7 @@ Partial Public Class Invice
 
                     con1.Close()
                 Catch ex As Exception
-                    apoaro.Close()
+                    If apoaro IsNot Nothing Then apoaro.Close()
                     con1.Close()
                 End Try
             Loop
@@ -400,6 +404,7 @@ Partial Public Class Invice
             con1.Close()
         Catch ex As Exception
             con1.Close()
+            MsgBox("The invoice record could not be saved: " & ex.Message)
         End Try
 
         Dim p As String
