@@ -298,12 +298,14 @@ Partial Public Class Invice
                         ' Here each distinct stored rate of a size is a separate rate row, and the
                         ' piece query below filters on it. For one size, 5 pieces at 10.00 and 3
                         ' pieces at 12.00 give two lines, of 5 and 3 pieces.
-                        query = "select distinct(rate) from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
+                        query = "select distinct(rate) from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size and color=@color and shape=@shape"
                         cmd3 = New MySqlCommand(query, con3)
                         cmd3.Parameters.AddWithValue("@pac", Pac_No)
                         cmd3.Parameters.AddWithValue("@quality", arrqu(k))
                         cmd3.Parameters.AddWithValue("@design", arrd(k))
                         cmd3.Parameters.AddWithValue("@size", coll.GetString(0))
+                        cmd3.Parameters.AddWithValue("@color", arrde(k))
+                        cmd3.Parameters.AddWithValue("@shape", arrshape(k))
                     ElseIf RadioButton12.Checked = True Then
                         query = "select rate from sheetdetails where osno=@osno and  quality=@quality and design=@design and siz=@size"
                         cmd3 = New MySqlCommand(query, con3)
@@ -389,6 +391,9 @@ Partial Public Class Invice
                         Catch ex As Exception
                             coll1.Close()
                             con1.Close()
+                            com_rate = 0
+                            MsgBox(ex.Message)
+                            Throw
                         End Try
 
                         arr_size_new.Add(tq)
@@ -438,6 +443,9 @@ Partial Public Class Invice
                         arrcom_rat.Add(com_rate)
                         row_i = row_i + 1
                         com_rate = 0
+                        If RadioButton11.Checked = True Or (RadioButton10.Checked = True And ra = False) Then
+                            Exit While
+                        End If
                     End While
                     co.Close()
 
@@ -525,7 +533,7 @@ Partial Public Class Invice
             con1.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
             con1.Close()
         End Try
 
