@@ -148,7 +148,7 @@ Partial Public Class Invice
 
         ExSheet.Cells(14, 2) = rd.GetString(9)
         ExSheet.Cells(14, 4) = rd.GetString(10)
-        ExSheet.Cells(18, 8) = rd.GetString(15)
+        ExSheet.Cells(18, 8) = remark
         ExSheet.Cells(16, 2) = rd.GetString(7)
         ExSheet.Cells(16, 4) = rd.GetString(8)
         ExSheet.Cells(18, 2) = rd.GetString(11)
@@ -242,7 +242,7 @@ Partial Public Class Invice
                 Catch ex As Exception
 
                 Finally
-                    rd_rate.Close()
+                    If rd_rate IsNot Nothing Then rd_rate.Close()
                     con3.Close()
                 End Try
             End If
@@ -271,7 +271,7 @@ Partial Public Class Invice
                     ElseIf RadioButton12.Checked = True Then
                         rate_query = "select rate from sheetdetails where osno=@osno and  quality=@quality and design=@design and siz=@size"
                     Else
-                        rate_query = "select rate from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
+                        rate_query = "select rate from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size limit 1"
                     End If
                     cmd3 = New MySqlCommand(rate_query, con3)
                     ' All five parameters are bound whichever of the four rate queries was chosen.
@@ -339,7 +339,7 @@ Partial Public Class Invice
                             rd2.Close()
                             con1.Close()
                         Catch ex As Exception
-                            rd2.Close()
+                            If rd2 IsNot Nothing Then rd2.Close()
                             con1.Close()
                         End Try
 
@@ -378,6 +378,7 @@ Partial Public Class Invice
                     rd_rate.Close()
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
                     con3.Close()
                 End Try
