@@ -39,6 +39,7 @@ Partial Public Class Invice
         Dim oExcel As New Microsoft.Office.Interop.Excel.Application
         Dim oBook As Microsoft.Office.Interop.Excel.Workbook
         Dim oSheet1 As Microsoft.Office.Interop.Excel.Worksheet
+        Try
         ' The name must match exactly. Any other name gets the second template.
         If name2 = "NORTHWIND TEXTILES" Then
             oBook = oExcel.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\\INVOICE FORMATE.xlsx")
@@ -108,11 +109,11 @@ Partial Public Class Invice
         oSheet1.Cells(9, 10) = add
         oSheet1.Cells(8, 10) = str5
         oSheet1.Cells(10, 10) = dept
-        TextBox10.Text = dr.GetString(3)
+        TextBox10.Text = If(dr.HasRows AndAlso Not dr.IsDBNull(3), dr.GetString(3), "")
         Dim k5 As Integer
         For k5 = 0 To TextBox10.Lines.Length - 1
         Next
-        TextBox10.Text = dr.GetString(16)
+        TextBox10.Text = If(dr.HasRows AndAlso Not dr.IsDBNull(16), dr.GetString(16), "")
         dr.Close()
         Dim Lr_id As String
         Dim str_r(2000) As String
@@ -243,7 +244,7 @@ Partial Public Class Invice
 
 
                     Else
-                        cmd_str9 = "select rate from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
+                        cmd_str9 = "select rate from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size limit 1"
 
                     End If
 
@@ -314,8 +315,9 @@ Partial Public Class Invice
                             drz.Close()
                             con1.Close()
                         Catch ex As Exception
-                            drz.Close()
+                            If drz IsNot Nothing Then drz.Close()
                             con1.Close()
+                            Throw
                         End Try
                         diffamount = 0
                         asdArray.Add(points)
@@ -347,7 +349,8 @@ Partial Public Class Invice
                     dr11z.Close()
 
                 Catch ex As Exception
-
+                    dr8.Close()
+                    Throw
                 Finally
                     con3.Close()
                 End Try
@@ -419,7 +422,7 @@ Partial Public Class Invice
             con1.Close()
         Catch ex As Exception
             con1.Close()
-
+            MessageBox.Show("The invoice could not be recorded: " & ex.Message)
         End Try
 
         samount = ttl_amt
@@ -431,6 +434,13 @@ Partial Public Class Invice
         oSheet1.Cells(64, 12) = TextBox7.Text
         oSheet1.Cells(65, 2) = pp
         oSheet1.Cells(65, 12) = TextBox8.Text
+        Catch exBuild As Exception
+            oExcel.DisplayAlerts = False
+            oExcel.Quit()
+            releaseObject(oExcel)
+            MessageBox.Show(exBuild.Message)
+            Exit Function
+        End Try
 
         ' Excel is made visible before saving so the filled workbook stays open for the user.
         oExcel.Visible = True
