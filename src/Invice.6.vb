@@ -102,10 +102,18 @@ Partial Public Class Invice
         ws.Cells(8, 10) = hsn_code
         ws.Cells(10, 10) = docphrase
 
-        txt_lines.Text = dr3.GetString(3)
+        Try
+            txt_lines.Text = dr3.GetString(3)
+        Catch ex As Exception
+            txt_lines.Text = ""
+        End Try
         For i As Integer = 0 To txt_lines.Lines.Length - 1
         Next
-        txt_lines.Text = dr3.GetString(16)
+        Try
+            txt_lines.Text = dr3.GetString(16)
+        Catch ex As Exception
+            txt_lines.Text = ""
+        End Try
         dr3.Close()
 
         Dim arr_a(2000) As String
@@ -200,8 +208,9 @@ Partial Public Class Invice
                         Exit While
                     End While
                 Catch ex As Exception
+                    MessageBox.Show("Buyer rate could not be checked: " & ex.Message)
                 Finally
-                    dr_rate.Close()
+                    If dr_rate IsNot Nothing Then dr_rate.Close()
                     con3.Close()
                 End Try
             End If
@@ -268,8 +277,8 @@ Partial Public Class Invice
                                 detail_col13 = dr_detail.GetString(13)
                                 detail_col8 = dr_detail.GetString(8)
                                 ' pcs is a Short, so a running total above 32767 throws
-                                ' OverflowException. The Catch below swallows it, and the line is
-                                ' written with the pieces and area summed before it.
+                                ' OverflowException. The Catch below passes it on, and no line is
+                                ' written for that rate row.
                                 pcs = CShort(pcs + CDbl(dr_detail.GetString(7)))
                                 hsn = dr_detail.GetString(19)
                                 calculateArea(size_str, unit)
@@ -292,8 +301,10 @@ Partial Public Class Invice
                             dr_detail.Close()
                             con1.Close()
                         Catch ex As Exception
-                            dr_detail.Close()
+                            If dr_detail IsNot Nothing Then dr_detail.Close()
                             con1.Close()
+                            area = 0
+                            Throw
                         End Try
                         pcs_list.Add(CStr(pcs))
                         ' Lines start at row 23, one per rate row. hsn and detail_col3 hold the
@@ -320,6 +331,7 @@ Partial Public Class Invice
                     End While
                     dr_rate.Close()
                 Catch ex As Exception
+                    MessageBox.Show("Invoice lines for a size could not be built: " & ex.Message)
                 Finally
                     con3.Close()
                 End Try
@@ -384,6 +396,7 @@ Partial Public Class Invice
             con1.Close()
         Catch ex As Exception
             con1.Close()
+            MessageBox.Show("Invoice record could not be saved: " & ex.Message)
         End Try
 
         amount_str = CStr(amount_total)
