@@ -77,6 +77,7 @@ Partial Public Class Invice
         Dim DesignFooterStr As String
         Dim UpperStr As String
         Dim script As String
+        Try
         ' The template depends on CompanyNam. Both files must have a sheet named "sheet1" with the
         ' same cell layout, because every cell below is written by fixed row and column.
         If CompanyNam = "NORTHWIND TEXTILE HOUSE" Then
@@ -231,7 +232,7 @@ Partial Public Class Invice
                     End While
                 Catch ex As Exception
                 Finally
-                    rdbuy.Close()
+                    If rdbuy IsNot Nothing Then rdbuy.Close()
                     con3.Close()
                 End Try
             End If
@@ -343,8 +344,9 @@ Partial Public Class Invice
                             r2.Close()
                             con1.Close()
                         Catch ex As Exception
-                            r2.Close()
+                            If r2 IsNot Nothing Then r2.Close()
                             con1.Close()
+                            Throw
                         End Try
                         listAmt.Add(pcs_Inpack)
                         xlWorkSheet1.Cells(12 + inin, 1) = " " & Qualitys(q)
@@ -353,6 +355,8 @@ Partial Public Class Invice
                         xlWorkSheet1.Cells(12 + inin, 5) = " " & Designs(q)
 
                         sizes = Cetfs
+                        newstr1 = ""
+                        newstr4 = ""
 
 
                         ' sts.Length (2001) is only the scan limit. The size is split at the last
@@ -399,7 +403,8 @@ Partial Public Class Invice
                     rdbuy.Close()
 
                 Catch ex As Exception
-
+                    r22.Close()
+                    Throw
                 Finally
                     con3.Close()
                 End Try
@@ -473,6 +478,7 @@ Partial Public Class Invice
             con1.Close()
         Catch ex As Exception
             con1.Close()
+            MessageBox.Show(ex.Message)
         End Try
 
         ' The amount in words is outerTotal plus 12 percent. For example, 1000 becomes 1120. The
@@ -500,6 +506,15 @@ Partial Public Class Invice
         releaseObject(app)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet1)
+        Catch ex As Exception
+            If r112 IsNot Nothing Then r112.Close()
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            app.Quit()
+            If xlWorkSheet1 IsNot Nothing Then releaseObject(xlWorkSheet1)
+            If xlWorkBook IsNot Nothing Then releaseObject(xlWorkBook)
+            releaseObject(app)
+            MessageBox.Show(ex.Message)
+        End Try
         Return Nothing
     End Function
 
