@@ -53,7 +53,9 @@ Partial Public Class Invice
             XlSheet.Cells(23, 8) = "F.O.B.per sq."
             XlSheet.Cells(23, 9) = " EURO"
         End Try
-        weavtype = readerGen.GetString(5)
+        If readerGen.HasRows AndAlso Not readerGen.IsDBNull(5) Then
+            weavtype = readerGen.GetString(5)
+        End If
         readerGen.Close()
 
         cmdchk = New MySqlCommand("select * from packinginfo where packingListNo=@pno", con)
@@ -346,6 +348,9 @@ Partial Public Class Invice
                         Catch ex As Exception
                             reader53.Close()
                             con1.Close()
+                            cnt_t = 0
+                            t_600 = 0
+                            MsgBox(ex.Message)
                         End Try
 
 
@@ -394,11 +399,11 @@ Partial Public Class Invice
                             If result = MsgBoxResult.No Then
                                 area4 = area4 + cnt_t
                                 totArea = totArea + t_600
-                                ' Each line's amount is rounded to two places before it is added,
-                                ' so this total equals the sum of the printed lines. t_rate keeps
-                                ' the unrounded sum.
-                                mtrsarea = mtrsarea + Format(rate * t_600, "0.00")
                             End If
+                            ' Each line's amount is rounded to two places before it is added,
+                            ' so this total equals the sum of the printed lines. t_rate keeps
+                            ' the unrounded sum.
+                            mtrsarea = mtrsarea + Format(rate * t_600, "0.00")
                             mrsss = mrsss + t_600
 
 
@@ -449,7 +454,7 @@ Partial Public Class Invice
                     reader2.Close()
                 End Try
                 ' An invoice row is inserted only when none exists yet for Inv_No. Errors in the
-                ' check or the insert are swallowed.
+                ' check are swallowed; an insert error is shown in a message.
                 If flg = False Then
                     Try
 
@@ -492,6 +497,7 @@ Partial Public Class Invice
             con1.Close()
         Catch ex As Exception
             con1.Close()
+            MsgBox(ex.Message)
         End Try
         t_amnt = Format(mtrsarea, "0.00")
         ' After " Point", each fraction digit is spelled on its own. For 1234.05 the words are
