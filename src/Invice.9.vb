@@ -128,8 +128,8 @@ Partial Public Class Invice
 
             ' SRL counts distinct bales and is written to cell (42,4).
             SRL = SRL + 1
+            tobaleno = rDR.GetString(0)
         End While
-        tobaleno = rDR.GetString(0)
         rDR.Close()
         C_X_L_sheet.Cells(32, 1) = frombaleno
         C_X_L_sheet.Cells(34, 1) = tobaleno
@@ -150,8 +150,8 @@ Partial Public Class Invice
                 ctr_ = ctr_ + 1
                 frombaleno_ = rDR.GetString(0)
             End If
+            tobaleno_ = rDR.GetString(0)
         End While
-        tobaleno_ = rDR.GetString(0)
         rDR.Close()
         C_X_L_sheet.Cells(36, 1) = frombaleno_
         C_X_L_sheet.Cells(38, 1) = tobaleno_
