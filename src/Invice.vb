@@ -131,8 +131,11 @@ Partial Public Class Invice
 
         ' "M" and "F" are mapped to unit names further down. Any other code is passed to
         ' calculateArea unchanged.
-        currency = dr.GetString(5)
-        dr.Close()
+        Try
+            currency = dr.GetString(5)
+        Finally
+            dr.Close()
+        End Try
 
         ' This hidden multiline TextBox only splits stored text into lines. Each line goes one row
         ' further down.
@@ -142,6 +145,7 @@ Partial Public Class Invice
         cmd = New MySqlCommand(query1, con)
         cmd.Parameters.AddWithValue("@packingListNo", Pac_No)
         dr = cmd.ExecuteReader
+        Try
         dr.Read()
 
 
@@ -202,7 +206,9 @@ Partial Public Class Invice
             xlWorkSheet.Cells(24 + i, 3) = tb.Lines(i).ToString
 
         Next
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
         ReDim komat(2000)
         Dim komat_list As String
 
@@ -319,8 +325,12 @@ Partial Public Class Invice
             xlWorkSheet.Cells(29 + m, 4) = len
 
             ' Column E converts square feet to square metres. For example, 107.64 / 10.764 =
-            ' 10.00.
-            barray = Format(CDbl(len) / 10.764, "0.00")
+            ' 10.00. An area already in square metres is kept as it is.
+            If currency = "Meter" Then
+                barray = Format(CDbl(len), "0.00")
+            Else
+                barray = Format(CDbl(len) / 10.764, "0.00")
+            End If
 
             xlWorkSheet.Cells(29 + m, 5) = barray
 
@@ -372,58 +382,58 @@ Partial Public Class Invice
 
             xlWorkSheet.Cells(45, 6) = TextBox6.Text
             xlWorkSheet.Cells(45, 7) = TextBox1.Text
-            tot_rate = CDbl(tot_rate) - CDbl(TextBox1.Text)
+            tot_rate = CDbl(tot_rate) - AmountFromBox(TextBox1.Text)
 
         ElseIf CheckBox1.Checked = False And CheckBox2.Checked = True And CheckBox3.Checked = False Then
 
             xlWorkSheet.Cells(45, 6) = TextBox5.Text
             xlWorkSheet.Cells(45, 7) = TextBox2.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox2.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox2.Text)
         ElseIf CheckBox1.Checked = False And CheckBox2.Checked = False And CheckBox3.Checked = True Then
 
             xlWorkSheet.Cells(45, 6) = TextBox4.Text
             xlWorkSheet.Cells(45, 7) = TextBox3.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox3.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox3.Text)
 
         ElseIf CheckBox1.Checked = True And CheckBox2.Checked = True And CheckBox3.Checked = False Then
 
             xlWorkSheet.Cells(44, 6) = TextBox6.Text
             xlWorkSheet.Cells(44, 7) = TextBox1.Text
-            tot_rate = CDbl(tot_rate) - CDbl(TextBox1.Text)
+            tot_rate = CDbl(tot_rate) - AmountFromBox(TextBox1.Text)
 
             xlWorkSheet.Cells(45, 6) = TextBox5.Text
             xlWorkSheet.Cells(45, 7) = TextBox2.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox2.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox2.Text)
 
         ElseIf CheckBox1.Checked = False And CheckBox2.Checked = True And CheckBox3.Checked = True Then
 
             xlWorkSheet.Cells(44, 6) = TextBox5.Text
             xlWorkSheet.Cells(44, 7) = TextBox2.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox2.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox2.Text)
 
             xlWorkSheet.Cells(45, 6) = TextBox4.Text
             xlWorkSheet.Cells(45, 7) = TextBox3.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox3.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox3.Text)
 
         ElseIf CheckBox1.Checked = True And CheckBox2.Checked = False And CheckBox3.Checked = True Then
 
             xlWorkSheet.Cells(44, 6) = TextBox6.Text
             xlWorkSheet.Cells(44, 7) = TextBox1.Text
-            tot_rate = CDbl(tot_rate) - CDbl(TextBox1.Text)
+            tot_rate = CDbl(tot_rate) - AmountFromBox(TextBox1.Text)
             xlWorkSheet.Cells(45, 6) = TextBox4.Text
             xlWorkSheet.Cells(45, 7) = TextBox3.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox3.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox3.Text)
         ElseIf CheckBox1.Checked = True And CheckBox2.Checked = True And CheckBox3.Checked = True Then
 
             xlWorkSheet.Cells(43, 6) = TextBox6.Text
             xlWorkSheet.Cells(43, 7) = TextBox1.Text
-            tot_rate = CDbl(tot_rate) - CDbl(TextBox1.Text)
+            tot_rate = CDbl(tot_rate) - AmountFromBox(TextBox1.Text)
             xlWorkSheet.Cells(44, 6) = TextBox5.Text
             xlWorkSheet.Cells(44, 7) = TextBox2.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox2.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox2.Text)
             xlWorkSheet.Cells(45, 6) = TextBox4.Text
             xlWorkSheet.Cells(45, 7) = TextBox3.Text
-            tot_rate = CDbl(tot_rate) + CDbl(TextBox3.Text)
+            tot_rate = CDbl(tot_rate) + AmountFromBox(TextBox3.Text)
         End If
 
         If CheckBox4.Checked = True Then
@@ -569,5 +579,10 @@ Partial Public Class Invice
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
 
+    End Function
+
+    Private Function AmountFromBox(ByVal s As String) As Double
+        If s Is Nothing OrElse s.Trim() = "" Then Return 0
+        Return CDbl(s)
     End Function
 End Class
