@@ -95,8 +95,7 @@ Partial Public Class Issuematerial2
 
 
             ' quality_list, design_list, color_list, size_list and area_list stay aligned with
-            ' tno_list only if every query here returns a row. If one returns none, later entries
-            ' shift onto the wrong tno.
+            ' tno_list: a tno with no details row gets a blank quality, design and colour.
             For index2 As Integer = 0 To tno_list.Count - 1
                 ' When CheckBox2 is checked, isudetails is used and its ph and wp columns fill the
                 ' design and colour lists. Otherwise the first sheetdetails row is used.
@@ -136,6 +135,11 @@ Partial Public Class Issuematerial2
                     End While
                     dr2.Close()
 
+                End If
+                If quality_list.Count = index2 Then
+                    quality_list.Add("")
+                    design_list.Add("")
+                    color_list.Add("")
                 End If
                 'size
                 If txtslipno.Text = "" And txtissueto.Text <> "" Then
@@ -260,8 +264,9 @@ Partial Public Class Issuematerial2
                         End If
                     Next
                 Else
-                    ' If an entry is missing, the exception is swallowed. Subitems already added
-                    ' stay on the row and slno does not advance.
+                    ' If an entry is missing, the exception is swallowed, the partial row is
+                    ' removed and slno does not advance.
+                    rowlen = ListView1.Items.Count
                     Try
                         ListView1.Items.Add(quality_list.Item(index2))
                         ListView1.Items.Item(ListView1.Items.Count - 1).SubItems.Add(design_list.Item(index2))
@@ -275,6 +280,7 @@ Partial Public Class Issuematerial2
                         ListView1.Items.Item(ListView1.Items.Count - 1).SubItems.Add(slno)
                         slno += 1
                     Catch ex As Exception
+                        If ListView1.Items.Count > rowlen Then ListView1.Items.RemoveAt(ListView1.Items.Count - 1)
 
                     End Try
 
@@ -372,6 +378,11 @@ Partial Public Class Issuematerial2
                     Exit While
                 End While
                 dr2.Close()
+                If quality_list.Count = index2 Then
+                    quality_list.Add("")
+                    design_list.Add("")
+                    color_list.Add("")
+                End If
                 'size
                 query = "select paymode from issueorder where id=@id and tno=@tno and osno=@osno"
                 cmd2 = New MySqlCommand(query, con)
@@ -422,8 +433,9 @@ Partial Public Class Issuematerial2
 
 
             ' Rows depend on the parallel lists staying aligned by index with tno_list. A missing
-            ' entry is swallowed and can leave a partial row.
+            ' entry is swallowed and its partial row is removed.
             For index2 As Integer = 0 To tno_list.Count - 1
+                rowlen = ListView1.Items.Count
                 Try
                     ListView1.Items.Add(quality_list.Item(index2))
                     ListView1.Items.Item(ListView1.Items.Count - 1).SubItems.Add(design_list.Item(index2))
@@ -434,6 +446,7 @@ Partial Public Class Issuematerial2
                     ListView1.Items.Item(ListView1.Items.Count - 1).SubItems.Add(area_list.Item(index2) * isu_qnty.Item(index2))
                     ListView1.Items.Item(ListView1.Items.Count - 1).SubItems.Add(isu_qnty.Item(index2))
                 Catch ex As Exception
+                    If ListView1.Items.Count > rowlen Then ListView1.Items.RemoveAt(ListView1.Items.Count - 1)
 
                 End Try
             Next
