@@ -51,7 +51,7 @@ Partial Public Class Issuematerial2
             cmd.Parameters.AddWithValue("@quality", ListView1.Items(i).Text)
             cmd.Parameters.AddWithValue("@design", ListView1.Items(i).SubItems(1).Text)
             If chkcolr.Checked = True Then cmd.Parameters.AddWithValue("@color", ListView1.Items(i).SubItems(2).Text)
-            Dim reader As MySqlDataReader = cmd.ExecuteReader
+            Using reader As MySqlDataReader = cmd.ExecuteReader
             While reader.Read
                 exist = True
                 ListView2.Items.Add(reader.GetValue(2))
@@ -66,17 +66,17 @@ Partial Public Class Issuematerial2
 
                 found = False
                 If cnt = 0 Then
-                    ' A key is material and submaterial joined by "X". shdRmrks holds the shade
+                    ' A key is material and submaterial joined by vbNullChar. shdRmrks holds the shade
                     ' remark at the same index, so the two lists must always be added to together.
                     ' A pair counts as a duplicate only when key and remark both match, so one
                     ' material in two shades gives two totals.
-                    ListMaterial.Add(reader.GetString(2) & "X" & reader.GetString(3))
+                    ListMaterial.Add(reader.GetString(2) & vbNullChar & reader.GetString(3))
                     shdRmrks.Add(reader.GetString(7))
                     cnt = cnt + 1
                 Else
                     found = False
                     For cnt3 = 0 To ListMaterial.Count - 1
-                        If ListMaterial.Item(cnt3) = reader.GetString(2) + "X" + reader.GetString(3) Then
+                        If ListMaterial.Item(cnt3) = reader.GetString(2) + vbNullChar + reader.GetString(3) Then
                             If shdRmrks.Item(cnt3) = reader.GetString(7) Then
                                 found = True
                                 Exit For
@@ -84,7 +84,7 @@ Partial Public Class Issuematerial2
                         End If
                     Next
                     If found = False Then
-                        ListMaterial.Add(reader.GetString(2) & "X" & reader.GetString(3))
+                        ListMaterial.Add(reader.GetString(2) & vbNullChar & reader.GetString(3))
                         shdRmrks.Add(reader.GetString(7))
                     End If
                     found = False
@@ -93,6 +93,7 @@ Partial Public Class Issuematerial2
 
 
             reader.Close()
+            End Using
             ' A separator row closes each order line's block. It has five subitems, so it never
             ' matches a TOTAL key.
             ListView2.Items.Add("--------")
@@ -118,11 +119,11 @@ Partial Public Class Issuematerial2
 
             pos = 1
             len = ListMaterial.Item(j).Length
-            ' Mid is 1-based, and the split happens at the first "X" in the key. Material is
+            ' Mid is 1-based, and the split happens at the vbNullChar in the key. Material is
             ' everything before it and Designvar everything after.
             While pos <= len
 
-                If Mid(ListMaterial.Item(j), pos, 1) = "X" Then
+                If Mid(ListMaterial.Item(j), pos, 1) = vbNullChar Then
                     Material = Mid(ListMaterial.Item(j), 1, pos - 1)
                     Designvar = Mid(ListMaterial.Item(j), pos + 1)
                     remarks = shdRmrks.Item(j)
@@ -238,7 +239,7 @@ Partial Public Class Issuematerial2
                 End While
                 reader1.Close()
             Catch ex As Exception
-                reader1.Close()
+                If reader1 IsNot Nothing Then reader1.Close()
             End Try
 
             ' Each ListView4 row holds material, submaterial, required total, rate, issued,
@@ -247,7 +248,7 @@ Partial Public Class Issuematerial2
             If ListView4.Items.Count = 0 Then
                 ListView4.Items.Add(Material)
                 ListView4.Items(0).SubItems.Add(Designvar)
-                ListView4.Items(0).SubItems.Add(Format(total, "0.0"))
+                ListView4.Items(0).SubItems.Add(Format(total, "0.00"))
                 ListView4.Items(0).SubItems.Add(Format(rate, "0.00"))
                 ListView4.Items(0).SubItems.Add(Format(txtissue, "0.00"))
                 ListView4.Items(0).SubItems.Add(Format(txtcredit, "0.00"))
@@ -285,6 +286,7 @@ Partial Public Class Issuematerial2
         Dim q_count As Integer = 0
         Dim total As Decimal = 0
         Dim cnt As Integer = 0
+        Try
         While reader.Read
             ' The list was cleared first, so cnt always equals the index of the item just added.
             ListView3.Items.Add(reader.GetString(3))
@@ -305,7 +307,9 @@ Partial Public Class Issuematerial2
             count_iss = count_iss + 1
             cnt = cnt + 1
         End While
+        Finally
         reader.Close()
+        End Try
         ' This total row takes index cnt, so cnt is bumped past it before the credit rows start.
         ListView3.Items.Add("Total.")
         ListView3.Items(cnt).BackColor = Color.LightSkyBlue
@@ -387,11 +391,11 @@ Partial Public Class Issuematerial2
                 cmd2.Parameters.AddWithValue("@submaterial", ListView4.Items(j).SubItems(1).Text)
                 reader = cmd2.ExecuteReader
                 While reader.Read
+                    ListView4.Items(j).SubItems(3).Text = reader.GetString(0)
                 End While
-                ListView4.Items(j).SubItems(3).Text = reader.GetString(0)
                 reader.Close()
             Catch ex As Exception
-                reader.Close()
+                If reader IsNot Nothing Then reader.Close()
             End Try
         Next
         Return Nothing
