@@ -28,7 +28,7 @@ Partial Public Class Issuematerial2
 
             End If
         Catch ex As Exception
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Function
     Private Sub butmap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butmap.Click
@@ -66,7 +66,7 @@ Partial Public Class Issuematerial2
                     cmd.Parameters.AddWithValue("@sno", txtsno.Text)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    MsgBox(("This Map No allready Exist"), MsgBoxStyle.Information, ("errer"))
+                    MsgBox(If(TypeOf ex Is MySqlException AndAlso CType(ex, MySqlException).Number = 1062, "This Map No allready Exist", ex.Message), MsgBoxStyle.Information, ("errer"))
                     TextBox1.Focus()
                     Exit Sub
                 End Try
@@ -138,7 +138,7 @@ Partial Public Class Issuematerial2
                 Loop
                 dr.Close()
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             Try
                 Dim str As String
@@ -149,6 +149,8 @@ Partial Public Class Issuematerial2
                 dr = cmd.ExecuteReader
                 ' Order numbers are only offered in the list here. The box keeps showing "-" until
                 ' one is chosen.
+                txtordno.Items.Clear()
+                txtordno.AutoCompleteCustomSource.Clear()
                 txtordno.Text = "-"
                 Do While dr.Read
                     txtordno.Items.Add(dr.GetString(0))
@@ -157,7 +159,7 @@ Partial Public Class Issuematerial2
                 Loop
                 dr.Close()
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             LoadSlipData()
             txtslipno.Focus()
@@ -219,11 +221,11 @@ Partial Public Class Issuematerial2
             Do While dr.Read
                 txtissueto.Items.Add(dr.GetString(0))
                 txtissueto.AutoCompleteCustomSource.Add(dr.GetString(0))
+                txtissueto.Text = dr.GetString(0)
             Loop
-            txtissueto.Text = dr.GetString(0)
             dr.Close()
         Catch ex As Exception
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
 
         Try
@@ -237,15 +239,16 @@ Partial Public Class Issuematerial2
             dr = cmd.ExecuteReader
             txtordno.Text = ""
             txtordno.Items.Clear()
+            txtordno.AutoCompleteCustomSource.Clear()
             Do While dr.Read
                 txtordno.Items.Add(dr.GetString(0))
                 txtordno.AutoCompleteCustomSource.Add(dr.GetString(0))
                 Lablbalno.Text = dr.GetString(1)
+                txtordno.Text = dr.GetString(0)
             Loop
-            txtordno.Text = dr.GetString(0)
             dr.Close()
         Catch ex As Exception
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
         LoadSlipData()
         CheckBox1.Enabled = True
