@@ -28,6 +28,7 @@ Partial Public Class Issueorder2
         Dim App As New Excel.Application
         Dim Book As Excel.Workbook = App.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\IO2.xls.")
         Dim MySheet As Excel.Worksheet = CType(Book.Worksheets("sheet1"), Excel.Worksheet)
+        Try
         MySheet.Cells(4, 1) = CompanyNam
         MySheet.Cells(5, 1) = CompanyAddress1
         MySheet.Cells(8, 2) = " " & "" & cmbid.Text
@@ -320,10 +321,10 @@ Partial Public Class Issueorder2
 
                 Try
                     ' make_color is read inside Try, so a row whose value cannot be read adds
-                    ' nothing here. accclr stays index-aligned with stringmaterial only while
-                    ' every row yields a make_color.
+                    ' an empty string here. accclr stays index-aligned with stringmaterial.
                     accclr.Add(rst.GetString(3))
                 Catch ex As Exception
+                    accclr.Add("")
                 End Try
 
                 qtyavblstringsame.Add(rst.GetString(0) * quantitysum2(s3scount))
@@ -488,6 +489,20 @@ Partial Public Class Issueorder2
         End While
         oRd44.Close()
         If totw1 > seatrow Then seatrow = totw1
+        Catch ex As Exception
+            con1.Close()
+            con2.Close()
+            con3.Close()
+            con4.Close()
+            con.Close()
+            con.Open()
+            Book.Close(False)
+            App.Quit()
+            releaseObject(MySheet)
+            releaseObject(Book)
+            releaseObject(App)
+            Throw
+        End Try
         ' Excel is shown before saving, so the user sees the workbook even if SaveAs fails.
         App.Application.Visible = True
 
@@ -538,6 +553,7 @@ Partial Public Class Issueorder2
     ''' </summary>
     Public Function load_SlipNo() As Boolean
         cmbchallan.Items.Clear()
+        cmbchallan.AutoCompleteCustomSource.Clear()
         Dim str4 As String = "select distinct(slipno) from issueorder where id=@id order by slipno"
         Dim cmd4 As MySqlCommand = New MySqlCommand(str4, con)
         cmd4.Parameters.AddWithValue("@id", cmbid.Text)
