@@ -101,11 +101,12 @@ Partial Public Class Issueorder2
 
         End If
         qntt = 0
-        ' Implicit String-to-Integer conversion. A blank or non-numeric quantity, start bale or
-        ' end bale throws here, before any database write.
+        ' Implicit String-to-Integer conversion. A blank or non-numeric quantity, start bale,
+        ' end bale or weight throws here, before any database write.
         qntt = txtqunt.Text
         stbal = strtbal.Text
         enbal = endbal.Text
+        Dim rates As Decimal = CDec(txtweight.Text)
         Dim odd As Double
         ' oiss is a String, so this stores "False". CBool at 129 turns the text back into a
         ' Boolean.
@@ -166,7 +167,6 @@ Partial Public Class Issueorder2
         End If
         Try
             Dim aq As Integer = 0
-            Dim rates As Decimal = CDec(txtweight.Text)
             Dim dam As String = "insert into sheetdetails values(@osno,@size,@design,@shape,@color,@qnty,@remarks,0,@tno,@strtbale,@endbale,'0',@weight,0,@quality,@rate)"
             Dim i As MySqlCommand = New MySqlCommand(dam, con)
             i.Parameters.AddWithValue("@osno", txtordersheet.Text)
@@ -199,7 +199,7 @@ Partial Public Class Issueorder2
 
         Catch myerror As MySqlException
             MsgBox("Error While Saving Order Sheet Data!" & Chr(13) & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
-
+            Exit Function
         End Try
         Dim isu As Integer = 0
         isu = CInt(txtqunt.Text)
@@ -506,13 +506,16 @@ Partial Public Class Issueorder2
             Dim stcmd As MySqlCommand = New MySqlCommand(cid, con)
             stcmd.Parameters.AddWithValue("@cid", sid)
             Dim drt As MySqlDataReader = stcmd.ExecuteReader
+            Try
             While drt.Read()
                 ' Columns are read by position. A NULL in any of them throws into the empty Catch
                 ' and leaves the labels unchanged.
                 add = drt.GetString(2) & " " & drt.GetString(5) & " " & drt.GetString(6)
                 saddrs = drt.GetString(7) & "  GST/ PAN No " & drt.GetString(11)
             End While
+            Finally
             drt.Close()
+            End Try
 
             lbladrs.Text = add
             lblmob.Text = saddrs
