@@ -2,6 +2,8 @@ Imports MySql.Data.MySqlClient
 Partial Public Class Issueorder2
     Inherits System.Windows.Forms.Form
 
+    Private splitSaved As Boolean
+
 #Region "Function for transfering all the material expected to be Consumed"
     ''' <summary>
     ''' Shows every submaterial and quantity set up for this quality, design and color in
@@ -43,9 +45,10 @@ Partial Public Class Issueorder2
             End While
             dtr.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Materials")
         Finally
             dtr1.Close()
-            dtr.Close()
+            If dtr IsNot Nothing Then dtr.Close()
         End Try
     End Function
 #End Region
@@ -64,9 +67,13 @@ Partial Public Class Issueorder2
             ' When the box is ticked, the entry is split into a sub job order under
             ' txtSubJobOrder. Otherwise the whole entry is saved as one issue.
             If cbSubJobOrder.Checked Then
+                splitSaved = False
                 SplitIssueOrder(con)
-            Else
-                saveData()
+                If Not splitSaved Then
+                    Exit Sub
+                End If
+            ElseIf Not saveData() Then
+                Exit Sub
             End If
             If txtId.Text <> "" Then
                 Dim flag As Integer = 0
@@ -99,9 +106,12 @@ Partial Public Class Issueorder2
                         conbCmd.Parameters.AddWithValue("@cid", txtId.Text)
                         conbCmd.ExecuteNonQuery()
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Contractor Id")
                     End Try
                 End If
+            End If
+            If cbSubJobOrder.Checked Then
+                Exit Sub
             End If
             ' ShowDialog blocks, so this form is hidden and closed only after the new blank form
             ' is closed.
@@ -257,11 +267,14 @@ Partial Public Class Issueorder2
                 cmd.Parameters.AddWithValue("@tno", List1.Items(i).SubItems(13).Text)
                 cmd.Parameters.AddWithValue("@slipno", slipNo)
                 cmd.ExecuteNonQuery()
-                tran.Commit()
             Catch ex As Exception
-
+                tran.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Split order sheet")
+                Exit Sub
             End Try
         Next
+        tran.Commit()
+        splitSaved = True
         MsgBox("Successfully saved", MsgBoxStyle.Information, "Split order sheet")
 
         Dim frm2 As New Issueorder2
