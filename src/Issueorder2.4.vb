@@ -61,9 +61,10 @@ Partial Public Class Issueorder2
                 dtr2.Close()
 
             Catch exp As Exception
-
+                MsgBox(exp.Message, MsgBoxStyle.Critical, "Issue Carpets")
+                Return False
             Finally
-                dtr2.Close()
+                If dtr2 IsNot Nothing Then dtr2.Close()
             End Try
 
             qstr = "update sheetdetails set isueqnty=@isueqnty where osno=@osno and tno=@tno"
@@ -86,7 +87,8 @@ Partial Public Class Issueorder2
                 dtr.Close()
 
             Catch exp As Exception
-
+                MsgBox(exp.Message, MsgBoxStyle.Critical, "Issue Carpets")
+                Return False
             Finally
                 dtr.Close()
             End Try
@@ -228,6 +230,7 @@ Partial Public Class Issueorder2
         If result = True Then
             MsgBox("Order Issued Successfully", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Issued")
         End If
+        Return result
     End Function
     Private Sub txtrate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtrate.KeyDown
         If e.KeyCode = Keys.Enter Then
@@ -250,6 +253,7 @@ Partial Public Class Issueorder2
     End Sub
 
     Private Sub rbPcs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbPcs.CheckedChanged
+        If Not rbPcs.Checked Then Return
         For Each index As Integer In list.SelectedIndices
             list.Items(index).SubItems(10).Text = "Pieces"
         Next
@@ -291,9 +295,9 @@ Partial Public Class Issueorder2
     Private Sub cbShowDetails_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbShowDetails.CheckedChanged
         listMaterials.Items.Clear()
         If cbShowDetails.Checked = True Then
-            ' Length counts every element of the 2-D array, not its rows. The loop stops at the
+            ' GetUpperBound(0) is the last row of the 2-D array. The loop stops at the
             ' first material entry that is empty or Nothing.
-            For i As Integer = 0 To matArr1.Length - 1
+            For i As Integer = 0 To matArr1.GetUpperBound(0)
 
                 If (matArr1(i, 0) = "") Then
                     Exit For
@@ -368,7 +372,7 @@ Partial Public Class Issueorder2
             End If
         Next
         distinctMaterial()
-
+        Return True
     End Function
 
     ''' <summary>
