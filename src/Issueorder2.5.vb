@@ -168,12 +168,11 @@ Partial Public Class Issueorder2
             End If
         Next
 
-        ' Exit For is needed because RemoveAt shifts the later indices. Only the first selected
+        ' The loop runs backwards because RemoveAt shifts the later indices. Every selected
         ' row is removed.
-        For i As Integer = 0 To list.Items.Count - 1
+        For i As Integer = list.Items.Count - 1 To 0 Step -1
             If list.Items(i).Selected Then
                 list.Items.RemoveAt(i)
-                Exit For
             End If
         Next
         txtqnt.Text = ""
@@ -293,6 +292,7 @@ Partial Public Class Issueorder2
                 cmd.Parameters.AddWithValue("@tno", list.Items(ind).SubItems(12).Text)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
+                If dread IsNot Nothing AndAlso Not dread.IsClosed Then dread.Close()
                 MsgBox("unable to Delete data in sheetdetails", MsgBoxStyle.Information)
             End Try
             'delete from issue order
@@ -352,7 +352,8 @@ Partial Public Class Issueorder2
             'Delete from ordersheet table
             Try
                 qnt = 0
-                ' Keeps the issueqnty from the last row read, and 0 if the query fails.
+                ' Keeps the issueqnty from the last row read. If the read fails, the update below
+                ' is skipped.
                 q = "select issueqnty from ordersheet where osno=@osno"
                 cmd = New MySqlCommand(q, con)
                 cmd.Parameters.AddWithValue("@osno", list.Items(ind).SubItems(13).Text)
@@ -361,9 +362,6 @@ Partial Public Class Issueorder2
                     qnt = dread.GetString(0)
                 End While
                 dread.Close()
-            Catch ex As Exception
-            End Try
-            Try
                 q = "update ordersheet set issueqnty=@issueqnty where osno=@osno"
                 cmd = New MySqlCommand(q, con)
                 ' Reduces the order sheet's issued count by the quantity in txtPqnty.
@@ -371,6 +369,7 @@ Partial Public Class Issueorder2
                 cmd.Parameters.AddWithValue("@osno", list.Items(ind).SubItems(13).Text)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
+                If dread IsNot Nothing AndAlso Not dread.IsClosed Then dread.Close()
                 MsgBox("unable to Delete data in ordersheet", MsgBoxStyle.Information)
             End Try
 
