@@ -70,6 +70,8 @@ Partial Public Class Issueorder2
                     printIssueOrderRDLC()
 
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Print")
+                    Exit Sub
                 End Try
             End If
             ' Reached on both print paths but not after Exit Sub, so the panel stays open when the
