@@ -62,6 +62,7 @@ Partial Public Class Issueorder2
         Dim balproductiono As Integer = 0
         Dim nosheet As Double = 0
         Dim totalarea As Double = 0
+        Dim serial As Integer = 1
 
 
         While dr.Read
@@ -95,6 +96,7 @@ Partial Public Class Issueorder2
                 dr1.Close()
                 Con3.Close()
             Catch ex As Exception
+                If dr1 IsNot Nothing Then dr1.Close()
                 Con3.Close()
             End Try
 
@@ -120,8 +122,6 @@ Partial Public Class Issueorder2
 
 
                     Dim ry As New repVendorOrderSheet
-                    Dim serial As Integer
-                    serial = 1
                     ry.SerialNo = serial
                     ry.CompanyName = CompanyNam & " ; " & compgst & " ; " & compmail & " ; " & compmob
                     ry.CompanyAddress = CompanyAddress1
@@ -487,6 +487,7 @@ Partial Public Class Issueorder2
                 dr2.Close()
                 Con1.Close()
             Catch ex As Exception
+                WriteLog(ex.Message, "printIssueOrderRDLC", "Issue Order 02")
                 Con1.Close()
             End Try
 
@@ -579,10 +580,9 @@ Partial Public Class Issueorder2
             QtyTotal.Clear()
 
 
-            ' This needs at least one sheet row; with an empty challan, qualities(0) throws
-            ' ArgumentOutOfRangeException.
-            Dim gname1 As String = qualities(0)
-            Dim sname21p As String = designs(0) + "_" + colors(0)
+            ' With an empty challan these two stay empty.
+            Dim gname1 As String = If(qualities.Count > 0, qualities(0), "")
+            Dim sname21p As String = If(designs.Count > 0, designs(0) + "_" + colors(0), "")
 
 
             Dim IsColor As Boolean = False
@@ -602,8 +602,7 @@ Partial Public Class Issueorder2
 
                 IsColor = False
                 Dim da5x As String
-                ' Both queries match on colour, so in this branch colour always filters, whatever
-                ' chkcolr says.
+                ' Here chkcolr decides whether colour filters the query.
                 If chkcolr.Checked = True Then
 
 
@@ -613,7 +612,7 @@ Partial Public Class Issueorder2
                 Else
 
 
-                    da5x = "select  quantity,material,submaterial,color,lentype from materialsetting2 where quality=@quality and design=@design and color=@color "
+                    da5x = "select  quantity,material,submaterial,color,lentype from materialsetting2 where quality=@quality and design=@design "
 
 
                 End If
@@ -1317,8 +1316,8 @@ Partial Public Class Issueorder2
                     cmd131.Parameters.AddWithValue("@quality", mquality(q2))
                     cmd131.Parameters.AddWithValue("@design", mdesign(q2))
                     If chkcolr.Checked = True Then
-                        ' The colour filter here uses the group's make_color value from itm_cl.
-                        cmd131.Parameters.AddWithValue("@color", itm_cl(q2))
+                        ' The colour filter here uses the group's sheet colour from itm_color.
+                        cmd131.Parameters.AddWithValue("@color", itm_color(q2))
                     End If
 
 
@@ -1427,7 +1426,7 @@ Partial Public Class Issueorder2
         frmVendorOrdersheetIssueOrder2.repMaterialRequirementBindingSource.DataSource = nrd
 
 
-        frmVendorOrdersheetIssueOrder2.ReportViewer1.Refresh()
+        frmVendorOrdersheetIssueOrder2.ReportViewer1.RefreshReport()
 
 
         ' Brings an already open preview window to the front instead of showing it again.
