@@ -54,6 +54,7 @@ Partial Public Class Issueorder2
         Dim totalcolorandunit As Integer
         Dim ArEaM As Double = 0
         Dim total2 As Double = 0.0
+        Dim srno As Integer = 1
         While rd1.Read
             size = ""
             Dim BrandRate As String = ""
@@ -82,18 +83,17 @@ Partial Public Class Issueorder2
                 WriteLog(ex.Message, "printIssueOrderRDLC", "Issue Order 01")
                 con3.Close()
             End Try
-            sql = "select quality, design, color, siz,avgwt from sheetdetails where osno=@osno and tno=@tno"
-            cmd = New MySqlCommand(sql, con1)
-            cmd.Parameters.AddWithValue("@osno", rd1.GetString(0))
-            cmd.Parameters.AddWithValue("@tno", rd1.GetString(1))
-            Dim rd As MySqlDataReader = cmd.ExecuteReader
             ' An exception anywhere in this loop ends it for the current order line. Rows already
             ' added to the lists stay, and the outer loop moves on to the next order line.
             Try
+                sql = "select quality, design, color, siz,avgwt from sheetdetails where osno=@osno and tno=@tno"
+                cmd = New MySqlCommand(sql, con1)
+                cmd.Parameters.AddWithValue("@osno", rd1.GetString(0))
+                cmd.Parameters.AddWithValue("@tno", rd1.GetString(1))
+                Dim rd As MySqlDataReader = cmd.ExecuteReader
                 While rd.Read
                     size = rd1.GetValue(3)
                     Dim repVendorOrderSheet As New repVendorOrderSheet
-                    Dim srno As Integer = 1
                     repVendorOrderSheet.SerialNo = srno
                     repVendorOrderSheet.CompanyName = CompanyNam
                     repVendorOrderSheet.CompanyAddress = CompanyAddress1
@@ -138,7 +138,7 @@ Partial Public Class Issueorder2
 
 
                     srno = srno + 1
-                    Dim rd2 As MySqlDataReader
+                    Dim rd2 As MySqlDataReader = Nothing
                     Try
                         con2.Open()
                         ' Only piece-priced rows ("P") narrow the rate by size, taken from rd1
@@ -167,7 +167,7 @@ Partial Public Class Issueorder2
                         con2.Close()
                     Catch ex As Exception
                         WriteLog(ex.Message, "printIssueOrderRDLC", "Issue Order 02")
-                        rd2.Close()
+                        If rd2 IsNot Nothing Then rd2.Close()
                         con2.Close()
                     End Try
                     cAREA = 0
@@ -189,20 +189,20 @@ Partial Public Class Issueorder2
                             Unit = "Piece"
                         End If
                     Else
-                        ' Units set in this branch end with a dot, except "Sq.Yrd", so of these
-                        ' only "Sq.Yrd" matches the names tested under ChkalMtr below.
+                        ' Only "Piece." in this branch ends with a dot, so it is the one unit
+                        ' here that does not match the names tested under ChkalMtr below.
                         If rd1.GetValue(3) = "M" Then
                             calculateArea(rd1.GetString(6), "Meter")
-                            Unit = "Sq.Mtr."
+                            Unit = "Sq.Mtr"
                         ElseIf rd1.GetValue(3) = "F" Then
                             calculateArea(rd1.GetString(6), "Feet")
-                            Unit = "Sq.Ft."
+                            Unit = "Sq.Ft"
                         ElseIf rd1.GetValue(3) = "Y" Then
                             calculateArea(rd1.GetString(6), "Yard")
                             Unit = "Sq.Yrd"
                         ElseIf rd1.GetValue(3) = "I" Then
                             calculateArea(rd1.GetString(6), "Inch")
-                            Unit = "Sq.Inch."
+                            Unit = "Sq.Inch"
                         ElseIf rd1.GetValue(3) = "P" Then
                             calculateArea(rd1.GetString(6), "Piece")
                             Unit = "Piece."
@@ -365,10 +365,14 @@ Partial Public Class Issueorder2
             quantity2.Clear()
             Dim q1, color1, q3 As String
             Dim q2 As Decimal
-            ' Indexing (0) requires at least one loaded sheet row. With none, this line throws and
-            ' nothing is printed.
-            q1 = groupdQuality(0)
-            color1 = groupdDesign(0) & "_" & groupdColor(0)
+            ' Indexing (0) requires at least one loaded sheet row. With none, the index error is
+            ' ignored and the material list stays empty.
+            Try
+                q1 = groupdQuality(0)
+                color1 = groupdDesign(0) & "_" & groupdColor(0)
+            Catch ex As Exception
+
+            End Try
             Dim flag3, flag4 As Boolean
             flag3 = False
             Dim matQualityList As New List(Of String)
@@ -450,7 +454,7 @@ Partial Public Class Issueorder2
                             Dim s3 As String = materialList(i)
                             Dim s4 As String = size2(i)
                             Q4 = quantity2(j)
-                            If materialList(i) = materialList(j) And size2(i) = size2(j) Then
+                            If materialList(i) = materialList(j) And size2(i) = size2(j) And make_color(i) = make_color(j) Then
                                 cQty = cQty + quantity2(j)
                             End If
                         Next
