@@ -39,6 +39,7 @@ Partial Public Class Map_Details2
 
             cmbcno.Text = find3
         Catch ex As Exception
+            cmbcno.Text = ""
             con3.Close()
 
         End Try
@@ -172,12 +173,15 @@ Partial Public Class Map_Details2
             str.Parameters.AddWithValue("@osno", cmbodno.Text)
             Dim red As MySqlDataReader
             red = str.ExecuteReader
-            While red.Read()
-                cmbsize.Items.Add(red.GetString(0))
-                cmbsize.AutoCompleteCustomSource.Add(red.GetString(0))
+            Try
+                While red.Read()
+                    cmbsize.Items.Add(red.GetString(0))
+                    cmbsize.AutoCompleteCustomSource.Add(red.GetString(0))
 
-            End While
-            red.Close()
+                End While
+            Finally
+                red.Close()
+            End Try
 
         Catch ex As Exception
 
