@@ -166,8 +166,10 @@ Public Class MaterialSetting
             Dim dr As MySqlDataReader
             dr = com.ExecuteReader()
             While dr.Read()
-                cmbitem.Items.Add(dr.GetString(0))
-                cmbitem.AutoCompleteCustomSource.Add(dr.GetString(0))
+                If Not dr.IsDBNull(0) Then
+                    cmbitem.Items.Add(dr.GetString(0))
+                    cmbitem.AutoCompleteCustomSource.Add(dr.GetString(0))
+                End If
             End While
             dr.Close()
 
@@ -222,8 +224,8 @@ Public Class MaterialSetting
                 MsgBox("Please Select Type Of Setting Dyeing Or Weaver.", MsgBoxStyle.Information, "Select")
             Else
                 For z = 0 To listcollist.Items.Count - 1
-                    Dim mt As String = listcollist.Items(z).Text
-                    Dim mt1 As String = cmbitem.Text
+                    Dim mt As String = listcollist.Items(z).Text.ToUpper()
+                    Dim mt1 As String = cmbitem.Text.ToUpper()
                     Dim sm As String = cmbsubmat.Text
                     Dim sm1 As String = listcollist.Items(z).SubItems(1).Text
                     Dim cod As String = listcollist.Items(z).SubItems(3).Text
@@ -288,7 +290,7 @@ Public Class MaterialSetting
         End If
         If txtcolor.Text = "" Then
             MsgBox("Please Select Colour.")
-            txtdsgn.Focus()
+            txtcolor.Focus()
             Exit Sub
         End If
         ' The checkbox is created hidden and disabled, so the usual path is the single manual add
@@ -1300,6 +1302,8 @@ Public Class MaterialSetting
             listTime = "select distinct(quality) from " & tables & " where color=@color"
         ElseIf txtqlty.Text <> "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
             listTime = "select distinct(quality) from " & tables & " where quality=@quality and design=@design"
+        ElseIf txtqlty.Text = "" And txtdsgn.Text <> "" And txtcolor.Text <> "" Then
+            listTime = "select distinct(quality) from " & tables & " where design=@design and color=@color"
         Else
             listTime = "select distinct(quality) from " & tables & " where quality=@quality  and design=@design and color=@color"
         End If
