@@ -425,8 +425,8 @@ next9:
                             ListView1.Items(sno).SubItems.Add(dr.GetString(9))
                             ListView1.Items(sno).SubItems.Add(dr.GetString(2) & "#" & dr.GetString(5))
 
-                            itemfound1 = True
-                            If i = 0 Then
+                            If i = 0 And itemfound1 = False Then
+                                itemfound1 = True
                                 Dim ldqty As Decimal = 0
                                 Try
                                     con3.Open()
@@ -450,7 +450,7 @@ next9:
                                             dr = cmd.ExecuteReader
                                             While dr.Read
                                                 If CheckGreaterMonth(datns(i), "01/04/2010") = True Then
-                                                    ldqty = dr.GetString(6)
+                                                    ldqty = ldqty + dr.GetString(6)
                                                 End If
 
                                             End While
