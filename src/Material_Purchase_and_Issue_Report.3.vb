@@ -322,6 +322,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                                 ListView1.Items(fl).SubItems.Add(opngbalance)
                                 If item = False Then
                                     grec = balance2 + opngbalance
+                                    issue = 0
 
                                     item = True
                                 End If
@@ -344,6 +345,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                         Catch ex As Exception
                             rdr.Close()
                             con1.Close()
+                            MsgBox(ex.Message)
                         End Try
                     Loop
                     rdr1.Close()
@@ -433,10 +435,11 @@ Partial Public Class Material_Purchase_and_Issue_Report
                                 End If
                                 ListView1.Items(fl).SubItems.Add(0)
                                 ListView1.Items(fl).SubItems.Add(CStr(opngbalance))
-                                If unit2 = False Then
+                                If item = False Then
+                                    grec = balance2
                                     issue = opngbalance
 
-                                    unit2 = True
+                                    item = True
                                 End If
                                 ListView1.Items(fl).SubItems.Add(Format(balance, "0.000"))
                                 ' A balance below zero is marked Cr. Zero or above, including
@@ -455,6 +458,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                         Catch ex As Exception
                             rdr.Close()
                             con1.Close()
+                            MsgBox(ex.Message)
                         End Try
                     Loop
                     rdr1.Close()
