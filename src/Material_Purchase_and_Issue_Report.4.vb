@@ -323,12 +323,13 @@ labelo:
                             End If
                             ListView1.Items(b).SubItems.Add(recod.GetString(8))
                             ListView1.Items(b).SubItems.Add(yy)
-                            ' At the first listed issue, y2 restarts as the balance before it plus
-                            ' this document. Example: a prior balance of 40 and an issue of 10
-                            ' give y2 = 50, so the total row's issue column includes the opening
-                            ' stock.
+                            ' If the first listed row is an issue, y2 restarts as the balance before
+                            ' it plus this document, and yt restarts at 0. Example: a prior balance
+                            ' of 40 and an issue of 10 give y2 = 50, so the total row's issue column
+                            ' includes the opening stock.
                             If val1 = False Then
                                 y2 = item1 + yy
+                                yt = 0
                                 val1 = True
                             End If
                             ' Issue rows carry 0 in the received column. The balance is shown to
@@ -451,11 +452,14 @@ labelo:
                             ListView1.Items(b).SubItems.Add(0)
                             ListView1.Items(b).SubItems.Add(yy)
 
-                            ' At the first listed receipt, yt restarts from this document.
-                            ' Receipts before Datfrom are then left out of the total row, having
-                            ' already been netted into y2 through the opening balance.
-                            If flag = False Then
+                            ' If the first listed row is a receipt, y2 restarts as the balance
+                            ' before it and yt restarts from this document. Receipts before Datfrom
+                            ' are then left out of the total row, having already been netted into
+                            ' y2 through the opening balance.
+                            If val1 = False Then
+                                y2 = item1
                                 yt = yy
+                                val1 = True
                                 flag = True
                             End If
 
@@ -556,6 +560,8 @@ labelo:
         End If
         yt = 0
         y2 = 0
+        val1 = False
+        flag = False
         count = count + 1
         ' Moves b past the total row so the next ledger's first row lines up with its index.
         b = b + 1
