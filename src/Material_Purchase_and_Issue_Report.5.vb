@@ -106,6 +106,8 @@ Partial Public Class Material_Purchase_and_Issue_Report
                         ' Dates and totals start afresh for each material. ipqty is reset here
                         ' only in multi-material mode.
                         enq_dat.Clear()
+                        iotm = False
+                        iotm2 = False
                         topr = 0
                         ipqty = 0
                         ispqty = 0
@@ -128,6 +130,8 @@ Partial Public Class Material_Purchase_and_Issue_Report
                     Else
                         cmbsubitem.Text = imli(z)
                         enq_dat.Clear()
+                        iotm = False
+                        iotm2 = False
                         topr = 0
                         ipqty = 0
                         ispqty = 0
@@ -358,13 +362,17 @@ iib2:
                                 ' receipts do the opposite.
                                 ListView1.Items(g).SubItems.Add(tipqty)
 
-                                ' The first shown issue resets the issue total to the balance
-                                ' brought forward plus this issue, so the totals row nets to the
+                                ' The first shown issue, unless a receipt was shown before it, resets
+                                ' the issue total to the balance brought forward plus this issue and
+                                ' the receipt total to 0, so the totals row nets to the
                                 ' closing balance. Example: 30 issued and 20 received before
                                 ' Datfrom gives 10. A shown issue of 5 makes this 15. A later
                                 ' shown receipt of 3 gives a receipt total of 3, and 15 - 3 = 12.
                                 If (iotm = False) Then
-                                    ispqty = stockqt + tipqty
+                                    If (iotm2 = False) Then
+                                        ispqty = stockqt + tipqty
+                                        topr = 0
+                                    End If
                                     iotm = True
                                 End If
 
@@ -482,11 +490,14 @@ iib2:
                                 ListView1.Items(g).SubItems.Add(0)
                                 ListView1.Items(g).SubItems.Add(tipqty)
 
-                                ' The first shown receipt drops receipts counted before Datfrom
-                                ' from the receipt total, because the issue total already holds
-                                ' them in the brought-forward balance.
+                                ' The first shown receipt, unless an issue was shown before it, sets
+                                ' the issue total to the brought-forward balance and the receipt
+                                ' total to this receipt alone.
                                 If (iotm2 = False) Then
-                                    topr = tipqty
+                                    If (iotm = False) Then
+                                        ispqty = stockqt
+                                        topr = tipqty
+                                    End If
                                     iotm2 = True
                                 End If
 
@@ -571,8 +582,8 @@ iib2:
                 cmd4.Parameters.AddWithValue("@color", cmbsubitem.Text)
                 cmd4.ExecuteNonQuery()
 
-                ' Failures on materials2 are ignored, so materials can be updated while materials2
-                ' is not.
+                ' Failures on materials2 are shown to the user; materials has already been
+                ' updated.
                 Try
                     Dim inserting3 As String = ("delete from materials2 where material=@item and submaterial=@color")
 
@@ -582,7 +593,7 @@ iib2:
                     cmd5.ExecuteNonQuery()
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
                 Try
                     ' Only the closing balance goes into materials2. The other numeric columns are
@@ -595,7 +606,7 @@ iib2:
                     cmd6.ExecuteNonQuery()
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
 
 
