@@ -63,6 +63,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                 cmd = New MySqlCommand(str, con)
                 dr = cmd.ExecuteReader
                 cmbitem.Items.Clear()
+                cmbitem.AutoCompleteCustomSource.Clear()
                 Do While dr.Read
                     cmbitem.Items.Add(dr.GetString(0))
                     cmbitem.AutoCompleteCustomSource.Add(dr.GetString(0))
@@ -84,6 +85,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                 cmd = New MySqlCommand(str, con)
                 dr = cmd.ExecuteReader
                 cmbsubitem.Items.Clear()
+                cmbsubitem.AutoCompleteCustomSource.Clear()
 
                 Do While dr.Read
                     cmbsubitem.Items.Add(dr.GetString(0))
@@ -104,7 +106,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
     End Sub
 
     ''' <summary>
-    ''' Picking an item narrows cmbsubitem to the colours recorded in dyngissu for that item.
+    ''' Picking an item narrows cmbsubitem to the sub-items recorded for that item in the checked view's table.
     ''' </summary>
     Private Sub cmbitem_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbitem.SelectedIndexChanged
         Dim cmd As New MySqlCommand
@@ -116,6 +118,11 @@ Partial Public Class Material_Purchase_and_Issue_Report
         Try
 
             Dim str As String = "select distinct(color) from dyngissu where item=@item order by color"
+            If RadioButton1.Checked = True Then
+                str = "select distinct(submaterial) from materials where material=@item order by submaterial"
+            ElseIf RadioButton3.Checked = True Then
+                str = "select distinct(color) from dyngissu2 where item=@item order by color"
+            End If
             cmd = New MySqlCommand(str, con)
             ' The item text is passed as a parameter rather than pasted into the SQL.
             cmd.Parameters.AddWithValue("@item", cmbitem.Text)
@@ -204,9 +211,10 @@ Partial Public Class Material_Purchase_and_Issue_Report
 
                 str = "select distinct(material) from purchasematerial order by material"
             End If
+            cmbitem.Items.Clear()
+            cmbitem.AutoCompleteCustomSource.Clear()
             cmd = New MySqlCommand(str, con)
             dr = cmd.ExecuteReader
-            cmbitem.Items.Clear()
             Do While dr.Read
                 cmbitem.Items.Add(dr.GetString(0))
                 cmbitem.AutoCompleteCustomSource.Add(dr.GetString(0))
@@ -215,6 +223,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
             dr.Close()
         Catch ex As Exception
             If dr IsNot Nothing Then dr.Close()
+            MsgBox(ex.Message)
         End Try
 
 
@@ -230,6 +239,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
             cmd = New MySqlCommand(str, con)
             dr = cmd.ExecuteReader()
             cmbsubitem.Items.Clear()
+            cmbsubitem.AutoCompleteCustomSource.Clear()
 
             Do While dr.Read
                 cmbsubitem.Items.Add(dr.GetString(0))
