@@ -772,8 +772,8 @@ Public Class Material_report
 
     ''' <summary>
     ''' This copies the list into the Excel template and saves a copy. Any exception, including a
-    ''' missing template or Excel not being installed, is caught and ignored, so the caller sees no
-    ''' error.
+    ''' missing template or Excel not being installed, is caught and shown to the user in a message
+    ''' box.
     ''' </summary>
     Public Function print() As Boolean
         Try
@@ -851,6 +851,7 @@ Public Class Material_report
             End Try
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Material Report", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
