@@ -38,6 +38,7 @@ Partial Public Class ordersheet
             If drr IsNot Nothing AndAlso Not drr.IsClosed Then
                 drr.Close()
             End If
+            MsgBox(ex.Message)
             Exit Sub
         End Try
 
@@ -67,6 +68,7 @@ Partial Public Class ordersheet
                 Panel14.Visible = False
 
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         Else
             Exit Sub
@@ -150,7 +152,11 @@ Partial Public Class ordersheet
             If txtdays.Text = "" Then
                 MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
             Else
-                Dim DTime As Integer = txtdays.Text
+                Dim DTime As Integer
+                If Not Integer.TryParse(txtdays.Text, DTime) Then
+                    MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
+                    Exit Sub
+                End If
                 txtdd.Value = DateAdd(DateInterval.Day, DTime, txtdate.Value)
                 txtdd.Focus()
             End If
@@ -161,7 +167,11 @@ Partial Public Class ordersheet
         If txtdays.Text = "" Then
             MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
         Else
-            Dim DTime As Integer = txtdays.Text
+            Dim DTime As Integer
+            If Not Integer.TryParse(txtdays.Text, DTime) Then
+                MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
+                Exit Sub
+            End If
             txtdd.Value = DateAdd(DateInterval.Day, DTime, txtdate.Value)
             txtdd.Focus()
         End If
@@ -347,8 +357,8 @@ Partial Public Class ordersheet
                 CheckBox1.Visible = True
                 Dim sql
                 sql = "select * from buyer where bcode=@bcode"
+                Dim drr As MySqlDataReader = Nothing
                 Try
-                    Dim drr As MySqlDataReader
                     Dim cmd As MySqlCommand
                     cmd = New MySqlCommand(sql, TORVAVIK.components.con)
                     cmd.Parameters.AddWithValue("@bcode", txtbuyercode.Text)
@@ -362,7 +372,10 @@ Partial Public Class ordersheet
                     lblContact.Text = "Contact : " & drr.GetValue(6) & " (Off), " & drr.GetValue(8) & " (mob)"
                     drr.Close()
                 Catch ex As Exception
-
+                    If drr IsNot Nothing AndAlso Not drr.IsClosed Then
+                        drr.Close()
+                    End If
+                    MsgBox(ex.Message)
                 End Try
 
                 list.Focus()
@@ -415,8 +428,8 @@ Partial Public Class ordersheet
             Button7.Visible = True
             Dim sql
             sql = "select * from buyer where bcode=@bcode"
+            Dim drr As MySqlDataReader = Nothing
             Try
-                Dim drr As MySqlDataReader
                 Dim cmd As MySqlCommand
                 cmd = New MySqlCommand(sql, TORVAVIK.components.con)
                 cmd.Parameters.AddWithValue("@bcode", txtbuyercode.Text)
@@ -427,7 +440,10 @@ Partial Public Class ordersheet
                 lblContact.Text = "Contact : " & drr.GetValue(6) & " (Off), " & drr.GetValue(8) & " (mob)"
                 drr.Close()
             Catch ex As Exception
-
+                If drr IsNot Nothing AndAlso Not drr.IsClosed Then
+                    drr.Close()
+                End If
+                MsgBox(ex.Message)
             End Try
             list.Focus()
         Else
@@ -458,6 +474,8 @@ Partial Public Class ordersheet
                     cmdUpdateTbl.ExecuteNonQuery()
                     MsgBox("Lagat Weight Updated Successfully.", MsgBoxStyle.Information, "Update")
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    Exit Sub
                 End Try
             End If
             Dim f As New Form47
