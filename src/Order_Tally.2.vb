@@ -90,10 +90,11 @@ Partial Public Class Order_Tally
             cmd.Parameters.AddWithValue("@osno", ordno)
             cmd.Parameters.AddWithValue("@tno", unit1)
             rd1 = cmd.ExecuteReader
-            rd1.Read()
-            ' Every issue row needs a matching sheetdetails row. ln2 is read outside the Try,
-            ' so a missing row ends the method with an exception.
-            ln2 = rd1.GetString(14)
+            ' ln2 is read only when a matching sheetdetails row exists; a missing row makes
+            ' the row block below fail and be skipped.
+            If rd1.Read() Then
+                ln2 = rd1.GetString(14)
+            End If
             Try
 
                 ' The leading apostrophe makes Excel keep the value as text instead of
@@ -222,6 +223,7 @@ Partial Public Class Order_Tally
         Dim area_amount_rec As Decimal = 0
         Dim pen As Decimal = 0
         Dim isst As Boolean = False
+        Dim recok As Boolean = True
         Dim qualpos As Integer = 0
 
         Dim recclr As New System.Collections.Generic.List(Of String)
@@ -254,6 +256,7 @@ Partial Public Class Order_Tally
                 rd1.Read()
 
                 isst = False
+                recok = True
                 Try
 
                     ' recqual, recdes and recclr hold one entry per distinct combination seen
@@ -266,7 +269,7 @@ Partial Public Class Order_Tally
                         UniqueRecievedBales = UniqueRecievedBales + 1
                     Else
                         For Uniq_Index As Integer = 0 To recqual.Count - 1
-                            If recqual(Uniq_Index) = rd1.GetString(14) And recdes(Uniq_Index) = rd1.GetString(2) And recclr(Uniq_Index) = rd1.GetString(1) Then
+                            If recqual(Uniq_Index) = rd1.GetString(14) And recdes(Uniq_Index) = rd1.GetString(2) And recclr(Uniq_Index) = rd1.GetString(4) Then
                                 qualpos = Uniq_Index
                                 isst = True
                                 Exit For
@@ -280,7 +283,7 @@ Partial Public Class Order_Tally
                         End If
                     End If
                 Catch ex As Exception
-
+                    recok = False
                 End Try
 
                 xlWorkSheet.Cells(row_count, 3) = "'" & rd1.GetString(14)
@@ -340,7 +343,8 @@ Partial Public Class Order_Tally
             ' amntrec runs parallel to recqual. A new combination appends its area, and an
             ' existing one adds to the entry at qualpos. It feeds required material when
             ' RadioButton1 is not checked.
-            If isst = False Then
+            If recok = False Then
+            ElseIf isst = False Then
                 amntrec.Add(Convert.ToDouble(cAREA) * CDbl(rd.GetString(7)))
             Else
                 amntrec(qualpos) = amntrec(qualpos) + Convert.ToDouble(cAREA) * CDbl(rd.GetString(7))
@@ -365,9 +369,11 @@ Partial Public Class Order_Tally
 
             row_count = row_count + 1
 
-            ' Column 8 is summed here without a guard, so it must be numeric for every
-            ' received row.
-            pen = pen + CDbl(rd.GetString(8))
+            ' Column 8 values that cannot be converted are left out of the penalty total.
+            Try
+                pen = pen + CDbl(rd.GetString(8))
+            Catch ex As Exception
+            End Try
             con1.Close()
         End While
         ' The message depends on the piece total, so received rows with zero pieces also count
