@@ -97,11 +97,11 @@ Partial Public Class Order_Tally
                 idn = dtd.GetString(0)
                 chn = dtd.GetString(1)
                 Try
-                    ' If column 6 cannot be read, sseta keeps the previous row's unit code
-                    ' (Nothing on the first row), and that unit decides the area below.
+                    ' If column 6 cannot be read, sseta is cleared and the row's area is 0.
                     sseta = dtd.GetString(6)
                 Catch ex As Exception
-
+                    sseta = Nothing
+                    cAREA = 0
                 End Try
 
                 con1.Open()
@@ -139,6 +139,7 @@ Partial Public Class Order_Tally
                         issq = "Sq.Inch"
                     ElseIf sseta = "P" Then
                         Call calculateArea(dtd.GetString(10), "Piece")
+                        issq = "Pcs"
                     End If
 
                     'Area Calculation
@@ -303,7 +304,7 @@ Partial Public Class Order_Tally
                 qty = 0
             End Try
             ' A zero qty falls back to the value typed in txtsec.
-            If qty = 0 Then qty = txtsec.Text
+            If qty = 0 Then Decimal.TryParse(txtsec.Text, qty)
             xlWrkSht.Cells(jj, 1) = dtrcv.GetString(12)
             xlWrkSht.Cells(jj, 2) = " " & dtrcv.GetString(6) & "/" & dtrcv.GetString(3)
             con1.Open()
@@ -312,12 +313,11 @@ Partial Public Class Order_Tally
             cmd.Parameters.AddWithValue("@tno", dtrcv.GetString(4))
             myrd1 = cmd.ExecuteReader
             Try
+                ' isfound is reset before the read, so a row without a sheetdetails record
+                ' matches no combination and credits its area to none.
+                isfound = False
                 myrd1.Read()
                 qlty = myrd1.GetString(14)
-                ' If the read above throws before this reset, isfound and fidx keep the
-                ' previous row's values. The area of this row is then credited below according
-                ' to those values.
-                isfound = False
                 Try
                     ' u counts the combinations collected so far, and zero means the first one
                     ' is added without a search. u is reused later as a loop variable.
@@ -441,9 +441,9 @@ Partial Public Class Order_Tally
             End If
             ' Keeps recarea aligned with acs, j and suc. A new combination appends its area,
             ' and a known one adds to the entry at fidx.
-            If isfound = False Then
+            If recarea.Count < acs.Count Then
                 recarea.Add(Convert.ToDouble(cAREA) * dtrcv.GetString(7))
-            Else
+            ElseIf isfound = True Then
                 recarea(fidx) = Convert.ToDouble(recarea(fidx)) + Convert.ToDouble(cAREA) * dtrcv.GetString(7)
             End If
             xlWrkSht.Cells(jj, 12) = dtrcv.GetString(8)
@@ -782,7 +782,7 @@ Partial Public Class Order_Tally
                         sm2 = suac(k)
                         lamt = reqwt(u)
                         If suem(k) = suem(u) And suac(k) = suac(u) Then
-                            foramount = reqwt(u)
+                            foramount = foramount + reqwt(u)
                         End If
                     Next
                     totm.Add(foramount)
@@ -802,7 +802,7 @@ Partial Public Class Order_Tally
                             sm2 = suac(k)
                             lamt = reqwt(u)
                             If suem(k) = suem(u) And suac(k) = suac(u) Then
-                                foramount = reqwt(u)
+                                foramount = foramount + reqwt(u)
                             End If
                         Next
                         umat.Add(suem(k))
@@ -947,9 +947,8 @@ Partial Public Class Order_Tally
                 totArea = totArea + Format(recarea(i1), "0.000")
                 ' These name lists sort the required weight into the tana, bana/cotton,
                 ' polyester, wool and silk columns of the wastage summary. A name in no list
-                ' counts in the totals only. "60 C INDIAN WOOL" is in both the wool and the
-                ' cotton lists, so it counts in both.
-                If umat(i1) = "Kati" Or umat(i1) = "N.Z. WOOL" Or umat(i1) = "KATI 60C" Or umat(i1) = "SEMI" Or umat(i1) = "WOOL" Or umat(i1) = "Indian Wool" Or umat(i1) = "WOOL PET" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "Woollen Yarn" Or umat(i1) = "NATURAL WOOL" Or umat(i1) = "NYLON" Or umat(i1) = "HAND SPAIN" Then
+                ' counts in the totals only. "60 C INDIAN WOOL" is in the wool list only.
+                If umat(i1) = "Kati" Or umat(i1) = "N.Z. WOOL" Or umat(i1) = "KATI 60C" Or umat(i1) = "SEMI" Or umat(i1) = "8 C WOOL" Or umat(i1) = "WOOL" Or umat(i1) = "Indian Wool" Or umat(i1) = "WOOL PET" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "Woollen Yarn" Or umat(i1) = "NATURAL WOOL" Or umat(i1) = "NYLON" Or umat(i1) = "HAND SPAIN" Then
                     twooll = twooll + Format(recarea(i1), "0.000")
                 End If
                 If umat(i1) = "POLYESTER" Or umat(i1) = "POLYSTER" Or umat(i1) = "2/10" Or umat(i1) = "Polyster" Then
@@ -958,7 +957,7 @@ Partial Public Class Order_Tally
                 If umat(i1) = "VISCOSE" Or umat(i1) = "STAPLE" Or umat(i1) = "8 PLY 2/32" Or umat(i1) = "5 PLY 2/16" Or umat(i1) = "SILK" Or umat(i1) = "BAMBOO SILK" Or umat(i1) = "RAYAN SILK" Or umat(i1) = "0 C SILK" Then
                     tstil = tstil + Format(recarea(i1), "0.000")
                 End If
-                If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "Tharri" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "CONE" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
+                If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "Tharri" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "CONE" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
                     tcotton = tcotton + Format(recarea(i1), "0.000")
                 End If
                 If umat(i1) = "TANA" Or umat(i1) = "COTTON TANA" Or umat(i1) = "6/6" Or umat(i1) = "TAANA" Or umat(i1) = "8/6" Or umat(i1) = "COAN" Or umat(i1) = "DT 9/6" Or umat(i1) = "10/10" Or umat(i1) = "12/20" Or umat(i1) = "7/6" Or umat(i1) = "4/3" Then
@@ -968,7 +967,6 @@ Partial Public Class Order_Tally
 
             tgarea = 0
             frcs = 0
-            isusilk = 0
             Try
                 ' tgarea sums the issued kg of this pair for the slip. frcs carries each row's
                 ' kg into the issued group totals.
@@ -992,7 +990,7 @@ Partial Public Class Order_Tally
                         If umat(i1) = "VISCOSE" Or umat(i1) = "STAPLE" Or umat(i1) = "8 PLY 2/32" Or umat(i1) = "5 PLY 2/16" Or umat(i1) = "SILK" Or umat(i1) = "BAMBOO SILK" Or umat(i1) = "RAYAN SILK" Or umat(i1) = "0 C SILK" Then
                             isusilk = isusilk + Format(frcs, "0.000")
                         End If
-                        If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "Tharri" Or umat(i1) = "CONE" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
+                        If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "Tharri" Or umat(i1) = "CONE" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
                             isucotton = isucotton + Format(frcs, "0.000")
                         End If
                         If umat(i1) = "POLYESTER" Or umat(i1) = "POLYSTER" Or umat(i1) = "2/10" Or umat(i1) = "Polyster" Then
@@ -1029,7 +1027,7 @@ Partial Public Class Order_Tally
                             If umat(i1) = "VISCOSE" Or umat(i1) = "STAPLE" Or umat(i1) = "8 PLY 2/32" Or umat(i1) = "5 PLY 2/16" Or umat(i1) = "SILK" Or umat(i1) = "BAMBOO SILK" Or umat(i1) = "RAYAN SILK" Or umat(i1) = "0 C SILK" Then
                                 retsilk = retsilk + Format(sqnhmn, "0.000")
                             End If
-                            If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "CONE" Or umat(i1) = "Tharri" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
+                            If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "CONE" Or umat(i1) = "Tharri" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
                                 retcotton = retcotton + Format(sqnhmn, "0.000")
                             End If
                             If umat(i1) = "POLYESTER" Or umat(i1) = "POLYSTER" Or umat(i1) = "2/10" Or umat(i1) = "Polyster" Then
@@ -1127,7 +1125,7 @@ Partial Public Class Order_Tally
                             xlWrkSht.Cells(jjc, 9) = Format(xisu, "0.000")
                             con2.Open()
                             xret = 0
-                            cmd11 = New MySqlCommand("select * from creditmaterial where material=@mat and submaterial=@sub and id=@id and slipno=@slip", con2)
+                            cmd11 = New MySqlCommand("select * from creditmaterial where material=@mat and submaterial=@sub and id=@id and challan=@slip", con2)
                             cmd11.Parameters.AddWithValue("@mat", dtmtl.GetString(0))
                             cmd11.Parameters.AddWithValue("@sub", dtsub.GetString(0))
                             cmd11.Parameters.AddWithValue("@id", ComboBox1.Text)
@@ -1153,10 +1151,10 @@ Partial Public Class Order_Tally
                             If xmat = "VISCOSE" Or xmat = "STAPLE" Or xmat = "8 PLY 2/32" Or xmat = "5 PLY 2/16" Or xmat = "SILK" Or xmat = "BAMBOO SILK" Or xmat = "RAYAN SILK" Or xmat = "0 C SILK" Then
                                 retsilk = retsilk + Format(xret, "0.000")
                             End If
-                            If xmat = "POLYESTER" Or xmat = "POLYSTER" Or xmat = "2/10" Or xmat = "Polyester" Then
+                            If xmat = "POLYESTER" Or xmat = "POLYSTER" Or xmat = "2/10" Or xmat = "Polyester" Or xmat = "Polyster" Then
                                 retpoly = retpoly + Format(xret, "0.000")
                             End If
-                            If xmat = "Soot" Or xmat = "Bana" Or xmat = "BANA" Or xmat = "CONE" Or xmat = "Tharri" Or xmat = "60 C 2 PLY" Or xmat = "THARRI" Or xmat = "COTTON BANA" Or xmat = "60 C INDIAN WOOL" Or xmat = "60 C INDIAN W" Or xmat = "COTTON" Then
+                            If xmat = "Soot" Or xmat = "Bana" Or xmat = "BANA" Or xmat = "CONE" Or xmat = "Tharri" Or xmat = "60 C 2 PLY" Or xmat = "THARRI" Or xmat = "COTTON BANA" Or xmat = "60 C INDIAN W" Or xmat = "COTTON" Then
                                 retcotton = retcotton + Format(xret, "0.000")
                             End If
                             If xmat = "TANA" Or xmat = "COTTON TANA" Or xmat = "6/6" Or xmat = "TAANA" Or xmat = "8/6" Or xmat = "COAN" Or xmat = "DT 9/6" Or xmat = "10/10" Or xmat = "12/20" Or xmat = "7/6" Or xmat = "4/3" Then
@@ -1343,10 +1341,8 @@ Partial Public Class Order_Tally
 
             jj = jj + 1
             cmd = New MySqlCommand("select * from payments where id=@id and slipno=@slip", con)
-            ' idn is set only inside the Order Issued loop, from the last issueorder row's
-            ' first column. This section runs under the same CheckBox1 condition, but when the
-            ' slip has no issued rows idn keeps whatever value it held before this export.
-            cmd.Parameters.AddWithValue("@id", idn)
+            ' Payments are matched on the contractor in ComboBox1, as in the other sections.
+            cmd.Parameters.AddWithValue("@id", ComboBox1.Text)
             cmd.Parameters.AddWithValue("@slip", cmbslip.Text)
             dtpay = cmd.ExecuteReader
 
