@@ -1,3 +1,4 @@
+Imports System.Data
 Imports Microsoft.Office.Interop
 Imports MySql.Data.MySqlClient
 Partial Public Class Order_Tally
@@ -101,6 +102,7 @@ Partial Public Class Order_Tally
         r1 = r1 + 1
         Dim MM = 0
         Dim area_of_wid As Decimal = 0
+        Try
         While Rd.Read
 
             ' The date range is applied here in code, so every received row for the weaver is
@@ -120,6 +122,7 @@ Partial Public Class Order_Tally
                 cmd.Parameters.AddWithValue("@tno", Rd.GetString(4))
                 Dim rs As MySqlDataReader = cmd.ExecuteReader
                 Dim matname As String
+                RepeatMat = False
                 Try
                     rs.Read()
                     matname = rs.GetString(14)
@@ -140,7 +143,7 @@ Partial Public Class Order_Tally
                         Else
 
                             For x As Integer = 0 To col2.Count - 1
-                                If col2(x) = matname And col1(x) = rs.GetString(2) And wc(x) = rs.GetString(1) Then
+                                If col2(x) = matname And col1(x) = rs.GetString(2) And wc(x) = rs.GetString(4) Then
                                     zwf = x
                                     RepeatMat = True
                                     Exit For
@@ -239,12 +242,16 @@ Partial Public Class Order_Tally
                 Recieved_pcs = Recieved_pcs + Rd.GetString(7)
 
                 r1 = r1 + 1
-                penalty_area = penalty_area + Rd.GetString(8)
+                If Rd.GetString(8).Trim() <> "" Then penalty_area = penalty_area + Rd.GetString(8)
                 con1.Close()
 
             End If
 
         End While
+        Finally
+            Rd.Close()
+            If con1.State = ConnectionState.Open Then con1.Close()
+        End Try
         ' The message appears only when no pieces fall inside the range.
         If Recieved_pcs = 0 Then
             xlWorkSheet.Cells(r1, 2) = "No carpets had been received till now."
@@ -365,6 +372,9 @@ Partial Public Class Order_Tally
         cmd.Parameters.AddWithValue("@issueto", If(idn, ""))
         cmd.Parameters.AddWithValue("@slipno", If(slip, ""))
         Dim rd As MySqlDataReader = cmd.ExecuteReader
+        Dim issueRows As New DataTable
+        issueRows.Load(rd)
+        rd.Close()
         Dim len1 As String
         Dim sql1 As String = "select len from ordersheet where osno=@osno"
         Dim cmd1 As MySqlCommand
@@ -376,12 +386,12 @@ Partial Public Class Order_Tally
         rd1.Close()
         Dim actuallen As Integer
 
-        While rd.Read
-            Dim issuerate As String = rd.GetValue(7)
+        For Each issueRow As DataRow In issueRows.Rows
+            Dim issuerate As String = issueRow(7)
             sql = "select quality,design,color from sheetdetails where osno=@osno and tno=@tno"
             cmd = New MySqlCommand(sql, con)
             cmd.Parameters.AddWithValue("@osno", If(ordno, ""))
-            cmd.Parameters.AddWithValue("@tno", rd.GetString(5))
+            cmd.Parameters.AddWithValue("@tno", CStr(issueRow(5)))
 
             Dim rs As MySqlDataReader = cmd.ExecuteReader
 
@@ -392,11 +402,13 @@ Partial Public Class Order_Tally
             cmd2 = New MySqlCommand(sql1, con)
             cmd2.Parameters.AddWithValue("@color", rs.GetString(0))
             cmd2.Parameters.AddWithValue("@design", rs.GetString(1))
+            Dim sizeValue As Object = rs.GetValue(2)
+            rs.Close()
             rd2 = cmd2.ExecuteReader
 
             While rd2.Read
                 colLIST(0, n) = rd2.GetString(5)
-                Dim s1 As String = rs.GetString(2)
+                Dim s1 As String = sizeValue
                 Dim a As Integer
                 a = 1
                 ' Takes the number before the first ".", "X" or "x" of the size, e.g. "9x12" gives
@@ -415,12 +427,13 @@ Partial Public Class Order_Tally
                 End If
                 ' The quantity is rd2 column 6 × cAREA × the issue-order column 4, e.g. 0.5 × 6 ×
                 ' 10 = 30. It is stored as text in colLIST.
-                Dim area_ As String = rd2.GetString(6) * 1 * cAREA * rd.GetString(4)
+                Dim area_ As String = rd2.GetString(6) * 1 * cAREA * CStr(issueRow(4))
                 colLIST(1, n) = area_
                 n = n + 1
             End While
+            rd2.Close()
 
-        End While
+        Next
         Dim y As Integer = n
         ' There are only 501 slots, so more than 501 material entries run past the array bounds.
         Dim col_rpt(1, 500) As String
