@@ -14,13 +14,13 @@ Partial Public Class Order_Tally
         cmd3.Parameters.AddWithValue("@osno", ordno)
         cmd3.Parameters.AddWithValue("@issueto", idn)
         cmd3.Parameters.AddWithValue("@slipno", slip)
-        Dim reader As MySqlDataReader = cmd3.ExecuteReader
         Dim cmd As New MySqlCommand("select len from ordersheet where osno=@osno", con)
         cmd.Parameters.AddWithValue("@osno", ordno)
         Dim reader2 As MySqlDataReader = cmd.ExecuteReader
         reader2.Read()
         Dim ordlen As String = reader2.GetValue(0)
         reader2.Close()
+        Dim reader As MySqlDataReader = cmd3.ExecuteReader
         While reader.Read
             Dim orditemlen As String = reader.GetValue(7)
             Dim cmd2 As New MySqlCommand("select quality,design,siz from sheetdetails where osno=@osno and tno=@tno", con)
@@ -72,7 +72,10 @@ Partial Public Class Order_Tally
                 colLIST(1, iss) = req1
                 iss = iss + 1
             End While
+            reader6.Close()
+            reader5.Close()
         End While
+        reader.Close()
         ' Totals are grouped by material name. A name's first occurrence stays at its row index,
         ' so val has empty gaps, and indexes only go up to 500.
         Dim val(1, 500) As String
@@ -122,13 +125,13 @@ Partial Public Class Order_Tally
         cmd3.Parameters.AddWithValue("@osno", ordno)
         cmd3.Parameters.AddWithValue("@issueto", idn)
         cmd3.Parameters.AddWithValue("@slipno", slip)
-        Dim reader As MySqlDataReader = cmd3.ExecuteReader
         Dim cmd2 As New MySqlCommand("select len from ordersheet where osno=@osno", con)
         cmd2.Parameters.AddWithValue("@osno", ordno)
         Dim reader2 As MySqlDataReader = cmd2.ExecuteReader
         reader2.Read()
         Dim len As String = reader2.GetValue(0)
         reader2.Close()
+        Dim reader As MySqlDataReader = cmd3.ExecuteReader
         While reader.Read
             Dim orditemlen As String = reader.GetValue(7)
             Dim cmd As New MySqlCommand("select quality,design,siz from sheetdetails where osno=@osno and tno=@tno", con)
@@ -177,7 +180,10 @@ Partial Public Class Order_Tally
                 colLIST(1, iss) = req1
                 iss = iss + 1
             End While
+            reader6.Close()
+            reader5.Close()
         End While
+        reader.Close()
         Dim val(1, 500) As String
         Dim c As Integer = 0
         For w = 0 To iss - 1
