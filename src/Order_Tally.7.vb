@@ -68,6 +68,7 @@ Partial Public Class Order_Tally
         cmd.Parameters.AddWithValue("@id", ComboBox1.Text)
         cmdReader = cmd.ExecuteReader()
         Dim tTotal As Decimal = 0
+        Try
         While (cmdReader.Read())
             Dim AreaTextA As String = ""
             ' A row is kept only when both CheckGreaterMonth calls pass, placing column 12
@@ -82,29 +83,30 @@ Partial Public Class Order_Tally
                 cmd.Parameters.AddWithValue("@tno", cmdReader.GetString(4))
                 cmdReader2 = cmd.ExecuteReader()
                 ' If sheetdetails has no row, GetString throws and the outer Catch only closes
-                ' the reader. AreaTextA then stays empty, no triple is added, ckDesign keeps
-                ' the previous row's value, and the row's area is still counted below under an
-                ' empty name.
+                ' the reader. AreaTextA then stays empty, no triple is added, ckDesign is
+                ' False, and the row's area is still counted below under an empty name.
+                ckDesign = False
                 Try
                     cmdReader2.Read()
                     AreaText = cmdReader2.GetString(14)
                     AreaTextA = AreaText
-                    ckDesign = False
                     Try
 
                         ' continued counts entries in DesignL, AreaU and MaterialL. The first
                         ' entry is added without searching.
                         If (continued = 0) Then
                             AreaTextA = AreaText
-                            DesignL.Add(cmdReader2.GetString(4))
+                            Dim firstDesign As String = cmdReader2.GetString(4)
+                            Dim firstMaterial As String = cmdReader2.GetString(2)
+                            DesignL.Add(firstDesign)
                             AreaU.Add(AreaText)
-                            MaterialL.Add(cmdReader2.GetString(2))
+                            MaterialL.Add(firstMaterial)
                             continued = continued + 1
                         Else
                             For A = 0 To AreaU.Count - 1
                                 ' A match sets matchIndex so this row's area is added to that
                                 ' entry of qualityL instead of a new one.
-                                If ((AreaU(A) = AreaText) And (MaterialL(A) = cmdReader2.GetString(2)) And (DesignL(A) = cmdReader2.GetString(1))) Then
+                                If ((AreaU(A) = AreaText) And (MaterialL(A) = cmdReader2.GetString(2)) And (DesignL(A) = cmdReader2.GetString(4))) Then
                                     matchIndex = A
                                     ckDesign = True
                                     Exit For
@@ -169,7 +171,9 @@ Partial Public Class Order_Tally
                 ' later multiplies qualityL(k) by the recipe found for MaterialL(k) and
                 ' DesignL(k).
                 If ckDesign = False Then
-                    qualityL.Add(cAREA * cmdReader.GetString(7))
+                    If qualityL.Count < DesignL.Count Then
+                        qualityL.Add(cAREA * cmdReader.GetString(7))
+                    End If
                 Else
                     qualityL(matchIndex) = qualityL(matchIndex) + (cAREA * cmdReader.GetString(7))
                 End If
@@ -178,18 +182,20 @@ Partial Public Class Order_Tally
                 ' A column 8 value that fails to convert adds zero here.
                 Try
                     quantityU = quantityU + cmdReader.GetString(8)
+                    Quantity = Quantity + cmdReader.GetString(8)
                 Catch ex As Exception
                     quantityU = quantityU + Decimal.Zero
                 End Try
 
                 area = area + cmdReader.GetString(7)
-                Quantity = Quantity + cmdReader.GetString(8)
                 con1.Close()
             End If
         End While
+        Finally
+            cmdReader.Close()
+            con1.Close()
+        End Try
 
-
-        cmdReader.Close()
         Dim ckmaterial As New List(Of String)
 
         ' Materials are not date-filtered here, so a material issued only outside the range
@@ -676,8 +682,8 @@ Partial Public Class Order_Tally
                             ch = ch + 1
                         End If
                     Next
-                    ' A required item with no issue gets only its name, and its value cell
-                    ' stays empty.
+                    ' A required item with no issue gets its name and its required quantity
+                    ' as the balance.
                     If ckmaterialS = False Then
                         If (czz = 0) Then
                             xlWorkSheet.Cells(i - 1, ch) = "Balance"
@@ -685,12 +691,21 @@ Partial Public Class Order_Tally
                         End If
                         xlWorkSheet.Cells(i, ch) = " " & DesignnQ(P)
                         Dim balance As Decimal = quantityQ(P)
+                        xlWorkSheet.Cells(i + 1, ch) = Format(balance, "0.00")
+                        ch = ch + 1
+                    End If
+                Next
+                For O = 0 To IssuedArea.Count - 1
+                    If Not DesignnQ.Contains(IssuedArea(O)) Then
+                        xlWorkSheet.Cells(i, ch) = " " & IssuedArea(O)
+                        xlWorkSheet.Cells(i + 1, ch) = "-" & IssuedQuantity(O)
                         ch = ch + 1
                     End If
                 Next
             Else
-                ' In this branch required items with no issue are not listed. An issued item
-                ' with no requirement shows its issued quantity with a leading minus sign.
+                ' In this branch required items with no issue are listed after the issued
+                ' items. An issued item with no requirement shows its issued quantity with a
+                ' leading minus sign.
                 For N = 0 To IssuedArea.Count - 1
                     Dim ckmaterialS As Boolean = False
                     For P = 0 To DesignnQ.Count - 1
@@ -719,6 +734,13 @@ Partial Public Class Order_Tally
 
                         xlWorkSheet.Cells(i + 1, ch) = "-" & IssuedQuantity(N)
 
+                        ch = ch + 1
+                    End If
+                Next
+                For P = 0 To DesignnQ.Count - 1
+                    If Not IssuedArea.Contains(DesignnQ(P)) Then
+                        xlWorkSheet.Cells(i, ch) = " " & DesignnQ(P)
+                        xlWorkSheet.Cells(i + 1, ch) = Format(quantityQ(P), "0.00")
                         ch = ch + 1
                     End If
                 Next
