@@ -16,6 +16,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _workbooks As New Workbooks()
 
         Public Property Visible As Boolean
+        Public Property DisplayAlerts As Boolean
 
         Public ReadOnly Property Workbooks As Workbooks
             Get
@@ -115,7 +116,7 @@ Namespace Microsoft.Office.Interop.Excel
             File.WriteAllText(target, text.ToString())
         End Sub
 
-        Public Sub Close()
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
         End Sub
 
         ' Paths in the program are written with "\"; off Windows they become "/".
