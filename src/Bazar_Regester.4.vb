@@ -65,8 +65,14 @@ Partial Public Class Bazar_Regester
         End If
 
         Dim ExcelApp As New Excel.Application
-        Dim ExcelBook As _
-        Excel.Workbook = ExcelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_Bazar2.xls")
+        Dim ExcelBook As Excel.Workbook
+        Try
+            ExcelBook = ExcelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_Bazar2.xls")
+        Catch
+            ExcelApp.Quit()
+            releaseObject(ExcelApp)
+            Throw
+        End Try
 
         Dim ExcelSheet As _
          Excel.Worksheet = ExcelBook.Worksheets("sheet1")
@@ -148,8 +154,14 @@ Partial Public Class Bazar_Regester
         End If
 
         Dim ExcelApp As New Excel.Application
-        Dim ExcelBook As _
-        Excel.Workbook = ExcelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_Bazar.xls")
+        Dim ExcelBook As Excel.Workbook
+        Try
+            ExcelBook = ExcelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_Bazar.xls")
+        Catch
+            ExcelApp.Quit()
+            releaseObject(ExcelApp)
+            Throw
+        End Try
 
         Dim ExcelSheet As _
          Excel.Worksheet = ExcelBook.Worksheets("sheet1")
@@ -199,6 +211,13 @@ Partial Public Class Bazar_Regester
             End Try
         Catch ex As Exception
             MsgBox("Error in Retriving data/Please Select Record in Text Field", MsgBoxStyle.Information, "Error")
+            If Not ExcelApp.Visible Then
+                ExcelBook.Close(False)
+                ExcelApp.Quit()
+            End If
+            releaseObject(ExcelApp)
+            releaseObject(ExcelBook)
+            releaseObject(ExcelSheet)
         End Try
     End Function
 
@@ -215,8 +234,14 @@ Partial Public Class Bazar_Regester
         End If
 
         Dim ExcelApp As New Excel.Application
-        Dim ExcelBook As _
-            Excel.Workbook = ExcelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_Bazarpur.xls")
+        Dim ExcelBook As Excel.Workbook
+        Try
+            ExcelBook = ExcelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\Print_Bazarpur.xls")
+        Catch
+            ExcelApp.Quit()
+            releaseObject(ExcelApp)
+            Throw
+        End Try
 
         Dim ExcelSheet As _
             Excel.Worksheet = ExcelBook.Worksheets("sheet1")
