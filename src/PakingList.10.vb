@@ -579,10 +579,10 @@ Partial Public Class PakingList
             oSheet.Cells(hght_chk, 7) = "Auth.Sig. / Director "
         End If
         Try
-            ' The name carries the 12-hour time to the second, plus the day and year but not the
+            ' The name carries the 24-hour time to the second, plus the day and year but not the
             ' month. Any SaveAs exception is ignored, and the workbook stays open in the visible
             ' Excel.
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\packing_" & Format((System.DateTime.Now), "hh_mm_ss_dd_yyyy"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\packing_" & Format((System.DateTime.Now), "HH_mm_ss_dd_yyyy"))
         Catch ex As Exception
 
         End Try

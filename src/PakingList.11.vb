@@ -162,7 +162,7 @@ Partial Public Class PakingList
         ' If the save fails, the error is ignored. The workbook is already visible, so the user
         ' still sees it.
         Try
-            xlwb.SaveAs(Windows.Forms.Application.StartupPath + "\Common Files\XL_report\packing_" & Format(Date.Now, "hh_mm_ss_dd_yyyy"))
+            xlwb.SaveAs(Windows.Forms.Application.StartupPath + "\Common Files\XL_report\packing_" & Format(Date.Now, "HH_mm_ss_dd_yyyy"))
         Catch ex As Exception
 
         End Try

@@ -188,8 +188,8 @@ Partial Public Class PakingList
         ' fails.
         xlApp.Application.Visible = True
         Try
-            ' hh is the 12-hour clock, so the stamp alone does not tell morning from evening.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\packing_" & Format(Date.Now, "d_M_yyyy_hh_mm_ss"))
+            ' HH is the 24-hour clock, so a morning and an evening save get different names.
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\packing_" & Format(Date.Now, "d_M_yyyy_HH_mm_ss"))
         Catch ex As Exception
 
         End Try
@@ -385,7 +385,7 @@ Partial Public Class PakingList
         End If
         xlApp.Application.Visible = True
         Try
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\packing_" & Format(Date.Now, "d_M_yyyy_hh_mm_ss"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\packing_" & Format(Date.Now, "d_M_yyyy_HH_mm_ss"))
         Catch ex As Exception
 
         End Try
