@@ -202,6 +202,21 @@ Public Class CarpetPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub SaleRegisterListsAPackingListOfTwoDatesOnceAndNoCostForAnUnboughtPiece()
+        Bill()
+        Sql("delete from packingdetail where packinglistno='T16PL'")
+        Sql("insert into packingdetail (baleno, quality, design, color, size, carpetno, description, quantity, rate, orderno, packinglistno, pdat) values ('R1','Q16','D16','RED','5x8','T16A','F',1,20,'OS16','T16PL','04/04/2026')")
+        Sql("insert into packingdetail (baleno, quality, design, color, size, carpetno, description, quantity, rate, orderno, packinglistno, pdat) values ('R2','Q16','D16','RED','5x8','T16C','F',1,20,'OS16','T16PL','05/04/2026')")
+        Dim f As New Bazar_Regester
+        f.Show()
+        Register(f.RadioButton3, f).cmbid.Text = "T16PL"
+        Fire(f.Button17, "Click")
+        Assert.Equal({"04/04/2026|R1|OS16|T16A|Q16|D16|RED|5x8|1|40.0000|20|800.00|R1|40.00|4000.00",
+                      "05/04/2026|R2|OS16|T16C|Q16|D16|RED|5x8|1|40.0000|20|800.00|R2|0|0.00"}, Rows(f.ListView3))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub WeavingAndIssueRegistersWithMaterialAndWages()
         Weaving()
         Dim f As New Bazar_Regester
