@@ -294,6 +294,8 @@ Public Class DyeingTests
                     d.listview1.Items(0).Selected = True
                     d.TextBox3.Text = "16"
                     Yes(Sub() Fire(d.btnupdate, "Click"))
+                    ' A second Update with no row chosen leaves the receipt and the stock as they are.
+                    Yes(Sub() Fire(d.btnupdate, "Click"))
                     Assert.Equal("16", Row("select balweight from dyngrec where dyrname='T11D'"))
                     Assert.Equal("98", Stock("T11Y", "T11S"))
                     d.listview1.Items(0).Selected = True
