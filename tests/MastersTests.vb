@@ -254,6 +254,21 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub EditColorCodeSecondUpdateWithoutAChoiceChangesNoOtherCode()
+        Sql("delete from color_code where color like 'TM-%'")
+        Sql("insert into color_code values ('TM-A','A-1','20','-'), ('TM-B','B-1','20','-')")
+        FromMenu(Function(m) m.ColorsToolStripMenuItem,
+                 Sub(d)
+                     Dim f = DirectCast(d, Edit_Color_Code)
+                     Pick(f.ListView1, "TM-A")
+                     f.txtcolor.Text = "TM-C"
+                     Fire(f.btnupdate, "Click")
+                     Fire(f.btnupdate, "Click")
+                 End Sub)
+        Assert.Equal({"TM-B|B-1", "TM-C|A-1"}, Col("select color,code from color_code where color like 'TM-%' order by color"))
+    End Sub
+
+    <Fact>
     Public Sub CollectionsCreatesUpdatesAndDeletesHsnCodes()
         Sql("delete from collection where collectionno like 'TM-%'")
         FromMenu(Function(m) m.CollectionsToolStripMenuItem,
