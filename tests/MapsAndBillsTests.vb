@@ -167,6 +167,10 @@ Public Class MapsAndBillsTests
                          ed.cmbchno.SelectedItem = "T6F1"
                          ed.listview1.Items(1).Selected = True
                          Fire(ed.btndelete, "Click")
+                         ed.listview1.Items(0).Selected = True
+                         ed.txtdesign.Text = "D7"
+                         Fire(ed.btnupdate, "Click")
+                         ed.cmbchno.SelectedItem = "T6F1"
                          ed.CheckBox1.Checked = True
                          ed.TextBox3.Text = "T6F2"
                          Fire(ed.btnupdate, "Click")
@@ -174,7 +178,7 @@ Public Class MapsAndBillsTests
         Finally
             b.Close()
         End Try
-        Assert.Equal({"T6F2|5x8|200"}, Col("select gpno,siz,issqnt from finiss2 where id='T6P'"))
+        Assert.Equal({"T6F2|5x8|D7|200|"}, Col("select gpno,siz,design,issqnt,remarks from finiss2 where id='T6P'"))
     End Sub
 
     <Fact>
