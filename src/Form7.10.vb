@@ -169,13 +169,13 @@ Partial Public Class Form7
             End Try
             Dim lis10, date6() As String
             Dim d3 As Date
-            ' The date text is split on "/" and rebuilt as second,first,third part so the
-            ' conversion to Date reads it in that order.
+            ' The date text is split on "/" and rebuilt as second/first/third part, which the
+            ' invariant culture reads as month/day/year whatever the machine's culture.
             date6 = daystr.Split("/")
             tno1 = date6(0)
             orno = date6(1)
             buy = date6(2)
-            d3 = orno & "," & tno1 & "," & buy
+            d3 = Date.Parse(orno & "/" & tno1 & "/" & buy, System.Globalization.CultureInfo.InvariantCulture)
             Try
                 Dim dat1 As Date = d3
                 Dim dat2 As Date = Date.Today
