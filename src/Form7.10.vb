@@ -195,6 +195,7 @@ Partial Public Class Form7
             xlWorksheet.Cells(x, 5) = "'" & lis11.Item(i)
             xlWorksheet.Cells(x, 6) = "'" & lis1.Item(i)
             xlWorksheet.Cells(x, 7) = " " & ds.GetString(0)
+            Dim ddat As String = ds.GetString(1)
             ds.Close()
             xlWorksheet.Cells(x, 8) = b
             qty = b
@@ -313,7 +314,7 @@ Partial Public Class Form7
                 ' Balance is the ordered total minus packed. For example, 100 ordered and 40
                 ' packed leaves 60.
                 xlWorksheet.Cells(x, 15) = qty - c
-                xlWorksheet.Cells(x, 16) = " " & daystr
+                xlWorksheet.Cells(x, 16) = " " & ddat
                 x = x + 1
             Next
         Next
