@@ -403,6 +403,7 @@ Partial Public Class Form7
                                         ' A carpet not found on any packing list keeps "----"
                                         ' in columns 15 and 16.
                                         j = j + 1
+                                        If x <> startshadeno + temp - 1 Then k = k + 1
                                     End If
                                     rdr3.Close()
                                     con3.Close()

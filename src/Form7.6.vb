@@ -319,6 +319,7 @@ Partial Public Class Form7
 
                                     Else
                                         m = m + 1
+                                        If x <> endbaleno Then k = k + 1
                                     End If
 
                                     dr2.Close()
