@@ -190,6 +190,7 @@ Partial Public Class Form7
                 endcarpetno = totalproduction(totalproduction.Count - 1)
 
                 For k = startbale To endcarpetno
+                    If Not totalproduction.Contains(k) Then Continue For
                     recd = False
                     pltno = ""
                     temp = 0
@@ -253,6 +254,7 @@ Partial Public Class Form7
                 endcarpetno = totalproduction(totalproduction.Count - 1)
 
                 For k = startbale To endcarpetno
+                    If Not totalproduction.Contains(k) Then Continue For
                     recd = False
                     shadeno = 0
                     startshadeno = 0
@@ -339,6 +341,7 @@ Partial Public Class Form7
                 endcarpetno = totalproduction(totalproduction.Count - 1)
 
                 For k = startbale To endcarpetno
+                    If Not totalproduction.Contains(k) Then Continue For
 
                     startshadeno = 0
                     shadeno = 0

@@ -113,13 +113,15 @@ Partial Public Class Form7
         n = 0
         Try
 
-            ' Each status pass resets m to 5 and moves one row per bale number. Rows line up with
-            ' the first pass only if qty is one continuous ascending run of bale numbers.
+            ' Each status pass resets m to 5 and moves one row per bale number. Numbers that no
+            ' sheet line covers have no row and are skipped, so rows line up with the first pass
+            ' while the sheet lines come in ascending bale order.
             m = 5
             ' qty(0) throws when sheetdetails gave no bales. The outer Try then skips all three
             ' status passes, so every status cell keeps "----", but the workbook is still shown
             ' and saved.
             For s = qty(0) To qty(qty.Count - 1)
+                If Not qty.Contains(s) Then Continue For
 
 
                 read = False
@@ -169,6 +171,7 @@ Partial Public Class Form7
             read = False
             Try
                 For j = qty(0) To qty(qty.Count - 1)
+                    If Not qty.Contains(j) Then Continue For
                     read = False
                     startbale = 0
                     baleno = 0
@@ -267,6 +270,7 @@ Partial Public Class Form7
             Try
                 m = 5
                 For k = qty(0) To qty(qty.Count - 1)
+                    If Not qty.Contains(k) Then Continue For
                     startbale = 0
                     baleno = 0
                     read = False
