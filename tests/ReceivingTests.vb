@@ -189,6 +189,22 @@ Public Class ReceivingTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Form7OrderBalanceOfABuyerMarksEveryIssuedBale()
+        Ordered()
+        Sql("update issueorder set quantity = 2, endbale = '2' where slipno = 'T8/1'")
+        Sql("insert into issueorder values ('T8W', 'T8OS', '02/04/2026', 3, '1', 'T8/2', 'F', '3', '5', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
+        Sql("update recieved set baleno = '3-5' where challan = 'T8CH6'")
+        Dim f As New Form7
+        f.Show()
+        f.byercode.Text = "B8"
+        Fire(f.Button4, "Click")
+        Dim text = Report("Ordbal_reportII")
+        Assert.Contains("3" & vbTab & "01/03/2026" & vbTab & "T8OS" & vbTab & "Rect" & vbTab & vbTab & " Q8" & vbTab & "C8" & vbTab & "5x8" & vbTab & "1" & vbTab & "30/06/2026" & vbTab & "READY3" & vbTab & "02/04/2026" & vbTab & "T8W" & vbTab & "05/04/2026", text)
+        Assert.Contains("5" & vbTab & "01/03/2026" & vbTab & "T8OS" & vbTab & "Rect" & vbTab & vbTab & " Q8" & vbTab & "C8" & vbTab & "5x8" & vbTab & "1" & vbTab & "30/06/2026" & vbTab & "ON LOOM5" & vbTab & "02/04/2026", text)
+        f.Close()
+    End Sub
+
     Private Function Tally(setUp As Action(Of Order_Tally)) As String
         Ordered()
         Dim f As New Order_Tally
