@@ -205,6 +205,18 @@ Public Class ReceivingTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Form7OpenPOBalanceBySizeCountsTheOrdersAge()
+        Ordered()
+        Dim f As New Form7
+        f.Show()
+        f.txtodrno.Text = "T8OS"
+        f.CheckBox1.Checked = True
+        Fire(f.Button5, "Click")
+        Assert.Contains((Date.Today - New Date(2026, 3, 1)).Days & vbTab & " Q8" & vbTab & " D8" & vbTab & " C8" & vbTab & " 5x8" & vbTab & " T8OS" & vbTab & " 01/03/2026" & vbTab & "5", Report("Print_Print_Dyeing_"))
+        f.Close()
+    End Sub
+
     Private Function Tally(setUp As Action(Of Order_Tally)) As String
         Ordered()
         Dim f As New Order_Tally
