@@ -164,6 +164,9 @@ Partial Public Class Invice
                         pq = CDec(CA)
                         pd = CDec(dd)
                     End If
+                    If pq = 0 Then
+                        pq = CDec(CA)
+                    End If
                     For i As Integer = 1 To CA.Length
 
 
