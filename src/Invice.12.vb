@@ -323,6 +323,7 @@ Partial Public Class Invice
         cmd0.Parameters.AddWithValue("@PackingListNo", Pac_No)
         cmd0.Parameters.AddWithValue("@BuyerCode", buyer_code)
         dr0 = cmd0.ExecuteReader
+        Try
         While dr0.Read
             'Invoice Date
             Bk_Instr = dr0.GetString(4)
@@ -348,7 +349,16 @@ Partial Public Class Invice
             Next
 
         End While
-        dr0.Close()
+        Catch ex As Exception
+            excelworkbook.Close(False)
+            ExcelObj.Quit()
+            releaseObject(excelworksheet)
+            releaseObject(excelworkbook)
+            releaseObject(ExcelObj)
+            Throw
+        Finally
+            dr0.Close()
+        End Try
 
         Try
             excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstr2_" & Format(Date.Now, "d_M_yyyy h_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
