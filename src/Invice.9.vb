@@ -42,6 +42,7 @@ Partial Public Class Invice
         rDR = cmmd.ExecuteReader
         ' Every packinginfo row writes the same cells, so if several rows match, the last one read
         ' wins.
+        Try
         While rDR.Read
 
             C_X_L_sheet.Cells(3, 5) = Inv_No
@@ -107,7 +108,9 @@ Partial Public Class Invice
             Next
 
         End While
-        rDR.Close()
+        Finally
+            rDR.Close()
+        End Try
         Dim ctr As Integer
         Dim frombaleno As Integer
         Dim tobaleno As Integer
