@@ -331,6 +331,17 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceWithAnEmptyDiscountBoxTakesNothingOff()
+        Saved("990013", "PKT-INV-13", "PKT-J", 2)
+        OnInvoice("990013", Sub(inv)
+                                inv.CheckBox1.Checked = True : inv.TextBox1.Text = ""
+                                Dim t = DateTime.Now
+                                Fire(inv.Button4, "Click")
+                                Assert.Contains(vbLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "160" & vbLf, Report("Invoice_", t))
+                            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ShippingInstructionNamesTheConsigneeAndTheInvoice()
         Saved("990012", "PKT-INV-12", "PKT-H", 1)
         OnInvoice("990012", Sub(inv)
