@@ -342,6 +342,18 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub ShipmentInvoiceWithoutRatesCountsEachCarpetOnce()
+        Saved("990014", "PKT-INV-14", "PKT-U", 2)
+        OnInvoice("990014", Sub(inv)
+                                inv.radqltdgnsz.Checked = True : inv.CheckBox7.Checked = True
+                                inv.RadioButton11.Checked = True
+                                inv.CheckBox5.Checked = True
+                                Fire(inv.Button4, "Click")
+                            End Sub)
+        Assert.Equal("2|80", Sql("select concat(totalpieces,'|',area) from invoice where invoiceno='PKT-INV-14'").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub ShippingInstructionNamesTheConsigneeAndTheInvoice()
         Saved("990012", "PKT-INV-12", "PKT-H", 1)
         OnInvoice("990012", Sub(inv)
