@@ -927,8 +927,8 @@ next9:
             cmd3.ExecuteNonQuery()
 
 
-            ' Errors in the materials2 steps are ignored, so a failure there leaves materials
-            ' updated and materials2 not.
+            ' Errors in the materials2 steps are shown to the user; materials has already been
+            ' updated.
             Try
                 qry3 = "delete from materials2 where material=@item and submaterial=@subitem"
                 cmd5 = New MySqlCommand(qry3, con)
@@ -937,7 +937,7 @@ next9:
                 cmd5.ExecuteNonQuery()
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
             Try
                 ' Only the fourth column receives the balance; the other numeric columns are
@@ -949,7 +949,7 @@ next9:
 
                 cmd4.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
 
 

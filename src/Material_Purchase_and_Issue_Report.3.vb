@@ -508,8 +508,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                 cmd3.Parameters.AddWithValue("@qty", CStr(bal))
                 cmd3.Parameters.AddWithValue("@unit", unit)
                 cmd3.ExecuteNonQuery()
-                ' Errors on materials2 are swallowed, and Label4 still shows the success text
-                ' afterwards.
+                ' Errors on materials2 are shown to the user; materials has already been updated.
                 Try
                     Dim q As String = "delete from materials2 where material=@material and submaterial=@submaterial"
                     Dim cmd2 As MySqlCommand = New MySqlCommand(q, con)
@@ -518,7 +517,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
 
                     cmd2.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
 
                 Try
@@ -529,7 +528,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                     cmd2.Parameters.AddWithValue("@qty", CStr(bal))
                     cmd2.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
                 Label4.Text = " DATA UPDATED SUCCESFULLY "
             End If

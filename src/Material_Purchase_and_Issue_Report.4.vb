@@ -526,8 +526,7 @@ labelo:
             cmd11.Parameters.AddWithValue("@stock", CStr(total1))
             cmd11.Parameters.AddWithValue("@unit", uni)
             cmd11.ExecuteNonQuery()
-            ' Errors on materials2 are swallowed, unlike errors on materials, so materials2 can be
-            ' left without the new row.
+            ' Errors on materials2 are shown to the user; materials has already been updated.
             Try
                 Dim cond2 As String = "delete from materials2 where material=@material and submaterial=@submaterial"
                 Dim cmd1111 As New MySqlCommand(cond2, con)
@@ -535,7 +534,7 @@ labelo:
                 cmd1111.Parameters.AddWithValue("@submaterial", cmbsubitem.Text)
                 cmd1111.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
             Try
 
@@ -547,7 +546,7 @@ labelo:
                 cmd11111.Parameters.AddWithValue("@stock", CStr(total1))
                 cmd11111.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
             Label4.Text = " DATA UPDATED SUCCESFULLY "
         End If
