@@ -541,6 +541,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
             End If
             grec = Nothing
             issue = 0
+            item = False
             k3 = k3 + 1
             ' This leaves the next free row index after the total row for the next key's entries.
             fl = fl + 1
