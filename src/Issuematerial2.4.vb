@@ -189,20 +189,20 @@ Partial Public Class Issuematerial2
                 ' total area, to three decimals; e.g. (0.5 + 0.1) × 30 = 18.000.
                 ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format((reader.GetValue(4) + reader.GetValue(8)) * ListView1.Items(i).SubItems.Item(4).Text, "0.000"))
                 exists = False
-                ' Builds the distinct "material X submaterial" keys in first-seen order; count
-                ' only marks the first insert.
+                ' Builds the distinct keys, material and submaterial joined by vbNullChar, in
+                ' first-seen order; count only marks the first insert.
                 If count = 0 Then
-                    list.Add(reader.GetString(2) + "X" + reader.GetString(3))
+                    list.Add(reader.GetString(2) + vbNullChar + reader.GetString(3))
                     count = count + 1
                 Else
                     For k As Integer = 0 To list.Count - 1
-                        If list(k) = reader.GetString(2) + "X" + reader.GetString(3) Then
+                        If list(k) = reader.GetString(2) + vbNullChar + reader.GetString(3) Then
                             exists = True
                             Exit For
                         End If
                     Next
                     If exists = False Then
-                        list.Add(reader.GetString(2) + "X" + reader.GetString(3))
+                        list.Add(reader.GetString(2) + vbNullChar + reader.GetString(3))
                     End If
                 End If
             End While
@@ -217,9 +217,9 @@ Partial Public Class Issuematerial2
         count = 0
         Dim materialType, subMaterialType As String
         For v = 0 To list.Count - 1
-            ' The key is split at its first "X" into material and submaterial.
+            ' The key is split at its vbNullChar into material and submaterial.
             For j = 1 To list(v).Length
-                If Mid(list(v), j, 1) = "X" Then
+                If Mid(list(v), j, 1) = vbNullChar Then
                     materialType = Mid(list(v), 1, j - 1)
                     subMaterialType = Mid(list(v), j + 1)
                     GoTo ff
@@ -317,7 +317,7 @@ ff:
                 ListView4.Items.Add(materialType)
                 ListView4.Items.Item(0).SubItems.Add(subMaterialType)
                 ' ListView4 columns: material, submaterial, required, stock, issued, credited.
-                ListView4.Items.Item(0).SubItems.Add(Format(tempArea, ("0.0")))
+                ListView4.Items.Item(0).SubItems.Add(Format(tempArea, ("0.00")))
                 ListView4.Items.Item(0).SubItems.Add(Format(holdQ, ("0.00")))
                 ListView4.Items.Item(0).SubItems.Add(Format(issuedQuantity, ("0.00")))
                 ListView4.Items.Item(0).SubItems.Add(Format(creditQuantity, ("0.00"))) 'creditQuantity

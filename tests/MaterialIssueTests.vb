@@ -65,7 +65,7 @@ Public Class MaterialIssueTests
         Dim f = IssueScreen()
         Assert.Equal("T10W|T10-OS", f.txtissueto.Text & "|" & f.txtordno.Text)
         Assert.Equal({"T10Q|T10D|T10RED|5x8|80|2|1"}, Rows(f.ListView1))
-        Assert.Equal({"T10CAT|T10WOOL|48.0|100.00|0.00|0.00"}, Rows(f.ListView4))
+        Assert.Equal({"T10CAT|T10WOOL|48.00|100.00|0.00|0.00"}, Rows(f.ListView4))
         Dim gp = CInt(Sql("select ifnull(max(challan * 1), 0) + 1 from issuedmaterial").Rows(0)(0))
         Assert.Equal(CStr(gp), f.txtinvoice.Text)
         f.ListView4.Items(0).Selected = True
@@ -139,7 +139,7 @@ Public Class MaterialIssueTests
         Slip()
         Issued()
         Dim f = IssueScreen()
-        Assert.Equal({"T10CAT|T10WOOL|48.0|100.00|12.50|0.00"}, Rows(f.ListView4))
+        Assert.Equal({"T10CAT|T10WOOL|48.00|100.00|12.50|0.00"}, Rows(f.ListView4))
         Fire(f.btnshowissuedmate, "Click")
         Assert.Equal({"02/04/2026|T10CAT|T10WOOL|12.5|9101"}, Rows(f.ListView1save))
         Fire(f.btnprint, "Click")
@@ -200,7 +200,7 @@ Public Class MaterialIssueTests
         Assert.Equal({"05/04/2026|T10CAT|T10WOOL|2.5|L10|T10-OS"}, Rows(f.ListView1))
         f.Close()
         Dim g = IssueScreen()
-        Assert.Equal({"T10CAT|T10WOOL|48.0|102.50|12.50|2.50"}, Rows(g.ListView4))
+        Assert.Equal({"T10CAT|T10WOOL|48.00|102.50|12.50|2.50"}, Rows(g.ListView4))
         g.ListView4.Items(0).Selected = True
         Assert.Equal("38.000", g.txtqnty.Text)
         g.Close()
