@@ -84,6 +84,15 @@ Public Class MaterialIssueTests
     End Sub
 
     <Fact>
+    Public Sub MaterialNamedWithAnXKeepsItsNameAndRequirement()
+        Slip()
+        Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity, wastage) values ('T10Q','T10D','T10LUREX','T10SILK',0.25,0)")
+        Dim f = IssueScreen()
+        Assert.Contains("T10LUREX|T10SILK|20.00|0.00|0.00|0.00", Rows(f.ListView4))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub UnknownMaterialIsCreatedDuplicateAskedAndLotWiseIssueLowersTheLot()
         Slip()
         Sql("delete from materials where material='T10NEW'")
