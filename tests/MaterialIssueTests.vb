@@ -383,6 +383,24 @@ Public Class MaterialIssueTests
         f.Close()
     End Sub
     <Fact>
+    Public Sub PurchaseLedgerOpensASecondChallanOfTheFirstDayOnTheBalanceBeforeIt()
+        Sql("delete from purchasematerial where material='T10TWO'")
+        Sql("insert into purchasematerial (dat,name,material,submaterial,quantity,rate,chno) values ('01/04/2026','T10SUP','T10TWO','T10SUB',40,5,'T10P1'), ('01/04/2026','T10SUP','T10TWO','T10SUB',10,5,'T10P2')")
+        Dim main As New prntrec
+        Fire(main.Dlegr, "Click")
+        main.Dispose()
+        Dim f = My.Forms.Material_Purchase_and_Issue_Report
+        f.cmbitem.Text = "T10TWO"
+        f.cmbsubitem.Text = "T10SUB"
+        f.Datfrom.Value = New Date(2026, 4, 1)
+        f.Datto.Value = New Date(2026, 4, 30)
+        Fire(f.Button7, "Click")
+        Assert.Equal({"01/04/2026|T10P1|T10SUP#T10SUB|0.000|40|0|0|0|0|40.000", "01/04/2026|T10P2|T10SUP#T10SUB|40.000|10|0|0|0|0|50.000",
+                      "30/04/2026|Total|T10TWO|--|--|0|--|50|--|50.000"}, Rows(f.ListView1))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub StockSummaryByQualityAndSizeChart()
         Sql("delete from finishedstock where baleno like 'T10B%'")
         Sql("delete from purchase where baleno like 'T10B%'")
