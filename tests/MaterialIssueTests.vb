@@ -400,6 +400,33 @@ Public Class MaterialIssueTests
         f.Close()
     End Sub
 
+    ' An issue of 20 and a receipt of 5 before the period, an issue of 10 in it: the total row nets
+    ' the earlier receipt once and closes on the running balance, 25.
+    <Fact>
+    Public Sub DyerLedgersWithOnlyIssuesInThePeriodCloseOnTheBalance()
+        Sql("delete from dyngissu where item='T10YRN'")
+        Sql("delete from dyngrec where item='T10YRN'")
+        Sql("delete from dyngissu2 where item='T10YRN'")
+        Sql("delete from dyngrec2 where item='T10YRN'")
+        Sql("insert into dyngissu values ('T10DYR','03/03/2026','9161','T10YRN','T10RED',20,'','','T10-OS','','5'), ('T10DYR','03/04/2026','9163','T10YRN','T10RED',10,'','','T10-OS','','5')")
+        Sql("insert into dyngrec values ('T10DYR','9161','05/03/2026','9162','','T10YRN','T10RED','0',5,5,'5','','T10-OS')")
+        Sql("insert into dyngissu2 values ('T10DYR','03/03/2026','9171','T10YRN','T10RED',20,'','','T10-OS',''), ('T10DYR','03/04/2026','9173','T10YRN','T10RED',10,'','','T10-OS','')")
+        Sql("insert into dyngrec2 values ('T10DYR','9171','05/03/2026','9172','','T10YRN','T10RED','0',5,5,'5','')")
+        Dim main As New prntrec
+        Fire(main.Dlegr, "Click")
+        main.Dispose()
+        Dim f = My.Forms.Material_Purchase_and_Issue_Report
+        f.Datfrom.Value = New Date(2026, 4, 1)
+        f.Datto.Value = New Date(2026, 4, 30)
+        For Each rb In {f.RadioButton2, f.RadioButton3}
+            rb.Checked = True
+            f.cmbitem.Text = "T10YRN"
+            f.cmbsubitem.Text = "T10RED"
+            Fire(f.Button7, "Click")
+            Assert.Equal("30/04/2026|Total|T10YRN|--|25|0|25.000|Dr.", Rows(f.ListView1).Last())
+        Next
+        f.Close()
+    End Sub
     <Fact>
     Public Sub StockSummaryByQualityAndSizeChart()
         Sql("delete from finishedstock where baleno like 'T10B%'")
