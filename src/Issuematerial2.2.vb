@@ -375,6 +375,13 @@ Partial Public Class Issuematerial2
                     Loop
                     strsqlr.Close()
                 End If
+                ' A tno with no details row gets blank details, so the lists stay aligned.
+                If quality_list.Count = p Then
+                    quality_list.Add("")
+                    design_list.Add("")
+                    color_list.Add("")
+                End If
+                If size_list.Count = p Then size_list.Add("")
             Next
             Dim qlen As String = ""
             Dim sqllen As String

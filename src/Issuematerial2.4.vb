@@ -65,11 +65,16 @@ Partial Public Class Issuematerial2
                 quality_list.Add(reader.GetValue(0))
                 design_list.Add(reader.GetValue(1))
                 color_list.Add(reader.GetValue(2))
-                ' Only the first sheetdetails row per tno is kept, so each list gets at most one
-                ' entry per tno, in tno_list order.
+                ' Only the first sheetdetails row per tno is kept; a tno without one gets blank
+                ' details below, so each list gets one entry per tno, in tno_list order.
                 Exit While
             End While
             reader.Close()
+            If quality_list.Count = j Then
+                quality_list.Add("")
+                design_list.Add("")
+                color_list.Add("")
+            End If
             sql = "select paymode from issueorder where osno=@osno and tno=@tno and id=@id"
             cmd = New MySqlCommand(sql, con)
             cmd.Parameters.AddWithValue("@osno", txtordno.Text)
