@@ -92,6 +92,18 @@ Public Class MaterialIssueTests
         f.Close()
     End Sub
 
+    ' Line 2 (6x9) is added to the slip and the only details row moved to it: line 1 is listed
+    ' with blank details and line 2 keeps its own.
+    <Fact>
+    Public Sub SlipLineWithoutDetailsIsListedBlankAndTheNextKeepsItsOwn()
+        Slip()
+        Sql("insert into issueorder values ('T10W','T10-OS','01/04/2026',1,'2','T10S','F','1','2','30/04/2026','6x9','6x9','','','')")
+        Sql("update isudetails set wf='2' where osno='T10-OS'")
+        Dim f = IssueScreen()
+        Assert.Equal({"|||5x8|80|2|1", "T10Q|T10D|T10RED|6x9|54|1|2"}, Rows(f.ListView1))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub UnknownMaterialIsCreatedDuplicateAskedAndLotWiseIssueLowersTheLot()
         Slip()
