@@ -315,7 +315,7 @@ ff:
                 End While
                 r.Close()
             Catch ex As Exception
-                r.Close()
+                If r IsNot Nothing Then r.Close()
             End Try
 
             If ListView4.Items.Count = 0 Then

@@ -98,7 +98,7 @@ Partial Public Class Issuematerial2
             End While
             dr.Close()
         Catch ex As Exception
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
 
         Try
@@ -117,7 +117,7 @@ Partial Public Class Issuematerial2
             End While
             dr.Close()
         Catch ex As Exception
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
             txtslipno.Text = 1
 
         End Try
@@ -213,7 +213,7 @@ Partial Public Class Issuematerial2
             End While
             data.Close()
         Catch ex As Exception
-            data.Close()
+            If data IsNot Nothing Then data.Close()
         End Try
 
 
@@ -242,7 +242,7 @@ Partial Public Class Issuematerial2
                     txtissueto.Text = dr.GetString(0)
                     dr.Close()
                 Catch ex As Exception
-                    dr.Close()
+                    If dr IsNot Nothing Then dr.Close()
                 End Try
 
                 Try
@@ -263,7 +263,7 @@ Partial Public Class Issuematerial2
                     txtordno.Text = dr.GetString(0)
                     dr.Close()
                 Catch ex As Exception
-                    dr.Close()
+                    If dr IsNot Nothing Then dr.Close()
                 End Try
 
                 LoadSlipData()
@@ -312,7 +312,7 @@ Partial Public Class Issuematerial2
                 End While
                 dr.Close()
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             Try
                 sql = "select distinct(id) from issueorder where osno=@osno"
@@ -329,7 +329,7 @@ Partial Public Class Issuematerial2
                 txtissueto.Text = dr.GetString(0)
                 dr.Close()
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
 
             LoadSlipData_byosno()
