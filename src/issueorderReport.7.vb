@@ -86,19 +86,19 @@ Partial Public Class issueorderReport
 
                 found = False
                 ' arsty gets each material and submaterial pair once, in the order first seen,
-                ' joined with "X". Each pair later produces one TOTAL row.
+                ' joined with vbNullChar. Each pair later produces one TOTAL row.
                 If n = 0 Then
-                    arsty.Add(sten.GetString(2) & "X" & sten.GetString(3))
+                    arsty.Add(sten.GetString(2) & vbNullChar & sten.GetString(3))
                     n = n + 1
                 Else
                     For i = 0 To arsty.Count - 1 Step 1
-                        If arsty.Item(i) = sten.GetString(2) & "X" & sten.GetString(3) Then
+                        If arsty.Item(i) = sten.GetString(2) & vbNullChar & sten.GetString(3) Then
                             found = True
                             Exit For
                         End If
                     Next
                     If found = False Then
-                        arsty.Add(sten.GetString(2) & "X" & sten.GetString(3))
+                        arsty.Add(sten.GetString(2) & vbNullChar & sten.GetString(3))
                     End If
                 End If
 
@@ -120,12 +120,12 @@ Partial Public Class issueorderReport
         Dim qu, tq As String
 
 
-        ' Each key is split at its first "X": qu is the text before it (the material) and tq the
+        ' Each key is split at its vbNullChar: qu is the text before it (the material) and tq the
         ' text after it (the submaterial).
         For k = 0 To arsty.Count - 1 Step 1
             For y = 1 To arsty.Item(k).Length Step 1
 
-                If Mid(arsty.Item(k), y, 1) = "X" Then
+                If Mid(arsty.Item(k), y, 1) = vbNullChar Then
                     qu = Mid(arsty.Item(k), 1, y - 1)
                     tq = Mid(arsty.Item(k), y + 1)
                     Exit For
