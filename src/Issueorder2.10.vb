@@ -53,6 +53,7 @@ Partial Public Class Issueorder2
         End If
 
         CisSht = CisWs.Worksheets("sheet1")
+        Try
         CisSht.Cells(1, 1) = TORVAVIK.components.CompanyNam
         CisSht.Cells(2, 1) = TORVAVIK.components.CompanyAddress1
 
@@ -321,13 +322,12 @@ Partial Public Class Issueorder2
 
                 newlist6.Add(dar.GetString(1))
                 newlist10.Add(dar.GetString(2))
-                ' make_color can be NULL, and then GetString throws and nothing is added.
-                ' newlist11 stays index-aligned with newlist6 only when every row has a
-                ' make_color.
+                ' make_color can be NULL, and then GetString throws and an empty string is
+                ' added, so newlist11 stays index-aligned with newlist6.
                 Try
                     newlist11.Add(dar.GetString(3))
                 Catch ex As Exception
-
+                    newlist11.Add("")
                 End Try
                 ' Required quantity is the setting quantity per unit area times the grouped area.
                 ' For example, 0.5 × 16 gives 8.
@@ -595,6 +595,19 @@ Partial Public Class Issueorder2
         CisSht.Cells(l, 1) = "Signature Of Supplier & Date"
         CisSht.Cells(l, 3) = "Signature of App. Authorety"
         CisSht.Cells(l, 7) = "For " & TORVAVIK.components.CompanyNam
+        Catch ex As Exception
+            TORVAVIK.components.con1.Close()
+            TORVAVIK.components.con2.Close()
+            TORVAVIK.components.con3.Close()
+            TORVAVIK.components.con.Close()
+            TORVAVIK.components.con.Open()
+            CisWs.Close(False)
+            CisNp.Quit()
+            releaseObject(CisSht)
+            releaseObject(CisWs)
+            releaseObject(CisNp)
+            Throw
+        End Try
 
         ' Excel is made visible before saving, so the user sees the workbook even if the save
         ' fails.
