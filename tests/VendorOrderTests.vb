@@ -73,6 +73,19 @@ Public Class VendorOrderTests
     End Sub
 
     <Fact>
+    Public Sub AddingSeveralCarpetsTakesThemAllOffTheList()
+        MakeOrder("T7-L")
+        Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, tno, startbale, endbale, quality) values ('T7-L', '4x6', 'D7', 'Rect', 'Red', 5, 2, '11', '15', 'Q7')")
+        Dim f = OpenIssue()
+        Pick(f, "T7-L", "7720", "1")
+        f.list.Items(1).Selected = True
+        Fire(f.btnadd, "Click")
+        Assert.Equal(2, f.List1.Items.Count)
+        Assert.Equal(0, f.list.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DoubleClickShowsTheCarpetPicture()
         MakeOrder("T7-P")
         Dim f = OpenIssue()
