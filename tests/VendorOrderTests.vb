@@ -151,6 +151,30 @@ Public Class VendorOrderTests
     End Sub
 
     <Fact>
+    Public Sub AnsweringNoToTheSplitKeepsTheFormAndItsLines()
+        MakeOrder("T7-N")
+        Sql("delete from issueorder where slipno in ('7721', '772101')")
+        MakeSlip("T7-N", "7721")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7721"
+        Enter(f.txtSlipNo)
+        f.cbSubJobOrder.Checked = True
+        f.txtSubJobOrder.Text = "772101"
+        f.list.Items(0).Selected = True
+        f.txtqnt.Text = "1"
+        Run(Sub() Fire(f.btnadd, "Click"), DialogResult.Yes)
+        Dim n = 0
+        Run(Sub() Fire(f.Button2, "Click"), , Sub(d)
+                                                   n += 1
+                                                   d.DialogResult = If(n = 1, DialogResult.Yes, DialogResult.No)
+                                               End Sub)
+        Assert.Equal(2, n)
+        Assert.False(f.IsDisposed)
+        Assert.Equal(1, f.List1.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub UpdatesAnIssuedLineFromItsEditPanel()
         MakeOrder("T7-U")
         Sql("delete from issueorder where slipno='7714'")
