@@ -305,6 +305,21 @@ Public Class VendorOrderTests
     End Sub
 
     <Fact>
+    Public Sub BlankWeightSavesNoHalfOrder()
+        MakeOrder("T7-O")
+        Sql("delete from ordersheet where osno='T7-O'")
+        Sql("delete from sheetdetails where osno='T7-O'")
+        Dim f = CType(OpenIssue(New Issueorder), Issueorder)
+        f.txtordersheet.Text = "T7-O"
+        f.txtSlipNo.Text = "7722"
+        f.txtquality.Text = "Q7" : f.txtdesign.Text = "D7" : f.txtcolor.Text = "Red" : f.txtsize.Text = "5x8" : f.txtshape.Text = "Rect"
+        f.txtqunt.Text = "2" : f.txttno.Text = "1" : f.strtbal.Text = "11" : f.endbal.Text = "12" : f.txtweight.Text = ""
+        Run(Sub() Fire(f.btnsav, "Click"), DialogResult.Yes)
+        Assert.Equal(0, Sql("select * from ordersheet where osno='T7-O'").Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DeletesAnIssuedLineOnlyWhileNothingIsReceived()
         MakeOrder("T7-D")
         MakeSlip("T7-D", "7704")
