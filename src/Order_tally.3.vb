@@ -174,6 +174,8 @@ Partial Public Class Order_Tally
 
                             calculateArea(reader.GetString(10), "Piece")
 
+                            cct = "Pcs"
+
                         End If
 
 
@@ -391,8 +393,8 @@ Partial Public Class Order_Tally
                 If AmountF = 0 Then
 
                     ' A zero amount takes the value typed in txtsec. Text that does not convert to
-                    ' Decimal throws here, outside any handler, and ends the report.
-                    AmountF = txtsec.Text
+                    ' Decimal leaves it 0.
+                    Decimal.TryParse(txtsec.Text, AmountF)
 
                 End If
 
@@ -409,12 +411,14 @@ Partial Public Class Order_Tally
                 cmd.Parameters.AddWithValue("@tno", reader.GetString(4))
                 Dim reader1 As MySqlDataReader
                 reader1 = cmd.ExecuteReader()
+                ' recontio is reset before the read, so a row without a sheetdetails record
+                ' matches no key and adds its area to none.
+                recontio = False
                 Try
 
                     reader1.Read()
                     wapest = reader1.GetString(14)
 
-                    recontio = False
                     Try
 
                         ' corrtnine, issud1 and issud2 are parallel lists of the distinct quality,
@@ -613,9 +617,9 @@ Partial Public Class Order_Tally
                 ' quality/design/color key appends its area here, and a repeated key adds to the
                 ' slot mm found above. Two rows of one key with 12 and 8 units of area give one
                 ' entry of 20.
-                If recontio = False Then
+                If qnity2.Count < corrtnine.Count Then
                     qnity2.Add(cAREA * reader.GetString(7))
-                Else
+                ElseIf recontio = True Then
                     qnity2(mm) = qnity2(mm) + (cAREA * reader.GetString(7))
                 End If
 
@@ -1238,9 +1242,8 @@ Partial Public Class Order_Tally
                 xlsht1.Cells(matisuiui, 8) = Format(qnity2(zz), "0.000")
                 totalbalance = totalbalance + Format(qnity2(zz), "0.000")
                 ' Yarn groups are chosen by exact, case-sensitive material names. A name found in
-                ' no list still counts in the row totals but in no group. A name found in two
-                ' lists, such as 60 C INDIAN WOOL, adds to both groups.
-                If consl1(zz) = "Kati" Or consl1(zz) = "N.Z. WOOL" Or consl1(zz) = "KATI 60C" Or consl1(zz) = "SEMI" Or consl1(zz) = "WOOL" Or consl1(zz) = "Indian Wool" Or consl1(zz) = "WOOL PET" Or consl1(zz) = "60 C INDIAN WOOL" Or consl1(zz) = "Woollen Yarn" Or consl1(zz) = "NATURAL WOOL" Or consl1(zz) = "NYLON" Or consl1(zz) = "HAND SPAIN" Then
+                ' no list still counts in the row totals but in no group.
+                If consl1(zz) = "Kati" Or consl1(zz) = "N.Z. WOOL" Or consl1(zz) = "KATI 60C" Or consl1(zz) = "SEMI" Or consl1(zz) = "8 C WOOL" Or consl1(zz) = "WOOL" Or consl1(zz) = "Indian Wool" Or consl1(zz) = "WOOL PET" Or consl1(zz) = "60 C INDIAN WOOL" Or consl1(zz) = "Woollen Yarn" Or consl1(zz) = "NATURAL WOOL" Or consl1(zz) = "NYLON" Or consl1(zz) = "HAND SPAIN" Then
                     reqwool = reqwool + Format(qnity2(zz), "0.000")
                 End If
                 If consl1(zz) = "POLYESTER" Or consl1(zz) = "POLYSTER" Or consl1(zz) = "2/10" Or consl1(zz) = "Polyster" Then
@@ -1249,7 +1252,7 @@ Partial Public Class Order_Tally
                 If consl1(zz) = "VISCOSE" Or consl1(zz) = "STAPLE" Or consl1(zz) = "8 PLY 2/32" Or consl1(zz) = "5 PLY 2/16" Or consl1(zz) = "SILK" Or consl1(zz) = "BAMBOO SILK" Or consl1(zz) = "RAYAN SILK" Or consl1(zz) = "0 C SILK" Then
                     reqsilk = reqsilk + Format(qnity2(zz), "0.000")
                 End If
-                If consl1(zz) = "Soot" Or consl1(zz) = "Bana" Or consl1(zz) = "BANA" Or consl1(zz) = "Tharri" Or consl1(zz) = "60 C 2 PLY" Or consl1(zz) = "CONE" Or consl1(zz) = "THARRI" Or consl1(zz) = "COTTON BANA" Or consl1(zz) = "60 C INDIAN WOOL" Or consl1(zz) = "60 C INDIAN W" Or consl1(zz) = "COTTON" Then
+                If consl1(zz) = "Soot" Or consl1(zz) = "Bana" Or consl1(zz) = "BANA" Or consl1(zz) = "Tharri" Or consl1(zz) = "60 C 2 PLY" Or consl1(zz) = "CONE" Or consl1(zz) = "THARRI" Or consl1(zz) = "COTTON BANA" Or consl1(zz) = "60 C INDIAN W" Or consl1(zz) = "COTTON" Then
                     reqbana = reqbana + Format(qnity2(zz), "0.000")
                 End If
                 If consl1(zz) = "TANA" Or consl1(zz) = "COTTON TANA" Or consl1(zz) = "6/6" Or consl1(zz) = "TAANA" Or consl1(zz) = "8/6" Or consl1(zz) = "COAN" Or consl1(zz) = "DT 9/6" Or consl1(zz) = "10/10" Or consl1(zz) = "12/20" Or consl1(zz) = "7/6" Or consl1(zz) = "4/3" Then
@@ -1292,7 +1295,7 @@ Partial Public Class Order_Tally
                             If consl1(zz) = "VISCOSE" Or consl1(zz) = "STAPLE" Or consl1(zz) = "8 PLY 2/32" Or consl1(zz) = "5 PLY 2/16" Or consl1(zz) = "SILK" Or consl1(zz) = "BAMBOO SILK" Or consl1(zz) = "RAYAN SILK" Or consl1(zz) = "0 C SILK" Then
                                 isssilk = isssilk + Format(issued2, "0.000")
                             End If
-                            If consl1(zz) = "Soot" Or consl1(zz) = "Bana" Or consl1(zz) = "BANA" Or consl1(zz) = "Tharri" Or consl1(zz) = "CONE" Or consl1(zz) = "60 C 2 PLY" Or consl1(zz) = "THARRI" Or consl1(zz) = "COTTON BANA" Or consl1(zz) = "60 C INDIAN WOOL" Or consl1(zz) = "60 C INDIAN W" Or consl1(zz) = "COTTON" Then
+                            If consl1(zz) = "Soot" Or consl1(zz) = "Bana" Or consl1(zz) = "BANA" Or consl1(zz) = "Tharri" Or consl1(zz) = "CONE" Or consl1(zz) = "60 C 2 PLY" Or consl1(zz) = "THARRI" Or consl1(zz) = "COTTON BANA" Or consl1(zz) = "60 C INDIAN W" Or consl1(zz) = "COTTON" Then
                                 issbana = issbana + Format(issued2, "0.000")
                             End If
                             If consl1(zz) = "POLYESTER" Or consl1(zz) = "POLYSTER" Or consl1(zz) = "2/10" Or consl1(zz) = "Polyster" Then
@@ -1337,7 +1340,7 @@ Partial Public Class Order_Tally
                                 If consl1(zz) = "VISCOSE" Or consl1(zz) = "STAPLE" Or consl1(zz) = "8 PLY 2/32" Or consl1(zz) = "5 PLY 2/16" Or consl1(zz) = "SILK" Or consl1(zz) = "BAMBOO SILK" Or consl1(zz) = "RAYAN SILK" Or consl1(zz) = "0 C SILK" Then
                                     retsilk = retsilk + Format(credit4, "0.000")
                                 End If
-                                If consl1(zz) = "Soot" Or consl1(zz) = "Bana" Or consl1(zz) = "BANA" Or consl1(zz) = "CONE" Or consl1(zz) = "Tharri" Or consl1(zz) = "60 C 2 PLY" Or consl1(zz) = "THARRI" Or consl1(zz) = "COTTON BANA" Or consl1(zz) = "60 C INDIAN WOOL" Or consl1(zz) = "60 C INDIAN W" Or consl1(zz) = "COTTON" Then
+                                If consl1(zz) = "Soot" Or consl1(zz) = "Bana" Or consl1(zz) = "BANA" Or consl1(zz) = "CONE" Or consl1(zz) = "Tharri" Or consl1(zz) = "60 C 2 PLY" Or consl1(zz) = "THARRI" Or consl1(zz) = "COTTON BANA" Or consl1(zz) = "60 C INDIAN W" Or consl1(zz) = "COTTON" Then
                                     retbana = retbana + Format(credit4, "0.000")
                                 End If
                                 If consl1(zz) = "POLYESTER" Or consl1(zz) = "POLYSTER" Or consl1(zz) = "2/10" Or consl1(zz) = "Polyster" Then
@@ -1497,10 +1500,10 @@ Partial Public Class Order_Tally
                                         If dfd = "VISCOSE" Or dfd = "STAPLE" Or dfd = "8 PLY 2/32" Or dfd = "5 PLY 2/16" Or dfd = "SILK" Or dfd = "BAMBOO SILK" Or dfd = "RAYAN SILK" Or dfd = "0 C SILK" Then
                                             retsilk = retsilk + Format(cred4, "0.000")
                                         End If
-                                        If dfd = "POLYESTER" Or dfd = "POLYSTER" Or dfd = "2/10" Or dfd = "Polyester" Then
+                                        If dfd = "POLYESTER" Or dfd = "POLYSTER" Or dfd = "2/10" Or dfd = "Polyester" Or dfd = "Polyster" Then
                                             retpoly = retpoly + Format(cred4, "0.000")
                                         End If
-                                        If dfd = "Soot" Or dfd = "Bana" Or dfd = "BANA" Or dfd = "CONE" Or dfd = "Tharri" Or dfd = "60 C 2 PLY" Or dfd = "THARRI" Or dfd = "COTTON BANA" Or dfd = "60 C INDIAN WOOL" Or dfd = "60 C INDIAN W" Or dfd = "COTTON" Then
+                                        If dfd = "Soot" Or dfd = "Bana" Or dfd = "BANA" Or dfd = "CONE" Or dfd = "Tharri" Or dfd = "60 C 2 PLY" Or dfd = "THARRI" Or dfd = "COTTON BANA" Or dfd = "60 C INDIAN W" Or dfd = "COTTON" Then
                                             retbana = retbana + Format(cred4, "0.000")
                                         End If
                                         If dfd = "TANA" Or dfd = "COTTON TANA" Or dfd = "6/6" Or dfd = "TAANA" Or dfd = "8/6" Or dfd = "COAN" Or dfd = "DT 9/6" Or dfd = "10/10" Or dfd = "12/20" Or dfd = "7/6" Or dfd = "4/3" Then
@@ -1723,9 +1726,8 @@ Partial Public Class Order_Tally
 
             castr = "select * from payments where id=@id  order by slipno"
             cmd = New MySqlCommand(castr, con)
-            ' idn is the id column of the last issueorder row that passed the date check. If no
-            ' row passed, it keeps the value it held before this call.
-            cmd.Parameters.AddWithValue("@id", idn)
+            ' Payments are matched on the contractor in ComboBox1, as in the other sections.
+            cmd.Parameters.AddWithValue("@id", ComboBox1.Text)
             reader = cmd.ExecuteReader()
             xlsht1.Cells(opos, 3) = "______________"
             xlsht1.Cells(opos, 4) = "_________________"
