@@ -251,4 +251,13 @@ Public Class ReceivingTests
                      End Sub)
         Assert.Contains("T8CH6", text)
     End Sub
+
+    <Fact>
+    Public Sub TallyOfASlipWhoseSheetLineIsGone()
+        Dim text = Tally(Sub(f)
+                             Sql("delete from sheetdetails where osno = 'T8OS'")
+                             f.lv.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W" And x.SubItems(1).Text = "T8/1").Selected = True
+                         End Sub)
+        Assert.Contains("05/04/2026" & vbTab & "T8CH6", text)
+    End Sub
 End Class
