@@ -260,4 +260,25 @@ Public Class ReceivingTests
                          End Sub)
         Assert.Contains("05/04/2026" & vbTab & "T8CH6", text)
     End Sub
+
+    <Fact>
+    Public Sub TallyAddsTheYarnOfEveryDesignWithTheSeqBoxBlank()
+        For Each slip In {"T8/1", ""}
+            Dim text = Tally(Sub(f)
+                                 ' A second design on the slip: 3 pieces of D9, and 0.5 kg of W8 per sq ft for both designs.
+                                 Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 3, '2', 'T8/1', 'F', '6', '8', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
+                                 Sql("insert into isudetails values ('T8W', 'T8OS', 'T8/1', 'Q8', 'D9', 'C8', '2', '100', '0')")
+                                 Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, isueqnty, tno, startbale, endbale, recqnty, quality) values ('T8OS', '5x8', 'D9', 'Rect', 'C8', 3, 3, 2, '6', '8', 0, 'Q8')")
+                                 Sql("delete from materialsetting2 where quality = 'Q8'")
+                                 Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity) values ('Q8', 'D8', 'WOOL', 'W8', 0.5), ('Q8', 'D9', 'WOOL', 'W8', 0.5)")
+                                 f.CheckBox7.Checked = True
+                                 f.ComboBox1.Text = "T8W"
+                                 f.cmbslip.Text = slip
+                                 f.Datfrom.Value = New Date(2026, 4, 1)
+                                 f.Datto.Value = New Date(2026, 4, 30)
+                                 f.txtsec.Text = ""
+                             End Sub)
+            Assert.Contains(" WOOL" & vbTab & " W8" & vbTab & "160.000", text)
+        Next
+    End Sub
 End Class
