@@ -59,10 +59,10 @@ Public Class Find_Carpet_Info
 
 
         Try
-            ' The timestamp uses unpadded parts and the 12-hour clock, so 14:07:09 ends the name
-            ' in "_2_7_9". The XL_report folder must exist under the startup path for the save to
+            ' The timestamp uses unpadded parts and the 24-hour clock, so 14:07:09 ends the name
+            ' in "_14_7_9". The XL_report folder must exist under the startup path for the save to
             ' succeed.
-            Mybook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Findcarp.no" & Format(Date.Now, "d_M_yyyy_h_m_s"), _
+            Mybook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Findcarp.no" & Format(Date.Now, "d_M_yyyy_H_m_s"), _
             AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
 
             releaseObject(ExcelApp)

@@ -87,7 +87,7 @@ Public Class Form101
         xlWorkSheet.Cells(row, 3) = qty
         xlWorkSheet.Cells(row, 5) = wt
         xlApp.Visible = True
-        xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Recieve_" & Format(Now, "d_M_yyyy_h_m_s"))
+        xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Recieve_" & Format(Now, "d_M_yyyy_H_m_s"))
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -301,7 +301,7 @@ Partial Public Class Form5
             Try
                 ' The file name carries only day, month, year, hour and minute. A second export
                 ' within the same minute gets the same name.
-                xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\ Mat_Req_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+                xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\ Mat_Req_" & Format(DateTime.Now, "d_M_yyyy H_m"))
 
                 releaseObject(xlApp)
                 releaseObject(xlWorkBook)
@@ -575,7 +575,7 @@ Partial Public Class Form5
             xlApp.Visible = True
 
             Try
-                xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_twst_report_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+                xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_twst_report_" & Format(DateTime.Now, "d_M_yyyy H_m"))
 
                 releaseObject(xlApp)
                 releaseObject(xlWorkBook)

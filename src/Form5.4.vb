@@ -444,9 +444,9 @@ Partial Public Class Form5
         wSheet.Cells(row, 6) = "----------------------------------------------------"
         row = row + 2
         Try
-            ' The file name uses d_M_yyyy h_m with no leading zeros and a 12-hour hour; for
-            ' example day 5, month 3, hour 2, minute 7 gives 5_3_yyyy 2_7.
-            wBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_Req_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            ' The file name uses d_M_yyyy H_m with no leading zeros and a 24-hour hour; for
+            ' example day 5, month 3, hour 14, minute 7 gives 5_3_yyyy 14_7.
+            wBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_Req_" & Format(DateTime.Now, "d_M_yyyy H_m"))
             ' Excel is not quit, so the saved workbook stays open in the visible window for the
             ' user.
             releaseObject(xlApp)

@@ -330,7 +330,7 @@ Partial Public Class Form7
         Try
             ' The time stamp in the name gives each run its own file, so the template opened above
             ' is never overwritten.
-            xlWorkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+            xlWorkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_H_m_s"))
             releaseObject(excelapp)
             releaseObject(xlWorkbook)
             releaseObject(xlWorksheet)

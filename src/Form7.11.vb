@@ -316,7 +316,7 @@ Partial Public Class Form7
         Try
             ' The file name carries the current timestamp, so each run writes a new file in
             ' XL_report. The workbook stays open in the visible Excel window.
-            xlw1.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + ("Print_Print_Dyeing_" + Format(DateTime.Now, "d_M_yyyy_h_m_s")))
+            xlw1.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + ("Print_Print_Dyeing_" + Format(DateTime.Now, "d_M_yyyy_H_m_s")))
             releaseObject(xls1)
             releaseObject(xlw1)
             releaseObject(xws1)

@@ -302,7 +302,7 @@ Partial Public Class Form7
         ' If SaveAs fails, the exception is swallowed and the releaseObject calls are skipped.
         ' Excel is already visible at this point.
         Try
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet)
@@ -524,7 +524,7 @@ Partial Public Class Form7
         xlApp.Application.Visible = True
 
         Try
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\order_status" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\order_status" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet)

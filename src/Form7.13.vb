@@ -228,7 +228,7 @@ Partial Public Class Form7
         Try
             ' The timestamp in the name keeps each run from overwriting an earlier file. Any save
             ' or release error is swallowed, leaving the open workbook unsaved.
-            wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\order_status" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\order_status" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(appxel)
             releaseObject(wb)
             releaseObject(ws)
@@ -375,7 +375,7 @@ Partial Public Class Form7
         Next
         appxel.Application.Visible = True
         Try
-            wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(appxel)
             releaseObject(wb)
             releaseObject(ws)

@@ -286,9 +286,9 @@ Partial Public Class Form7
         Try
 
 
-            ' The name carries no extension, and its time fields are unpadded. "h" is a 12-hour
-            ' clock with no AM/PM mark.
-            objWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_ordbal" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+            ' The name carries no extension, and its time fields are unpadded. "H" is the 24-hour
+            ' clock.
+            objWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_ordbal" & Format(Date.Now, "d_M_yyyy_H_m_s"))
 
             releaseObject(objWSExcel)
             releaseObject(objWorkBook)
@@ -462,8 +462,8 @@ Partial Public Class Form7
         Try
 
 
-            ' The name uses the same unpadded 12-hour timestamp as the balance report.
-            objWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+            ' The name uses the same unpadded 24-hour timestamp as the balance report.
+            objWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_H_m_s"))
             releaseObject(objWSExcel)
             releaseObject(objWorkBook)
             releaseObject(objWorkSheet)

@@ -197,7 +197,7 @@ Partial Public Class Form7
         ' get the same name.
         xlsapp1.Visible = True
         Try
-            myworkbook1.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            myworkbook1.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlsapp1)
             releaseObject(myworkbook1)
             releaseObject(xlssheet1)
@@ -378,7 +378,7 @@ Partial Public Class Form7
 
         xlsapp1.Visible = True
         Try
-            myworkbook1.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            myworkbook1.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlsapp1)
             releaseObject(myworkbook1)
             releaseObject(xlssheet1)

@@ -438,7 +438,7 @@ Partial Public Class Form7
         Try
             ' The date and time in the file name make each run save to its own file. Any save
             ' error is swallowed, and the COM objects are then not released.
-            excelworkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+            excelworkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" & Format(Date.Now, "d_M_yyyy_H_m_s"))
             releaseObject(excelapp)
             releaseObject(excelworkBook)
             releaseObject(excelsheet)

@@ -380,8 +380,8 @@ l3:
 
         Try
 
-            ' No extension is given. The timestamp uses unpadded, 12-hour fields with no AM/PM.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Ordbal_reportII" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            ' No extension is given. The timestamp uses unpadded, 24-hour fields.
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Ordbal_reportII" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet)

@@ -355,7 +355,7 @@ Partial Public Class Form7
         Try
             ' Saving under a timestamped name leaves the template unchanged. If SaveAs throws, the
             ' error is shown and the COM objects are still released.
-            mybook.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+            mybook.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" & Format(Date.Now, "d_M_yyyy_H_m_s"))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally

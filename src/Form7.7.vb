@@ -360,7 +360,7 @@ Partial Public Class Form7
         Try
             ' The timestamp in the name gives each run its own file. Save errors are swallowed,
             ' and the COM objects are released only when the save succeeds.
-            wb.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" + Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            wb.SaveAs(Application.StartupPath + "\Common Files\XL_report\Ordbal_reportII" + Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlApp)
             releaseObject(wb)
             releaseObject(ws)

@@ -266,7 +266,7 @@ Partial Public Class Form7
         Try
             ' The timestamp in the file name gives each run its own file instead of overwriting an
             ' earlier report.
-            oWB.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+            oWB.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_report\Print_Print_Dyeing_" & Format(Date.Now, "d_M_yyyy_H_m_s"))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)

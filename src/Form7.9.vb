@@ -239,7 +239,7 @@ Partial Public Class Form7
 
         xlApp.Visible = True
         Try
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "order_status" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "order_status" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlSht)
@@ -570,7 +570,7 @@ Partial Public Class Form7
         ' are released.
         xlApp.Visible = True
         Try
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & "Print_Print_Dyeing_" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlSht)

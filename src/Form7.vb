@@ -233,7 +233,7 @@ Partial Public Class Form7
         Try
             ' The name gets day_month_year_hour_minute_second without zero padding, so reports
             ' saved in different seconds do not collide.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Ordbal_reportII" & (Format(DateAndTime.Now, "d_M_yyyy_h_m_s")))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Ordbal_reportII" & (Format(DateAndTime.Now, "d_M_yyyy_H_m_s")))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet1)
@@ -422,7 +422,7 @@ Partial Public Class Form7
         Try
             ' The timestamp uses the same unpadded format as the buyer report, under the
             ' Print_ordbal prefix.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_ordbal" & (Format(DateAndTime.Now, "d_M_yyyy_h_m_s")))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_ordbal" & (Format(DateAndTime.Now, "d_M_yyyy_H_m_s")))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet1)

@@ -227,7 +227,7 @@ Public Class Form73
         ' The copy is saved under a new name built from the range and a timestamp, so the template
         ' file on disk is left unchanged. Underscores stand in for the / and : characters that
         ' Windows file names reject.
-        osheet.SaveAs(Application.StartupPath & "\Common Files\XL_Report\Print Barcode itm " & bfrom.Text & "_" & bto.Text & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+        osheet.SaveAs(Application.StartupPath & "\Common Files\XL_Report\Print Barcode itm " & bfrom.Text & "_" & bto.Text & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
         releaseObject(oxl_New)
         releaseObject(owb_New)
         releaseObject(osheet)
@@ -357,7 +357,7 @@ Public Class Form73
         oxl_New.Application.Visible = True
         ' In By Size mode the range boxes have been cleared, so this name carries only the
         ' timestamp.
-        osheet.SaveAs(Application.StartupPath & "\Common Files\XL_Report\Print Barcode itm " & bfrom.Text & "_" & bto.Text & "_" & Format(Date.Now, "d_M_yyyy hh_mm_ss"))
+        osheet.SaveAs(Application.StartupPath & "\Common Files\XL_Report\Print Barcode itm " & bfrom.Text & "_" & bto.Text & "_" & Format(Date.Now, "d_M_yyyy HH_mm_ss"))
         releaseObject(oxl_New)
         releaseObject(owb_New)
         releaseObject(osheet)

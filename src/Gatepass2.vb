@@ -55,7 +55,7 @@ Public Class Gatepass2
         excelsheet.Cells(row + 1, 3) = "Total"
         excelsheet.Cells(row + 1, 5) = tot
         oExcel.Visible = True
-        Excelbk.SaveAs(Application.StartupPath + "\Common Files\XL_Report\GatePass_" & cmbgpno.Text & "_" & Format(Date.Now, "d_M_yyyy h_m"))
+        Excelbk.SaveAs(Application.StartupPath + "\Common Files\XL_Report\GatePass_" & cmbgpno.Text & "_" & Format(Date.Now, "d_M_yyyy H_m"))
     End Sub
 
     Private Sub btnclose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnclose.Click

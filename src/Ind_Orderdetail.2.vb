@@ -294,7 +294,7 @@ Partial Class Ind_Orderdetail
         oSheet.Cells(items.Length + 8, 1) = "Total"
         oSheet.Cells(items.Length + 8, 5) = Format(total, "0.00")
         oXl.Application.Visible = True
-        oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Costing_" & cmbdesgn.Text & "_" & Format(Date.Now, "d_M_yyyy_h_m_s"), _
+        oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Costing_" & cmbdesgn.Text & "_" & Format(Date.Now, "d_M_yyyy_H_m_s"), _
             AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
     End Sub
 End Class

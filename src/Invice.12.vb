@@ -120,7 +120,7 @@ Partial Public Class Invice
             ' The name changes only once a minute, so a second print within the same minute
             ' targets the same file. The pattern uses underscores instead of slashes and colons,
             ' which file names cannot hold.
-            excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstr_" & Format(Date.Now, "d_M_yyyy h_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
+            excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstr_" & Format(Date.Now, "d_M_yyyy H_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
         Catch ex As Exception
             ' If the time-stamped save fails, the workbook goes to one fixed name. Each fallback
             ' save replaces the one before.
@@ -288,7 +288,7 @@ Partial Public Class Invice
         End Try
 
         Try
-            excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstrprint_" & Format(Date.Now, "d_M_yyyy h_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
+            excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstrprint_" & Format(Date.Now, "d_M_yyyy H_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
         Catch ex As Exception
             excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstprint_B", CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
         End Try
@@ -361,7 +361,7 @@ Partial Public Class Invice
         End Try
 
         Try
-            excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstr2_" & Format(Date.Now, "d_M_yyyy h_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
+            excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinstr2_" & Format(Date.Now, "d_M_yyyy H_m"), CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
         Catch ex As Exception
             excelworkbook.SaveAs(Application.StartupPath & "\Common Files\XL_report\shpinst2_B", CreateBackup:=False, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
         End Try

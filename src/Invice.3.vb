@@ -548,10 +548,10 @@ Partial Public Class Invice
         ws.Cells(51, 3) = TextBox7.Text
         ws.Cells(51, 5) = TextBox8.Text
         Try
-            ' The file name uses a 12-hour clock, so the date-and-time name can repeat. If saving
+            ' The file name uses a 24-hour clock, so a morning and an evening save get different names. If saving
             ' fails, the packing list number and date are used instead, and if that also fails the
             ' workbook stays unsaved but open.
-            wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(Date.Now, "hh_mm_ss_d_M_yyyy"))
+            wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(Date.Now, "HH_mm_ss_d_M_yyyy"))
         Catch
             Try
                 wb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_shp_" & Pac_No & "_" & Format(Date.Now, "d_M_yyyy"))

@@ -463,10 +463,10 @@ Partial Public Class Invice
         ExSheet.Cells(52, 3) = TextBox7.Text
         ExSheet.Cells(52, 5) = TextBox8.Text
         Try
-            ' hh is the 12-hour clock, so the name carries no AM or PM. If this save fails, a name
+            ' HH is the 24-hour clock, so a morning and an evening save get different names. If this save fails, a name
             ' from Pac_No and the date alone is tried. If that also fails, the workbook stays open
             ' unsaved.
-            ExBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(Date.Now, "hh_mm_ss_d_M_yyyy"))
+            ExBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(Date.Now, "HH_mm_ss_d_M_yyyy"))
         Catch ex As Exception
             Try
                 ExBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_shp_" & Pac_No & "_" & Format(Date.Now, "d_M_yyyy"))

@@ -447,7 +447,7 @@ Partial Public Class Invice
         Try
             ' If this name fails, a second name built from the packing list number and date is
             ' tried. If that also fails, the error is dropped and the workbook stays open unsaved.
-            oBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(DateTime.Now, "hh_mm_ss_d_M_yyyy"))
+            oBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(DateTime.Now, "HH_mm_ss_d_M_yyyy"))
         Catch ex As Exception
             Try
                 oBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_shp_" & Pac_No & "_" & Format(DateTime.Now, "d_M_yyyy"))

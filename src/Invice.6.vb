@@ -410,7 +410,7 @@ Partial Public Class Invice
         Try
             ' The name carries the time of day and the date. If that SaveAs throws, a second name
             ' with the packing list number and date is tried, and a second failure is ignored.
-            WB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(Now, "hh_mm_ss_d_M_yyyy"))
+            WB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_Shp_" & Format(Now, "HH_mm_ss_d_M_yyyy"))
         Catch ex As Exception
             Try
                 WB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_shp_" & Pac_No & "_" & Format(Now, "d_M_yyyy"))

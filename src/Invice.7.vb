@@ -490,10 +490,10 @@ Partial Public Class Invice
         xlWorkSheet1.Cells(48, 1) = TextBox8.Text
         app.Application.Visible = True
         Try
-            ' The file name carries the date and a 12-hour time. If saving fails, a name with
+            ' The file name carries the date and a 24-hour time. If saving fails, a name with
             ' Pac_No and the date only is tried. If that also fails, the workbook stays open and
             ' unsaved in the visible Excel window.
-            xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_report\Invoice_" & Format(Date.Now, "dd_MM_yyyy_hh-mm-ss"))
+            xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_report\Invoice_" & Format(Date.Now, "dd_MM_yyyy_HH-mm-ss"))
         Catch
             Try
                 xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_report\Invoice_" & Pac_No & "_" & Format(Date.Now, "dd_MM_yyyy"))

@@ -576,7 +576,7 @@ Partial Public Class Invice
         Try
             ' The first file name includes the time to the second. If that save fails, a name with
             ' the packing list number and date is tried, and a second failure is ignored.
-            XlBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_" & Format(Date.Now, "hh_mm_ss_d_M_yyyy"))
+            XlBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_" & Format(Date.Now, "HH_mm_ss_d_M_yyyy"))
         Catch ex As Exception
             Try
                 XlBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_" & Pac_No & "_" & Format(Date.Now, "d_M_yyyy"))

@@ -538,7 +538,7 @@ Partial Public Class Invice
             ' The file name carries the time to the second. If that save fails, it falls back to a
             ' packing-list-and-date name. A second failure is ignored and the workbook stays
             ' unsaved.
-            xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + "Invoice_" + Format(Now, "d_M_yyyy_hh_mm_ss"))
+            xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + "Invoice_" + Format(Now, "d_M_yyyy_HH_mm_ss"))
         Catch ex As Exception
             Try
                 xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + "Invoice_" + Pac_No + "_" + Format(Now, "d_M_yyyy"))
@@ -564,7 +564,7 @@ Partial Public Class Invice
 
         Try
 
-            xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + "Invoice_" + Format(Now, "d_M_yyyy_hh_mm_ss"))
+            xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + "Invoice_" + Format(Now, "d_M_yyyy_HH_mm_ss"))
         Catch ex As Exception
             Try
                 xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\" + "Invoice_" + Pac_No + "_" + Format(Now, "d_M_yyyy"))

@@ -46,7 +46,7 @@ Partial Public Class Issuematerial2
             excelsheet.Cells(5, 6) = Lablbalno.Text
             oExcel.Application.Visible = True
             Try
-                Excelbk.SaveAs(Application.StartupPath + "\Common Files\XL_Report\" & Label9.Text & "_" & Format(Date.Now, "d_M_yyyy h_m"))
+                Excelbk.SaveAs(Application.StartupPath + "\Common Files\XL_Report\" & Label9.Text & "_" & Format(Date.Now, "d_M_yyyy H_m"))
                 releaseObject(oExcel)
                 releaseObject(Excelbk)
                 releaseObject(excelsheet)

@@ -617,7 +617,7 @@ Partial Public Class Issueorder2
 
             ' The timestamp has minute resolution, so a second save within the same minute targets
             ' the same file name.
-            CisWs.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Issuorder_report-_" & Format(Date.Now, "d_M_yyyy h_m"), , , , , , Excel.XlSaveAsAccessMode.xlNoChange)
+            CisWs.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Issuorder_report-_" & Format(Date.Now, "d_M_yyyy H_m"), , , , , , Excel.XlSaveAsAccessMode.xlNoChange)
             releaseObject(CisNp)
             releaseObject(CisWs)
             releaseObject(CisSht)

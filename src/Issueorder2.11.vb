@@ -508,9 +508,9 @@ Partial Public Class Issueorder2
 
         Try
             ' The name format uses underscores because Windows file names cannot contain slashes
-            ' or colons. h is a 12-hour field, so saves at the same clock minute in the morning
-            ' and afternoon get the same name.
-            Book.SaveAs(Application.StartupPath & "\" & "Common Files\XL_Report\" & " " & "Issuorder_report-_" & Format(Date.Now, "d_M_yyyy h_m"))
+            ' or colons. H is a 24-hour field, so saves at the same clock minute in the morning
+            ' and afternoon get different names.
+            Book.SaveAs(Application.StartupPath & "\" & "Common Files\XL_Report\" & " " & "Issuorder_report-_" & Format(Date.Now, "d_M_yyyy H_m"))
             releaseObject(App)
             releaseObject(Book)
             releaseObject(MySheet)

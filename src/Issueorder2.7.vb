@@ -444,7 +444,7 @@ Partial Public Class Issueorder2
         sheet1.Cells(rw, 6) = "For " & CompanyNam
         App.Application.Visible = True
         Try
-            wbk.SaveAs(Application.StartupPath + "\Common Files\XL_Report\ issurder-_" & Format(Now, "d_M_yyyy h_m"), , , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
+            wbk.SaveAs(Application.StartupPath + "\Common Files\XL_Report\ issurder-_" & Format(Now, "d_M_yyyy H_m"), , , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
             releaseObject(App)
             releaseObject(wbk)
             releaseObject(sheet1)

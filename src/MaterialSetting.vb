@@ -1447,7 +1447,7 @@ Public Class MaterialSetting
         xlapp.Visible = True
         Try
             'Save the spreadsheet
-            xlwork.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_mat_Seting_" & Format(DateTime.Now(), "hh_mm_ss_d_M_yyyy"))
+            xlwork.SaveAs(Application.StartupPath & "\Common Files\XL_report\Invoice_mat_Seting_" & Format(DateTime.Now(), "HH_mm_ss_d_M_yyyy"))
 
         Catch ex As Exception
             Try

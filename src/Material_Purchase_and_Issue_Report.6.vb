@@ -116,9 +116,9 @@ Partial Public Class Material_Purchase_and_Issue_Report
         Next i
         xlapp.Visible = True
         Try
-            ' hh is the 12-hour clock, so 14:05:09 is written as 02_05_09. Any save error is
+            ' HH is the 24-hour clock, so 14:05:09 is written as 14_05_09. Any save error is
             ' ignored, and the workbook is already visible by then.
-            xlbook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_Pur_" & Format(DateTime.Now(), "dd_MM_yyyy hh_mm_ss"))
+            xlbook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_Pur_" & Format(DateTime.Now(), "dd_MM_yyyy HH_mm_ss"))
         Catch ex As Exception
         End Try
         ' Excel stays open and visible for the user after these references are passed to

@@ -840,8 +840,8 @@ Public Class Material_report
 
 
                 ' The name uses day, month and year with no leading zeros, then the hour on the
-                ' 12-hour clock and the minute. Two saves in the same minute get the same name.
-                xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_Report_" & Format(Date.Now, "d_M_yyyy h_m"))
+                ' 24-hour clock and the minute. Two saves in the same minute get the same name.
+                xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ Mat_Report_" & Format(Date.Now, "d_M_yyyy H_m"))
                 ' Nothing here calls Close or Quit, so Excel stays open showing the saved copy.
                 releaseObject(xlApp)
                 releaseObject(xlWorkBook)

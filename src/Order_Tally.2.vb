@@ -964,7 +964,7 @@ Partial Public Class Order_Tally
         Try
             ' The time format keeps / and : out of the file name, since Windows does not allow
             ' them. A failed save is ignored, and the workbook stays open in Excel.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
         Catch ex As Exception
         End Try
 

@@ -1392,9 +1392,9 @@ Partial Public Class Order_Tally
         app.Application.Visible = True
         Try
             ' The file name is a leading space, "ordertally-", the selected slip ("/" as "-") and a
-            ' timestamp in d_M_yyyy h_m_s form, which contains no slashes or colons. Any
+            ' timestamp in d_M_yyyy H_m_s form, which contains no slashes or colons. Any
             ' SaveAs error is ignored, and the sheet stays open unsaved.
-            wrkbk.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+            wrkbk.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & " ordertally-" & Replace(slip, "/", "-") & "_" & Format(DateTime.Now, "d_M_yyyy H_m_s"))
         Catch ex As Exception
 
         End Try

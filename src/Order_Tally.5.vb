@@ -344,7 +344,7 @@ Partial Public Class Order_Tally
         Try
             ' The file name carries the slip and a timestamp, so each save makes a new file. A
             ' failed save is ignored and the sheet stays open on screen.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " & "ordertally" & "-" & slip & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " & "ordertally" & "-" & slip & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
         Catch ex As Exception
 
         End Try

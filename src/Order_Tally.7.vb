@@ -761,7 +761,7 @@ Partial Public Class Order_Tally
             ' The name carries slip and a timestamp of day, month, year, hour, minute and
             ' second without leading zeros. A save failure is ignored and the workbook stays
             ' open in Excel.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ ordertally-" & slip & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ ordertally-" & slip & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
 
         Catch ex As Exception
         End Try

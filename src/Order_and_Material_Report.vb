@@ -380,10 +380,10 @@ Public Class Order_and_Material_Report
 
 
         Try
-            ' The file name carries the run time as d_M_yyyy h_m, with a 12-hour hour and no
-            ' leading zeros. So 14:07 and 02:07 on the same day give the same name. If SaveAs
+            ' The file name carries the run time as d_M_yyyy H_m, with a 24-hour hour and no
+            ' leading zeros. So 14:07 and 02:07 on the same day get different names. If SaveAs
             ' fails, the COM objects are still released.
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy H_m"))
             releaseObject(oXl)
             releaseObject(oWB)
             releaseObject(oSheet)
@@ -677,7 +677,7 @@ Public Class Order_and_Material_Report
         oXl.Application.Visible = True
 
         Try
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy H_m"))
             releaseObject(oXl)
             releaseObject(oWB)
             releaseObject(oSheet)
@@ -995,7 +995,7 @@ Public Class Order_and_Material_Report
         oXl.Application.Visible = True
 
         Try
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\ Order_Material_Report-_" & Format(DateTime.Now, "d_M_yyyy H_m"))
             releaseObject(oXl)
             releaseObject(oWB)
             releaseObject(oSheet)

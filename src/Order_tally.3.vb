@@ -1786,7 +1786,7 @@ Partial Public Class Order_Tally
 
             ' The time stamp, accurate to the second, keeps repeated runs from overwriting one
             ' another.
-            xlworkbk1.SaveAs(Application.StartupPath & "\Common Files\XL_report\ " & "ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlworkbk1.SaveAs(Application.StartupPath & "\Common Files\XL_report\ " & "ordertally-" & Replace(slip, "/", "-") & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
         Catch ex As Exception
 
         End Try

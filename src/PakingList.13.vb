@@ -186,9 +186,9 @@ Partial Public Class PakingList
             ' Errors while saving or releasing are swallowed here, so the outer message never
             ' appears for them. Excel stays open and visible.
             Try
-                ' In this format "h" is a 12-hour clock and no part is zero-padded. For example,
+                ' In this format "H" is the 24-hour clock and no part is zero-padded. For example,
                 ' day 5 of month 3 gives "5_3", not "05_03".
-                excelWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\AllFinishedStock_" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+                excelWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_report\AllFinishedStock_" & Format(Date.Now, "d_M_yyyy_H_m_s"))
                 releaseObject(excelApp)
                 releaseObject(excelWorkBook)
                 releaseObject(excelWorkSheet_peticash)

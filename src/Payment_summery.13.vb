@@ -261,7 +261,7 @@ Partial Public Class Payment_summery
             ' The timestamp in the name lets each export save as a new file, so the template is
             ' not overwritten. The fields are not zero-padded; for example, 9:05:07 becomes
             ' _9_5_7.
-            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Party_Ledger" & Format(DateTime.Now, "d_M_yyyy_h_m_s"))
+            oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Party_Ledger" & Format(DateTime.Now, "d_M_yyyy_H_m_s"))
 
             releaseObject(oXL)
             releaseObject(oWB)

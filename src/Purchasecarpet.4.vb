@@ -261,7 +261,7 @@ Partial Public Class Purchasecarpet
             Try
                 ' The format fields are not zero-padded, so the file name varies in length.
                 ' Without an extension, Excel picks its default format.
-                XlWb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Purchasecarpet_" & Format(Date.Now, "d_M_yyyy_h_m_s"))
+                XlWb.SaveAs(Application.StartupPath & "\Common Files\XL_report\Print_Purchasecarpet_" & Format(Date.Now, "d_M_yyyy_H_m_s"))
                 releaseObject(XL)
                 releaseObject(XlWb)
                 releaseObject(XlSheet)

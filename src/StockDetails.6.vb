@@ -388,7 +388,7 @@ Partial Public Class StockDetails
             Try
                 ' The timestamp in the file name keeps each export from overwriting an earlier
                 ' one.
-                workbook.SaveAs((Application.StartupPath() & "\Common Files\XL_report\AllFinishedStock_" & Format(DateTime.Now, "d_M_yyyy_h_m_s")), AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
+                workbook.SaveAs((Application.StartupPath() & "\Common Files\XL_report\AllFinishedStock_" & Format(DateTime.Now, "d_M_yyyy_H_m_s")), AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
                 releaseObject(app)
                 releaseObject(workbook)
                 releaseObject(worksheet)

@@ -142,7 +142,7 @@ Partial Public Class StockReport
         Try
             ' The date pattern uses underscores because '/' and ':' are not allowed in Windows
             ' file names.
-            xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_Report\" + Label29.Text + "_" + Format(DateTime.Now, "d_M_yyyy h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_Report\" + Label29.Text + "_" + Format(DateTime.Now, "d_M_yyyy H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet)

@@ -316,7 +316,7 @@ Partial Public Class StockReport
 
 
                 ' The format has no colons or slashes, so the timestamp can go in a file name.
-                wb.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\" & Label29.Text & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+                wb.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\" & Label29.Text & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
 
                 ' These releases run only if SaveAs succeeds, because its exceptions are
                 ' swallowed.

@@ -431,7 +431,7 @@ Partial Public Class StockReport
                 ' because "/" and ":" are not allowed in Windows file names. For example, a run at
                 ' 14:05:09 on 3 July 2024 gives "_3_7_2024 2_5_9". SaveAs uses Excel's default
                 ' extension for the template format.
-                wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label29.Text & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+                wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label29.Text & "_" & Format(DateTime.Now, "d_M_yyyy H_m_s"))
                 releaseObject(x1)
                 releaseObject(wb)
                 releaseObject(ws)

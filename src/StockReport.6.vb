@@ -299,9 +299,8 @@ Partial Public Class StockReport
         ' Save
         Try
             ' The name is Label7's text plus a timestamp, with underscores instead of slashes and
-            ' colons, which file names cannot contain. "h" is the 12-hour hour with no AM/PM
-            ' marker.
-            cWb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label7.Text & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+            ' colons, which file names cannot contain. "H" is the 24-hour hour.
+            cWb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label7.Text & "_" & Format(DateTime.Now, "d_M_yyyy H_m_s"))
             releaseObject(cApp)
             releaseObject(cWb)
             releaseObject(cWs)

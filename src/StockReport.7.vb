@@ -185,10 +185,10 @@ Partial Public Class StockReport
         xlApp.Application.Visible = True
 
         Try
-            ' The name uses the label text plus an unpadded 12-hour timestamp, and SaveAs keeps
+            ' The name uses the label text plus an unpadded 24-hour timestamp, and SaveAs keeps
             ' Excel's default format for the extension. Excel is already visible, so the report
             ' stays open for the user after the save.
-            xlWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label14.Text & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+            xlWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label14.Text & "_" & Format(DateTime.Now, "d_M_yyyy H_m_s"))
             ' The COM objects are released so that no hidden Excel reference is held by this
             ' process once the user closes the window.
             releaseObject(xlApp)
@@ -358,7 +358,7 @@ Partial Public Class StockReport
         'making excel visible to user
         xlApp.Application.Visible = True
 
-        xlWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label24.Text & "_" & Format(DateTime.Now, "d_M_yyyy h_m_s"))
+        xlWB.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label24.Text & "_" & Format(DateTime.Now, "d_M_yyyy H_m_s"))
         releaseObject(xlApp)
         releaseObject(xlWB)
         releaseObject(xlWS)

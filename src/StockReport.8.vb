@@ -192,7 +192,7 @@ Partial Public Class StockReport
         Try
             ' The timestamp uses underscores because "/" and ":" are not allowed in Windows file
             ' names.
-            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label19.Text & "_" & Format(Date.Now, "d_M_yyyy h_m_s"))
+            xlWorkBook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label19.Text & "_" & Format(Date.Now, "d_M_yyyy H_m_s"))
             releaseObject(xlApp)
             releaseObject(xlWorkBook)
             releaseObject(xlWorkSheet)

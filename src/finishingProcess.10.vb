@@ -190,7 +190,7 @@ Partial Public Class finishingProcess
             Try
                 ' The releases run only when SaveAs succeeds. A failure here is caught with no
                 ' message.
-                objworkbook1.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " + "finishing_Report_Recieve_" + Format(Date.Now, "d_M_yyyy h_m"))
+                objworkbook1.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ " + "finishing_Report_Recieve_" + Format(Date.Now, "d_M_yyyy H_m"))
 
                 'releaseobject will release the workbook and excel object 
                 releaseObject(excel)

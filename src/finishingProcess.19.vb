@@ -364,7 +364,7 @@ Partial Public Class finishingProcess
             Try
                 ' The timestamp uses underscores, because "/" and ":" are not allowed in file
                 ' names.
-                objExcelBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\fin_details_" & Format(Date.Now, "d_M_yyyy h_m_s"), , , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
+                objExcelBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\fin_details_" & Format(Date.Now, "d_M_yyyy H_m_s"), , , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
                 releaseObject(objExcelApplication)
                 releaseObject(objExcelBook)
                 releaseObject(objExcelSheet)

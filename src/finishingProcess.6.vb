@@ -349,7 +349,7 @@ Partial Public Class finishingProcess
             Try
                 ' The file name carries the current day, month, year, hour and minute. A failed
                 ' save is ignored, and the COM objects below are then not released.
-                wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ finishing_Report_" & Format(DateTime.Now, "d_M_yyyy h_m"))
+                wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\ finishing_Report_" & Format(DateTime.Now, "d_M_yyyy H_m"))
                 releaseObject(xlWBAtt)
                 releaseObject(wb)
                 releaseObject(ws)

@@ -104,7 +104,7 @@ Public Class finishing_print
             ws.Cells(row + 1, 8) = Format(area, "0.00")
             ws.Cells(row + 1, 10) = Format(amount, "0.00")
             xl.Visible = True
-            wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\finishing_challan_" & challan & "_" & Format(Now, "d_M_yyyy h_m_s"))
+            wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\finishing_challan_" & challan & "_" & Format(Now, "d_M_yyyy H_m_s"))
             Return True
         Catch ex As Exception
             MsgBox("Error in Retriving data/Please Select Record in Text Field", MsgBoxStyle.Information, "Error")

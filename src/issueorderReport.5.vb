@@ -134,7 +134,7 @@ Partial Public Class issueorderReport
                 ' Underscores replace the separators because slashes and colons are not allowed in
                 ' Windows file names (also the "/" of the title). A failed save is swallowed here,
                 ' with no message and no releases.
-                workbook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label1.Text.Replace("/", "_") & "_" & Format(Date.Now, "d_M_yyyy h_m"))
+                workbook.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label1.Text.Replace("/", "_") & "_" & Format(Date.Now, "d_M_yyyy H_m"))
 
                 releaseObject(excel)
                 releaseObject(workbook)

@@ -74,7 +74,7 @@ Public Class printOrderSheet
         End While
         dr.Close()
         oXl.Application.Visible = True
-        oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\OrderSheet_" & cmbosno.Text & "_" & Format(Date.Now, "d_M_yyyy_h_m_s"), _
+        oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\OrderSheet_" & cmbosno.Text & "_" & Format(Date.Now, "d_M_yyyy_H_m_s"), _
             AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
     End Sub
 

@@ -362,7 +362,7 @@ Partial Public Class prntrec
 
                 ' The file name carries the current time down to the second, so each export gets
                 ' its own file and none overwrites another.
-                xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\allorderreportbybuyercode__" + Format(DateTime.Now, "d_M_yyyy_h_m_s"), , , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
+                xlWorkBook.SaveAs(Application.StartupPath + "\Common Files\XL_report\allorderreportbybuyercode__" + Format(DateTime.Now, "d_M_yyyy_H_m_s"), , , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
 
                 ' The COM references are released only after a successful save. If the save fails,
                 ' its exception is caught and ignored here.

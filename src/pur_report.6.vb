@@ -451,7 +451,7 @@ Partial Public Class pur_report
 
         ' The file name carries the time only to the minute, so two exports within the same minute
         ' get the same name. The workbook is left open and visible for the user.
-        xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\" & " stock_chart_qnty_" & Format(Date.Now, "d_M_yyyy h_m"), , , , , , XlSaveAsAccessMode.xlNoChange)
+        xlWorkBook.SaveAs(System.Windows.Forms.Application.StartupPath & "\Common Files\XL_Report\" & " stock_chart_qnty_" & Format(Date.Now, "d_M_yyyy H_m"), , , , , , XlSaveAsAccessMode.xlNoChange)
 
         releaseObject(xlApp)
         releaseObject(xlWorkBook)

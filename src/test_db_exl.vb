@@ -45,7 +45,7 @@ Public Class test_db_exl
             row = row + 1
         End While
         dr.Close()
-        oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & ComboBox1.Text & "_" & Format(Date.Now, "d_M_yyyy_h_m_s"), _
+        oWB.SaveAs(Application.StartupPath & "\Common Files\XL_report\" & ComboBox1.Text & "_" & Format(Date.Now, "d_M_yyyy_H_m_s"), _
             AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
         MsgBox(row - 2 & " rows transferred", MsgBoxStyle.Information, "Data Transfer")
     End Sub
