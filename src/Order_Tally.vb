@@ -129,6 +129,7 @@ Partial Public Class Order_Tally
         sql = "select distinct(id),slipno from issueorder order by ID,SLIPNO"
         cmd = New MySqlCommand(sql, con)
         Dim dr As MySqlDataReader = cmd.ExecuteReader
+        Try
         While dr.Read
             lv.Items.Add(dr.GetString(0))
             ' i counts only the rows added by this call and starts at 0, so lv must be empty
@@ -136,7 +137,9 @@ Partial Public Class Order_Tally
             lv.Items(i).SubItems.Add(dr.GetString(1))
             i = i + 1
         End While
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
     End Function
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -144,7 +147,7 @@ Partial Public Class Order_Tally
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        loaddata()
+        Me.Invoke(New MethodInvoker(AddressOf loaddata))
     End Sub
     Private Sub lv_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lv.KeyDown
         If e.KeyCode = Keys.Enter Then
