@@ -15,6 +15,7 @@ Partial Public Class PakingList
         Dim oXL As New Excel.Application 'ApplicationClass
         Dim oWB As Excel.Workbook
         Dim oSheet As Excel.Worksheet
+        Try
 
         ' The template is only opened, and the result is saved under a new name, so the template
         ' file itself is not written.
@@ -201,7 +202,7 @@ Partial Public Class PakingList
             pack_date = ""
 
             ' The result of Read is not checked. With no header row the Try writes the default
-            ' price heading, and the read of column 5 just after it throws outside any handler.
+            ' price heading, and column 5 is then left unread.
             drExcel.Read()
             Try
                 oSheet.Cells(23, 8) = drExcel.GetString(6)
@@ -212,16 +213,19 @@ Partial Public Class PakingList
                 oSheet.Cells(23, 9) = " EURO"
             End Try
 
-            Dim con_typ As String
-            con_typ = drExcel.GetString(5)
+            Dim con_typ As String = ""
+            If drExcel.HasRows Then con_typ = drExcel.GetString(5)
             drExcel.Close()
 
             strExcel = "select * from packinginfo where packingListNo=@packingListNo"
             cmdExcel = New MySqlCommand(strExcel, con)
             cmdExcel.Parameters.AddWithValue("@packingListNo", size)
             drExcel = cmdExcel.ExecuteReader
+            oSheet.Cells(3, 6) = shp & "  Dt: " & pack_date
+            oSheet.Cells(5, 6) = col
 
-            drExcel.Read()
+            ' With no info row either, the buyer and shipping cells are left as in the template.
+            If drExcel.Read() Then
             Dim name1 As String
             Dim byadd As String
             Dim othrimpinfo As String
@@ -242,8 +246,6 @@ Partial Public Class PakingList
                 oSheet.Cells(3 + i, 2) = oTextBox.Lines(i).ToString
             Next
 
-            oSheet.Cells(3, 6) = shp & "  Dt: " & pack_date
-            oSheet.Cells(5, 6) = col
             oTextBox.Text = drExcel.GetString(3)
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
                 oSheet.Cells(7 + i, 6) = oTextBox.Lines(i).ToString
@@ -274,6 +276,7 @@ Partial Public Class PakingList
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
                 oSheet.Cells(19 + i, 5) = oTextBox.Lines(i).ToString
             Next
+            End If
             drExcel.Close()
             Dim pkdno As String
             Dim rate_ As String
@@ -407,7 +410,7 @@ Partial Public Class PakingList
                         ' Rates are looked up without colour or shape, so some rates belong to
                         ' other combinations. The piece query below then finds no rows, area_yd
                         ' stays 0, and the guard further down skips the row.
-                        strExcel = "select rate from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design and size=@size"
+                        strExcel = "select distinct(rate) from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design and size=@size"
                         cmdExcel1 = New MySqlCommand(strExcel, con3)
                         cmdExcel1.Parameters.AddWithValue("@packingListNo", size)
                         cmdExcel1.Parameters.AddWithValue("@quality", artqualitywdes(i))
@@ -439,11 +442,13 @@ Partial Public Class PakingList
                                     un_yd = drExcel3.GetString(13)
                                     cat1 = drExcel3.GetString(8)
                                     con_typ = drExcel3.GetString(6)
-                                    ' Any unit code other than M, including Y, is measured in feet
-                                    ' here, unlike the packing list sheet, which also handles
-                                    ' yards.
+                                    ' Any unit code other than M or Y is measured in feet
+                                    ' here, unlike the packing list sheet, which only handles
+                                    ' M, F and Y.
                                     If con_typ = "M" Then
                                         con_typ = "Meter"
+                                    ElseIf con_typ = "Y" Then
+                                        con_typ = "Yard"
                                     Else
                                         con_typ = "Feet"
                                     End If
@@ -455,7 +460,7 @@ Partial Public Class PakingList
                                 drExcel3.Close()
                                 con1.Close()
                             Catch ex As Exception
-                                drExcel3.Close()
+                                If drExcel3 IsNot Nothing Then drExcel3.Close()
                                 con1.Close()
                             End Try
                             artpcs.Add(area_yd)
@@ -562,6 +567,7 @@ Partial Public Class PakingList
             hght_chk = hght_chk + 1
             oSheet.Cells(hght_chk, 2) = "Gross Wt."
             oSheet.Cells(hght_chk, 4) = "Kgs"
+            hght_chk = hght_chk + 1
             oSheet.Cells(hght_chk, 2) = "Net Wt."
             oSheet.Cells(hght_chk, 4) = "Kgs"
             hght_chk = hght_chk + 1
@@ -578,6 +584,17 @@ Partial Public Class PakingList
             oSheet.Cells(hght_chk, 2) = "goods described and that all particulares are true and correct."
             oSheet.Cells(hght_chk, 7) = "Auth.Sig. / Director "
         End If
+        Catch ex As Exception
+            ' A hidden Excel has not been handed to the user yet, so it is closed here.
+            If Not oXL.Visible Then
+                If oWB IsNot Nothing Then oWB.Close(False)
+                oXL.Quit()
+            End If
+            If oSheet IsNot Nothing Then releaseObject(oSheet)
+            If oWB IsNot Nothing Then releaseObject(oWB)
+            releaseObject(oXL)
+            Throw
+        End Try
         Try
             ' The name carries the 24-hour time to the second, plus the day and year but not the
             ' month. Any SaveAs exception is ignored, and the workbook stays open in the visible
