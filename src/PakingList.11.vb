@@ -191,9 +191,8 @@ Partial Public Class PakingList
         Dim m As String = ""
         Dim ca As String
         Dim dr As MySqlDataReader
-        ' With no ORDER BY, the loop keeps whichever value the server returns last. That value is
-        ' not necessarily the largest.
-        sql = "select distinct(carpetno) from carpetno"
+        ' The values are returned in numeric order, so the loop keeps the largest number last.
+        sql = "select distinct(carpetno) from carpetno order by carpetno+0, carpetno"
         cmd = New MySqlCommand(sql, con)
         dr = cmd.ExecuteReader
         j = 0
@@ -248,6 +247,8 @@ Partial Public Class PakingList
                 cmd = New MySqlCommand(sql, con)
                 dr = cmd.ExecuteReader
                 While dr.Read() = True
+                    ' A challan that is not a number, or is null, is not counted.
+                    If Not IsNumeric(dr.GetValue(0)) Then Continue While
                     cno = dr.GetValue(0)
                     If cno < maxi Then
                     Else
@@ -259,7 +260,8 @@ Partial Public Class PakingList
 
             Catch ex As Exception
                 dr.Close()
-                txtchallan.Text = maxi
+                txtchallan.Text = ""
+                Throw
             End Try
         Catch ex As Exception
             MsgBox("Error in challan number", MsgBoxStyle.Critical, "Error")
@@ -431,6 +433,7 @@ Partial Public Class PakingList
         If Not (Onlysiz.Checked) Then
             If e.KeyCode = Keys.Enter Then
                 Dim n As String
+                Dim flag As Boolean = False
                 n = False
                 Labeltno.Text = ""
                 n = False
@@ -481,7 +484,6 @@ Partial Public Class PakingList
                 ' A carpet that is not in stock is looked up in packingdetail so the clerk sees
                 ' which bale and packing list hold it. Only the first row found is reported.
                 If n = False Then
-                    Dim flag As Boolean = False
                     Dim sql As String = "select distinct(PackingListNo),BaleNo from packingdetail where CarpetNo=@carpetno"
                     Dim cmd As MySqlCommand
                     cmd = New MySqlCommand(sql, con)
@@ -496,15 +498,18 @@ Partial Public Class PakingList
                             Panel15.Visible = False
                             Exit While
                         End While
-                        dr.Close()
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error!")
+                    Finally
+                        dr.Close()
                     End Try
                 End If
-                ' n is still False after the already-packed message, so "Not Exists" is also shown
-                ' for a packed carpet.
+                ' "Not Exists" is shown only for a carpet that is neither in stock nor already
+                ' packed.
                 If n = False Then
-                    MsgBox("This Carpet No. Not Exists.", MsgBoxStyle.Critical, "Not Exists")
+                    If flag = False Then
+                        MsgBox("This Carpet No. Not Exists.", MsgBoxStyle.Critical, "Not Exists")
+                    End If
                 Else
                     Panel15.Visible = False
                     Button8.Enabled = True
