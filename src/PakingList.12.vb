@@ -199,7 +199,7 @@ Partial Public Class PakingList
             End If
         Catch ex As Exception
         Finally
-            r.Close()
+            If r IsNot Nothing Then r.Close()
         End Try
         loadCarpetNoFromList()
     End Sub
