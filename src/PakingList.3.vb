@@ -433,7 +433,7 @@ Partial Public Class PakingList
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Save Error!")
         Finally
             reader.Close()
         End Try
@@ -458,7 +458,7 @@ Partial Public Class PakingList
         txtPreCarriageBy.Text = ""
         txtTermOfPayment.Text = ""
         txtvesselfilghtno.Text = ""
-        txtCountryOfFinal.Text = ""
+        txtfinaldestination.Text = ""
 
     End Function
 
