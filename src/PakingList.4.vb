@@ -18,7 +18,11 @@ Partial Public Class PakingList
             End If
             stocks.Focus()
             ' The text is converted to a number for this comparison, so a non-numeric quantity
-            ' throws here instead of showing a message.
+            ' is rejected first with a message.
+            If Not IsNumeric(TextBox1.Text) Then
+                MsgBox("Qnty entered is not a number.")
+                Exit Sub
+            End If
             If (TextBox1.Text > stocks.Items.Count) Then
                 MsgBox("Qnty entered is greater than the availablity.")
                 Exit Sub
@@ -81,7 +85,12 @@ Partial Public Class PakingList
             Dim count_pcperrow As Integer
             temp3 = 0
             If TextBox2.Text = "" Then
-                count_pcperrow = InputBox("Enter Pcs per Roll Value", "Step", 1)
+                Dim pcsInput As String = InputBox("Enter Pcs per Roll Value", "Step", 1)
+                If Not IsNumeric(pcsInput) Then
+                    MsgBox("Pcs per Roll Value must be a number.")
+                    Exit Sub
+                End If
+                count_pcperrow = pcsInput
             Else
                 count_pcperrow = TextBox2.Text
 
@@ -97,7 +106,7 @@ Partial Public Class PakingList
                 temp3 = temp3 + 1
                 If temp3 = count_pcperrow Then
                     temp3 = 0
-                    maxserialno = txtBaleNo.Text
+                    maxserialno = txtBaleNo.Text + 1
                     txtBaleNo.Text = maxserialno
                 End If
             Next
@@ -332,7 +341,7 @@ Partial Public Class PakingList
             Loop
             read.Close()
         Catch ex As Exception
-            read.Close()
+            If read IsNot Nothing Then read.Close()
         End Try
         TabControl1.SelectTab(TabControl1.SelectedIndex - 1)
     End Function
@@ -364,7 +373,7 @@ Partial Public Class PakingList
             query = "insert into packinggeneral values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9)"
             Dim command As New MySqlCommand(query, con)
             ' Positional insert, so this order must match the packinggeneral columns. Errors are
-            ' swallowed.
+            ' passed on to the caller.
             Dim values() As String = {txtpakno.Text, txtInvoiceNo.Text, txtOrderNo.Text, dtpPackingDate.Text, dtpOrderDate.Text, pak_len_type, cmbFOB.Text, cmbEURO.Text, _
                     company, currat.Text}
             For p As Integer = 0 To values.Length - 1
@@ -372,6 +381,7 @@ Partial Public Class PakingList
             Next
             command.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Function tableSelection() As Boolean
@@ -384,8 +394,8 @@ Partial Public Class PakingList
     End Function
     Function savePackingDetailData() As Boolean
 
-        ' Each insert and each stock update has its own handler. A failing row is skipped
-        ' silently, and the stock update still runs even if that row's insert failed.
+        ' Each insert and each stock update has its own handler. A failing insert is reported
+        ' and that row's stock update is skipped.
         For i = 0 To PackingList.Items.Count - 1
             '' packing detail
             Try
@@ -404,6 +414,8 @@ Partial Public Class PakingList
                 Next
                 command.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Error While Saving Packing Detail of Carpet No " & PackingList.Items(i).SubItems(5).Text & ": " & ex.Message, MsgBoxStyle.Exclamation, "Error!")
+                Continue For
             End Try
             '' remove stock
             Try
@@ -438,6 +450,7 @@ Partial Public Class PakingList
             Next
             command.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Function removeGeneralPackingData() As Boolean
@@ -457,13 +470,13 @@ Partial Public Class PakingList
             End If
             ' i is still 0 here, so the labels show the first stock row and not the entered
             ' carpet.
-            If Onlysiz.Checked = True Then
+            If Onlysiz.Checked = True AndAlso stocks.Items.Count > 0 Then
                 Panellable.Visible = True
                 lblqlty.Text = stocks.Items(i).SubItems(1).Text
                 lbldsg.Text = stocks.Items(i).SubItems(2).Text
                 lblcolor.Text = stocks.Items(i).SubItems(3).Text
                 lblsize.Text = stocks.Items(i).SubItems(4).Text
-                labLengthType.Text = stocks.Items(i).SubItems(5).Text
+                labLengthType.Text = stocks.Items(i).SubItems(7).Text
 
             Else
                 Panellable.Visible = False
