@@ -44,8 +44,8 @@ Partial Public Class PakingList
         Dim myData As MySqlDataReader
         myData = cmd.ExecuteReader
         Try
+            stocks.Items.Clear()
             If myData.HasRows = True Then
-                stocks.Items.Clear()
                 Dim i As Integer = 0
                 While myData.Read
                     ' Reader indexes follow the column order of the select, with 0 as baleno.
@@ -73,10 +73,13 @@ Partial Public Class PakingList
                 MsgBox("Stock is NOT Available", MsgBoxStyle.Exclamation, "Data Not Found!")
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+            stocks.Items.Clear()
+            txtcarpetno.Items.Clear()
         Finally
             myData.Close()
         End Try
-        ' Runs even when nothing was found.
+        ' Runs even when nothing was found or the read failed.
         Call loadCarpetNoFromList()
     End Function
 End Class
