@@ -62,8 +62,16 @@ Partial Public Class PakingList
                 re.Close()
                 con1.Close()
             Catch ex As Exception
-                re.Close()
+                If re IsNot Nothing Then re.Close()
                 con1.Close()
+                reader.Close()
+                wrkbk.Close(False)
+                repot.Quit()
+                releaseObject(wrt2)
+                releaseObject(wrkbk)
+                releaseObject(repot)
+                MsgBox(ex.Message)
+                Exit Function
             End Try
             wrt2.Cells(sn, 1) = i
             wrt2.Cells(sn, 2) = reader.GetString(0)
