@@ -207,6 +207,7 @@ Partial Public Class Payment_Report
                 cmd.Parameters.AddWithValue("@len1", aglen(idx))
                 cmd.Parameters.AddWithValue("@rdat", rdats(idx))
                 rd = cmd.ExecuteReader
+                Try
 
                 While rd.Read
                     flag = True
@@ -313,9 +314,9 @@ Partial Public Class Payment_Report
                                 ElseIf area1 = "Sq.Yrd" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
                                     area1 = "Sq.Yrd"
-                                ElseIf area1 = "Pcs" Then
+                                ElseIf area1 = "Piece" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
-                                    area1 = "Pcs"
+                                    area1 = "Piece"
                                 Else
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
                                     area1 = "Sq.Yrd"
@@ -329,8 +330,8 @@ Partial Public Class Payment_Report
                         End If
 
                     Catch ex As Exception
-                        listDue.Items(pc).SubItems.Add(aglen(idx))
-                        listDue.Items(pc).SubItems.Add(ald)
+                        If listDue.Items(pc).SubItems.Count < 5 Then listDue.Items(pc).SubItems.Add(aglen(idx))
+                        If listDue.Items(pc).SubItems.Count < 6 Then listDue.Items(pc).SubItems.Add(ald)
                         listDue.Items(pc).SubItems.Add(0)
                     End Try
 
@@ -413,7 +414,9 @@ Partial Public Class Payment_Report
                     pc = pc + 1
                     tp = tp + 1
                 End If
+                Finally
                 rd.Close()
+                End Try
             Next
             ' Finishers with no rows in range get no total row and no list entry, so the ageq
             ' lists stay aligned with ageq3.
@@ -490,11 +493,12 @@ Partial Public Class Payment_Report
                 While rdStreet.Read
                     listDue.Items(pc).SubItems.Add(rdStreet.GetString(0))
                 End While
+                If listDue.Items(pc).SubItems.Count < 3 Then listDue.Items(pc).SubItems.Add("--")
                 rdStreet.Close()
                 con1.Close()
             Catch ex2 As Exception
                 listDue.Items(pc).SubItems.Add("--")
-                rdStreet.Close()
+                If rdStreet IsNot Nothing Then rdStreet.Close()
                 con1.Close()
             End Try
 
