@@ -190,6 +190,7 @@ Partial Public Class Payment_Report
                 cmd4.Parameters.AddWithValue("@len1", tdatlen(dd))
                 cmd4.Parameters.AddWithValue("@rdat", dateF(dd))
                 dr4 = cmd4.ExecuteReader
+                Try
                 ' counr3 counts the rows for this contractor, challan, length and date. It is the
                 ' piece count shown and is multiplied into every amount.
                 Do While dr4.Read
@@ -211,16 +212,18 @@ Partial Public Class Payment_Report
                         cmd5 = New MySqlCommand(query5, con1)
                         cmd5.Parameters.AddWithValue("@fid", uniid(ab))
                         dr5 = cmd5.ExecuteReader
-                        Do While dr5.Read
+                        If dr5.Read Then
                             ' The totals below read sub-items by fixed position (5, 8, 9, 10, 11),
                             ' which holds only when exactly one street column is added here.
                             listDue.Items(aa).SubItems.Add(dr5.GetString(0))
-                        Loop
+                        Else
+                            listDue.Items(aa).SubItems.Add("--")
+                        End If
                         dr5.Close()
                         con1.Close()
                     Catch ex As Exception
                         listDue.Items(aa).SubItems.Add("--")
-                        dr5.Close()
+                        If dr5 IsNot Nothing Then dr5.Close()
                         con1.Close()
                     End Try
                     listDue.Items(aa).SubItems.Add(dr4.GetString(7))
@@ -309,9 +312,9 @@ Partial Public Class Payment_Report
                                 ElseIf msg = "Sq.Yrd" Then
                                     CAREA = Format(CAREA, "0.00")
                                     msg = "Sq.Yrd"
-                                ElseIf msg = "Pcs" Then
+                                ElseIf msg = "Piece" Then
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Pcs"
+                                    msg = "Piece"
                                 Else
                                     CAREA = Format(CAREA, "0.00")
                                     msg = "Sq.Yrd"
@@ -322,8 +325,8 @@ Partial Public Class Payment_Report
 
                         End If
                     Catch
-                        listDue.Items(aa).SubItems.Add(tdatlen(dd))
-                        listDue.Items(aa).SubItems.Add(counr3)
+                        If listDue.Items(aa).SubItems.Count < 5 Then listDue.Items(aa).SubItems.Add(tdatlen(dd))
+                        If listDue.Items(aa).SubItems.Count < 6 Then listDue.Items(aa).SubItems.Add(counr3)
                         listDue.Items(aa).SubItems.Add(0)
                     End Try
 
@@ -396,7 +399,9 @@ Partial Public Class Payment_Report
                     aa = aa + 1
                     cnt = cnt + 1
                 End If
+                Finally
                 dr4.Close()
+                End Try
             Next
 
             ' Only contractors with at least one row get a total row and a summary entry. The prim
@@ -472,7 +477,7 @@ Partial Public Class Payment_Report
                 con1.Close()
             Catch ex As Exception
                 listDue.Items(aa).SubItems.Add("--")
-                dr5.Close()
+                If dr5 IsNot Nothing Then dr5.Close()
                 con1.Close()
             End Try
 
