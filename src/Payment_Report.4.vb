@@ -236,6 +236,7 @@ Partial Public Class Payment_Report
                         con1.Close()
                     Catch ex As Exception
                         listDue.Items(cnt).SubItems.Add("--")
+                        ok = True
                         rd2.Close()
                         con1.Close()
                     End Try
