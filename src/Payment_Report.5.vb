@@ -23,6 +23,7 @@ Partial Public Class Payment_Report
         Dim p As Integer
         Dim mcode, mdat, ssid, dddd1 As List(Of String)
         Dim mdue2 As List(Of String)
+        Dim rsid As New List(Of String)
 
         Dim mrate As List(Of Decimal)
         Dim dr1 As MySqlDataReader
@@ -178,6 +179,7 @@ Partial Public Class Payment_Report
                     motaai.Add(mdat.Item(j))
                     desc.Add(mcode.Item(j))
                     dddd1.Add(mlength.Item(j))
+                    rsid.Add(mdue2(p))
                 End While
                 dr1.Close()
 
@@ -190,9 +192,10 @@ Partial Public Class Payment_Report
 
         For p = 0 To mdue2.Count - 1
 
-            ' dddd1 holds rows for all suppliers; the query filters by mdue2(p), so rows of other
-            ' suppliers find no match and are skipped.
+            ' dddd1 holds rows for all suppliers; rows gathered for a supplier other than mdue2(p)
+            ' are skipped.
             For j = 0 To dddd1.Count - 1
+                If rsid(j) <> mdue2(p) Then Continue For
                 check = False
                 numrec = 0
                 tpqty1 = 0.0
@@ -207,6 +210,7 @@ Partial Public Class Payment_Report
                 ' read.
                 cmd1.Parameters.AddWithValue("@rate", CStr(mrate.Item(j)))
                 dr1 = cmd1.ExecuteReader
+                Try
                 While dr1.Read
                     numrec = numrec + 1
                     check = True
@@ -225,6 +229,7 @@ Partial Public Class Payment_Report
                     listDue.Items(i).SubItems.Add(dr1.GetString(2))
                     listDue.Items(i).SubItems.Add(dr1.GetString(7) & "  " & dr1.GetString(6))
                     listDue.Items(i).SubItems.Add(numrec)
+                    cAREA = 0
                     Try
                         If dr1.GetString(10) = "M" Then
                             Call calculateArea(dr1.GetString(7), "Meter")
@@ -306,7 +311,8 @@ Partial Public Class Payment_Report
 
                     Catch ex As Exception
 
-                        listDue.Items(i).SubItems.Add("-")
+                        cAREA = 0
+                        listDue.Items(i).SubItems.Add(Format(cAREA, "0.00"))
 
                     End Try
 
@@ -342,7 +348,9 @@ Partial Public Class Payment_Report
                     i = i + 1
                     tmbill = tmbill + 1
                 End If
-                dr1.Close()
+                Finally
+                    dr1.Close()
+                End Try
             Next
 
             ' A supplier total is written only if it had at least one row; setting the
