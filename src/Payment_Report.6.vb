@@ -4,7 +4,14 @@ Partial Public Class Payment_Report
     Function printPayment() As Boolean
         Dim excelApp As Microsoft.Office.Interop.Excel.Application = New Microsoft.Office.Interop.Excel.ApplicationClass
 
-        Dim wbk As Microsoft.Office.Interop.Excel.Workbook = excelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\payment_bal_report.xls")
+        Dim wbk As Microsoft.Office.Interop.Excel.Workbook
+        Try
+            wbk = excelApp.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\payment_bal_report.xls")
+        Catch ex As Exception
+            excelApp.Quit()
+            releaseObject(excelApp)
+            Throw
+        End Try
         Dim wks As Microsoft.Office.Interop.Excel.Worksheet = wbk.Worksheets("sheet1")
         wks.Cells(1, 1) = TORVAVIK.components.CompanyNam
         wks.Cells(2, 1) = TORVAVIK.components.CompanyAddress1
@@ -110,6 +117,7 @@ Partial Public Class Payment_Report
     Function lod_fid()
         cmbId.Text = ""
         cmbId.Items.Clear()
+        cmbId.AutoCompleteCustomSource.Clear()
         Dim qur As String
         qur = "select distinct(finishingname) from finishingtype"
         Dim cd As MySql.Data.MySqlClient.MySqlDataReader
@@ -122,7 +130,7 @@ Partial Public Class Payment_Report
             End While
             cd.Close()
         Catch ex As Exception
-            cd.Close()
+            If cd IsNot Nothing Then cd.Close()
         End Try
     End Function
     Private Sub listDue_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles listDue.SelectedIndexChanged
