@@ -374,9 +374,12 @@ Partial Public Class Payment_summery
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
 
 
-        ' ind is the row index left over from the last selection, so a double-click acts on the
+        ' ind is taken from ListView1's current selection, so a double-click acts on the
         ' most recently selected row. LightGreen rows are payment rows and open the update panel;
         ' all other rows go to the bill or drill-down path below.
+        index = ListView1.SelectedIndices
+        For Each ind In index
+        Next
         If ListView1.Items.Item(ind).BackColor = Color.LightGreen Then
             Try
                 txtmemono.Text = ListView1.Items.Item(ind).SubItems(2).Text
@@ -563,15 +566,15 @@ Partial Public Class Payment_summery
 
 
     ''' <summary>
-    ''' NnN ends as the ddno of the final row the reader returns. The query has no ordering, so this
-    ''' is not necessarily the largest value.
+    ''' NnN ends as the ddno of the final row the reader returns. The query orders by numeric value,
+    ''' so this is the largest value.
     ''' </summary>
     Function MaxChallan() As Boolean
 
         Try
 
             Dim p As Integer = 0
-            Dim s As String = "select ddno from payments"
+            Dim s As String = "select ddno from payments order by ddno + 0"
             Dim cmd As New MySqlCommand(s, con)
             Dim reader As MySqlDataReader
 
@@ -622,6 +625,17 @@ Partial Public Class Payment_summery
         End If
 
 
+        Dim amt As String = txtAmt.Text
+        If cmbdrcr.Text <> "Dr" Then
+            Try
+                amt = -txtAmt.Text
+            Catch ex As Exception
+                MsgBox("Please Fill the Value in Amount Field", MsgBoxStyle.Information, "Selection Error")
+                txtAmt.Focus()
+                Return False
+            End Try
+        End If
+
         ' i must always equal listPayEntry.Items.Count because the new row is addressed as
         ' Items(i). The add here and the removal in btnremove keep them in step.
         listPayEntry.Items.Add(DateTimePicker2.Text)
@@ -631,9 +645,8 @@ Partial Public Class Payment_summery
         If cmbdrcr.Text = "Dr" Then
             listPayEntry.Items(i).SubItems.Add(txtAmt.Text)
         Else
-            ' Unary minus converts the text to a number, so "500" is queued as -500 for Cr. Text
-            ' that is not numeric throws at this point.
-            listPayEntry.Items(i).SubItems.Add(-txtAmt.Text)
+            ' Unary minus converted the text to a number above, so "500" is queued as -500 for Cr.
+            listPayEntry.Items(i).SubItems.Add(amt)
 
         End If
         listPayEntry.Items(i).SubItems.Add(txtBankName.Text)
@@ -655,8 +668,11 @@ Partial Public Class Payment_summery
 
     Private Sub btnremove_Click(sender As System.Object, e As System.EventArgs) Handles btnremove.Click
 
-        ' ind is shared with ListView1's selection handler, so the row removed is whichever list
-        ' was clicked most recently.
+        ' ind is taken from listPayEntry's current selection before the row is removed.
+        index = listPayEntry.SelectedIndices
+        If index.Count = 0 Then Exit Sub
+        For Each ind In index
+        Next
         listPayEntry.Items.RemoveAt(ind)
         i = i - 1
     End Sub
