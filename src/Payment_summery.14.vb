@@ -6,11 +6,12 @@ Partial Public Class Payment_summery
 
     ''' <summary>
     ''' Inserts every row of listPayEntry into payments, then clears the list and reloads the
-    ''' challan and purchase-amount views. Each row runs as its own command with no transaction. If
-    ''' a row fails, the rows before it stay saved, the exception is dropped and the list is not
-    ''' cleared.
+    ''' challan and purchase-amount views. The rows are inserted in one transaction. If a row fails,
+    ''' none is saved, the error message is shown and the list is not cleared, so saving again
+    ''' does not duplicate rows.
     ''' </summary>
     Public Function save() As Boolean
+        Dim tr As MySqlTransaction = Nothing
         Try
             Dim count As Integer = 0
 
@@ -19,13 +20,14 @@ Partial Public Class Payment_summery
                 Exit Function
             End If
 
+            tr = con.BeginTransaction()
 
             For count = 0 To listPayEntry.Items.Count - 1
                 ' The insert names no columns, so @c0 to @c8 must follow the payments column
                 ' order. The subitem indices map list columns onto that order; for example, table
                 ' column 2 takes subitem 5.
                 Dim Isrt As String = "insert into payments values(@c0,@c1,@c2,@c3,@c4,@c5,@c6,@c7,@c8)"
-                Dim ist As New MySqlCommand(Isrt, con)
+                Dim ist As New MySqlCommand(Isrt, con, tr)
                 ist.Parameters.AddWithValue("@c0", listPayEntry.Items.Item(count).Text)
                 ist.Parameters.AddWithValue("@c1", listPayEntry.Items.Item(count).SubItems(3).Text)
                 ist.Parameters.AddWithValue("@c2", listPayEntry.Items.Item(count).SubItems(5).Text)
@@ -37,6 +39,8 @@ Partial Public Class Payment_summery
                 ist.Parameters.AddWithValue("@c8", listPayEntry.Items.Item(count).SubItems(7).Text)
                 ist.ExecuteNonQuery()
             Next
+            tr.Commit()
+            tr = Nothing
 
             MsgBox("Data Save Successfully", MsgBoxStyle.Information, "Data Saved")
             ' The list is cleared only after the loop finishes, so the rows stay on screen when
@@ -48,7 +52,8 @@ Partial Public Class Payment_summery
             load_datapuramt()
 
         Catch ex As Exception
-
+            If tr IsNot Nothing Then tr.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
       
 
@@ -58,6 +63,7 @@ Partial Public Class Payment_summery
     ''' nor reloads amounts.
     ''' </summary>
     Public Function savenet() As Boolean
+        Dim tr As MySqlTransaction = Nothing
         Try
             Dim count As Integer = 0
 
@@ -66,11 +72,12 @@ Partial Public Class Payment_summery
                 Exit Function
             End If
 
+            tr = con.BeginTransaction()
 
             For count = 0 To listPayEntry.Items.Count - 1
                 ' This is a positional insert, so @c0 to @c4 must match the netbal column order.
                 Dim Isrt As String = "insert into netbal values(@c0,@c1,@c2,@c3,@c4)"
-                Dim ist As New MySqlCommand(Isrt, con)
+                Dim ist As New MySqlCommand(Isrt, con, tr)
                 ist.Parameters.AddWithValue("@c0", listPayEntry.Items.Item(count).SubItems(2).Text)
                 ist.Parameters.AddWithValue("@c1", listPayEntry.Items.Item(count).Text)
                 ist.Parameters.AddWithValue("@c2", listPayEntry.Items.Item(count).SubItems(4).Text)
@@ -78,13 +85,16 @@ Partial Public Class Payment_summery
                 ist.Parameters.AddWithValue("@c4", listPayEntry.Items.Item(count).SubItems(6).Text)
                 ist.ExecuteNonQuery()
             Next
+            tr.Commit()
+            tr = Nothing
 
             MsgBox("Data Save Successfully", MsgBoxStyle.Information, "Data Saved")
             listPayEntry.Items.Clear()
            
 
         Catch ex As Exception
-
+            If tr IsNot Nothing Then tr.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
 
 
@@ -96,11 +106,11 @@ Partial Public Class Payment_summery
 
 
             Call save()
-            i = 0
+            i = listPayEntry.Items.Count
         Else
 
             Call savenet()
-            i = 0
+            i = listPayEntry.Items.Count
         End If
 
     End Sub
@@ -233,9 +243,10 @@ Partial Public Class Payment_summery
         ElseIf RadioButton3.Checked = True Then
 
             str = "update payments set amount =@amount, dat=@newdat, remarks =@remarks, slipno =@slipno where ddno =@ddno and id =@id and dat=@dat and processof='Purchase Carpet'"
+        ElseIf rdofinishing.Checked = True Then
+            str = "update payments set amount =@amount, dat=@newdat, remarks =@remarks, slipno =@slipno where ddno =@ddno and id =@id and dat=@dat and processof='Finishing'"
         Else
-            ' Any mode other than material or carpet, including finishing, is treated as Weaving
-            ' here.
+            ' The remaining mode, Weaver, is Weaving here.
             str = "update payments set amount =@amount, dat=@newdat, remarks =@remarks, slipno =@slipno where ddno =@ddno and id =@id and dat=@dat and processof='Weaving'"
 
         End If
@@ -249,14 +260,14 @@ Partial Public Class Payment_summery
         cmd.Parameters.AddWithValue("@dat", txtdat.Text)
 
         Try
-            ' On failure the panel stays open and no message is shown.
+            ' On failure the panel stays open and the error message is shown.
             cmd.ExecuteNonQuery()
             PanelUpdat.Visible = False
             MsgBox(" Successfully Updated", MsgBoxStyle.Information, "Success !")
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
 
     End Function
@@ -266,7 +277,11 @@ Partial Public Class Payment_summery
     End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        showpayment()
+        Try
+            showpayment()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+        End Try
     End Sub
     ''' <summary>
     ''' Loads a payment into the update panel by memo number, party and date. If several rows match,
@@ -278,6 +293,8 @@ Partial Public Class Payment_summery
         If rdoweavr.Checked = True Then
 
             str = "select dat,amount,remarks,slipno from payments where ddno=@ddno and processof='Weaving'and id= @id and dat= @dat"
+        ElseIf rdofinishing.Checked = True Then
+            str = "select dat,amount,remarks,slipno from payments where ddno=@ddno and processof='Finishing'and id= @id and dat= @dat"
         ElseIf RadioButton2.Checked = True Then
 
             str = "select dat,amount,remarks,slipno from payments where ddno=@ddno and processof='Purchase Material'and id= @id and dat= @dat"
@@ -311,8 +328,10 @@ Partial Public Class Payment_summery
             rd.Close()
         Catch ex As Exception
             rd.Close()
-            ' A failed read also closes the shared connection.
+            ' A failed read also closes and reopens the shared connection.
             con.Close()
+            con.Open()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
 
         End Try
     End Function
@@ -328,6 +347,8 @@ Partial Public Class Payment_summery
             str = "delete from payments where ddno=@ddno and processof='Purchase Material'and id= @id and dat=@dat"
         ElseIf RadioButton3.Checked = True Then
             str = "delete from payments where ddno=@ddno and processof='Purchase Carpet'and id= @id and dat=@dat"
+        ElseIf rdofinishing.Checked = True Then
+            str = "delete from payments where ddno=@ddno and processof='Finishing'and id= @id and dat=@dat"
         Else
             str = "delete from payments where ddno=@ddno and processof='Weaving'and id= @id and dat=@dat"
 
@@ -353,7 +374,7 @@ Partial Public Class Payment_summery
                 load_datapur()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 
@@ -366,7 +387,11 @@ Partial Public Class Payment_summery
     End Sub
 
     Private Sub cmbIfintyp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbIfintyp.SelectedIndexChanged
-        Call lodfinId()
+        Try
+            Call lodfinId()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+        End Try
     End Sub
     ''' <summary>
     ''' Looks up the table suffix for the chosen finishing type and stores "finishing" plus that
