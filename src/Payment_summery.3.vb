@@ -82,11 +82,16 @@ Partial Public Class Payment_summery
                     Catch ex As Exception
                         rd1.Close()
                         con1.Close()
+                        Throw
                     End Try
                 End While
                 rd.Close()
             Catch ex As Exception
                 rd.Close()
+                con1.Close()
+                Me.Cursor = Cursors.Default
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                Exit Sub
             End Try
         Else
             Dim m As String = "select distinct(id) from recieved order by id "
@@ -288,7 +293,10 @@ Partial Public Class Payment_summery
                             ' A row with no percentage of its own in column 15 takes the
                             ' percentage typed in txtsec.
                             If NRC = 0 Then
-                                NRC = txtsec.Text
+                                Dim nrcval As Decimal
+                                If Decimal.TryParse(txtsec.Text, nrcval) Then
+                                    NRC = nrcval
+                                End If
                             End If
                             jrate = 0
                             recsecdamt = 0
@@ -385,7 +393,20 @@ Partial Public Class Payment_summery
                 ' Any failure while reading a worker's records skips the rest of that worker,
                 ' including its row. The loop then moves on to the next id.
                 con1.Close()
+                con3.Close()
                 rdd.Close()
+                TDSPER = 0
+                receivedamt = 0.0
+                receivedrate = 0.0
+                advamt = 0.0
+                Closedbal = 0.0
+                openbal = 0.0
+                TWAMT = 0.0
+                finalbal = 0.0
+                TIDS = 0.0
+                rectotal = 0.0
+                TTDS = 0.0
+                jrate = 0.0
             End Try
         Next
         Dim area As Decimal = 0.0
