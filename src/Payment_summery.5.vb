@@ -243,10 +243,11 @@ Partial Public Class Payment_summery
                     If CheckGreaterMonth(Datfrom.Text, rscd.GetValue(12)) And CheckGreaterMonth(rscd.GetValue(12), Datto.Text) Then
                         lslpno = 0
                         menuexists = False
+                        cAREA = 0
                         Try
                             ' The unit letter in column 13 picks the unit name. Any other letter
-                            ' skips calculateArea, and any exception there is swallowed, leaving
-                            ' cAREA as it was.
+                            ' skips calculateArea, and any exception there is swallowed. cAREA is
+                            ' cleared first, so such a row is computed with an area of 0.
                             If String.Equals(rscd.GetString(13), "M") Then
                                 calculateArea(rscd.GetString(11), "Meter")
                             ElseIf String.Equals(rscd.GetString(13), "F") Then
@@ -307,6 +308,10 @@ Partial Public Class Payment_summery
                         End Try
 
                         rsisuquntity.Close()
+                        If menuexists = False Then
+                            con1.Close()
+                            Continue While
+                        End If
                         cmd1.CommandText = "select * from isumasterrate where osno= @osno and qlty= @qlty and design= @design and  slipno= @slipno and id= @id"
                         cmd1 = New MySqlCommand(cmd1.CommandText, con1)
                         cmd1.Parameters.AddWithValue("@osno", rscd.GetString(1))
@@ -428,9 +433,9 @@ Partial Public Class Payment_summery
 
             End Try
             ' Payment rows for a date appear only when the last received row processed for that
-            ' date found an issue-detail match. A date taken only from the payments table gets no
-            ' received rows, so its payments are not listed.
-            If menuexists = True Then
+            ' date found no issue-detail match, or the date came only from the payments table.
+            ' Otherwise the date's payments were already taken off through removediss.
+            If menuexists = False Then
                 con2.Open()
 
                 If String.Equals(cmbbilno.Text, "") Then
