@@ -199,6 +199,7 @@ Partial Public Class Payment_summery
             Dim ordqty As Integer = 0
             Dim aduadj As Decimal = 0
             Dim returnpcs As Integer = 0
+            Dim paydone As Boolean = False
 
             'Change bill no in finrec table
             If cmbbilno.Text = "" Then
@@ -214,13 +215,13 @@ Partial Public Class Payment_summery
             dr = cmd.ExecuteReader
             Try
                 While dr.Read
-                    If CheckGreaterMonth(Datfrom.Text, dr.GetValue(0)) = True And CheckGreaterMonth(dr.GetValue(0), Datto.Text) = True Then
+                    If CheckGreaterMonth(If(CheckBox1.Checked, TextBox1.Text, Datfrom.Text), dr.GetValue(0)) = True And CheckGreaterMonth(dr.GetValue(0), Datto.Text) = True Then
                         ordqty = 0
                         billflag = False
 
                         Try
-                            ' Column 14 holds the measuring unit. Any other value, or a failing
-                            ' read, skips calculateArea without notice.
+                            ' Column 14 holds the measuring unit. Any other value skips
+                            ' calculateArea without notice; a failing read makes the area 0.
                             If dr.GetString(14) = "Meter" Then
                                 calculateArea(dr.GetString(8), "Meter")
                             ElseIf dr.GetString(14) = "Feet" Then
@@ -233,7 +234,7 @@ Partial Public Class Payment_summery
                                 calculateArea(dr.GetString(8), "Piece")
                             End If
                         Catch ex As Exception
-
+                            cAREA = 0
                         End Try
 
                         ' Column 9 is converted to Integer here. A non-numeric value throws to the
@@ -304,6 +305,7 @@ Partial Public Class Payment_summery
                             End Try
                         Catch ex As Exception
                             dr1.Close()
+                            con1.Close()
                         End Try
                         dr1.Close()
 
@@ -327,9 +329,10 @@ Partial Public Class Payment_summery
                         cmd2.Parameters.AddWithValue("@gpno", cmbbilno.Text)
                         dr2 = cmd2.ExecuteReader
                         Try
-                            While dr2.Read
+                            While Not paydone AndAlso dr2.Read
                                 obamt1 += dr2.GetValue(0)
                             End While
+                            paydone = True
                             ' The paid column shows payments and adjustment together, matching the
                             ' two amounts subtracted in rectot below.
                             ListView1.Items(primark).SubItems.Add(obamt1 + aduadj)
@@ -403,8 +406,8 @@ Partial Public Class Payment_summery
                     Try
                         While dr2.Read
                             totamt += dr2.GetValue(0)
-                            ddno1 = dr2.GetValue(1)
-                            [rem] = dr2.GetValue(2)
+                            ddno1 = dr2.GetValue(1).ToString
+                            [rem] = dr2.GetValue(2).ToString
                         End While
 
                         dr2.Close()
