@@ -213,6 +213,9 @@ Partial Public Class Payment_summery
                         End If
                         gt1 = 0
                         l1 = False
+                        ' cAREA is cleared first, so a row whose area cannot be worked out adds 0
+                        ' rather than the previous row's area.
+                        cAREA = 0
                         Try
                             If searchData.GetString(10) = "M" Then calculateArea(searchData.GetString(7), "Meter")
                             If searchData.GetString(10) = "F" Then calculateArea(searchData.GetString(7), "Feet")
@@ -232,13 +235,13 @@ Partial Public Class Payment_summery
                         Dim mrp As Decimal
                         mrp = 0
                         Try
-                            aamt = searchData.GetString(5)
-                            add = searchData.GetString(6)
-                            mn = searchData.GetString(8)
-                            cloth = searchData.GetString(2)
-                            ListView1.Items.Add(searchData.GetString(1))
-                            ListView1.Items(slno).SubItems.Add(searchData.GetString(7) & "/" & add & "/" & aamt & "/" & gt1 & " Pcs")
-                            ListView1.Items(slno).SubItems.Add(searchData.GetString(2))
+                            aamt = searchData.GetValue(5).ToString()
+                            add = searchData.GetValue(6).ToString()
+                            mn = searchData.GetValue(8).ToString()
+                            cloth = searchData.GetValue(2).ToString()
+                            ListView1.Items.Add(searchData.GetValue(1).ToString())
+                            ListView1.Items(slno).SubItems.Add(searchData.GetValue(7).ToString() & "/" & add & "/" & aamt & "/" & gt1 & " Pcs")
+                            ListView1.Items(slno).SubItems.Add(searchData.GetValue(2).ToString())
                         Catch ex As Exception
 
                         End Try
@@ -358,8 +361,8 @@ Partial Public Class Payment_summery
                             ' amounts 300 and 200 give 500. ddnos and remark keep the values of
                             ' the last row read.
                             ren = ren + searchData3.GetValue(0)
-                            ddnos = searchData3.GetValue(1)
-                            remark = searchData3.GetValue(2)
+                            ddnos = searchData3.GetValue(1).ToString()
+                            remark = searchData3.GetValue(2).ToString()
                         End While
                         searchData3.Close()
                     Catch ex As Exception
