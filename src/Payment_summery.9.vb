@@ -20,7 +20,7 @@ Partial Public Class Payment_summery
 
         Dim tpaid As New List(Of String)
         ' Distinct applies to the challan and date pair, so a challan whose rows carry two dates
-        ' in range is added to tpaid twice.
+        ' in range is returned twice, and is added to tpaid only once.
         cmd1 = New MySqlCommand("select distinct(challan),dat from purchase  where sid <> '" & headname & "' and sid <> '" & headname1 & "' order by challan", con)
         dr = cmd1.ExecuteReader
         Try
@@ -30,7 +30,7 @@ Partial Public Class Payment_summery
                 ' challans below 999. A non-numeric challan throws, and the Catch then ends the
                 ' scan with the ids gathered so far.
                 If idno < 999 Then
-                    If CheckGreaterMonth(Datfrom.Text, dr.GetValue(1)) And CheckGreaterMonth(dr.GetValue(1), Datto.Text) Then
+                    If CheckGreaterMonth(Datfrom.Text, dr.GetValue(1)) And CheckGreaterMonth(dr.GetValue(1), Datto.Text) And Not tpaid.Contains(dr.GetString(0)) Then
                         tpaid.Add(dr.GetString(0))
                     End If
                 End If
@@ -53,6 +53,9 @@ Partial Public Class Payment_summery
             Dim Z0 As Decimal = 0
 
             Dim count As Integer = 0
+            Dim sDat As String = ""
+            Dim sId As String = ""
+            Dim sPrice As String = ""
             cmd4 = New MySqlCommand("select * from purchase where challan =@challan", con)
             cmd4.Parameters.AddWithValue("@challan", tpaid(i))
             dr = cmd4.ExecuteReader
@@ -66,6 +69,9 @@ Partial Public Class Payment_summery
                         count = 0
 
                         d = False
+                        ' cAREA is cleared first, so a row whose area cannot be worked out adds 0
+                        ' rather than the previous row's area.
+                        cAREA = 0
                         Try
                             If (dr.GetString(10) = "M") Then
                                 calculateArea(dr.GetString(7), "Meter")
@@ -88,6 +94,9 @@ Partial Public Class Payment_summery
                         Dim price1 As String = ""
                         Dim Adj As Decimal = 0
                         Try
+                            sDat = dr.GetString(1)
+                            sId = dr.GetString(4)
+                            sPrice = dr.GetString(2)
                             region = dr.GetString(5)
                             area = dr.GetString(6)
                             quality = dr.GetString(8)
@@ -111,7 +120,6 @@ Partial Public Class Payment_summery
                         End Try
 
                         Try
-                            paid = paid + dr.GetString(11)
                             ' Format with "0" rounds to whole units before adding, e.g. 12.37 * 40
                             ' * 1 = 494.8 adds 495.
                             Z0 = Z0 + (Format((cAREA * Basic_Amount * count), "0"))
@@ -119,6 +127,7 @@ Partial Public Class Payment_summery
                             Tot_pcs = Tot_pcs + count
                             Basic_Amount = "0"
                             Adj = "0"
+                            paid = paid + dr.GetString(11)
 
                         Catch ex As Exception
 
@@ -133,7 +142,7 @@ Partial Public Class Payment_summery
                 amount = 0
                 cAmt = New MySqlCommand("select amount from payments where slipno =@slipno  and processof='Purchase Carpet'and id= @id", con3)
                 cAmt.Parameters.AddWithValue("@slipno", tpaid(i))
-                cAmt.Parameters.AddWithValue("@id", dr.GetString(4))
+                cAmt.Parameters.AddWithValue("@id", sId)
                 Dim drpay As MySqlDataReader = cAmt.ExecuteReader
                 Try
                     Do While drpay.Read
@@ -159,9 +168,9 @@ Partial Public Class Payment_summery
 
                 ' a must equal the index of the item just added, because the sub items are
                 ' attached through Items.Item(a).
-                ListView1.Items.Add(dr.GetString(1))
-                ListView1.Items.Item(a).SubItems.Add(dr.GetString(4))
-                ListView1.Items.Item(a).SubItems.Add(dr.GetString(2))
+                a = ListView1.Items.Add(sDat).Index
+                ListView1.Items.Item(a).SubItems.Add(sId)
+                ListView1.Items.Item(a).SubItems.Add(sPrice)
                 ListView1.Items.Item(a).SubItems.Add(Z0)
                 ListView1.Items.Item(a).SubItems.Add(amount + paid)
 
@@ -172,7 +181,7 @@ Partial Public Class Payment_summery
 
                 dr.Close()
             Catch ex As Exception
-                con1.Close()
+                con3.Close()
 
 
                 dr.Close()
@@ -211,7 +220,7 @@ Partial Public Class Payment_summery
             Do While dr.Read
                 idno = dr.GetValue(0)
 
-                If CheckGreaterMonth(Datfrom.Text, dr.GetValue(1)) And CheckGreaterMonth(dr.GetValue(1), Datto.Text) Then
+                If CheckGreaterMonth(Datfrom.Text, dr.GetValue(1)) And CheckGreaterMonth(dr.GetValue(1), Datto.Text) And Not tpaid.Contains(dr.GetString(0)) Then
 
                     tpaid.Add(dr.GetString(0))
 
@@ -235,6 +244,9 @@ Partial Public Class Payment_summery
 
             Dim amount As Decimal
             Dim count As Decimal = 0
+            Dim mDat As String = ""
+            Dim mId As String = ""
+            Dim mPrice As String = ""
             cmd4 = New MySqlCommand("select * from purchasematerial where chno =@chno", con)
             cmd4.Parameters.AddWithValue("@chno", tpaid(i))
             dr = cmd4.ExecuteReader
@@ -252,6 +264,9 @@ Partial Public Class Payment_summery
                         Dim price1 As String = ""
                         Dim Adj As Decimal = 0
                         Try
+                            mDat = dr.GetString(0)
+                            mId = dr.GetString(2)
+                            mPrice = dr.GetString(9)
                             count = count + dr.GetValue(6)
 
                             price1 = dr.GetString(9)
@@ -295,7 +310,7 @@ Partial Public Class Payment_summery
                 amount = 0
                 cAmt = New MySqlCommand("select amount from payments where slipno =@slipno  and processof='Purchase Material'and id= @id", con3)
                 cAmt.Parameters.AddWithValue("@slipno", tpaid(i))
-                cAmt.Parameters.AddWithValue("@id", dr.GetString(2))
+                cAmt.Parameters.AddWithValue("@id", mId)
                 Dim drpay As MySqlDataReader = cAmt.ExecuteReader
                 Try
                     Do While drpay.Read
@@ -318,9 +333,9 @@ Partial Public Class Payment_summery
                 con3.Close()
 
 
-                ListView1.Items.Add(dr.GetString(0))
-                ListView1.Items.Item(a).SubItems.Add(dr.GetString(2))
-                ListView1.Items.Item(a).SubItems.Add(dr.GetString(9))
+                ListView1.Items.Add(mDat)
+                ListView1.Items.Item(a).SubItems.Add(mId)
+                ListView1.Items.Item(a).SubItems.Add(mPrice)
                 ListView1.Items.Item(a).SubItems.Add(Z0)
                 ListView1.Items.Item(a).SubItems.Add(amount)
 
@@ -332,7 +347,7 @@ Partial Public Class Payment_summery
 
                 dr.Close()
             Catch ex As Exception
-                con1.Close()
+                con3.Close()
 
 
                 dr.Close()
