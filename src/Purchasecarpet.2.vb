@@ -18,38 +18,48 @@ Partial Public Class Purchasecarpet
         ' MySQL connection allows only one open reader at a time.
         Dim cmd As New MySqlCommand(qr, con)
         Dim dtr As MySqlDataReader = cmd.ExecuteReader
+        Try
+            While (dtr.Read)
 
-        While (dtr.Read)
-
-            cmbquality.Items.Add(dtr.GetString(0))
-        End While
-        dtr.Close()
+                cmbquality.Items.Add(dtr.GetString(0))
+            End While
+        Finally
+            dtr.Close()
+        End Try
         '--------------------------------------------------------------------------
         Dim qr2 As String = "select distinct(design) from design order by design "
         Dim cmd2 As New MySqlCommand(qr2, con)
         Dim dtr2 As MySqlDataReader = cmd2.ExecuteReader
-
-        While (dtr2.Read)
-            cmbdesign.Items.Add(dtr2.GetString(0))
-        End While
-        dtr2.Close()
+        Try
+            While (dtr2.Read)
+                cmbdesign.Items.Add(dtr2.GetString(0))
+            End While
+        Finally
+            dtr2.Close()
+        End Try
         '-----------------------------------------------------------------------------
         Dim qr3 As String = "select distinct(siz) from siz order by siz "
         Dim cmd3 As New MySqlCommand(qr3, con)
         Dim dtr3 As MySqlDataReader = cmd3.ExecuteReader
-        While (dtr3.Read)
-            cmbsiz.Items.Add(dtr3.GetString(0))
-        End While
-        dtr3.Close()
+        Try
+            While (dtr3.Read)
+                cmbsiz.Items.Add(dtr3.GetString(0))
+            End While
+        Finally
+            dtr3.Close()
+        End Try
         '------------------------------------------------------------------------------
         Dim qr4 As String = "select distinct(color) from color order by color "
         Dim cmd4 As New MySqlCommand(qr4, con)
         Dim dtr4 As MySqlDataReader = cmd4.ExecuteReader
 
-        While (dtr4.Read)
-            cmbcolor.Items.Add(dtr4.GetString(0))
-        End While
-        dtr4.Close()
+        Try
+            While (dtr4.Read)
+                cmbcolor.Items.Add(dtr4.GetString(0))
+            End While
+        Finally
+            dtr4.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -206,7 +216,8 @@ Partial Public Class Purchasecarpet
     End Function
     ''' <summary>
     ''' Proposes the next challan number as one more than the largest existing one. For example,
-    ''' challans 3, 7 and 5 give 8, and an empty table gives 1.
+    ''' challans 3, 7 and 5 give 8, and an empty table gives 1. A challan that is not a number is
+    ''' skipped.
     ''' </summary>
     Public Function MaxChallan() As Boolean
         Try
@@ -218,6 +229,7 @@ Partial Public Class Purchasecarpet
                 Dim cmd1 As New MySqlCommand(strQuery, con)
                 dtr = cmd1.ExecuteReader
                 While dtr.Read
+                    If Not IsNumeric(dtr.GetValue(0)) Then Continue While
                     i = dtr.GetValue(0)
                     ' Keeps the running maximum. Equal values simply reassign it.
                     If i < max Then
@@ -230,9 +242,8 @@ Partial Public Class Purchasecarpet
                 txtchallan.Text = max + 1
             Catch ex As Exception
                 dtr.Close()
-                ' If reading fails partway, the highest value seen so far is shown without adding
-                ' 1.
-                txtchallan.Text = max
+                ' If reading fails partway, no number is proposed.
+                txtchallan.Text = ""
             End Try
 
         Catch ex As Exception
@@ -282,18 +293,20 @@ Partial Public Class Purchasecarpet
                     ' number.
                     carpet = CarpetNo
                 End If
+                ' Rate and total are shown with two decimals, so 125.5 becomes 125.50. Empty or
+                ' non-numeric text throws here, before the row exists, so no half-built row is
+                ' left in the list.
+                Dim rate As String = Format(Convert.ToDecimal(txtrate.Text), "0.00")
+                Dim total As String = Format(Convert.ToDecimal(txttotal.Text), "0.00")
                 ' The sub-items below must be added in the same order as the ListView columns.
-                ListView1.Items.Add(carpet)
+                i = ListView1.Items.Add(carpet).Index
                 ListView1.Items(i).SubItems.Add(cmbquality.Text)
                 ListView1.Items(i).SubItems.Add(cmbdesign.Text)
                 ListView1.Items(i).SubItems.Add(cmbsiz.Text)
                 ListView1.Items(i).SubItems.Add(cmbcolor.Text)
                 ListView1.Items(i).SubItems.Add(txtarea.Text)
-                ' Rate and total are shown with two decimals, so 125.5 becomes 125.50. Empty or
-                ' non-numeric text throws here after the row already exists. That row keeps only
-                ' the columns added so far, and i is not advanced.
-                ListView1.Items(i).SubItems.Add(Format(Convert.ToDecimal(txtrate.Text), "0.00"))
-                ListView1.Items(i).SubItems.Add(Format(Convert.ToDecimal(txttotal.Text), "0.00"))
+                ListView1.Items(i).SubItems.Add(rate)
+                ListView1.Items(i).SubItems.Add(total)
                 ' The rejected column holds the text "Yes" or "No" rather than a boolean.
                 If cbRejected.Checked Then
                     ListView1.Items(i).SubItems.Add("Yes")
@@ -310,10 +323,11 @@ Partial Public Class Purchasecarpet
                 i = i + 1
 
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                Return False
             End Try
 
-            ' True is returned whenever validation passes, whether or not the row was fully built.
+            ' True is returned only when validation passes and the row was fully built.
             Return True
         End If
     End Function
