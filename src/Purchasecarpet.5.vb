@@ -14,6 +14,7 @@ Partial Public Class Purchasecarpet
             ' Locked so the fixed opening-stock values cannot be edited.
             txtchallan.Enabled = False
             txtorderno.Enabled = False
+            cmbdat.Enabled = False
             txtnameid.Enabled = False
 
         Else
