@@ -67,6 +67,13 @@ Partial Public Class StockDetails
             q = "select distinct(baleno) from finishedstock where quality =@quality and design =@design and color =@color"
         ElseIf cmbosno.Text = "" And cmbqlty.Text <> "" And cmbdgn.Text <> "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
             q = "select distinct(baleno) from finishedstock where quality =@quality and design =@design"
+        Else
+            q = "select distinct(baleno) from finishedstock where 1=1"
+            If cmbosno.Text <> "" Then q &= " and osno =@osno"
+            If cmbqlty.Text <> "" Then q &= " and quality =@quality"
+            If cmbdgn.Text <> "" Then q &= " and design =@design"
+            If cmbcolor.Text <> "" Then q &= " and color =@color"
+            If cmbsize.Text <> "" Then q &= " and siz =@siz"
         End If
         cmd = New MySqlCommand(q, con)
         ' All five parameters are bound every time, and each query text names only the ones its
