@@ -15,7 +15,8 @@ Partial Public Class StockDetails
         Dim strnum As String, splo As String = ""
         Dim arr As New List(Of String)
         Dim k As Long = 0
-        ' Each branch needs one exact pattern of filled and empty boxes, and every query keeps
+        ' Each listed branch needs one exact pattern of filled and empty boxes, any other pattern
+        ' filters on every filled box, and every query keeps
         ' instock='0'. Distinct gives each bale number one row.
         If cmbosno.Text = "" And cmbqlty.Text = "" And cmbdgn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
             split_carpetno1 = "select distinct(baleno) from finishedstock where instock='0'"
@@ -63,6 +64,13 @@ Partial Public Class StockDetails
             split_carpetno1 = "select distinct(baleno) from finishedstock where quality =@quality and design =@design and color =@color and instock='0'"
         ElseIf cmbosno.Text = "" And cmbqlty.Text <> "" And cmbdgn.Text <> "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
             split_carpetno1 = "select distinct(baleno) from finishedstock where quality =@quality and design =@design and instock='0'"
+        Else
+            split_carpetno1 = "select distinct(baleno) from finishedstock where instock='0'"
+            If cmbosno.Text <> "" Then split_carpetno1 &= " and osno =@osno"
+            If cmbqlty.Text <> "" Then split_carpetno1 &= " and quality =@quality"
+            If cmbdgn.Text <> "" Then split_carpetno1 &= " and design =@design"
+            If cmbcolor.Text <> "" Then split_carpetno1 &= " and color =@color"
+            If cmbsize.Text <> "" Then split_carpetno1 &= " and siz =@siz"
         End If
         Dim cmd As New MySqlCommand(split_carpetno1, con)
         ' All five values are bound whatever the query; the chosen query text decides which of
