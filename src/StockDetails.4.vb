@@ -70,6 +70,14 @@ Partial Public Class StockDetails
             sqlstr = "select distinct(baleno) from finishedstock where quality =@quality and design =@design and color =@color and instock='1'"
         ElseIf (cmbosno.Text = "") And (cmbqlty.Text <> "") And (cmbdgn.Text <> "") And (cmbcolor.Text = "") And (cmbsize.Text = "") Then
             sqlstr = "select distinct(baleno) from finishedstock where quality =@quality and design =@design and instock='1'"
+        Else
+            ' Any other pattern adds one condition for each filled box.
+            sqlstr = "select distinct(baleno) from finishedstock where instock='1'"
+            If cmbosno.Text <> "" Then sqlstr &= " and osno =@osno"
+            If cmbqlty.Text <> "" Then sqlstr &= " and quality =@quality"
+            If cmbdgn.Text <> "" Then sqlstr &= " and design =@design"
+            If cmbcolor.Text <> "" Then sqlstr &= " and color =@color"
+            If cmbsize.Text <> "" Then sqlstr &= " and siz =@siz"
         End If
 
         finishedcmd = New MySqlCommand(sqlstr, con)
@@ -82,7 +90,7 @@ Partial Public Class StockDetails
         finishedcmd.Parameters.AddWithValue("@siz", cmbsize.Text)
         split_reader = finishedcmd.ExecuteReader
 
-        ' Rows read before a failure are kept. The reader is closed either way because
+        ' A read failure is passed on to the caller. The reader is closed either way because
         ' Connector/NET allows only one open reader per connection, and the delete and inserts
         ' below run on the same con.
         Try
@@ -92,16 +100,18 @@ Partial Public Class StockDetails
             split_reader.Close()
         Catch ex As Exception
             split_reader.Close()
+            Throw
         End Try
 
         Try
             Dim deletesqlstr As String
             ' The table is emptied before refilling, so it holds only the result of the latest
-            ' call. A failed delete is ignored and the old rows remain.
+            ' call. A failed delete is passed on to the caller.
             deletesqlstr = "delete from sort_carpetno"
             Dim deletecmd As New MySqlCommand(deletesqlstr, con)
             deletecmd.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -144,8 +154,7 @@ Partial Public Class StockDetails
             xosPostix = Trim(baleno_postfix)
             Try
                 ' Values are positional, so the table's column order must stay baleno, prefix,
-                ' postfix. A failed insert is skipped silently, and that bale is left out of the
-                ' sorting table.
+                ' postfix. A failed insert is passed on to the caller.
                 sqlstr = "insert into sort_carpetno values(@baleno,@prefix,@postfix)"
                 finishedcmd = New MySqlCommand(sqlstr, con)
                 finishedcmd.Parameters.AddWithValue("@baleno", baleno_array(counter))
@@ -155,6 +164,7 @@ Partial Public Class StockDetails
                 finishedcmd.Parameters.AddWithValue("@postfix", CStr(baleno_postfix))
                 finishedcmd.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
 
             End Try
         Next counter

@@ -37,7 +37,9 @@ Partial Public Class StockDetails
         rate = 0
 
         ' The query below reads sort_carpetno in num order, and the rows are listed in that order.
-        ' The bales are the in-stock ones (3), every finished one (1) or the packed ones (2).
+        ' The bales are the in-stock ones (3), every finished one (1) or the packed ones (2). A
+        ' failed rebuild is shown and nothing is listed.
+        Try
         If bales = 1 Then
             split_carpertno()
         ElseIf bales = 2 Then
@@ -45,6 +47,10 @@ Partial Public Class StockDetails
         Else
             split_carpertno3()
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, "Error")
+            Return False
+        End Try
         sql = "select * from sort_carpetno order by num asc"
         cmd = New MySqlCommand(sql, con)
         rd = cmd.ExecuteReader
@@ -178,7 +184,12 @@ Partial Public Class StockDetails
         ' Raw stock rows are marked in light pink so they stand apart from finished rows.
         If CheckBox1.Checked = True Then
             ' This call runs before sort_carpetno is read again for the raw pass.
-            split_carpertnoraw()
+            Try
+                split_carpertnoraw()
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Information, "Error")
+                Return False
+            End Try
             sql = "select * from sort_carpetno order by num asc"
             cmd = New MySqlCommand(sql, con)
             rd = cmd.ExecuteReader
