@@ -66,6 +66,8 @@ Partial Public Class StockDetails
             FinalQuery = "select distinct(baleno) from finishingstock where quality =@quality and design =@design and color =@color and instock='1' "
         ElseIf cmbosno.Text = "" And cmbqlty.Text <> "" And cmbdgn.Text <> "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
             FinalQuery = "select distinct(baleno) from finishingstock where quality =@quality and design =@design and instock='1' "
+        Else
+            FinalQuery = "select distinct(baleno) from finishingstock where (@osno = '' or osno =@osno) and (@quality = '' or quality =@quality) and (@design = '' or design =@design) and (@color = '' or color =@color) and (@siz = '' or siz =@siz) and instock='1' "
         End If
         Dim MCmd2 As New MySql.Data.MySqlClient.MySqlCommand(FinalQuery, con)
         ' All five values are bound whatever the branch; the chosen query text decides which are
@@ -77,7 +79,7 @@ Partial Public Class StockDetails
         MCmd2.Parameters.AddWithValue("@siz", cmbsize.Text)
         Dim MSdr2 As MySql.Data.MySqlClient.MySqlDataReader = MCmd2.ExecuteReader
         ' A connection can have only one open reader, so it is closed on both paths before the
-        ' delete and inserts run on con.
+        ' delete and inserts run on con. A read failure is passed on to the caller.
         Try
             While MSdr2.Read
                 list.Add(MSdr2.GetString(0))
@@ -85,6 +87,7 @@ Partial Public Class StockDetails
             MSdr2.Close()
         Catch ex3 As Exception
             MSdr2.Close()
+            Throw
         End Try
 
         Try
@@ -168,42 +171,57 @@ Partial Public Class StockDetails
         ' Each reader is closed before the next query, because the connection allows only one open
         ' reader.
         Dim msdr1 As MySql.Data.MySqlClient.MySqlDataReader = Mcmd1.ExecuteReader
-        While msdr1.Read
-            cmbqlty.Items.Add(msdr1.GetString(0))
-        End While
-        msdr1.Close()
+        Try
+            While msdr1.Read
+                cmbqlty.Items.Add(msdr1.GetString(0))
+            End While
+        Finally
+            msdr1.Close()
+        End Try
 
         query = "select distinct(design) from finishedstock order by design "
         Dim Mcmd2 As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(query, con)
         Dim msdr2 As MySql.Data.MySqlClient.MySqlDataReader = Mcmd2.ExecuteReader
-        While msdr2.Read
-            cmbdgn.Items.Add(msdr2.GetString(0))
-        End While
-        msdr2.Close()
+        Try
+            While msdr2.Read
+                cmbdgn.Items.Add(msdr2.GetString(0))
+            End While
+        Finally
+            msdr2.Close()
+        End Try
 
         query = "select distinct(siz) from finishedstock order by siz "
         Dim Mcmd3 As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(query, con)
         Dim msdr3 As MySql.Data.MySqlClient.MySqlDataReader = Mcmd3.ExecuteReader
-        While msdr3.Read
-            cmbsize.Items.Add(msdr3.GetString(0))
-        End While
-        msdr3.Close()
+        Try
+            While msdr3.Read
+                cmbsize.Items.Add(msdr3.GetString(0))
+            End While
+        Finally
+            msdr3.Close()
+        End Try
 
         query = "select distinct(color) from finishedstock order by color "
         Dim Mcmd4 As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(query, con)
         Dim msdr4 As MySql.Data.MySqlClient.MySqlDataReader = Mcmd4.ExecuteReader
-        While msdr4.Read
-            cmbcolor.Items.Add(msdr4.GetString(0))
-        End While
-        msdr4.Close()
+        Try
+            While msdr4.Read
+                cmbcolor.Items.Add(msdr4.GetString(0))
+            End While
+        Finally
+            msdr4.Close()
+        End Try
 
         query = "select distinct(osno) from finishedstock order by osno "
         Dim Mcmd5 As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(query, con)
         Dim msdr5 As MySql.Data.MySqlClient.MySqlDataReader = Mcmd5.ExecuteReader
-        While msdr5.Read
-            cmbosno.Items.Add(msdr5.GetString(0))
-        End While
-        msdr5.Close()
+        Try
+            While msdr5.Read
+                cmbosno.Items.Add(msdr5.GetString(0))
+            End While
+        Finally
+            msdr5.Close()
+        End Try
 
     End Function
 
