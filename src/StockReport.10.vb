@@ -84,7 +84,7 @@ Partial Public Class StockReport
 
             Dim dr2 As MySqlDataReader
             dr2 = comm2.ExecuteReader
-
+            Try
             Do While dr2.Read
                 u = ""
                 ' Column 8 holds the unit code. It is trimmed so a padded "M", "F" or "Y" still
@@ -99,6 +99,8 @@ Partial Public Class StockReport
                     TORVAVIK.components.calculateArea(dr2.GetString(4), "Feet")
                 ElseIf u = "Y" Then
                     TORVAVIK.components.calculateArea(dr2.GetString(4), "Yard")
+                Else
+                    TORVAVIK.components.cAREA = 0
                 End If
                 Worksheet.Cells(cou, 1) = dr2.GetString(1) ' broker
                 ' The leading space keeps Excel treating the order number as text rather than
@@ -117,7 +119,9 @@ Partial Public Class StockReport
 
                 cou = cou + 1
             Loop
+            Finally
             dr2.Close()
+            End Try
 
         Next j
         ' Leaves one blank row before the totals. With 3 records, data fills rows 7 to 9, and the
@@ -308,6 +312,7 @@ Partial Public Class StockReport
             ComboBox2.Items.Clear()
 
             ComboBox2.Items.Clear()
+            ComboBox2.AutoCompleteCustomSource.Clear()
             ' Errors are swallowed, so the combo may be left empty or only partly filled.
             Try
                 str = "select distinct(osno) from finishedstock where instock=1 order by osno"
