@@ -42,6 +42,7 @@ Partial Public Class StockReport
             Dim selectcommand As String = "select * from finishedstock where instock=1 order by quality "
             Dim cm As New MySqlCommand(selectcommand, con)
             Dim reader As MySqlDataReader = cm.ExecuteReader
+            Try
             While reader.Read
                 unit = ""
                 xlWorkSheet.Cells(1, 1) = ""
@@ -78,7 +79,9 @@ Partial Public Class StockReport
                 countr += 1
 
             End While
+            Finally
             reader.Close()
+            End Try
 
             row = j + 2
         End If
@@ -107,6 +110,10 @@ Partial Public Class StockReport
                     calculateArea(rd.GetValue(4), "Feet")
                 ElseIf unit = "Y" Then
                     calculateArea(rd.GetValue(4), "Yard")
+                ElseIf unit = "I" Then
+                    calculateArea(rd.GetValue(4), "Inch")
+                ElseIf unit = "P" Then
+                    calculateArea(rd.GetValue(4), "Piece")
                 End If
                 xlWorkSheet.Cells(j, 8) = cAREA
                 finishedarea = finishedarea + Convert.ToDouble(cAREA)
@@ -128,8 +135,10 @@ Partial Public Class StockReport
             ' section totals. In the example, j becomes 26 and the grand total goes on row 24.
             j = j + 5
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
         Finally
-            rd.Close()
+            If rd IsNot Nothing Then rd.Close()
         End Try
         totalareaf = rawarea + finishedarea
         totalpieces = countr + countf
