@@ -107,6 +107,7 @@ Partial Public Class StockReport
                     ro = ro + 5
 
                 Catch ex As Exception
+                    Throw
                 Finally
                     dr.Close()
                 End Try
@@ -142,6 +143,12 @@ Partial Public Class StockReport
                             calculateArea(dr1.GetValue(4), "Feet")
                         ElseIf it1 = "Y" Then
                             calculateArea(dr1.GetValue(4), "Yard")
+                        ElseIf it1 = "I" Then
+                            calculateArea(dr1.GetValue(4), "Inch")
+                        ElseIf it1 = "P" Then
+                            calculateArea(dr1.GetValue(4), "Piece")
+                        Else
+                            cAREA = 0
                         End If
                         ws.Cells(ro, 8) = cAREA
                         rt = rt + cAREA
@@ -160,7 +167,7 @@ Partial Public Class StockReport
                     ro = ro + 5
 
                 Catch ex As Exception
-
+                    Throw
                 Finally
                     dr1.Close()
 
@@ -180,8 +187,9 @@ Partial Public Class StockReport
                 Dim dr As MySqlDataReader
 
 
-                ' There is no inner Try here, so a failed query or read jumps to the outer
+                ' The inner Try only closes the reader, so a failed query or read jumps to the outer
                 ' handler. The message is shown and nothing is saved.
+                Try
                 dr = cmd.ExecuteReader()
 
                 While dr.Read()
@@ -199,6 +207,12 @@ Partial Public Class StockReport
                         calculateArea(dr.GetValue(4), "Feet")
                     ElseIf it1 = "Y" Then
                         calculateArea(dr.GetValue(4), "Yard")
+                    ElseIf it1 = "I" Then
+                        calculateArea(dr.GetValue(4), "Inch")
+                    ElseIf it1 = "P" Then
+                        calculateArea(dr.GetValue(4), "Piece")
+                    Else
+                        cAREA = 0
                     End If
                     ws.Cells(ro, 8) = cAREA
                     tt = tt + cAREA
@@ -208,6 +222,9 @@ Partial Public Class StockReport
 
                 End While
                 dr.Close()
+                Finally
+                    If dr IsNot Nothing Then dr.Close()
+                End Try
 
                 ws.Cells(ro + 1, 3) = "Total"
                 ws.Cells(ro + 1, 5) = "Pieces:"
@@ -225,14 +242,17 @@ Partial Public Class StockReport
                 With CheckedListBox1.SelectedIndices
                     For i = 0 To (CheckedListBox1.CheckedItems.Count - 1)
 
-                        If CheckBox9.Checked = True Or CheckBox10.Checked = True Then
+                        If CheckBox9.Checked = True Or CheckBox10.Checked = True Or CheckBox12.Checked = True Or i > 0 Then
                             ws.Cells(ro - 2, 2) = "Report For Finishing Process By    " & CheckedListBox1.CheckedItems(i)
                         Else
                             ws.Cells(4, 2) = "Report For Finishing Process By    " & CheckedListBox1.CheckedItems(i)
                         End If
                         ' dr2 keeps con2 busy while it reads, so the per-bale query has to run on
                         ' the separate connection con1.
+                        Try
                         con2.Open()
+                        Dim it0 As Double = it
+                        Dim ip0 As Integer = ip
                         Dim finish As String
                         finish = CheckedListBox1.CheckedItems(i)
                         Dim sqlstr As String = "select tablename from finishingtype where finishingname= @finishingname "
@@ -271,10 +291,16 @@ Partial Public Class StockReport
                                     calculateArea(dr3.GetValue(4), "Feet")
                                 ElseIf it1 = "Y" Then
                                     calculateArea(dr3.GetValue(4), "Yard")
+                                ElseIf it1 = "I" Then
+                                    calculateArea(dr3.GetValue(4), "Inch")
+                                ElseIf it1 = "P" Then
+                                    calculateArea(dr3.GetValue(4), "Piece")
+                                Else
+                                    cAREA = 0
                                 End If
                                 ws.Cells(ro, 8) = cAREA
-                                ' it and ip are never reset between processes, so each process's
-                                ' Total row includes every earlier process.
+                                ' it and ip are never reset between processes; each process's
+                                ' Total row shows only what was added since that process began.
                                 it = it + cAREA
                                 ws.Cells(ro, 9) = dr3.GetValue(0)
                                 ro = ro + 1
@@ -288,12 +314,16 @@ Partial Public Class StockReport
                         End While
                         ws.Cells(ro + 1, 3) = "Total"
                         ws.Cells(ro + 1, 5) = "Pieces:"
-                        ws.Cells(ro + 1, 6) = ip
+                        ws.Cells(ro + 1, 6) = ip - ip0
                         ws.Cells(ro + 1, 7) = "Area:"
-                        ws.Cells(ro + 1, 8) = it
+                        ws.Cells(ro + 1, 8) = it - it0
                         ro = ro + 5
                         dr2.Close()
                         con2.Close()
+                        Finally
+                            con1.Close()
+                            con2.Close()
+                        End Try
                     Next
                 End With
 
