@@ -39,8 +39,9 @@ Partial Public Class StockReport
             End While
             reader.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
     ''' <summary>
@@ -62,7 +63,7 @@ Partial Public Class StockReport
             reader.Close()
         Catch ex As Exception
         Finally
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
     ''' <summary>
@@ -84,7 +85,7 @@ Partial Public Class StockReport
             reader.Close()
         Catch ex As Exception
         Finally
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
     ''' <summary>
@@ -105,7 +106,7 @@ Partial Public Class StockReport
             reader.Close()
         Catch ex As Exception
         Finally
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
     ''' <summary>
@@ -145,9 +146,10 @@ Partial Public Class StockReport
         cWs.Cells(1, 1) = ""
         cWs.Cells(2, 1) = ""
         If RadioButton4.Checked Then
+            Dim quryrecovery As MySqlDataReader = Nothing
+            Dim del As MySqlDataReader = Nothing
             Try
                 Dim ordQuery As String
-                Dim quryrecovery As MySqlDataReader
                 Dim com As MySqlCommand
                 ' With CheckBox20 ticked, every query is limited to the order typed in ComboBox6.
                 If CheckBox20.Checked Then
@@ -160,7 +162,6 @@ Partial Public Class StockReport
                 ' references it.
                 com.Parameters.AddWithValue("@osno", ComboBox6.Text)
                 quryrecovery = com.ExecuteReader
-                Dim del As MySqlDataReader
                 Dim delcommand As MySqlCommand
                 While quryrecovery.Read
                     ' The inner query runs on con1 because the outer reader still holds con open.
@@ -220,6 +221,16 @@ Partial Public Class StockReport
 
                 quryrecovery.Close()
             Catch ex As Exception
+                If del IsNot Nothing AndAlso Not del.IsClosed Then del.Close()
+                If con1.State <> System.Data.ConnectionState.Closed Then con1.Close()
+                If quryrecovery IsNot Nothing AndAlso Not quryrecovery.IsClosed Then quryrecovery.Close()
+                MsgBox(ex.Message)
+                cWb.Close(False)
+                cApp.Quit()
+                releaseObject(cWs)
+                releaseObject(cWb)
+                releaseObject(cApp)
+                Return False
             End Try
 
         ElseIf RadioButton5.Checked Then
@@ -305,7 +316,10 @@ Partial Public Class StockReport
             releaseObject(cWb)
             releaseObject(cWs)
         Catch exp As Exception
-
+            MsgBox(exp.Message)
+            releaseObject(cApp)
+            releaseObject(cWb)
+            releaseObject(cWs)
         End Try
     End Function
     Private Sub StockReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
