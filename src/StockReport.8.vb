@@ -31,6 +31,8 @@ Partial Public Class StockReport
 
         xlWorkSheet.Cells(2, 1) = ""
         If RadioButton11.Checked = True Then
+            Dim reader As MySqlDataReader = Nothing
+            Dim reader1 As MySqlDataReader = Nothing
             Try
                 Dim theQuery1 As String
 
@@ -45,7 +47,6 @@ Partial Public Class StockReport
                 ' @osno is added even when the query has no osno filter. The same parameter code
                 ' serves both query forms, and only the filtered form refers to it.
                 cmd.Parameters.AddWithValue("@osno", ComboBox4.Text)
-                Dim reader As MySqlDataReader
                 reader = cmd.ExecuteReader
                 While reader.Read
                     ' con1 is opened for each color and closed at 108 after reader1 is closed.
@@ -61,7 +62,6 @@ Partial Public Class StockReport
                     Dim cmd1 As MySqlCommand = New MySqlCommand(theQuery, con1)
                     cmd1.Parameters.AddWithValue("@color", reader.GetValue(0).ToString())
                     cmd1.Parameters.AddWithValue("@osno", ComboBox4.Text)
-                    Dim reader1 As MySqlDataReader
                     reader1 = cmd1.ExecuteReader
                     While reader1.Read
                         countrecord = countrecord + 1
@@ -104,7 +104,11 @@ Partial Public Class StockReport
                 End While
                 reader.Close()
             Catch ex As Exception
-
+                MsgBox("Error in Retriving data: " & ex.Message, MsgBoxStyle.Information, "Error")
+            Finally
+                If reader1 IsNot Nothing AndAlso Not reader1.IsClosed Then reader1.Close()
+                If con1.State = System.Data.ConnectionState.Open Then con1.Close()
+                If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             End Try
         ElseIf RadioButton9.Checked = True Then
 
