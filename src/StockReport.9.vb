@@ -28,9 +28,9 @@ Partial Public Class StockReport
                 For k = 0 To ListBox7.Items.Count - 1
                     Dim sizeCmd As MySql.Data.MySqlClient.MySqlCommand
                     Dim SizeStr As String
-                    If RadioButton13.Checked = True And RadioButton12.Checked = True And RadioButton16.Checked = True Then
+                    If RadioButton13.Checked = True And RadioButton12.Checked = True Then
                         SizeStr = "select distinct(siz) from finishedstock where instock=1 and siz= @siz and osno=@osno "
-                    ElseIf RadioButton12.Checked = True And RadioButton16.Checked = True Then
+                    ElseIf RadioButton12.Checked = True Then
                         SizeStr = "select distinct(siz) from finishedstock where instock=1 and siz= @siz "
                     End If
 
@@ -58,6 +58,11 @@ Partial Public Class StockReport
             End If
 
 
+            If sizelistc.Count = 0 Then
+                MsgBox("No stock found for the selected sizes.", MsgBoxStyle.Critical, "No Data")
+                Exit Function
+            End If
+
             Dim i, j As Integer
 
             sizcnt = 0
@@ -73,7 +78,7 @@ Partial Public Class StockReport
             XL.Visible = True
             SHEET.Cells(2, 6) = TORVAVIK.components.CompanyNam
             SHEET.Cells(3, 11) = "Print Date : " & Format(Date.Today, "d/M/yyyy")
-            Dim c As Short = 4
+            Dim c As Integer = 4
 
             SHEET.Cells(5, 3) = "Size"
 
