@@ -225,7 +225,7 @@ Partial Public Class StockReport
     ''' Fills CheckedListBox1 with each distinct finishing name from the finishingtype table.
     ''' </summary>
     Public Function finshing() As Boolean
-        Dim rdr As MySqlDataReader
+        Dim rdr As MySqlDataReader = Nothing
         Try
             Dim str1 As String = "select distinct finishingname from finishingtype"
             ' This uses the shared connection con, which must already be open. Another reader
@@ -241,10 +241,12 @@ Partial Public Class StockReport
                 CheckedListBox1.Items.Add(rdr.GetString(0))
             Loop
             rdr.Close()
+            Return True
 
         Catch ex As Exception
+            Return False
         Finally
-            rdr.Close()
+            If rdr IsNot Nothing Then rdr.Close()
 
         End Try
 
