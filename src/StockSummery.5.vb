@@ -20,11 +20,12 @@ Partial Public Class StockSummery
         Dim qlty_array As New List(Of String)
         Dim design_array As New List(Of String)
 
-        ' Two spellings of 1 April of the current year, zero-padded and plain (for 2024:
+        ' Two spellings of the 1 April that starts the current April-to-March year, zero-padded and plain (for 2024:
         ' "01/04/2024" and "1/4/2024"). A received date that equals either one exactly counts as
         ' opening stock, and any other date counts as received.
-        Dim date1 As String = "01/04/" & Format(Date.Today, "yyyy")
-        Dim date2 As String = "1/4/" & Format(Date.Today, "yyyy")
+        Dim yearStart As Integer = If(Date.Today.Month < 4, Date.Today.Year - 1, Date.Today.Year)
+        Dim date1 As String = "01/04/" & yearStart.ToString("0000")
+        Dim date2 As String = "1/4/" & yearStart.ToString("0000")
 
         Dim i As Integer = 0
         Dim c As Integer = 0
@@ -48,7 +49,7 @@ Partial Public Class StockSummery
         Dim com As New MySqlCommand(sql_com, con)
         com.Parameters.AddWithValue("@grade", cmbgrade.Text)
         com.Parameters.AddWithValue("@quality", ComboBox1.Text)
-        Dim read As MySqlDataReader = com.ExecuteReader
+        Using read As MySqlDataReader = com.ExecuteReader
 
         While (read.Read = True)
             design_array.Clear()
@@ -170,7 +171,7 @@ Partial Public Class StockSummery
                         pur_reader.Close()
                         con1.Close()
                     Catch ex As Exception
-                        pur_reader.Close()
+                        If pur_reader IsNot Nothing Then pur_reader.Close()
                         con1.Close()
                     End Try
 
@@ -266,10 +267,11 @@ Partial Public Class StockSummery
                         pur_cmd.Parameters.AddWithValue("@baleno", s_read.GetString(0))
                         pur_reader = pur_cmd.ExecuteReader
                         ' Finally closes the reader and con3 for every bale, even when a row
-                        ' throws, so the next bale can open con3 again. Any exception ends the
-                        ' remaining rows of that bale and is otherwise ignored.
+                        ' throws, so the next bale can open con3 again. A row that throws is
+                        ' skipped and the remaining rows of that bale are still read.
                         Try
                             While (pur_reader.Read = True)
+                                Try
                                 cArea = 0
 
                                 If chk_date.Checked = True Then
@@ -300,6 +302,8 @@ Partial Public Class StockSummery
                                 Dim str As Decimal = pur_reader.GetString(9)
                                 Str_Value = Str_Value + (cArea * str)
 
+                                Catch rowEx As Exception
+                                End Try
                             End While
                         Catch ex As Exception
                         Finally
@@ -311,6 +315,7 @@ Partial Public Class StockSummery
                     s_read.Close()
                     con5.Close()
                 Catch ex As Exception
+                    con3.Close()
                     s_read.Close()
                     con5.Close()
                 End Try
@@ -342,8 +347,12 @@ Partial Public Class StockSummery
             Else
                 good.ProdQnty = calinstk + calpurchs + calsold
             End If
-            ' Closing stock is opening plus received. Sold is not subtracted here.
-            good.CloseStock = calinstk + calpurchs
+            ' Closing stock is opening plus received. When all stock is counted, sold is subtracted.
+            If chkAllStock.Checked = True Then
+                good.CloseStock = calinstk + calpurchs - calsold
+            Else
+                good.CloseStock = calinstk + calpurchs
+            End If
             ' Convert.ToInt32 rounds half to even (2.5 becomes 2, 3.5 becomes 4). It throws
             ' OverflowException above Int32.MaxValue.
             good.StockVal = Convert.ToInt32(Str_Value)
@@ -351,9 +360,9 @@ Partial Public Class StockSummery
                 If ComboBox1.Text = "" And cmbgrade.Text = "" Then
                     ' The heading text is packed into Companyad with ";" separators after the
                     ' address.
-                    good.Companyad = CompanyAddress1 & ";Class Wise Stock Summery(of All Stock)  Date From : " & datefrom.Text & " To : " & dateto.Text & ""
+                    good.Companyad = CompanyAddress1 & ";Class Wise Stock Summery" & If(chkAllStock.Checked, "(of All Stock)", "(of Current Stock)") & "  Date From : " & datefrom.Text & " To : " & dateto.Text & ""
                 Else
-                    good.Companyad = CompanyAddress1 & ";Class Wise Stock Summery Of Grade " & cmbgrade.Text & "( of All Stock)    Date From : " & datefrom.Text & " To : " & dateto.Text & ""
+                    good.Companyad = CompanyAddress1 & ";Class Wise Stock Summery Of Grade " & cmbgrade.Text & If(chkAllStock.Checked, "( of All Stock)", "( of Current Stock)") & "    Date From : " & datefrom.Text & " To : " & dateto.Text & ""
                 End If
             Else
                 If ComboBox1.Text = "" And cmbgrade.Text = "" Then
@@ -377,7 +386,7 @@ Partial Public Class StockSummery
 
         End While
 
-        read.Close()
+        End Using
         con1.Close()
 
 
