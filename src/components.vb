@@ -180,6 +180,7 @@ Module components
         Try
             FileOpen(1, Application.StartupPath + "\data\dataconfig.ini", OpenMode.Input)
             Input(1, config)
+            FileClose(1)
         Catch ex As Exception
             MsgBox("Data Configuration File Error! Program Terminated " & Err.Description)
             End
@@ -188,9 +189,10 @@ Module components
         Try
             con11 = New OleDbConnection
             con11.ConnectionString = dbstr
-            ' The opened connection is then replaced by a new, closed one with the same string, so
-            ' this open only proves the file can be reached.
+            ' The opened connection is then closed and replaced by a new, closed one with the same
+            ' string, so this open only proves the file can be reached.
             con11.Open()
+            con11.Close()
             con11 = New OleDbConnection
             con11.ConnectionString = dbstr
         Catch ex As Exception
@@ -440,7 +442,7 @@ Module components
         If boolrus = True Then
             Return w & "X" & h
         Else
-            Return w
+            Return strSize
         End If
     End Function
     ''' <summary>
@@ -666,6 +668,7 @@ rnl:
                 rAREA = cAREA
                 If Mtrrd = True Then
                     cAREA = Format(cAREA, "0.00")
+                    Return True
                 Else
                     cAREA = Format(cAREA, "0.00")
                     Dim ars As String = cAREA
@@ -828,7 +831,7 @@ rp:
                 If p2 = "" Then p2 = "0"
                 Dim p01, p11 As Integer
                 p01 = p1
-                p11 = p01 \ 625
+                p11 = (p01 * 100) \ 625
                 p11 = Format(p11, "0")
                 Dim pstrm As String
                 pstrm = p2 & "." & p11
@@ -1337,7 +1340,7 @@ ErrorHandler:   ' Error-handling routine.
         If str = "TwsDyngIssue".ToLower Then Return CISUsers.Section.twsdyeingreport
         If str = "Contractorslist".ToLower Then Return CISUsers.Section.ContractorsList
         If str = "BuyerList".ToLower Then Return CISUsers.Section.BuyerList
-        If str = " FinisherList".ToLower Then Return CISUsers.Section.FinisherList
+        If str = "FinisherList".ToLower Then Return CISUsers.Section.FinisherList
         If str = "ReceiveCarpet".ToLower Then Return CISUsers.Section.ReceiveCarpet
         If str = "DebitCreditMaterial".ToLower Then Return CISUsers.Section.DebitCreditMaterial
         If str = "Gatepass".ToLower Then Return CISUsers.Section.Gatepass
@@ -1358,7 +1361,7 @@ ErrorHandler:   ' Error-handling routine.
         If str = "purchasematdetail" Then Return CISUsers.Section.purchasematdetail
         If str = "purchasematsum" Then Return CISUsers.Section.purchasematsum
         If str = "twsdyeingreport" Then Return CISUsers.Section.twsdyeingreport
-        If str = "exportcontReport" Then Return CISUsers.Section.exportcontReport
+        If str = "exportcontreport" Then Return CISUsers.Section.exportcontReport
         If str = "finishingstatus" Then Return CISUsers.Section.finishingstatus
         If str = "pobalreport" Then Return CISUsers.Section.pobalreport
         If str = "printimage" Then Return CISUsers.Section.printimage
@@ -1409,6 +1412,7 @@ ErrorHandler:   ' Error-handling routine.
         Else
             strCnctName = "Carpet_" + CStr(companyID)
         End If
+        If con IsNot Nothing Then con.Close()
         con = New MySqlConnection
         con.ConnectionString = "database=" & strCnctName & "; data source=" & ServerAddress & ";user id=root ;password=YOUR_DB_PASSWORD;"
         Try
