@@ -12,11 +12,12 @@ Public Class createCollection
     Dim checkNullCollection As Boolean = False
     ''' <summary>
     ''' index is the For Each variable in ListCollection_MouseDoubleClick and keeps the last
-    ''' selected row. updateCollection uses it to find the original values, so it must still name
-    ''' the row that was double-clicked when Update runs.
+    ''' selected row. selectedItem keeps that row's item, and updateCollection reads the original
+    ''' values from it, so a reload of the list before Update does not change them.
     ''' </summary>
     Dim indexes As ListView.SelectedIndexCollection
     Dim index As Integer
+    Private selectedItem As ListViewItem
 
     Private Sub btnClose_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
         ' The Global prefix is needed because the form's own components field would otherwise hide
@@ -86,10 +87,11 @@ Public Class createCollection
             cmd.Parameters.AddWithValue("@shape", cmbShape.Text)
             ' ComboBox1 is hidden, so noofply is normally saved as an empty string.
             cmd.Parameters.AddWithValue("@noofply", ComboBox1.Text)
-            ' Any failure is swallowed and no message is shown.
+            ' Any failure is reported in a message.
             cmd.ExecuteNonQuery()
             MsgBox("HSN Code Successfully Created", MsgBoxStyle.Information, "Success")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
         ' The list reloads after a failed insert too, but not after a duplicate, which exits
         ' above.
@@ -292,6 +294,7 @@ Public Class createCollection
         PanelUpdate.Enabled = True
         indexes = ListCollection.SelectedIndices
         For Each index In indexes
+            selectedItem = ListCollection.Items(index)
             txtcol.Text = ListCollection.Items(index).SubItems.Item(0).Text
             txtQuality.Text = ListCollection.Items(index).SubItems.Item(1).Text
             txtDesign.Text = ListCollection.Items(index).SubItems.Item(2).Text
@@ -352,8 +355,9 @@ Public Class createCollection
                 End If
             Next
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
-        ' The list reloads once, after all deletions. A failure stops the loop silently.
+        ' The list reloads once, after all deletions. A failure stops the loop with a message.
         loadCollectionInList()
     End Function
 
@@ -379,15 +383,16 @@ Public Class createCollection
             cmd.Parameters.AddWithValue("@newsiz", txtSize.Text)
             cmd.Parameters.AddWithValue("@newshape", txtShape.Text)
             cmd.Parameters.AddWithValue("@noofply", TextBox1.Text)
-            cmd.Parameters.AddWithValue("@collectionno", ListCollection.Items(index).Text)
-            cmd.Parameters.AddWithValue("@quality", ListCollection.Items(index).SubItems(1).Text)
-            cmd.Parameters.AddWithValue("@design", ListCollection.Items(index).SubItems(2).Text)
-            cmd.Parameters.AddWithValue("@color", ListCollection.Items(index).SubItems(3).Text)
-            cmd.Parameters.AddWithValue("@siz", ListCollection.Items(index).SubItems(4).Text)
-            cmd.Parameters.AddWithValue("@shape", ListCollection.Items(index).SubItems(5).Text)
+            cmd.Parameters.AddWithValue("@collectionno", selectedItem.Text)
+            cmd.Parameters.AddWithValue("@quality", selectedItem.SubItems(1).Text)
+            cmd.Parameters.AddWithValue("@design", selectedItem.SubItems(2).Text)
+            cmd.Parameters.AddWithValue("@color", selectedItem.SubItems(3).Text)
+            cmd.Parameters.AddWithValue("@siz", selectedItem.SubItems(4).Text)
+            cmd.Parameters.AddWithValue("@shape", selectedItem.SubItems(5).Text)
             cmd.ExecuteNonQuery()
             MsgBox("HSN Code Successfully Updated", MsgBoxStyle.Information, "Success !")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
         ' The panel hides and the list reloads even when the update failed.
         PanelUpdate.Visible = False
