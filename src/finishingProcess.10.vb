@@ -61,17 +61,22 @@ Partial Public Class finishingProcess
 
     Private lenoptionec As String
     ''' <summary>
-    ''' Only the branch taken writes these fields. The others keep what an earlier call left, and
-    ''' updateEdit sends all of them. The check boxes are tested before rbSquireEdit, so ticked
-    ''' boxes win over Squire.
+    ''' Whole Area keeps the record's own lengths (size and area, loaded into the hidden length
+    ''' boxes) and resets the sub-option and second rate. Otherwise only the branch taken writes
+    ''' these fields, the others keep what an earlier call left, and updateEdit sends all of
+    ''' them. The check boxes are tested only when rbSquireEdit is not checked.
     ''' </summary>
     Public Function checkedit() As Boolean
         If rbWholeEdit.Checked = True Then
             ' Text is converted to Double implicitly, so a non-numeric rate throws here.
             rateec1 = txtRate1Edit.Text
             lenoptionec = "Whole Area"
+            suboptionec = "---"
+            lenec1 = txtlen1Edit.Text
+            lenec2 = txtlen2Edit.Text
+            rateec2 = 0
 
-        ElseIf chklenEdit.Checked = True And chkHeightEdit.Checked = True Then
+        ElseIf rbSquireEdit.Checked = False And chklenEdit.Checked = True And chkHeightEdit.Checked = True Then
             rateec2 = txtRate2Edit.Text
             lenec2 = txtlen2Edit.Text
             rateec1 = txtRate1Edit.Text
@@ -79,13 +84,13 @@ Partial Public Class finishingProcess
             lenoptionec = "Running Length"
             suboptionec = "Both"
 
-        ElseIf chkHeightEdit.Checked = True And chklenEdit.Checked = False Then
+        ElseIf rbSquireEdit.Checked = False And chkHeightEdit.Checked = True And chklenEdit.Checked = False Then
             rateec2 = txtRate2Edit.Text
             lenec2 = txtlen2Edit.Text
             lenoptionec = "Running Length"
             suboptionec = "Height"
 
-        ElseIf chklenEdit.Checked = True And chkHeightEdit.Checked = False Then
+        ElseIf rbSquireEdit.Checked = False And chklenEdit.Checked = True And chkHeightEdit.Checked = False Then
             rateec1 = txtRate1Edit.Text
             lenec1 = txtlen1Edit.Text
             lenoptionec = "Running Length"
@@ -274,7 +279,8 @@ Partial Public Class finishingProcess
                 reader1.Close()
                 con1.Close()
             Catch ex As Exception
-                reader1.Close()
+                MsgBox(ex.Message, MsgBoxStyle.Information, "Error")
+                If reader1 IsNot Nothing Then reader1.Close()
                 con1.Close()
             End Try
 
@@ -300,6 +306,8 @@ Partial Public Class finishingProcess
         ' instock=1.
         If listMainRec.Items.Count = 0 Then
             MsgBox("No Record To Sort", MsgBoxStyle.Exclamation, "Selection Error")
+        ElseIf sortrec Is Nothing Then
+            MsgBox("Select Sort Field", MsgBoxStyle.Exclamation, "Selection Error")
         Else
             sortshowrec()
         End If
