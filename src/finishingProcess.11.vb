@@ -81,8 +81,6 @@ Partial Public Class finishingProcess
                 n1 = lenText
             End If
 
-            ' In this branch the width pass also overwrites n2. So "Length 3" and "Width 3" use
-            ' the rounded width whenever the width has a dot.
             For j = 1 To widText.Length
 
                 If Mid(widText, j, 1) = "." Then
@@ -109,6 +107,9 @@ Partial Public Class finishingProcess
                     End If
                 End If
             Next
+            If f1 = 0 Then
+                f1 = widText
+            End If
 
             ' Nothing compares equal to "" for strings, so this only skips an empty selection.
             If cmblenopt.Text <> Nothing Or cmblenopt.Text <> "" Then
@@ -122,7 +123,7 @@ Partial Public Class finishingProcess
                     tarea = 2 * f1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 ElseIf cmblenopt.Text = "Length 3" Then
-                    tarea = 3 * n2
+                    tarea = 3 * f1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 ElseIf cmblenopt.Text = "Width 1" Then
                     tarea = n1
@@ -131,7 +132,7 @@ Partial Public Class finishingProcess
                     tarea = 2 * n1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 ElseIf cmblenopt.Text = "Width 3" Then
-                    tarea = 3 * n2
+                    tarea = 3 * n1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
 
                 Else
@@ -214,6 +215,9 @@ Partial Public Class finishingProcess
                     End If
                 End If
             Next
+            If f1 = 0 Then
+                f1 = widText
+            End If
 
             If cmblenopt.Text <> Nothing Or cmblenopt.Text <> "" Then
                 Dim ival As Integer
@@ -325,8 +329,8 @@ Partial Public Class finishingProcess
             s2 = ListView1.Items(ListView1.Items.Count - 1).SubItems(2).Text
             s3 = ListView1.Items(ListView1.Items.Count - 1).SubItems(3).Text
 
-            ' The whole table is scanned, and a row is added only when no quality/design/type
-            ' match exists. This keeps one standard rate per combination.
+            ' The whole table is scanned, and a row is added only when no matching row
+            ' exists. This keeps one rate per combination.
             If FinsgRat.Checked = True Then
                 sqli = "select * from finishingrate "
                 Dim cmd = New MySqlCommand(sqli, con)
@@ -353,16 +357,15 @@ Partial Public Class finishingProcess
                     cw = reader.GetString(2)
 
                     Try
-                        ' If column 5 cannot be read as a string, i keeps the previous row's type.
-                        ' That value may then take part in the match.
+                        ' If column 5 cannot be read as a string, i is cleared for this row.
                         i = reader.GetString(5)
                     Catch ex As Exception
-
+                        i = ""
                     End Try
 
-                    ' Only quality, design and type are compared here, not the finisher id in
-                    ' column 0.
-                    If cl = s2 And cw = s3 And i = fi_type Then
+                    ' Quality, design and type are compared here, together with the finisher id
+                    ' in column 0.
+                    If cl = s2 And cw = s3 And i = fi_type And reader.GetValue(0).ToString() = cmbFinId.Text Then
                         rid = 1
                         Exit While
                     End If
@@ -414,7 +417,7 @@ Partial Public Class finishingProcess
             fill_rate = Nothing
             rate_found = False
             Dim qnty As Integer = 0
-            qnty = TextBox7.Text
+            Integer.TryParse(TextBox7.Text, qnty)
             ' The quantity must be between 1 and the number of rows in lishMain.
             If qnty <= 0 Then
                 MsgBox("Check qnty")
@@ -455,6 +458,9 @@ Partial Public Class finishingProcess
             Me.ListView1.Items(qnj).SubItems(9).Text = Me.TextBox1.Text
         Catch ex As Exception
         End Try
+        If qnj < 0 Then
+            Exit Sub
+        End If
         If fi_type = "BINDING" Then
             Me.ListView1.Items(qnj).SubItems(12).Text = Me.cmblenopt.Text
         ElseIf fi_type = "KHATTI" Or fi_type = "CHARA" Or fi_type = "CHUNAN" Then
@@ -494,10 +500,12 @@ Partial Public Class finishingProcess
             End If
             Dim k1 As Double = 0
 
-            ' Sub-item 7 of every row is summed. One non-numeric value stops the sum, and Label36
-            ' keeps its previous total.
+            ' Sub-item 7 of every row is summed. A value that is not numeric is skipped.
             For i As Integer = 0 To ListView1.Items.Count - 1
-                k1 += CDbl(ListView1.Items(i).SubItems(7).Text)
+                Dim cellVal As Double
+                If Double.TryParse(ListView1.Items(i).SubItems(7).Text, cellVal) Then
+                    k1 += cellVal
+                End If
             Next
             Me.Label36.Text = Format(k1, "0.00")
         Catch ex As Exception
