@@ -33,7 +33,12 @@ Partial Public Class finishingProcess
         ' If the file is missing or unreadable, the error is swallowed and the previous picture
         ' stays shown.
         Try
-            PictureBox2.Image = Image.FromFile(GetImageDir() & img & ".img")
+            Dim newImage As Image = Image.FromFile(GetImageDir() & img & ".img")
+            Dim oldImage As Image = PictureBox2.Image
+            PictureBox2.Image = newImage
+            If oldImage IsNot Nothing Then
+                oldImage.Dispose()
+            End If
         Catch ex As Exception
         End Try
     End Sub
@@ -43,8 +48,11 @@ Partial Public Class finishingProcess
     End Sub
     Function remove_list() As Boolean
         indexlistview1 = Me.ListView1.SelectedIndices
-        For Each n As Integer In indexlistview1
-            indexoflist = n
+        Dim selectedRows(indexlistview1.Count - 1) As Integer
+        indexlistview1.CopyTo(selectedRows, 0)
+        Array.Sort(selectedRows)
+        For k As Integer = selectedRows.Length - 1 To 0 Step -1
+            indexoflist = selectedRows(k)
             If ListView1.Items(indexoflist).Selected = True Then
                 ' An empty column 7 has no amount to take off the running total in Label36.
                 If ListView1.Items(indexoflist).SubItems(7).Text = vbNullString Or ListView1.Items(indexoflist).SubItems(7).Text = "" Then
@@ -138,7 +146,7 @@ Partial Public Class finishingProcess
             idrtr = ListView2.Items.Count - 1
             ' Entries always go to the last row, which is the carpet added most recently.
             If idrtr < 0 Then
-                idrtr = 0
+                Exit Sub
             End If
 
 
@@ -175,8 +183,11 @@ Partial Public Class finishingProcess
     End Sub
     Function remove_rec_list() As Boolean
         indexlistview2 = Me.ListView2.SelectedIndices
-        For Each n As Integer In indexlistview2
-            indexofreclist = n
+        Dim selectedRows(indexlistview2.Count - 1) As Integer
+        indexlistview2.CopyTo(selectedRows, 0)
+        Array.Sort(selectedRows)
+        For k As Integer = selectedRows.Length - 1 To 0 Step -1
+            indexofreclist = selectedRows(k)
             If ListView2.Items(indexofreclist).Selected = True Then
                 ListView2.Items.RemoveAt(indexofreclist)
                 ' Label32 is kept equal to the number of rows, one less per removed row.
