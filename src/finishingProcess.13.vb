@@ -64,10 +64,10 @@ Partial Public Class finishingProcess
                         End If
                     End If
                 Next
-                ' c is always 0 here because its loop runs later. This fallback takes both sides
-                ' as plain numbers when a had no dot, and b's loop then overwrites c if b has one.
-                If c = 0 And d = 0 Then
-                    c = b
+                ' c is always 0 here because its loop runs later. This takes b as a plain number,
+                ' and a too when a had no dot, and b's loop then overwrites c if b has one.
+                c = b
+                If d = 0 Then
                     d = a
                 End If
 
@@ -107,8 +107,8 @@ Partial Public Class finishingProcess
                         c1 = (2 * c)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Length 3" Then
-                        ' Length 3 and Width 3 both use c_d, which is the side parsed last with a
-                        ' dot. It is 0 when neither side had one.
+                        ' Length 3 uses c_d, which is the side parsed last with a dot. It is 0
+                        ' when neither side had one.
                         c1 = (3 * c_d)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Width 1" Then
@@ -119,7 +119,7 @@ Partial Public Class finishingProcess
 
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Width 3" Then
-                        c1 = (3 * c_d)
+                        c1 = (3 * d)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     Else
                         ' Any other option gives the perimeter. For 5.07x8.02 with chkcutsz
@@ -171,8 +171,8 @@ Partial Public Class finishingProcess
                         End If
                     End If
                 Next
-                If c = 0 And d = 0 Then
-                    c = b
+                c = b
+                If d = 0 Then
                     d = a
                 End If
 
@@ -220,7 +220,7 @@ Partial Public Class finishingProcess
                         c1 = (2 * d)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Width 3" Then
-                        c1 = (3 * c_d)
+                        c1 = (3 * d)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     Else
                         c1 = ((2 * d) + (2 * c))
@@ -237,8 +237,8 @@ Partial Public Class finishingProcess
     End Sub
     ''' <summary>
     ''' Checks are skipped when CheckBox2 is checked. The function leaves early on a missing type, a
-    ''' missing finisher or a duplicate carpet. Any exception is swallowed, so a partial row can
-    ''' remain.
+    ''' missing finisher or a duplicate carpet. Any exception is shown in a message, and a partial
+    ''' row can remain.
     ''' </summary>
     Function show_to_issue_carpet_dclick() As Boolean
         If CheckBox2.Checked = False Then
@@ -362,6 +362,7 @@ Partial Public Class finishingProcess
                 ' ksz is read from column index 4 of select *, so it depends on the table's column
                 ' order. With several rows, the last row read wins.
                 rd = cmd.ExecuteReader
+                Try
                 While rd.Read
                     If CheckBox2.Checked = False Then
                         calcle = lishMain.Items(idclick).SubItems.Item(8).Text
@@ -372,7 +373,9 @@ Partial Public Class finishingProcess
                     End If
 
                 End While
-                rd.Close()
+                Finally
+                    rd.Close()
+                End Try
             Next
             ras()
 
@@ -389,7 +392,7 @@ Partial Public Class finishingProcess
             If ksz <> Nothing Or ksz <> "" Then
                 ListView1.Items(i_q - 1).SubItems(6).Text = ksz
                 calcle = ListView1.Items(i_q - 1).SubItems(10).Text
-                calcle.Trim()
+                calcle = calcle.Trim()
                 calculateArea(ListView1.Items(i_q - 1).SubItems(6).Text, calcle)
                 ListView1.Items(i_q - 1).SubItems(7).Text = Format(cAREA, "0.00")
             End If
@@ -404,7 +407,7 @@ Partial Public Class finishingProcess
             Next
             Label36.Text = Format(totl, "0.00")
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbOKOnly + vbCritical)
         End Try
     End Function
 End Class
