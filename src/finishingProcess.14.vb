@@ -22,6 +22,7 @@ Partial Public Class finishingProcess
         ' TextBox7 sets how many rows to move. idclick stays 0 because each pass removes the top
         ' row of lishMain, so the next row moves up to index 0.
         For iddclick As Integer = 0 To TextBox7.Text - 1
+            If lishMain.Items.Count = 0 Then Exit For
 
             Try
 
@@ -137,6 +138,8 @@ Partial Public Class finishingProcess
 
                 Label36.Text = Format(total, "0.00")
             Catch ex As Exception
+                MsgBox(ex.Message, vbExclamation)
+                GoTo last
             End Try
 
             If fi_type = "BINDING" Then
@@ -170,12 +173,12 @@ Partial Public Class finishingProcess
                         End If
                     End If
                 Next
-                ' a is always 0 at this point, so this applies whenever xsz has no dot. Both sides
-                ' are then taken as written, and ysz is still rounded below if it has a dot.
-                If a = 0 And b = 0 Then
-                    a = ysz
+                ' b is still 0 here only when xsz has no dot, and then it is taken as written. ysz
+                ' is taken as written and is still rounded below if it has a dot.
+                If b = 0 Then
                     b = xsz
                 End If
+                a = ysz
                 For index As Integer = 1 To ysz.Length
                     If Mid(ysz, index, 1) = "." Then
                         a = Mid(ysz, 1, index - 1)
@@ -248,10 +251,10 @@ Partial Public Class finishingProcess
                         End If
                     End If
                 Next
-                If a = 0 And b = 0 Then
-                    a = ysz
+                If b = 0 Then
                     b = xsz
                 End If
+                a = ysz
                 For index As Integer = 1 To ysz.Length
                     If Mid(ysz, index, 1) = "." Then
                         a = Mid(ysz, 1, index - 1)
@@ -295,7 +298,7 @@ Partial Public Class finishingProcess
 
                 End If
             End If
-            ' The processed row is removed whether or not the block above failed.
+            ' The processed row is removed once the block above has completed.
             lishMain.Items.RemoveAt(0)
             dat.RemoveAt(0)
         Next
@@ -399,6 +402,7 @@ last:
             ' Unlike fill_list, this total is shown without two-decimal formatting.
             Label36.Text = total
         Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation)
         End Try
 last:
     End Function
