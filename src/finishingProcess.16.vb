@@ -100,19 +100,17 @@ Partial Public Class finishingProcess
                 cmd1 = New MySqlCommand(sq1, con1)
                 cmd1.Parameters.AddWithValue("@baleno", baleno)
                 Dim rd2 As MySqlDataReader = cmd1.ExecuteReader()
-                While rd2.Read()
+                If rd2.Read() Then
                     found = True
-                End While
+                End If
 
                 If found = False Then
                     rd2.Close()
                     sq1 = "select * from finishedstock where baleno=@baleno"
                     cmd = New MySqlCommand(sq1, con1)
                     cmd.Parameters.AddWithValue("@baleno", baleno)
-                    rd2 = cmd1.ExecuteReader()
-                    While rd2.Read()
-
-                    End While
+                    rd2 = cmd.ExecuteReader()
+                    rd2.Read()
                     found = False
                 End If
                 found = False
@@ -126,6 +124,7 @@ Partial Public Class finishingProcess
                     rd2.Close()
                     con1.Close()
                 Catch ex As Exception
+                    ListView3.Items(rslt).SubItems.Add("-")
                     ListView3.Items(rslt).SubItems.Add("-")
                     ListView3.Items(rslt).SubItems.Add("-")
                     rd2.Close()
@@ -190,9 +189,9 @@ Partial Public Class finishingProcess
                     ListView3.Items(rslt).SubItems.Add("-")
                 End Try
 
-                ListView3.Items(rslt).SubItems.Add(rd1.GetString(14)) 'units
-                ListView3.Items(rslt).SubItems.Add(rd1.GetString(12)) 'rate
-                ListView3.Items(rslt).SubItems.Add(rd1.GetString(15)) 'Processing Type
+                ListView3.Items(rslt).SubItems.Add(rd1.GetValue(14).ToString()) 'units
+                ListView3.Items(rslt).SubItems.Add(rd1.GetValue(12).ToString()) 'rate
+                ListView3.Items(rslt).SubItems.Add(rd1.GetValue(15).ToString()) 'Processing Type
 
                 If cmbfntyp.Text = "BINDING" Then
 
@@ -215,9 +214,8 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        ' A failing row resets the running amount total to zero, so the footer
-                        ' then holds only rows after it.
-                        totwt = 0.0
+                        ' A failing row adds nothing to the running amount total.
+                        totwt = totwt + 0
                     End Try
                 ElseIf cmbfntyp.Text = "KHATTI" Then
                     Try
@@ -232,7 +230,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        totwt = 0.0
+                        totwt = totwt + 0
                     End Try
                 ElseIf cmbfntyp.Text = "CHARA" Then
                     Try
@@ -247,7 +245,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        totwt = 0.0
+                        totwt = totwt + 0
                     End Try
                 ElseIf cmbfntyp.Text = "CHUNAN" Then
                     Try
@@ -262,7 +260,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        totwt = 0.0
+                        totwt = totwt + 0
                     End Try
                 ElseIf cmbfntyp.Text = "THOKAI" Then
                     Try
@@ -277,7 +275,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        totwt = 0.0
+                        totwt = totwt + 0
                     End Try
                 ElseIf cmbfntyp.Text = "REPAIR" Then
                     Try
@@ -292,7 +290,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        totwt = 0.0
+                        totwt = totwt + 0
                     End Try
 
                 Else
@@ -310,7 +308,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(rslt).SubItems.Add("")
-                        totwt = 0.0
+                        totwt = totwt + 0
                     End Try
                 End If
 
@@ -343,7 +341,7 @@ Partial Public Class finishingProcess
         ListView3.Items(rslt).SubItems.Add("-")
         ListView3.Items(rslt).SubItems.Add("-")
         ListView3.Items(rslt).SubItems.Add("-")
-        ' This is the sum of the rounded amounts of received rows since the last failing row.
+        ' This is the sum of the rounded amounts of received rows.
         ListView3.Items(rslt).SubItems.Add(totwt)
         ListView3.Items(rslt).SubItems.Add("-")
         ListView3.Items(rslt).SubItems.Add("-")
