@@ -77,6 +77,7 @@ Partial Public Class finishingProcess
             cmd.Parameters.AddWithValue("@id", cmbid.Text)
             cmd.Parameters.AddWithValue("@issuedat", dlist.Item(p))
             dr = cmd.ExecuteReader
+            Try
             While dr.Read = True
                 Dim bno As String = ""
 
@@ -92,7 +93,7 @@ Partial Public Class finishingProcess
                     con1.Close()
                     con1.Open()
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 Dim sql2 As String = "select * from rawstock where baleno=@baleno"
@@ -101,19 +102,19 @@ Partial Public Class finishingProcess
                 dr1 = cmd3.ExecuteReader
                 ' A rawstock match sets flag. With no match, the lookup falls back to
                 ' finishedstock.
-                While dr1.Read = True
+                If dr1.Read = True Then
                     flag = True
                   
-                End While
+                End If
                 If flag = False Then
                     dr1.Close()
                     sql2 = "select * from finishedstock where baleno=@baleno"
                     cmd=new mysqlcommand(sql2,con1)
                     cmd.Parameters.AddWithValue("@baleno", bno)
                     dr1 = cmd.ExecuteReader
-                    While dr1.Read = True
+                    If dr1.Read = True Then
                         
-                    End While
+                    End If
                     flag = False
                 End If
                 flag = False
@@ -134,6 +135,7 @@ Partial Public Class finishingProcess
                     con1.Close()
 
                 End Try
+                Dim nCells As Integer = ListView3.Items(ctr).SubItems.Count
                 Try
                     ' For the named processes, column 10 is shown as is and column 11 is added to
                     ' y. Other types get an area computed from column 10.
@@ -187,8 +189,8 @@ Partial Public Class finishingProcess
                     End If
                 Catch ex As Exception
                     ' Two filler cells keep the column count when parsing fails.
-                    ListView3.Items(ctr).SubItems.Add("")
-                    ListView3.Items(ctr).SubItems.Add("-")
+                    If ListView3.Items(ctr).SubItems.Count < nCells + 1 Then ListView3.Items(ctr).SubItems.Add("")
+                    If ListView3.Items(ctr).SubItems.Count < nCells + 2 Then ListView3.Items(ctr).SubItems.Add("-")
                 End Try
 
                 ListView3.Items(ctr).SubItems.Add(dr.GetString(14))
@@ -216,7 +218,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
                 ElseIf cmbfntyp.Text = "KHATTI" Then
                     Try
@@ -232,7 +234,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
                 ElseIf cmbfntyp.Text = "CHARA" Then
                     Try
@@ -248,7 +250,7 @@ Partial Public Class finishingProcess
                         End If
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
 
                 ElseIf cmbfntyp.Text = "CHUNAN" Then
@@ -266,7 +268,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
                 ElseIf cmbfntyp.Text = "THOKAI" Then
                     Try
@@ -283,7 +285,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
                 ElseIf cmbfntyp.Text = "REPAIR" Then
                     Try
@@ -300,7 +302,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
                 Else
                     Try
@@ -319,7 +321,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(ctr).SubItems.Add("")
-                        y1 = 0
+                        y1 = y1 + 0
                     End Try
                 End If
                 ' The item code is taken from the combo box, not from the row.
@@ -329,7 +331,9 @@ Partial Public Class finishingProcess
                 j = j + 1
                
             End While
+            Finally
             dr.Close()
+            End Try
            
         Next
 
@@ -371,7 +375,11 @@ Partial Public Class finishingProcess
         ElseIf cmbodrno.Text = "" And cmbfntyp.Text <> "" And cmbid.Text = "" Then
             lod_by_type()
         ElseIf cmbodrno.Text = "" And cmbfntyp.Text <> "" And cmbid.Text <> "" Then
-            lod_by_type_id()
+            Try
+                lod_by_type_id()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
         End If
     End Sub
 End Class
