@@ -82,6 +82,7 @@ Partial Public Class finishingProcess
             mycmd1.Parameters.AddWithValue("@id", cmbid.Text)
             mycmd1.Parameters.AddWithValue("@osno", cmbodrno.Text)
             rdr1 = mycmd1.ExecuteReader
+            Try
             While rdr1.Read
                 sinId = ""
                 ' Column 6 of the finishing table starts the row. Column 2 is the bale number used
@@ -96,19 +97,19 @@ Partial Public Class finishingProcess
                 mycmd2 = New MySqlCommand(rstk, con1)
                 mycmd2.Parameters.AddWithValue("@baleno", sinId)
                 rddr3 = mycmd2.ExecuteReader
-                ' This loop only records whether the bale exists in rawstock. Otherwise
+                ' This check records whether the bale exists in rawstock. Otherwise
                 ' finishedstock is read instead.
-                While rddr3.Read
+                If rddr3.Read Then
                     isRaw = True
-                End While
+                End If
                 If isRaw = False Then
                     rddr3.Close()
                     rstk = "select * from finishedstock where baleno=@baleno"
                     mycmd1 = New MySqlCommand(rstk, con1)
                     mycmd1.Parameters.AddWithValue("@baleno", sinId)
                     rddr3 = mycmd1.ExecuteReader
-                    While rddr3.Read
-                    End While
+                    If rddr3.Read Then
+                    End If
                     isRaw = False
                 End If
                 isRaw = False
@@ -232,7 +233,11 @@ Partial Public Class finishingProcess
                 ' mycmd counts issued pieces for the totals row.
                 mycmd += 1
             End While
-            rdr1.Close()
+            Finally
+                If rddr3 IsNot Nothing AndAlso Not rddr3.IsClosed Then rddr3.Close()
+                If con1.State <> System.Data.ConnectionState.Closed Then con1.Close()
+                rdr1.Close()
+            End Try
         Next
         ' The totals row lands at index i, which equals the number of data rows. rmtr sits under
         ' the area column and amt under the amount column. Bal. is issued minus received, so 10
