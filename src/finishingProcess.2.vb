@@ -116,13 +116,13 @@ Partial Public Class finishingProcess
                 If chkcutsz.Checked = True Then
                     If smc1 >= 0 And smc1 <= 3 Then
                         lengthc1 = lengthc1 + 0.25
-                        lenthc11 = lengthc1 + 0.25
+                        lenthc11 = lengthc1
                     ElseIf smc1 > 3 And smc1 <= 8 Then
                         lengthc1 = lengthc1 + 0.5
-                        lenthc11 = lengthc1 + 0.5
+                        lenthc11 = lengthc1
                     ElseIf smc1 > 8 And smc1 < 12 Then
                         lengthc1 = lengthc1 + 1
-                        lenthc11 = lengthc1 + 1
+                        lenthc11 = lengthc1
                     End If
                 Else
                     lengthc1 = CType(szda2, Decimal)
@@ -152,7 +152,7 @@ Partial Public Class finishingProcess
                 px = 2 * lenght
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
             ElseIf cmblenopt.Text = "Width 3" Then
-                px = 3 * lenthc11
+                px = 3 * lenght
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
             Else
                 px = 2 * lenght + 2 * lengthc1
@@ -208,7 +208,9 @@ Partial Public Class finishingProcess
             Dim str As String = ""
             str = nm & " F"
             Try
+                Dim oldImg As Image = Me.PictureBox2.Image
                 Me.PictureBox2.Image = Image.FromFile(GetImageDirnm() & str & ".img")
+                If oldImg IsNot Nothing Then oldImg.Dispose()
             Catch ex As Exception
                 ' A missing photo is only logged, and PictureBox2 keeps the previous image.
                 WriteLog(ex.Message, "list->MouseDoubleClick", "Issue Finishing Id Image")
@@ -264,7 +266,7 @@ Partial Public Class finishingProcess
         Catch ex As Exception
 
         Finally
-            readerFin.Close()
+            If readerFin IsNot Nothing Then readerFin.Close()
         End Try
     End Function
     Private Sub rbRunning_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbRunning.CheckedChanged
@@ -317,7 +319,7 @@ Partial Public Class finishingProcess
         Catch ex As Exception
             MsgBox("Error in Loading Work.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
         Finally
-            readerFin.Close()
+            If readerFin IsNot Nothing Then readerFin.Close()
 
         End Try
 
