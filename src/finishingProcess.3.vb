@@ -75,6 +75,7 @@ Partial Public Class finishingProcess
     ''' </summary>
     Function show_carpetno() As Boolean
         ComboBox1.Items.Clear()
+        ComboBox1.AutoCompleteCustomSource.Clear()
         For i = 0 To (lishMain.Items.Count - 1)
             ComboBox1.Items.Add(lishMain.Items(i).Text)
             ComboBox1.AutoCompleteCustomSource.Add(lishMain.Items(i).Text)
@@ -83,11 +84,6 @@ Partial Public Class finishingProcess
     Function stockTables() As Boolean
         lishMain.Items.Clear()
         dat.Clear()
-        ' A stage must be chosen before anything can be listed.
-        If tablName = "" Then
-            MsgBox("Please Select Finishing Stock", MsgBoxStyle.Information)
-            Exit Function
-        End If
         ' When several stages are selected, the last one in the selection decides the table.
         index = listFin.SelectedIndices
         For Each ind In index
@@ -101,6 +97,11 @@ Partial Public Class finishingProcess
                 tablName = "finishingstock"
             End If
         Next
+        ' A stage must be chosen before anything can be listed.
+        If tablName = "" Then
+            MsgBox("Please Select Finishing Stock", MsgBoxStyle.Information)
+            Exit Function
+        End If
 
 
         Dim query As String
@@ -120,6 +121,8 @@ Partial Public Class finishingProcess
                     query = "select * from " & tablName & " where quality=@quality and design=@design and color=@color and siz=@siz and instock=1"
                 ElseIf ComboBox9.Text <> "" And ComboBox12.Text <> "" And ComboBox11.Text <> "" And ComboBox10.Text = "" Then
                     query = "select * from " & tablName & " where quality=@quality and design=@design and color=@color and instock=1"
+                ElseIf ComboBox9.Text <> "" And ComboBox12.Text <> "" And ComboBox11.Text = "" And ComboBox10.Text <> "" Then
+                    query = "select * from " & tablName & " where quality=@quality and design=@design and siz=@siz and instock=1"
                 ElseIf ComboBox9.Text <> "" And ComboBox12.Text <> "" And ComboBox11.Text = "" And ComboBox10.Text = "" Then
                     query = "select * from " & tablName & " where quality=@quality and design=@design  and instock=1"
                 ElseIf ComboBox9.Text <> "" And ComboBox12.Text = "" And ComboBox11.Text <> "" And ComboBox10.Text = "" Then
@@ -244,6 +247,8 @@ Partial Public Class finishingProcess
             Label31.Text = i
             sdr.Close()
         Catch ex As Exception
+            Label31.Text = i
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             ' Finally closes the reader on every path, including after a failed read.
             sdr.Close()
@@ -276,6 +281,7 @@ Partial Public Class finishingProcess
             End While
             dr.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
     End Function
