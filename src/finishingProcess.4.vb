@@ -6,6 +6,9 @@ Partial Public Class finishingProcess
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
 
     Dim bal As String
+    ' True while the carpet ras last looked up is already recorded for the finisher; fin_issue
+    ' then keeps its zero rate.
+    Dim already As Boolean
 
     'To Find balno.'
     Public Function ras() As Boolean
@@ -157,6 +160,7 @@ Partial Public Class finishingProcess
             End If
         End If
         Dim avail As Boolean = False
+        already = False
         Dim returnf As MySqlDataReader
         Dim cmdr As MySqlCommand
         Dim qryf As String
@@ -196,6 +200,7 @@ Partial Public Class finishingProcess
                 txtRate1.Text = "0.00"
             End If
             rt = "0.00"
+            already = avail
             ' The general rate table is keyed by quality and design, or by quality alone when
             ' chkqlt is checked. The finisher rate table is also keyed by finisher id. The rate is
             ' in column 4 of the first table and column 3 of the second.
@@ -221,14 +226,16 @@ Partial Public Class finishingProcess
             cmdfinrate.Parameters.AddWithValue("@fid", cmbFinId.Text)
             cmdfinrate.Parameters.AddWithValue("@fintype", If(fi_type, ""))
             finrat_dr = cmdfinrate.ExecuteReader
-            Do While finrat_dr.Read
+            Do While already = False AndAlso finrat_dr.Read
                 If FinsrRat.Checked = False Then
                     rt = finrat_dr.GetString(4)
                     fill_rate = "0.00"
+                    rate_found = False
                     txtRate1.Text = finrat_dr.GetString(4)
                 Else
                     rt = finrat_dr.GetString(3)
                     fill_rate = "0.00"
+                    rate_found = False
                     txtRate1.Text = finrat_dr.GetString(3)
                 End If
 
@@ -240,9 +247,9 @@ Partial Public Class finishingProcess
                 If rate_found = False Then
                     MsgBox("Rate is not Set For This Quality", MsgBoxStyle.Information)
 
-                    ' The prompt's text is converted to Decimal at this point, before the Try
+                    ' The prompt's text is converted to Decimal inside the Try
                     ' block.
-                    Dim tate As Decimal = InputBox("Enter rate", "Rate Required", "0")
+                    Dim tate As String = InputBox("Enter rate", "Rate Required", "0")
                     Try
                         txtRate1.Text = Format(CDec(tate), "0.00")
                         rt = Format(CDec(tate), "0.00")
@@ -289,8 +296,8 @@ Partial Public Class finishingProcess
         Dim ki As Integer
         ki = 0
         Dim stillin As Boolean = False
-        ' Only the From carpet number is checked against the first column of ListView1. Other
-        ' carpets inside the range are not checked.
+        ' The From carpet number is checked here against the first column of ListView1. Other
+        ' carpets inside the range are skipped while reading when already listed.
         For tj = 0 To ListView1.Items.Count - 1
             If Trim(ComboBox1.Text) = Trim(ListView1.Items(tj).Text) Then
                 MsgBox("This Carpet already selected !", MsgBoxStyle.Exclamation, "Selection Error")
@@ -341,6 +348,11 @@ Partial Public Class finishingProcess
         diag_dr = cmdissue.ExecuteReader
         Try
             Do While diag_dr.Read
+                Dim dupe As Boolean = False
+                For tk = 0 To ListView1.Items.Count - 1
+                    If Trim(diag_dr.GetString(1)) = Trim(ListView1.Items(tk).Text) Then dupe = True
+                Next
+                If dupe Then Continue Do
                 stor_tbl = "rawstock"
                 checkissue = True
                 ' The columns are filled in this order: field 1, field 0, field 2, field 3, field
@@ -391,6 +403,8 @@ Partial Public Class finishingProcess
             Loop
             diag_dr.Close()
         Catch ex As Exception
+            If ListView1.Items.Count > iissue Then ListView1.Items.RemoveAt(iissue)
+            MsgBox(ex.Message)
         Finally
             diag_dr.Close()
         End Try
