@@ -65,6 +65,7 @@ Partial Public Class finishingProcess
 
                         If dr.GetString(0) = ComboBox7.Text Then
                             MsgBox("This Packing/Invoice No.Already Exists.", MsgBoxStyle.Critical, "P. No. Exists")
+                            dr.Close()
                             Exit Sub
                         End If
                     End If
