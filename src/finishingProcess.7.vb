@@ -42,9 +42,9 @@ Partial Public Class finishingProcess
         Dim sss As String
         clear_row = True
 
-        ' Each table block has its own Try with an empty Catch. Any database or conversion error
-        ' ends that block silently, and d keeps the count reached so far. With no row added, the
-        ' next table is searched.
+        ' Each table block has its own Try. Any database or conversion error ends that block,
+        ' silently except in table 1, which shows the error, and d keeps the count reached so
+        ' far. With no row added, the next table is searched.
         Try
             'TABLENAME 1 start
             d = 0
@@ -77,7 +77,7 @@ Partial Public Class finishingProcess
             Dim rawli As New MySqlCommand(h, con)
             ' The bale number is bound as a parameter rather than joined into the SQL text.
             rawli.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii As MySqlDataReader = rawli.ExecuteReader
+            Using rawrii As MySqlDataReader = rawli.ExecuteReader
             While rawrii.Read = True
                 ' Closing con1 first also closes any reader still open on it, so each finishing
                 ' row starts its lookups on a fresh connection.
@@ -115,6 +115,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii.GetValue(2))
                 ' Row layout: the item text is finishing column 2. Subitems 1 and 2 are finishing
                 ' columns 0 and 1, and 3 to 5 are stock columns 2, 3 and 5. Subitem 6 is finishing
@@ -123,8 +127,8 @@ Partial Public Class finishingProcess
                 ' tno.
                 ListView2.Items(irec).SubItems.Add(rawrii.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii.GetValue(1))
-                ' myli must be on a row here. If neither stock table matched, GetValue throws and
-                ' the empty Catch ends this table's block.
+                ' myli must be on a row here. A row whose bale matched neither stock table is
+                ' skipped before its item is added.
                 ListView2.Items(irec).SubItems.Add(myli.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(myli.GetValue(3))
                 ListView2.Items(irec).SubItems.Add(myli.GetValue(5))
@@ -136,7 +140,7 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii.GetValue(10))
                     ListView2.Items(irec).SubItems.Add(rawrii.GetValue(11))
                     ' A NULL in column 11 makes GetString throw, which ends this table's block
-                    ' through the empty Catch.
+                    ' through the Catch and its message.
                     TextBox6.Text = rawrii.GetString(11)
                 ElseIf sv = "KHATTI" Or sv = "CHARA" Or sv = "CHUNAN" Then
                     ListView2.Items(irec).SubItems.Add(rawrii.GetValue(10))
@@ -152,11 +156,12 @@ Partial Public Class finishingProcess
                     TextBox6.Text = rawrii.GetString(11)
                 Else
                     sss = ""
-                    ListView2.Items(irec).SubItems.Add(rawrii.GetValue(10))
-                    TextBox6.Text = rawrii.GetString(10)
+                    Dim size10 As String = rawrii.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
                     ' An empty value or "--" in column 10 counts as no size. Subitem 6 is
                     ' overwritten with 0 and the area becomes 0.
-                    If rawrii.GetString(10) = Nothing Or rawrii.GetString(10) = "--" Or rawrii.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         sss = rawrii.GetValue(4)
@@ -219,6 +224,7 @@ Partial Public Class finishingProcess
             End While
             ' The finishing reader is closed so the next table's queries can use con.
             rawrii.Close()
+            End Using
             ' Leaving through Exit Function returns Nothing, which reads as False when converted
             ' to Boolean. Only the end of the function returns True.
             If d <> 0 Then
@@ -229,7 +235,7 @@ Partial Public Class finishingProcess
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         'TABLENAME 1 end
 
@@ -592,16 +598,15 @@ Partial Public Class finishingProcess
 
                     Else
 
-                        ' Tables 4 to 10 compare the unit without trimming. A unit with trailing
-                        ' spaces matches none of M, F or Y, so no area is computed and cAREA keeps
-                        ' its current value.
-                        If rawrii2.GetValue(4) = "M" Then
+                        ' Tables 4 to 10 trim the unit here, so a unit stored with trailing spaces
+                        ' still matches M, F or Y.
+                        If Trim(rawrii2.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii2.GetValue(10), "Meter")
-                        ElseIf rawrii2.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii2.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii2.GetValue(10), "Feet")
-                        ElseIf rawrii2.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii2.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii2.GetValue(10), "Yard")
                         End If
@@ -725,13 +730,13 @@ Partial Public Class finishingProcess
                             m = "Yard"
                         End If
                     Else
-                        If rawrii3.GetValue(4) = "M" Then
+                        If Trim(rawrii3.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii3.GetValue(10), "Meter")
-                        ElseIf rawrii3.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii3.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii3.GetValue(10), "Feet")
-                        ElseIf rawrii3.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii3.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii3.GetValue(10), "Yard")
                         End If
@@ -853,13 +858,13 @@ Partial Public Class finishingProcess
                             m = "Yard"
                         End If
                     Else
-                        If rawrii4.GetValue(4) = "M" Then
+                        If Trim(rawrii4.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii4.GetValue(10), "Meter")
-                        ElseIf rawrii4.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii4.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii4.GetValue(10), "Feet")
-                        ElseIf rawrii4.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii4.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii4.GetValue(10), "Yard")
                         End If
@@ -986,13 +991,13 @@ Partial Public Class finishingProcess
 
                     Else
 
-                        If rawrii5.GetValue(4) = "M" Then
+                        If Trim(rawrii5.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii5.GetValue(10), "Meter")
-                        ElseIf rawrii5.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii5.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii5.GetValue(10), "Feet")
-                        ElseIf rawrii5.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii5.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii5.GetValue(10), "Yard")
                         End If
@@ -1119,13 +1124,13 @@ Partial Public Class finishingProcess
 
                     Else
 
-                        If rawrii6.GetValue(4) = "M" Then
+                        If Trim(rawrii6.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii6.GetValue(10), "Meter")
-                        ElseIf rawrii6.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii6.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii6.GetValue(10), "Feet")
-                        ElseIf rawrii6.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii6.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii6.GetValue(10), "Yard")
                         End If
@@ -1251,13 +1256,13 @@ Partial Public Class finishingProcess
 
                     Else
 
-                        If rawrii7.GetValue(4) = "M" Then
+                        If Trim(rawrii7.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii7.GetValue(10), "Meter")
-                        ElseIf rawrii7.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii7.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii7.GetValue(10), "Feet")
-                        ElseIf rawrii7.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii7.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii7.GetValue(10), "Yard")
                         End If
@@ -1387,13 +1392,13 @@ Partial Public Class finishingProcess
 
                     Else
 
-                        If rawrii10.GetValue(4) = "M" Then
+                        If Trim(rawrii10.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawrii10.GetValue(10), "Meter")
-                        ElseIf rawrii10.GetValue(4) = "F" Then
+                        ElseIf Trim(rawrii10.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawrii10.GetValue(10), "Feet")
-                        ElseIf rawrii10.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawrii10.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawrii10.GetValue(10), "Yard")
                         End If
