@@ -61,6 +61,7 @@ Partial Public Class finishingProcess
     ''' </summary>
     Public Function show_rec_carpetno() As Boolean
         ComboBox2.Items.Clear()
+        ComboBox2.AutoCompleteCustomSource.Clear()
         ComboBox19.Items.Clear()
         For i = 0 To listMainRec.Items.Count - 1
             ComboBox2.Items.Add(listMainRec.Items(i).Text)
@@ -87,23 +88,23 @@ Partial Public Class finishingProcess
             tableRec = "finishing" & rd.GetString(0)
             rd.Close()
 
-            Dim str1 As String = "Select rate2 from  " & tableRec & " "
+            Dim str1 As String = "Select max(challan) from  " & tableRec & " "
             Dim cmd1 As MySqlCommand = New MySqlCommand(str1, con)
             rd1 = cmd1.ExecuteReader
             While rd1.Read
-                ' VB converts the string to a number before adding, so "12" gives 13. With several
-                ' rows, the last row read decides the value.
+                ' VB converts the string to a number before adding, so "12" gives 13. The max
+                ' query returns a single row.
                 txtchal.Text = (rd1.GetString(0) + 1)
 
             End While
             rd1.Close()
         Catch ex As Exception
-            ' This is reached when the table or the conversion fails. An empty table leaves
-            ' txtchal unchanged.
+            ' This is reached when the table or the conversion fails. An empty table gives a
+            ' null maximum and sets txtchal to 1.
             txtchal.Text = 1
-            rd1.Close()
+            If rd1 IsNot Nothing Then rd1.Close()
         Finally
-            rd.Close()
+            If rd IsNot Nothing Then rd.Close()
         End Try
 
 
@@ -241,7 +242,7 @@ Partial Public Class finishingProcess
     End Function
     ''' <summary>
     ''' This writes each listUpdate row's receive date and penalty back to the finishing table of
-    ''' the carpet at the same position in ListView2.
+    ''' the carpet in ListView2 with the same bale, osno and id.
     ''' </summary>
     Public Function updatedata() As Boolean
         Dim i As Integer = 0
@@ -256,18 +257,21 @@ Partial Public Class finishingProcess
                 tn = "FINISHING" & rd.GetValue(1)
             End While
             rd.Close()
-            ' Rows of listUpdate are matched to rows of ListView2 by position, so this relies on
-            ' each bale having produced exactly one row in showupdate. The osno and id come from
-            ' listUpdate sub-items 3 and 4, which showupdate copied from ListView2 columns 1 and
-            ' 2.
+            ' Rows of listUpdate are matched to rows of ListView2 by bale, osno and id. The osno
+            ' and id come from listUpdate sub-items 3 and 4, which showupdate copied from
+            ' ListView2 columns 1 and 2.
             strupd = "update " & tn & " set rdat=@rdat,penalty=@penalty where baleno=@baleno and osno =@osno and id=@id "
-            Dim cmd1 As MySqlCommand = New MySqlCommand(strupd, con)
-            cmd1.Parameters.AddWithValue("@rdat", listUpdate.Items(i).SubItems(1).Text)
-            cmd1.Parameters.AddWithValue("@penalty", listUpdate.Items(i).SubItems(2).Text)
-            cmd1.Parameters.AddWithValue("@baleno", listUpdate.Items(i).Text)
-            cmd1.Parameters.AddWithValue("@osno", listUpdate.Items(i).SubItems(3).Text)
-            cmd1.Parameters.AddWithValue("@id", listUpdate.Items(i).SubItems(4).Text)
-            cmd1.ExecuteNonQuery()
+            For j As Integer = 0 To listUpdate.Items.Count - 1
+                If listUpdate.Items(j).Text = ListView2.Items(i).Text AndAlso listUpdate.Items(j).SubItems(3).Text = ListView2.Items(i).SubItems(1).Text AndAlso listUpdate.Items(j).SubItems(4).Text = ListView2.Items(i).SubItems(2).Text Then
+                    Dim cmd1 As MySqlCommand = New MySqlCommand(strupd, con)
+                    cmd1.Parameters.AddWithValue("@rdat", listUpdate.Items(j).SubItems(1).Text)
+                    cmd1.Parameters.AddWithValue("@penalty", listUpdate.Items(j).SubItems(2).Text)
+                    cmd1.Parameters.AddWithValue("@baleno", listUpdate.Items(j).Text)
+                    cmd1.Parameters.AddWithValue("@osno", listUpdate.Items(j).SubItems(3).Text)
+                    cmd1.Parameters.AddWithValue("@id", listUpdate.Items(j).SubItems(4).Text)
+                    cmd1.ExecuteNonQuery()
+                End If
+            Next
         Next
 
     End Function
@@ -342,6 +346,7 @@ Partial Public Class finishingProcess
             End While
             rd11.Close()
         Catch ex As Exception
+            txtChallanRec.Text = 1
             rd11.Close()
         End Try
     End Function
@@ -365,6 +370,7 @@ Partial Public Class finishingProcess
     ''' taking the rate option from check.
     ''' </summary>
     Public Function issuetorec() As Boolean
+        Dim tr As MySqlTransaction = Nothing
         Try
             ' tableRecIsu is set only after a type is picked in listIssuRec.
             If tableRecIsu = Nothing Then
@@ -373,8 +379,9 @@ Partial Public Class finishingProcess
 
 
                 ' check only assigns the rate and length fields for the chosen option. The other
-                ' fields keep whatever an earlier issue left in them.
+                ' fields are cleared first.
                 Call check()
+                tr = con.BeginTransaction()
 
                 Dim unityy As String
                 Dim it As Integer = 0
@@ -383,7 +390,7 @@ Partial Public Class finishingProcess
                 tn = ""
                 For it = 0 To ListView2.Items.Count - 1
                     tn = ""
-                    Dim cmd1 As MySqlCommand = New MySqlCommand("select * from finishingtype where finishingname= @name", con)
+                    Dim cmd1 As MySqlCommand = New MySqlCommand("select * from finishingtype where finishingname= @name", con, tr)
                     cmd1.Parameters.AddWithValue("@name", ListView2.Items(it).SubItems(11).Text & " ")
                     Dim rd1 As MySqlDataReader
                     rd1 = cmd1.ExecuteReader
@@ -391,11 +398,11 @@ Partial Public Class finishingProcess
                         tn = "FINISHING" & rd1.GetValue(1)
                     End While
                     rd1.Close()
-                    ' The bale is marked out of stock before its issue row is inserted, and there
-                    ' is no transaction. If the insert fails, instock is already 0 and earlier
-                    ' bales stay issued.
+                    ' The bale is marked out of stock before its issue row is inserted. All writes
+                    ' share one transaction, so if an insert fails the whole issue is rolled
+                    ' back.
                     sr = "update " & tn & " set instock=0 where baleno=@baleno"
-                    Dim cmd As MySqlCommand = New MySqlCommand(sr, con)
+                    Dim cmd As MySqlCommand = New MySqlCommand(sr, con, tr)
                     cmd.Parameters.AddWithValue("@baleno", ListView2.Items(it).Text)
                     cmd.ExecuteNonQuery()
 
@@ -413,7 +420,7 @@ Partial Public Class finishingProcess
                     ' issue table. The '---' receive date and 0.0 penalty mark the carpet as not
                     ' yet received, which listUpdate_SelectedIndexChanged checks for.
                     str = "insert into " & tableRecIsu & " values(@osno, @finisher, @baleno, 1, @unit, @col8, @issuedate, @challan,@lenoption,@suboption,@len1, @len2,@rate1, @rate2,'---', 0.0,@duedate )"
-                    Dim cmd11 As MySqlCommand = New MySqlCommand(str, con)
+                    Dim cmd11 As MySqlCommand = New MySqlCommand(str, con, tr)
                     cmd11.Parameters.AddWithValue("@osno", ListView2.Items(it).SubItems(1).Text)
                     cmd11.Parameters.AddWithValue("@finisher", cmbFinRec.Text)
                     cmd11.Parameters.AddWithValue("@baleno", ListView2.Items(it).Text)
@@ -430,37 +437,45 @@ Partial Public Class finishingProcess
                     cmd11.Parameters.AddWithValue("@duedate", datRecDue.Text)
                     cmd11.ExecuteNonQuery()
                 Next
+                tr.Commit()
                 MsgBox("Data Save SuccessFully", MsgBoxStyle.Information, "Data Saved")
                 Panel12.Visible = False
             End If
         Catch ex As Exception
-            MsgBox("Error While Read Data", MsgBoxStyle.Exclamation, "Error")
+            If tr IsNot Nothing Then tr.Rollback()
+            MsgBox("Error While Save Data: " & ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
     End Function
 
     ''' <summary>
-    ''' The checkbox branches are tested before rbrecSquire and without looking at rbrecRunning.
+    ''' The checkbox branches are tested before rbrecSquire and only when rbrecRunning is checked.
     ''' Assigning a text box to a Double throws on empty or non-numeric text, and inside issuetorec
     ''' that lands in its generic catch.
     ''' </summary>
     Public Function check() As Boolean
+        raterec1 = 0
+        raterec2 = 0
+        lenrec1 = "---"
+        lenrec2 = "---"
+        lenoptionRec = Nothing
+        suboptionrec = "---"
         If rbrecWhole.Checked = True Then
             raterec1 = txtRate1Rec.Text
             lenoptionRec = "Whole Area"
 
-        ElseIf chkLengthRec.Checked = True And chkHeightRec.Checked = True Then
+        ElseIf rbrecRunning.Checked = True And chkLengthRec.Checked = True And chkHeightRec.Checked = True Then
             raterec2 = txtRate2Rec.Text
             lenrec2 = txtlen2Rec.Text
             raterec1 = txtRate1Rec.Text
             lenrec1 = txtlen1Rec.Text
             lenoptionRec = "Running Length"
             suboptionrec = "Both"
-        ElseIf chkHeightRec.Checked = True And chkLengthRec.Checked = False Then
+        ElseIf rbrecRunning.Checked = True And chkHeightRec.Checked = True And chkLengthRec.Checked = False Then
             raterec2 = txtRate2Rec.Text
             lenrec2 = txtlen2Rec.Text
             lenoptionRec = "Running Length"
             suboptionrec = "Height"
-        ElseIf chkLengthRec.Checked = True And chkHeightRec.Checked = False Then
+        ElseIf rbrecRunning.Checked = True And chkLengthRec.Checked = True And chkHeightRec.Checked = False Then
             raterec1 = txtRate1Rec.Text
             lenrec1 = txtlen1Rec.Text
             lenoptionRec = "Running Length"
