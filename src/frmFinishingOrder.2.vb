@@ -14,6 +14,7 @@ Partial Public Class frmFinishingOrder
          Drawing2D.LinearGradientMode.Vertical)
         e.Graphics.FillRectangle(BackBrush, New Rectangle(0, 0, sender.width, sender.height))
         e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, sender.width, sender.height))
+        BackBrush.Dispose()
 
     End Sub
 
