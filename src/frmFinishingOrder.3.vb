@@ -29,6 +29,7 @@ Partial Public Class frmFinishingOrder
             ' remarks, 6 tno, 7 ordered, 8 issued and 9 due date. Other code reads them by these
             ' positions.
             For t = 0 To osList.Count - 1
+                Dim firstRow As Integer = Me.lvOrderSheet.Items.Count
                 quer = "select quality,design,color,siz from sheetdetails where osno=@osno and tno=@tno"
                 cmd = New MySqlCommand(quer, con)
                 cmd.Parameters.AddWithValue("@osno", osList.Item(t))
@@ -54,9 +55,8 @@ Partial Public Class frmFinishingOrder
                 quer = "select isuqnty from " & GetFinishingTableName(Me.lbFinishingProcess.Text) & " where osno=@osno and tno=@tno"
                 cmd = New MySqlCommand(quer, con)
                 cmd.Parameters.AddWithValue("@osno", osList.Item(t))
-                ' Item t is only the row for order entry t when sheetdetails gives exactly one row
-                ' per entry; an extra or missing row shifts every later index.
-                cmd.Parameters.AddWithValue("@tno", Me.lvOrderSheet.Items(t).SubItems(6).Text)
+                ' The rows added above for order entry t start at firstRow.
+                cmd.Parameters.AddWithValue("@tno", tnoList.Item(t))
                 dr = cmd.ExecuteReader
                 While dr.Read
                     mIqu += dr.GetValue(0)
@@ -65,13 +65,18 @@ Partial Public Class frmFinishingOrder
                 ' Column 4 comes in as the ordered quantity and leaves as what is still left to
                 ' send. For example, ordered 50 with 20 already issued shows 30 here, with 50 in
                 ' column 7 and 20 in column 8.
-                ordQt = Me.lvOrderSheet.Items(t).SubItems(4).Text
-                Me.lvOrderSheet.Items(t).SubItems(4).Text = ordQt - mIqu
-                Me.lvOrderSheet.Items(t).SubItems(7).Text = ordQt
-                Me.lvOrderSheet.Items(t).SubItems(8).Text = mIqu
+                For r As Integer = firstRow To Me.lvOrderSheet.Items.Count - 1
+                    ordQt = Me.lvOrderSheet.Items(r).SubItems(4).Text
+                    Me.lvOrderSheet.Items(r).SubItems(4).Text = ordQt - mIqu
+                    Me.lvOrderSheet.Items(r).SubItems(7).Text = ordQt
+                    Me.lvOrderSheet.Items(r).SubItems(8).Text = mIqu
+                Next
             Next
             SetReady()
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            SetReady()
+            MsgBox(ex.Message)
 
         End Try
       
@@ -88,11 +93,10 @@ Partial Public Class frmFinishingOrder
                 cmd = New MySqlCommand(quer, con)
                 cmd.Parameters.AddWithValue("@osno", Me.cmbOrderSheet.Text)
                 dr = cmd.ExecuteReader
-                While dr.Read
-
-                End While
                 ' Column 9 holds the due date, which starts as the "--" placeholder.
-                lvOrderSheet.Items(x).SubItems(9).Text = dr.GetString(0)
+                While dr.Read
+                    lvOrderSheet.Items(x).SubItems(9).Text = dr.GetString(0)
+                End While
                 dr.Close()
             Catch ex As Exception
                 dr.Close()
@@ -117,6 +121,7 @@ Partial Public Class frmFinishingOrder
         btnAdd.Enabled = True
         btnRemove.Enabled = False
         Dim s As ListView.SelectedIndexCollection = Me.lvOrderSheet.SelectedIndices
+        index = -1
         ' When several rows are selected, index ends on the last one.
         For Each i As Integer In s
             index = i
@@ -144,10 +149,7 @@ Partial Public Class frmFinishingOrder
             cmd.Parameters.AddWithValue("@design", Me.lvOrderSheet.Items(index).SubItems(1).Text)
             cmd.Parameters.AddWithValue("@fintype", Me.lbFinishingProcess.Text)
             dr = cmd.ExecuteReader
-            While dr.Read
-
-            End While
-            If Not dr.GetString(0) = "" Then
+            If dr.Read AndAlso Not dr.GetString(0) = "" Then
                 Me.txtRate.Text = dr.GetString(0)
                 Dim unit As String = ""
                 unit = dr.GetString(1)
@@ -263,8 +265,9 @@ Partial Public Class frmFinishingOrder
         btnAdd.Enabled = False
         btnIssue.Enabled = True
         Dim s As ListView.SelectedIndexCollection = Me.lvIssue.SelectedIndices
+        isuIndex = -1
         For Each i As Integer In s
-            ' isuIndex keeps the last selected row and is not cleared when the selection becomes
+            ' isuIndex keeps the last selected row and is -1 when the selection becomes
             ' empty.
             isuIndex = i
         Next
@@ -276,7 +279,7 @@ Partial Public Class frmFinishingOrder
     End Sub
 
     Sub RemoveFromList()
-        If Me.lvIssue.Items.Count = 0 Then Exit Sub
+        If Me.lvIssue.Items.Count = 0 OrElse isuIndex < 0 OrElse isuIndex >= Me.lvIssue.Items.Count Then Exit Sub
         SetStatus("Processing...")
         If MsgBox("Sure to remove?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             ' This local index hides the form-level field, so the field is left unchanged.
@@ -290,10 +293,10 @@ Partial Public Class frmFinishingOrder
                 End If
             Next
             If (isFound = True) Then
-                ' A found row gets its quantity overwritten with the full sheet quantity or the
-                ' challan's issued quantity. The removed amount is not added to what was there.
+                ' A found row gets the removed amount added back to what was there, or is
+                ' overwritten with the challan's issued quantity.
                 If (RadioButton1.Checked = True) Then
-                    Me.lvOrderSheet.Items(index).SubItems(4).Text = GetQuantity(Me.cmbOrderSheet.Text, Me.lvIssue.Items(isuIndex).SubItems(8).Text)
+                    Me.lvOrderSheet.Items(index).SubItems(4).Text = CInt(Me.lvOrderSheet.Items(index).SubItems(4).Text) + CInt(Me.lvIssue.Items(isuIndex).SubItems(4).Text)
                 Else
                     Me.lvOrderSheet.Items(index).SubItems(4).Text = GetIssuedQuantity(osname, Me.lvIssue.Items(isuIndex).SubItems(8).Text)
                 End If
@@ -308,6 +311,7 @@ Partial Public Class frmFinishingOrder
             End If
             ' The issue row is removed last, because AddFullIssuedData reads from it.
             Me.lvIssue.Items.RemoveAt(isuIndex)
+            isuIndex = -1
 
         End If
         SetReady()
