@@ -342,7 +342,8 @@ Start:
 		Catch ex As Exception
 			' The reader is closed on failure so that the shared connection can run the next
 			' command.
-			rdr.Close()
+			If rdr IsNot Nothing Then rdr.Close()
+			MsgBox(ex.Message)
 		End Try
 	End Function
 
@@ -452,7 +453,8 @@ Start:
 
 
 					Catch ex As Exception
-						rdr.Close()
+						If rdr IsNot Nothing Then rdr.Close()
+						Throw
 					End Try
 
 					' Reset for each item so that an item without a stock row is not treated as
@@ -570,6 +572,7 @@ Start:
 		cmd.Parameters.AddWithValue("@challan", txtChallanNo.Text)
 		rdr = cmd.ExecuteReader
 		Dim rs As Integer = 0
+		Try
 		lvOrderSheet.Items.Clear()
 		While rdr.Read
 
@@ -594,6 +597,11 @@ Start:
 			End While
 			rdr1.Close()
 			TORVAVIK.components.con1.Close()
+			If lvOrderSheet.Items.Count = rs Then
+				lvOrderSheet.Items.Add("-")
+				lvOrderSheet.Items(rs).SubItems.Add("-")
+				lvOrderSheet.Items(rs).SubItems.Add("-")
+			End If
 			lvOrderSheet.Items(rs).SubItems.Add(rdr.GetString(7))
 			lvOrderSheet.Items(rs).SubItems.Add("-")
 			lvOrderSheet.Items(rs).SubItems.Add(rdr.GetString(10))
@@ -603,8 +611,11 @@ Start:
 			lvOrderSheet.Items(rs).SubItems.Add(rdr.GetString(6))
 			rs += 1
 		End While
-
-		rdr.Close()
+		Finally
+			If rdr1 IsNot Nothing Then rdr1.Close()
+			TORVAVIK.components.con1.Close()
+			rdr.Close()
+		End Try
 	End Function
 	Private Sub txtChallanNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtChallanNo.TextChanged
 
