@@ -551,7 +551,11 @@ Partial Public Class Invice
         ' The size sheets are added after the first save, so a second save follows. Because the
         ' name holds the current time, this usually writes a separate file.
         If CheckBox8.Checked = True Then
-            Call load_data_Size()
+            Try
+                Call load_data_Size()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
 
         ElseIf CheckBox9.Checked = True Then
 

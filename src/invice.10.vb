@@ -86,8 +86,8 @@ Partial Public Class Invice
 
 
         Dim Grandtotalpcs As Integer = 0
-        Dim Grandtotalarea As Integer = 0
-        Dim Grandtotalmon As Integer = 0
+        Dim Grandtotalarea As Decimal = 0
+        Dim Grandtotalmon As Decimal = 0
         'fOR SIZE CONVERSION' 
         Dim ADE As String
         Dim dd As String
@@ -98,13 +98,14 @@ Partial Public Class Invice
         Try
             TORVAVIK.components.con2.Open()
             ' Clears the staging table so the invoice holds only this packing list. A failed
-            ' delete is swallowed, so earlier rows would stay and be counted.
+            ' delete is passed on to the caller.
             query = "delete from stdsiz2"
             cmdsearch2 = New MySqlCommand(query, TORVAVIK.components.con2)
             cmdsearch2.ExecuteNonQuery()
             TORVAVIK.components.con2.Close()
         Catch ex As Exception
             TORVAVIK.components.con2.Close()
+            Throw
         End Try
 
 
@@ -248,7 +249,8 @@ Partial Public Class Invice
             sdrtop17.Close()
         Catch ex As Exception
             sdrtop17.Close()
-
+            TORVAVIK.components.con1.Close()
+            Throw
         End Try
 
 
@@ -391,8 +393,11 @@ Partial Public Class Invice
                                 sdrtop4.Close()
 
                             Catch ex As Exception
+                                If sdrtop18 IsNot Nothing AndAlso Not sdrtop18.IsClosed Then sdrtop18.Close()
+                                TORVAVIK.components.con4.Close()
                                 TORVAVIK.components.con3.Close()
                                 sdrtop4.Close()
+                                Throw
                             End Try
                             Cost = Cost
 
@@ -408,10 +413,8 @@ Partial Public Class Invice
                             Gstdsiz = Gstdsiz + No_of_pce
                             Garea = Garea + AreaTotal
                             Grandtotalpcs = Grandtotalpcs + No_of_pce
-                            ' Grandtotalpcs, Grandtotalarea and Grandtotalmon are Integer. The
-                            ' running sum is rounded to a whole number on each assignment, with
-                            ' halves going to even, so design subtotals show whole numbers. Garea
-                            ' and Gamt keep decimals.
+                            ' Grandtotalpcs is Integer. Grandtotalarea and Grandtotalmon are
+                            ' Decimal, so design subtotals keep decimals, as Garea and Gamt do.
                             Grandtotalarea = Grandtotalarea + AreaTotal
                             Grandtotalmon = Grandtotalmon + ARTcod
                             xlWorkSheet.Cells(Range, 2) = tmpArea1
@@ -437,7 +440,7 @@ Partial Public Class Invice
                     Catch ex As Exception
                         sdrtop19.Close()
                         TORVAVIK.components.con2.Close()
-
+                        Throw
                     End Try
                     ' The subtotal row follows each design's size rows. It consumes one row, and
                     ' its counters are then cleared.
@@ -456,6 +459,7 @@ Partial Public Class Invice
                 sdrtop8.Close()
             Catch ex As Exception
                 sdrtop8.Close()
+                Throw
             End Try
 
         Next
@@ -467,8 +471,10 @@ Partial Public Class Invice
         xlWorkSheet.Cells(Range, 3) = Gstdsiz
         xlWorkSheet.Cells(Range, 4) = Garea
         ' The average rate is total amount over total area. Garea of 0, when no pieces were
-        ' staged, makes the Decimal division throw.
-        xlWorkSheet.Cells(Range, 5) = (Gamt / Garea)
+        ' staged, leaves the cell empty.
+        If Garea <> 0 Then
+            xlWorkSheet.Cells(Range, 5) = (Gamt / Garea)
+        End If
         xlWorkSheet.Cells(Range, 6) = Gamt
 
 
