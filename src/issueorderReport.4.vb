@@ -92,6 +92,7 @@ Partial Public Class issueorderReport
                         ' The sub-items are added in column order: design, colour, size, quality,
                         ' issued area, issued pieces, received, pending, weight, weight per area
                         ' unit.
+                        i = list.Items.Count
                         list.Items.Add(readeru.GetValue(0))
                         list.Items(i).SubItems.Add(reader.GetValue(1))
                         list.Items(i).SubItems.Add(reader.GetValue(3))
@@ -217,6 +218,7 @@ Partial Public Class issueorderReport
                         Catch ex As Exception
                             ' If the receipt query fails, the row shows 0 received and lists all
                             ' issued pieces as pending.
+                            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
                             list.Items(i).SubItems.Add(rcvpcs)
                             hobpcs = tpcssin - rcvpcs
                             list.Items(i).SubItems.Add(hobpcs)
@@ -253,9 +255,9 @@ Partial Public Class issueorderReport
 
         Finally
             Try
-                reader.Close()
-                dr.Close()
-                readeru.Close()
+                If reader IsNot Nothing Then reader.Close()
+                If dr IsNot Nothing Then dr.Close()
+                If readeru IsNot Nothing Then readeru.Close()
                 con1.Close()
                 con2.Close()
             Catch ex As Exception
