@@ -141,6 +141,12 @@ Partial Public Class issueorderReport
                     Exit While
                 End While
                 rd2.Close()
+                ' An item without a sheetdetails row gets blank details, so the lists stay aligned.
+                If quality_list.Count = x Then
+                    quality_list.Add("")
+                    design_list.Add("")
+                    color_list.Add("")
+                End If
                 If txtOrder.Text = "" Then
 
                     selct2 = "select paymode from issueorder where id=@id and tno=@tno and osno=@osno"
@@ -178,10 +184,13 @@ Partial Public Class issueorderReport
                 cmd3.Parameters.AddWithValue("@tno", tno_list(z))
                 cmd3.Parameters.AddWithValue("@id", txtId.Text)
                 rd3 = cmd3.ExecuteReader
-                rd3.Read()
-                ' Only the first len value is used; it picks the unit the size is measured in.
-                len_check = rd3.GetValue(0)
-                rd3.Close()
+                Try
+                    rd3.Read()
+                    ' Only the first len value is used; it picks the unit the size is measured in.
+                    len_check = rd3.GetValue(0)
+                Finally
+                    rd3.Close()
+                End Try
 
                 calc_siz_list.Clear()
                 calc_siz_list.Add(size_list(z))
