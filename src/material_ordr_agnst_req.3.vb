@@ -263,12 +263,12 @@ Partial Public Class material_ordr_agnst_req
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(dr14.GetValue(3))
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(dr14.GetValue(4) * ListView4.Items(m).SubItems(4).Text, "0.000"))
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(dr14.GetValue(8))
-                ' key2 gets one entry per row from the first query, duplicates included. Rows from
-                ' the fallback query add nothing to it.
-                key2.Add(dr14.GetValue(8))
+                ' key2 gets one entry each time a new key is added, from either query, so it
+                ' stays aligned with the key list.
                 found = False
                 If count = 0 Then
                     key.Add(dr14.GetString(2) & "#" & dr14.GetString(3))
+                    key2.Add(dr14.GetValue(8))
                     count += 1
                 Else
                     For count1 = 0 To key.Count - 1
@@ -279,6 +279,7 @@ Partial Public Class material_ordr_agnst_req
                     Next
                     If found = False Then
                         key.Add(dr14.GetString(2) & "#" & dr14.GetString(3))
+                        key2.Add(dr14.GetValue(8))
                     End If
                 End If
             End While
@@ -302,6 +303,7 @@ Partial Public Class material_ordr_agnst_req
                     found = False
                     If count = 0 Then
                         key.Add(dr14.GetString(2) & "#" & dr14.GetString(3))
+                        key2.Add(dr14.GetValue(8))
                         count += 1
                     Else
                         For count1 = 0 To key.Count - 1
@@ -312,6 +314,7 @@ Partial Public Class material_ordr_agnst_req
                         Next
                         If found = False Then
                             key.Add(dr14.GetString(2) & "#" & dr14.GetString(3))
+                            key2.Add(dr14.GetValue(8))
                         End If
                     End If
                 End While
@@ -409,7 +412,8 @@ Partial Public Class material_ordr_agnst_req
         Catch ex As Exception
             WriteLog(ex.Message, "cmbodno->SelectedIndexChanged", "Material Order")
 
-            dr1.Close()
+            If dr1 IsNot Nothing Then dr1.Close()
+            Exit Sub
         End Try
         lblosno.Text = "IPO No. " & cmbodno.Text
         Label7.Text = "Materiel Requirment  For OsNo " & cmbodno.Text
