@@ -12,6 +12,7 @@ Partial Public Class material_ordr_agnst_req
         Try
             Dim k As Integer
             Dim x As ListView.SelectedIndexCollection = ListView2.SelectedIndices
+            If x.Count = 0 Then Exit Sub
             ' The empty loop only leaves k at the last selected index, so with several rows
             ' selected the last one fills the fields.
             For Each k In x
@@ -164,12 +165,12 @@ Partial Public Class material_ordr_agnst_req
     ''' last row wins. When no row matches, the previous values stay.
     ''' </summary>
     Function lodaddrs()
+        Dim dr1 As MySqlDataReader = Nothing
         Try
             Dim query As String
             query = "select street,officeph from contractor where cid=@cid"
             Dim cmd As New MySqlCommand(query, con)
             cmd.Parameters.AddWithValue("@cid", txtid.Text)
-            Dim dr1 As MySqlDataReader
             dr1 = cmd.ExecuteReader
             cmbsubmat.Items.Clear()
             While dr1.Read
@@ -179,7 +180,7 @@ Partial Public Class material_ordr_agnst_req
             dr1.Close()
 
         Catch ex As Exception
-
+            If dr1 IsNot Nothing Then dr1.Close()
         End Try
 
     End Function
@@ -218,6 +219,7 @@ Partial Public Class material_ordr_agnst_req
         Dim t2 As New material_ordr_agnst_req
         t2.ShowDialog()
         t2.Focus()
+        t2.Dispose()
     End Sub
 
     Private Sub cmbcatgry_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbcatgry.KeyDown
@@ -248,7 +250,7 @@ Partial Public Class material_ordr_agnst_req
         Catch ex As Exception
             ordQnt = 0
         End Try
-
+        Return ordQnt
     End Function
 
     ''' <summary>
@@ -266,8 +268,8 @@ Partial Public Class material_ordr_agnst_req
 
         End Try
 
+        Dim dr As MySqlDataReader = Nothing
         Try
-            Dim dr As MySqlDataReader
             Dim query As String = "select type,purrate,gst,dyeingrate from materials where material=@material and submaterial=@submaterial and code=@code"
             Dim cmd As New MySqlCommand(query, con)
             cmd.Parameters.AddWithValue("@material", cmbcatgry.Text)
@@ -288,6 +290,7 @@ Partial Public Class material_ordr_agnst_req
             txtrate.Text = 0
             txtgst.Text = 0
             cmbquality.Text = ""
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Function
     Private Sub cmbcatgry_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbcatgry.SelectedIndexChanged
