@@ -113,14 +113,15 @@ Partial Public Class ordersheet
         red = cmd.ExecuteReader
         Try
             Do While red.Read
-                ' max keeps the pono of the last row the reader returns; with no rows it stays 0.
-                max = red.GetValue(0)
+                ' max keeps the largest numeric pono the reader returns; with no rows it stays 0.
+                Dim v As Integer
+                If Integer.TryParse(Convert.ToString(red.GetValue(0)), v) AndAlso v > max Then max = v
             Loop
             red.Close()
             max = max
 
         Catch ex As Exception
-            ' Any read or conversion error proposes 0.
+            ' Any read error proposes 0.
             max = 0
         Finally
             red.Close()
