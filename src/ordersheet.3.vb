@@ -98,10 +98,9 @@ Strt:
         reader = cmd.ExecuteReader
         Try
             While reader.Read
-                ' Each row overwrites the last, so END_BALE ends as whichever endbale the server
-                ' returns last. No ORDER BY is given. The string is converted to Integer
-                ' implicitly.
-                END_BALE = reader.GetString(0)
+                ' END_BALE keeps the highest numeric endbale seen, since no ORDER BY is given. The
+                ' string is converted to Integer implicitly.
+                If IsNumeric(reader.GetString(0)) AndAlso CInt(reader.GetString(0)) > END_BALE Then END_BALE = reader.GetString(0)
             End While
             reader.Close()
         Catch ex As Exception
