@@ -273,7 +273,7 @@ Partial Public Class ordersheet
                     cmd = New MySqlCommand(strr, con)
                     dr = cmd.ExecuteReader
                     While dr.Read
-                        If Not dr.GetString(0) = Nothing Then
+                        If Not dr.IsDBNull(0) Then
 
                             If dr.GetString(0) = txtordersheet.Text Then
 
@@ -295,7 +295,9 @@ Partial Public Class ordersheet
                     End While
                     dr.Close()
                 Catch ex As Exception
-                    dr.Close()
+                    If dr IsNot Nothing Then dr.Close()
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                    Exit Sub
 
                 End Try
 
@@ -311,9 +313,6 @@ Partial Public Class ordersheet
                     End If
                 End If
 
-                ' totqnty is a form field, so it keeps adding across clicks and across rows.
-                totqnty = totqnty + CType(txtquantity.Text, Double)
-
                 Dim st As Boolean
                 ' A failed ValidateText stops the click before AddToList, so nothing is added for
                 ' this row.
@@ -326,6 +325,8 @@ Partial Public Class ordersheet
                 End If
 
 
+                ' totqnty is a form field, so it keeps adding across clicks and across rows.
+                totqnty = totqnty + CType(txtquantity.Text, Double)
                 AddToList()
 
                 starting_No = starting_No + 1
@@ -377,7 +378,7 @@ closeExcel:
                 cmd = New MySqlCommand(strr, con)
                 dr = cmd.ExecuteReader
                 While dr.Read
-                    If Not dr.GetString(0) = Nothing Then
+                    If Not dr.IsDBNull(0) Then
 
                         If dr.GetString(0) = txtordersheet.Text Then
 
@@ -399,7 +400,9 @@ closeExcel:
                 End While
                 dr.Close()
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                Exit Sub
 
             End Try
 
@@ -417,8 +420,6 @@ closeExcel:
                 Exit Sub
             End If
 
-            totqnty = totqnty + CType(txtquantity.Text, Double)
-
             Dim st As Boolean
             st = ValidateText()
             If Not st = False Then
@@ -427,6 +428,7 @@ closeExcel:
 
                 Exit Sub
             End If
+            totqnty = totqnty + CType(txtquantity.Text, Double)
             AddToList()
 
         End If
