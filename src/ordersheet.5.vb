@@ -4,7 +4,7 @@ Partial Public Class ordersheet
 
     ''' <summary>
     ''' Checks run in this order and each failure stops before anything is written. Past the length
-    ''' prompt, this handler always ends by opening a fresh sheet.
+    ''' prompt, this handler ends by opening a fresh sheet unless a confirmation is declined or the save fails.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
@@ -12,8 +12,8 @@ Partial Public Class ordersheet
                 MsgBox("Please Create An Order Sheet To Save!", vbOKOnly + vbExclamation, "Order Sheet")
                 Exit Sub
             End If
-            ' When PONO_IMP is set, saving stops here whatever txtpono holds.
-            If PONO_IMP = True Then
+            ' When PONO_IMP is set, saving stops here if txtpono is empty.
+            If PONO_IMP = True AndAlso txtpono.Text = "" Then
                 MsgBox("Please Enter P.O. No.", vbOKOnly + vbExclamation, "Required")
                 txtpono.Focus()
                 Exit Sub
@@ -58,7 +58,7 @@ Partial Public Class ordersheet
                 If save = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
-                SaveData()
+                If Not SaveData() Then Exit Sub
             End If
             If Not txtbuyercode.Text = "" Then
                 Dim count As Integer = 0
@@ -80,7 +80,7 @@ Partial Public Class ordersheet
                     Try
                         ' The buyer code fills both of the first two columns. Insert errors are
                         ' ignored so a failed buyer row never undoes the saved order.
-                        Dim check As Object = "insert into buyer values(@p1,@p2,'" & tpwt & "','""','""','""','""','""','""','""')"
+                        Dim check As Object = "insert into buyer values(@p1,@p2,'" & tpwt & "','','','','','','','')"
                         Dim mq As New MySqlCommand(check, con)
                         mq.Parameters.AddWithValue("@p1", txtbuyercode.Text)
                         mq.Parameters.AddWithValue("@p2", txtbuyercode.Text)
@@ -339,8 +339,10 @@ Partial Public Class ordersheet
             ' Any MySqlException ends the loop, and the lines already inserted stay in the
             ' database.
             MsgBox("Error While Saving Data!" & vbCr & "This May Be Due To Dublicate Order Sheet No.!", vbCritical + vbOKOnly, "Error")
+            Exit Function
         End Try
         MsgBox("Data Saved Successfully!", vbOKOnly + vbInformation, "Done")
+        Return True
     End Function
     ''' <summary>
     ''' The range splits at the first "-" and both parts are trimmed, e.g. "101 - 150" with 1 gives
@@ -410,12 +412,12 @@ Partial Public Class ordersheet
         Dim mycmd As New MySqlCommand(cmd1, con)
         mycmd.Parameters.AddWithValue("@p1", txtbuyercode.Text)
         Try
-            Dim myrd As MySqlDataReader = mycmd.ExecuteReader
+            Using myrd As MySqlDataReader = mycmd.ExecuteReader
             myrd.Read()
             lblBuyerName.Text = "Buyer Name : " & myrd.GetValue(1)
             lblAddress.Text = "Address : " & myrd.GetValue(2) & "," & Chr(13) & "              " & myrd.GetValue(3) & ", " & myrd.GetValue(4) & ", " & Chr(13) & "              " & myrd.GetValue(5)
             lblContact.Text = "Contact : " & myrd.GetValue(6) & " (Off), " & myrd.GetValue(8) & " (mob)"
-            myrd.Close()
+            End Using
             ListView2.Items.Clear()
             Dim query As String = "select osno,totqnty from ordersheet where buyercode=@p1"
             Dim mycom As New MySqlCommand(query, con)
