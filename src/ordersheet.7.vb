@@ -167,10 +167,12 @@ Partial Public Class ordersheet
             cmdr = cmd.ExecuteReader
             ' With no sheetdetails row for this osno and tno, Read returns False and GetValue
             ' throws, so the save ends before any update runs.
-            cmdr.Read()
-            odrb.Add(cmdr.GetValue(0))
-
-            cmdr.Close()
+            Try
+                cmdr.Read()
+                odrb.Add(cmdr.GetValue(0))
+            Finally
+                cmdr.Close()
+            End Try
         Next
         ot = 0
         Dim q1, tn As String
@@ -311,7 +313,15 @@ Partial Public Class ordersheet
                     totq = bsp + totqnty
 
                     Dim q2 As String = "update ordersheet set totqnty=@totqnty,endbale=@endbale where osno=@osno and pono=@pono"
+                    If Byrcodchng.Checked = True Then
+                        q2 = "update ordersheet set  pono=@newpono, buyercode=@buyercode,osno=@newosno,totqnty=@totqnty,endbale=@endbale where osno=@osno and pono=@pono"
+                    End If
                     Dim cmd2 As New MySql.Data.MySqlClient.MySqlCommand(q2, con)
+                    If Byrcodchng.Checked = True Then
+                        cmd2.Parameters.AddWithValue("@newpono", TextBox1.Text)
+                        cmd2.Parameters.AddWithValue("@buyercode", TextBox3.Text)
+                        cmd2.Parameters.AddWithValue("@newosno", TextBox2.Text)
+                    End If
                     cmd2.Parameters.AddWithValue("@totqnty", CStr(totq))
                     cmd2.Parameters.AddWithValue("@endbale", CStr(tbl))
                     cmd2.Parameters.AddWithValue("@osno", txtordersheet.Text)
