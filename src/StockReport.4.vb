@@ -30,8 +30,10 @@ Partial Public Class StockReport
         Dim j As Integer = 0
         Dim cmd As New MySqlCommand
         Dim a As Decimal = 0
+        Dim x1 As Excel.Application = Nothing
+        Dim dtr As MySqlDataReader = Nothing
         Try
-            Dim x1 As New Excel.Application
+            x1 = New Excel.Application
             ' The template is opened from the program's own folder, so the report fails if "Common
             ' Files\ReportToExcel" is not deployed next to the executable.
             Dim wb As Excel.Workbook = x1.Workbooks.Open(Application.StartupPath & "\Common Files\ReportToExcel\stockreport_qnty.xls")
@@ -61,7 +63,7 @@ Partial Public Class StockReport
                 cmd = New MySqlCommand(mystr, con)
                 ' Each reader is closed before the next ExecuteReader, because MySQL Connector/NET
                 ' allows only one open reader per connection.
-                Dim dtr As MySqlDataReader = cmd.ExecuteReader
+                dtr = cmd.ExecuteReader
                 While dtr.Read
                     quality8.Add(dtr.GetString(0))
                 End While
@@ -208,7 +210,7 @@ Partial Public Class StockReport
                 struom = New List(Of String)()
                 mystr = "select distinct(quality) from rawstock where instock=1 "
                 cmd = New MySqlCommand(mystr, con)
-                Dim dtr As MySqlDataReader = cmd.ExecuteReader
+                dtr = cmd.ExecuteReader
                 While dtr.Read
                     quality8.Add(dtr.GetString(0))
                 End While
@@ -327,7 +329,7 @@ Partial Public Class StockReport
                 struom = New List(Of String)()
                 mystr = "select distinct(quality) from tempstock where instock=1 "
                 cmd = New MySqlCommand(mystr, con)
-                Dim dtr As MySqlDataReader = cmd.ExecuteReader
+                dtr = cmd.ExecuteReader
                 While dtr.Read
                     quality8.Add(dtr.GetString(0))
                 End While
@@ -429,7 +431,7 @@ Partial Public Class StockReport
             Try
                 ' The file name is the Label29 text plus a timestamp joined with underscores,
                 ' because "/" and ":" are not allowed in Windows file names. For example, a run at
-                ' 14:05:09 on 3 July 2024 gives "_3_7_2024 2_5_9". SaveAs uses Excel's default
+                ' 14:05:09 on 3 July 2024 gives "_3_7_2024 14_5_9". SaveAs uses Excel's default
                 ' extension for the template format.
                 wb.SaveAs(Application.StartupPath & "\Common Files\XL_Report\" & Label29.Text & "_" & Format(DateTime.Now, "d_M_yyyy H_m_s"))
                 releaseObject(x1)
@@ -441,6 +443,12 @@ Partial Public Class StockReport
 
 
         Catch ex As Exception
+            If dtr IsNot Nothing Then dtr.Close()
+            If x1 IsNot Nothing Then
+                x1.DisplayAlerts = False
+                x1.Quit()
+                releaseObject(x1)
+            End If
             MsgBox("Error in Retriving data/Please Select Record in Text Field", MsgBoxStyle.Information, "Error")
         End Try
     End Function
