@@ -207,6 +207,8 @@ Partial Public Class StockReport
                 TORVAVIK.components.calculateArea(dr2.GetString(4), "Feet")
             ElseIf u = "Y" Then
                 TORVAVIK.components.calculateArea(dr2.GetString(4), "Yard")
+            Else
+                TORVAVIK.components.cAREA = 0
             End If
             Worksheet.Cells(cou, 1) = dr2.GetString(1) ' broker
             Worksheet.Cells(cou, 2) = " " & dr2.GetString(2) ' orderno

@@ -57,8 +57,8 @@ Partial Public Class StockReport
                 xlWorkSheet.Cells(j, 7) = reader.GetValue(4)
                 unit = reader.GetValue(8)
                 unit = Trim(unit)
-                ' Each unit code picks its own calculateArea mode. If no code matches, no call is
-                ' made and cAREA is not reset here before it is written below.
+                ' Each unit code picks its own calculateArea mode. If no code matches, cAREA is
+                ' set to 0, so no earlier row's area is written below.
                 If unit = "M" Then
                     calculateArea(reader.GetValue(4), "Meter")
                 ElseIf unit = "F" Then
@@ -69,6 +69,8 @@ Partial Public Class StockReport
                     calculateArea(reader.GetValue(4), "Inch")
                 ElseIf unit = "P" Then
                     calculateArea(reader.GetValue(4), "Piece")
+                Else
+                    cAREA = 0
                 End If
                 xlWorkSheet.Cells(j, 8) = cAREA
                 rawarea += Convert.ToDouble(cAREA)
@@ -114,6 +116,8 @@ Partial Public Class StockReport
                     calculateArea(rd.GetValue(4), "Inch")
                 ElseIf unit = "P" Then
                     calculateArea(rd.GetValue(4), "Piece")
+                Else
+                    cAREA = 0
                 End If
                 xlWorkSheet.Cells(j, 8) = cAREA
                 finishedarea = finishedarea + Convert.ToDouble(cAREA)

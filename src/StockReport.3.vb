@@ -74,8 +74,8 @@ Partial Public Class StockReport
                         it1 = dr.GetValue(8)
                         it1 = Trim(it1)
 
-                        ' When the unit code matches none of these, calculateArea is not called
-                        ' and the previous cAREA is written and added to the total.
+                        ' When the unit code matches none of these, the area is 0, so no
+                        ' earlier row's area is written or added to the total.
                         If it1 = "M" Then
                             calculateArea(dr.GetValue(4), "Meter")
                         ElseIf it1 = "F" Then
@@ -86,6 +86,8 @@ Partial Public Class StockReport
                             calculateArea(dr.GetValue(4), "Inch")
                         ElseIf it1 = "P" Then
                             calculateArea(dr.GetValue(4), "Piece")
+                        Else
+                            cAREA = 0
                         End If
                         ws.Cells(ro, 8) = cAREA
                         ft = ft + cAREA

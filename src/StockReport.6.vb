@@ -188,6 +188,8 @@ Partial Public Class StockReport
                             Call calculateArea(del.GetValue(4), "Yard")
                         ElseIf Trim(del.GetValue(8)) = "Y" Then
                             Call calculateArea(del.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
                         area += Convert.ToDouble(cAREA)
                     End While
@@ -271,6 +273,8 @@ Partial Public Class StockReport
                             Call calculateArea(del.GetValue(4), "Yard")
                         ElseIf Trim(del.GetValue(8)) = "Y" Then
                             Call calculateArea(del.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
                         area += Convert.ToDouble(cAREA)
                     End While

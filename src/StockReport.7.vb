@@ -59,13 +59,15 @@ Partial Public Class StockReport
                         counter += 1
                         ' Column 8 holds the unit code and column 4 the measurement that
                         ' calculateArea turns into cAREA. A code other than M, F or Y skips
-                        ' calculateArea, and the cAREA left in place is added anyway.
+                        ' calculateArea and counts as area 0.
                         If Trim(dr2.GetValue(8)) = "M" Then
                             calculateArea(dr2.GetValue(4), "Meter")
                         ElseIf Trim(dr2.GetValue(8)) = "F" Then
                             calculateArea(dr2.GetValue(4), "Yard")
                         ElseIf Trim(dr2.GetValue(8)) = "Y" Then
                             calculateArea(dr2.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
 
                         ' cAREA is a shared field set by calculateArea, so it must be read right
@@ -144,6 +146,8 @@ Partial Public Class StockReport
                             calculateArea(dr2.GetValue(4), "Yard")
                         ElseIf Trim(dr2.GetValue(8)) = "Y" Then
                             calculateArea(dr2.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
 
                         sum += Convert.ToDouble(cAREA)
@@ -262,6 +266,8 @@ Partial Public Class StockReport
                         calculateArea(dr2.GetValue(4), "Feet")
                     ElseIf desgn = "Y" Then
                         calculateArea(dr2.GetValue(4), "Yard")
+                    Else
+                        cAREA = 0
                     End If
 
                     sum += Convert.ToDouble(cAREA)
@@ -321,6 +327,8 @@ Partial Public Class StockReport
                             calculateArea(dr2.GetValue(4), "Feet")
                         ElseIf desgn = "Y" Then
                             calculateArea(dr2.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
 
                         sum += Convert.ToDouble(cAREA)

@@ -72,6 +72,8 @@ Partial Public Class StockReport
 
                         ElseIf Trim(reader1.GetValue(8)) = "Y" Then
                             Call calculateArea(reader1.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
                         ' cAREA is read straight after the calculateArea call, so nothing that
                         ' changes it may run in between.
@@ -155,6 +157,8 @@ Partial Public Class StockReport
 
                         ElseIf Trim(reader1.GetValue(8)) = "Y" Then
                             Call calculateArea(reader1.GetValue(4), "Yard")
+                        Else
+                            cAREA = 0
                         End If
                         area = area + cAREA
 

@@ -487,6 +487,8 @@ xyz:
                         TORVAVIK.components.calculateArea(colr.GetString(4), "Feet")
                     ElseIf unit = "Y" Then
                         TORVAVIK.components.calculateArea(colr.GetString(4), "Yard")
+                    Else
+                        TORVAVIK.components.cAREA = 0
                     End If
                     ' Each row is one piece and fills one sheet row. Column 0 goes last, into
                     ' sheet column 7.
