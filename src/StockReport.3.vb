@@ -15,6 +15,7 @@ Partial Public Class StockReport
     ''' four sections, each starting where the row cursor ro was left by the one before.
     ''' </summary>
     Function print() As Boolean
+        Dim myApp As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
 
         Try
 
@@ -40,7 +41,7 @@ Partial Public Class StockReport
             Dim it1 As String = ""
             Dim t As Integer = 0
 
-            Dim myApp As New Microsoft.Office.Interop.Excel.ApplicationClass
+            myApp = New Microsoft.Office.Interop.Excel.ApplicationClass
             Dim wb As Microsoft.Office.Interop.Excel.Workbook
             Dim ws As Microsoft.Office.Interop.Excel.Worksheet
             wb = myApp.Workbooks.Open(System.Windows.Forms.Application.StartupPath & "\Common Files\ReportToExcel\stockreport.xls")
@@ -363,6 +364,11 @@ Partial Public Class StockReport
 
 
         Catch ex As Exception
+            If myApp IsNot Nothing Then
+                myApp.DisplayAlerts = False
+                myApp.Quit()
+                releaseObject(myApp)
+            End If
             MsgBox("Error in Retriving data/Please Select Record in Text Field", MsgBoxStyle.Information, "Error")
         End Try
 
