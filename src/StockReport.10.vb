@@ -194,7 +194,7 @@ Partial Public Class StockReport
 
         Dim dr2 As MySqlDataReader
         dr2 = comm2.ExecuteReader
-
+        Try
         Do While dr2.Read
             u = ""
             u = dr2.GetString(8)
@@ -224,7 +224,9 @@ Partial Public Class StockReport
 
             cou = cou + 1
         Loop
+        Finally
         dr2.Close()
+        End Try
 
 
         cou = cou + 1
