@@ -267,6 +267,72 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub AllStocksHeadsAndTotalsEachFinishingProcessOnItsOwn()
+        Sql("delete from finishingtype where finishingname = 'T14DRY'")
+        Sql("insert into finishingtype values ('T14DRY', '10')")
+        Try
+            Dim r As New StockReport
+            r.Show()
+            r.CheckBox9.Checked = False
+            r.CheckBox12.Checked = True
+            r.CheckBox11.Checked = True
+            For Each p In {"T14WASH", "T14DRY"}
+                r.CheckedListBox1.SetItemChecked(r.CheckedListBox1.Items.IndexOf(p), True)
+            Next
+            r.RadioButton20.Checked = True
+            Fire(r.Button35, "Click")
+            r.Close()
+            Dim rows = Cells(Report("Print All Stocks_"))
+            Dim at = Function(c As String(), i As Integer) If(i < c.Length, c(i), "")
+            Assert.Contains(rows, Function(c) at(c, 1) = "Report For Temp Stock")
+            ' Each process has its own heading, and its Total counts only its own rows.
+            For Each p In {"T14WASH", "T14DRY"}
+                Dim h = rows.FindIndex(Function(c) at(c, 1) = "Report For Finishing Process By    " & p)
+                Assert.True(h >= 0, p)
+                Dim t = rows.FindIndex(h, Function(c) at(c, 2) = "Total")
+                Assert.Equal(rows.Skip(h + 1).Take(t - h - 1).Count(Function(c) at(c, 2) <> "").ToString(), at(rows(t), 5))
+            Next
+        Finally
+            Sql("delete from finishingtype where finishingname = 'T14DRY'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StockByCarpetNoGivesPieceUnitRowsTheirOwnArea()
+        Sql("insert into tempstock values ('T14OS', 'T14-G1', 'T14Q', 'T14D', '4x6', 'T14C', 'Rect', 1, 'P', '', '', @p0, 'G1')", Today)
+        Sql("insert into finishingstock values ('T14OS', 'T14-G2', 'T14Q', 'T14D', '3x5', 'T14C', 'Rect', 1, 'P', '', '', @p0, 'G2')", Today)
+        Dim r As New StockReport
+        r.Show()
+        r.CheckBox12.Checked = True
+        r.RadioButton20.Checked = True
+        Fire(r.Button35, "Click")
+        Assert.Contains(String.Join(vbTab, "T14-G1", "T14Q", "T14D", "T14C", "4x6", "1.00", "T14OS"), Report("Print All Stocks_"))
+        Fire(r.Button2, "Click")
+        Assert.Contains(String.Join(vbTab, "T14-G2", "T14Q", "T14D", "T14C", "3x5", "1.00", "T14OS"), Report("Print All Stocks_"))
+        r.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SizeChartOfAnOrderForPickedSizesOrNone()
+        Dim r As New StockReport
+        r.Show()
+        r.RadioButton12.Checked = True
+        r.ListBox8.SelectedItem = "6.1x9"
+        Fire(r.Button29, "Click")
+        r.RadioButton13.Checked = True
+        r.ComboBox2.Text = "T14OS"
+        Fire(r.Button30, "Click")
+        Dim rows = Cells(Report(" Chart_stk_Report_"))
+        Assert.Equal({"6.1", "9"}, {rows(3)(3), rows(4)(3)})
+        Assert.Equal("2", rows.First(Function(c) c(0) = " T14Q" AndAlso c(1) = "T14D" AndAlso c(2) = "T14C")(3))
+        r.ListBox7.Items.Clear()
+        Said.Clear()
+        Run(Sub() Fire(r.Button30, "Click"))
+        Assert.Contains("No stock found", Said.Single())
+        r.Close()
+    End Sub
+
+    <Fact>
     Public Sub StockSummaryShowsPurchaseSaleReturnsClosingAndValue()
         Fire(New prntrec().CarpetPurchaseToolStripMenuItem, "Click")
         Dim f = My.Forms.StockSummery
