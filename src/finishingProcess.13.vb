@@ -107,9 +107,7 @@ Partial Public Class finishingProcess
                         c1 = (2 * c)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Length 3" Then
-                        ' Length 3 uses c_d, which is the side parsed last with a dot. It is 0
-                        ' when neither side had one.
-                        c1 = (3 * c_d)
+                        c1 = (3 * c)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Width 1" Then
                         c1 = d
@@ -211,7 +209,7 @@ Partial Public Class finishingProcess
 
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Length 3" Then
-                        c1 = (3 * c_d)
+                        c1 = (3 * c)
                         ListView1.Items.Item(j - 1).SubItems(7).Text = c1
                     ElseIf cmblenopt.Text = "Width 1" Then
                         c1 = d
