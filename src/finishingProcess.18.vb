@@ -144,6 +144,7 @@ Partial Public Class finishingProcess
 
 
                     ListView3.Items(j).SubItems.Add("-")
+                    ListView3.Items(j).SubItems.Add("-")
 
                     rd1.Close()
                     con1.Close()

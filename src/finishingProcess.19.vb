@@ -122,6 +122,7 @@ Partial Public Class finishingProcess
                 Catch ex As Exception
                     ListView3.Items(i).SubItems.Add("-")
                     ListView3.Items(i).SubItems.Add("-")
+                    ListView3.Items(i).SubItems.Add("-")
                     rddr3.Close()
                     con1.Close()
                 End Try
