@@ -117,7 +117,7 @@ Partial Public Class finishingProcess
                     sql1 = "select * from finishedstock where baleno=@baleno"
                     cmd = New MySqlCommand(sql1, con1)
                     cmd.Parameters.AddWithValue("@baleno", temp)
-                    rd1 = finishincmd.ExecuteReader
+                    rd1 = cmd.ExecuteReader
 
                     While rd1.Read
 
