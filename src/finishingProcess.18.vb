@@ -237,7 +237,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
                 ElseIf cmbfntyp.Text = "KHATTI" Then
                     Try
@@ -257,7 +257,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
 
                 ElseIf cmbfntyp.Text = "CHARA" Then
@@ -277,7 +277,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
                 ElseIf cmbfntyp.Text = "CHUNAN" Then
                     Try
@@ -297,7 +297,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
                 ElseIf cmbfntyp.Text = "THOKAI" Then
                     Try
@@ -318,7 +318,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
                 ElseIf cmbfntyp.Text = "REPAIR" Then
                     Try
@@ -339,7 +339,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
 
                 Else
@@ -362,7 +362,7 @@ Partial Public Class finishingProcess
 
                     Catch ex As Exception
                         ListView3.Items(j).SubItems.Add("")
-                        n = 0
+                        n = n + 0
                     End Try
                 End If
 
