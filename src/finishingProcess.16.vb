@@ -133,6 +133,7 @@ Partial Public Class finishingProcess
 
                 'calculates area
 
+                Dim nCells As Integer = ListView3.Items(rslt).SubItems.Count
                 Try
                     ' For these named types, column 11 is taken as given and added to the weight
                     ' or area total. Column 11 is a string here and is converted to Decimal when
@@ -185,8 +186,8 @@ Partial Public Class finishingProcess
                         weigdecimal = weigdecimal + Format(cAREA, "0.00")
                     End If
                 Catch ex As Exception
-                    ListView3.Items(rslt).SubItems.Add("")
-                    ListView3.Items(rslt).SubItems.Add("-")
+                    If ListView3.Items(rslt).SubItems.Count < nCells + 1 Then ListView3.Items(rslt).SubItems.Add("")
+                    If ListView3.Items(rslt).SubItems.Count < nCells + 2 Then ListView3.Items(rslt).SubItems.Add("-")
                 End Try
 
                 ListView3.Items(rslt).SubItems.Add(rd1.GetValue(14).ToString()) 'units

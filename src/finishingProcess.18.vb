@@ -151,6 +151,7 @@ Partial Public Class finishingProcess
 
                 End Try
 
+                Dim nCells As Integer = ListView3.Items(j).SubItems.Count
                 Try
 
 
@@ -206,10 +207,10 @@ Partial Public Class finishingProcess
                         n1 = n1 + Format(cAREA, "0.00")
                     End If
                 Catch ex As Exception
-                    ' These two placeholders keep the later columns in the same positions when
-                    ' reading fails.
-                    ListView3.Items(j).SubItems.Add("")
-                    ListView3.Items(j).SubItems.Add("-")
+                    ' These placeholders fill the two cells the failing step did not add, which keeps
+                    ' the later columns in the same positions.
+                    If ListView3.Items(j).SubItems.Count < nCells + 1 Then ListView3.Items(j).SubItems.Add("")
+                    If ListView3.Items(j).SubItems.Count < nCells + 2 Then ListView3.Items(j).SubItems.Add("-")
                 End Try
 
                 ListView3.Items(j).SubItems.Add(reada.GetString(14))

@@ -126,6 +126,7 @@ Partial Public Class finishingProcess
                     rddr3.Close()
                     con1.Close()
                 End Try
+                Dim nCells As Integer = ListView3.Items(i).SubItems.Count
                 Try
                     If cmbfntyp.Text = "BINDING" Then
                         ListView3.Items(i).SubItems.Add(rdr1.GetString(10))
@@ -170,8 +171,8 @@ Partial Public Class finishingProcess
                         rmtr += Format(cAREA, "0.00")
                     End If
                 Catch ex As Exception
-                    ListView3.Items(i).SubItems.Add("")
-                    ListView3.Items(i).SubItems.Add("-")
+                    If ListView3.Items(i).SubItems.Count < nCells + 1 Then ListView3.Items(i).SubItems.Add("")
+                    If ListView3.Items(i).SubItems.Count < nCells + 2 Then ListView3.Items(i).SubItems.Add("-")
                 End Try
                 ListView3.Items(i).SubItems.Add(rdr1.GetString(14))
                 ListView3.Items(i).SubItems.Add(rdr1.GetString(12))
