@@ -213,10 +213,10 @@ Partial Public Class finishingProcess
                     If ListView3.Items(j).SubItems.Count < nCells + 2 Then ListView3.Items(j).SubItems.Add("-")
                 End Try
 
-                ListView3.Items(j).SubItems.Add(reada.GetString(14))
-                ListView3.Items(j).SubItems.Add(reada.GetString(12))
+                ListView3.Items(j).SubItems.Add(reada.GetValue(14).ToString())
+                ListView3.Items(j).SubItems.Add(reada.GetValue(12).ToString())
 
-                ListView3.Items(j).SubItems.Add(reada.GetString(15))
+                ListView3.Items(j).SubItems.Add(reada.GetValue(15).ToString())
                 ' Received equals column 11 times column 12 for the named types. For other types
                 ' it is cAREA times column 12, where cAREA is the area set for this row above. For
                 ' example, 4 × 2.5 shows 10.00. A row whose column 3 equals 1 shows 0 and does not
