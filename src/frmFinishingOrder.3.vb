@@ -293,21 +293,17 @@ Partial Public Class frmFinishingOrder
                 End If
             Next
             If (isFound = True) Then
-                ' A found row gets the removed amount added back to what was there, or is
-                ' overwritten with the challan's issued quantity.
-                If (RadioButton1.Checked = True) Then
-                    Me.lvOrderSheet.Items(index).SubItems(4).Text = CInt(Me.lvOrderSheet.Items(index).SubItems(4).Text) + CInt(Me.lvIssue.Items(isuIndex).SubItems(4).Text)
-                Else
-                    Me.lvOrderSheet.Items(index).SubItems(4).Text = GetIssuedQuantity(osname, Me.lvIssue.Items(isuIndex).SubItems(8).Text)
-                End If
+                ' A found row gets the removed amount added back to what was there.
+                Me.lvOrderSheet.Items(index).SubItems(4).Text = CInt(Me.lvOrderSheet.Items(index).SubItems(4).Text) + CInt(Me.lvIssue.Items(isuIndex).SubItems(4).Text)
             Else
                 ' A row that is no longer in the order list is built again, either from
-                ' sheetdetails or from the issue row itself.
+                ' sheetdetails or from the issue row itself, with the removed amount left.
                 If (RadioButton1.Checked = True) Then
                     AddDataOfTNO(Me.cmbOrderSheet.Text, Me.lvIssue.Items(isuIndex).SubItems(8).Text)
                 Else
                     AddFullIssuedData()
                 End If
+                Me.lvOrderSheet.Items(Me.lvOrderSheet.Items.Count - 1).SubItems(4).Text = Me.lvIssue.Items(isuIndex).SubItems(4).Text
             End If
             ' The issue row is removed last, because AddFullIssuedData reads from it.
             Me.lvIssue.Items.RemoveAt(isuIndex)
