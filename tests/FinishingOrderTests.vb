@@ -102,6 +102,35 @@ Public Class FinishingOrderTests
     End Sub
 
     <Fact>
+    Public Sub RemovingIssueLinesGivesTheirQuantityBack()
+        Order()
+        Sql("insert into finishi7 (challan,osno,tno,isuqnty) values('44','T13-OS','1',4)")
+        Dim f As New frmFinishingOrder
+        f.Show()
+        Try
+            f.lbFinishingProcess.SelectedItem = "T13 WASH"
+            f.cmbOrderSheet.SelectedItem = "T13-OS"
+            f.cmbratein.Text = "Feet"
+            f.lvOrderSheet.Items(0).Selected = True
+            f.txtQuantity.Text = "2"
+            Fire(f.btnAdd, "Click")
+            f.lvOrderSheet.Items(0).Selected = False
+            f.lvOrderSheet.Items(0).Selected = True
+            Assert.Equal("4", f.txtQuantity.Text)
+            Fire(f.btnAdd, "Click")
+            Assert.Equal(0, f.lvOrderSheet.Items.Count)
+            f.lvIssue.Items(1).Selected = True
+            Run(Sub() Fire(f.btnRemove, "Click"), DialogResult.Yes)
+            Assert.Equal("Q13|D13|RED|5x8|4", Row(f.lvOrderSheet, 0, 5))
+            f.lvIssue.Items(0).Selected = True
+            Run(Sub() Fire(f.btnRemove, "Click"), DialogResult.Yes)
+            Assert.Equal("Q13|D13|RED|5x8|6", Row(f.lvOrderSheet, 0, 5))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CreateProcessAddsAFinishingOrderProcess()
         Order()
         Sql("delete from finishingtype2 where finishingname='T13 DRY' or tablename='8'")
