@@ -123,6 +123,33 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
+    Public Sub RemoveTakesOutEverySelectedCarpet()
+        Carpet("T12-C1") : Carpet("T12-C2") : Carpet("T12-C3")
+        Issued("T12-C4") : Issued("T12-C5") : Issued("T12-C6")
+        Dim f = Open()
+        Pick(f.listIssue, "T12 WASH")
+        f.cmbFinId.Text = "T12F"
+        For Each n In {"T12-C1", "T12-C2", "T12-C3"}
+            Enter(f.ComboBox1, n)
+        Next
+        f.ListView1.Items(1).Selected = True
+        f.ListView1.Items(2).Selected = True
+        Fire(f.Button13, "Click")
+        f.TabControl1.SelectedIndex = 1
+        Pick(f.listFinRec, "T12 WASH")
+        f.cmbFinRec.Text = "Washer"
+        For Each n In {"T12-C4", "T12-C5", "T12-C6"}
+            Enter(f.ComboBox2, n)
+        Next
+        f.ListView2.Items(0).Selected = True
+        f.ListView2.Items(2).Selected = True
+        Fire(f.Button14, "Click")
+        f.Close()
+        Assert.Equal({"T12-C1"}, f.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Assert.Equal({"T12-C5"}, f.ListView2.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+    End Sub
+
+    <Fact>
     Public Sub StockTransferMovesCarpetsFromRawToFinishedStock()
         Carpet("T12-C4")
         Dim f = Open()
