@@ -235,6 +235,25 @@ Public Class FinishingTests
         Assert.Contains("T12-C9", File.ReadAllText(Directory.GetFiles(XlReport, "fin_details_*").Except(before).Single()))
     End Sub
 
+    <Fact>
+    Public Sub ReportTabShowsAFinishedStockCarpetAndTotalsEveryReceivedRow()
+        Issued("T12-C8", instock:=0)
+        Sql("delete from rawstock where baleno='T12-C8'")
+        Sql("insert into finishedstock values ('T12-O', 'T12-C8', 'T12Q', 'T12D', '5x8', 'BLUE', 'R', 1, 'F', '', 'rem', '01/01/2026', '1')")
+        Issued("T12-C9", instock:=0)
+        Sql("update finishing9 set issuedat='03/03/2026', rate1='' where baleno='T12-C9'")
+        Dim f = Open()
+        f.TabControl1.SelectedIndex = 2
+        f.cmbfntyp.Text = "T12 WASH"
+        f.Datfrom.Value = New Date(2026, 3, 1)
+        f.Datto.Value = New Date(2026, 3, 31)
+        Fire(f.Button30, "Click")
+        f.Close()
+        Dim rows = f.ListView3.Items.Cast(Of ListViewItem).Select(Function(x) String.Join("|", x.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToArray()
+        Assert.StartsWith("02/03/2026|T12-C8|T12Q|T12D|BLUE|5x8|40.00|", rows.Single(Function(x) x.Contains("T12-C8")))
+        Assert.Equal("400", rows.Last().Split("|"c)(10))
+    End Sub
+
     ReadOnly XlReport As String = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
 
     <Fact>
