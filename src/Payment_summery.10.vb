@@ -199,10 +199,11 @@ Partial Public Class Payment_summery
 
                         flag = False
                         'purchase calculation
+                        cAREA = 0
                         Try
 
                             ' Column 10 is a unit code. For any other code, calculateArea is not
-                            ' called and cAREA keeps its previous value.
+                            ' called and cAREA stays 0, as when the size cannot be worked out.
                             If dr2.GetString(10) = "M" Then
                                 calculateArea(dr2.GetString(7), "Meter")
                             ElseIf dr2.GetString(10) = "F" Then

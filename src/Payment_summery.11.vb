@@ -547,6 +547,7 @@ Partial Public Class Payment_summery
             Try
                 While rd.Read
                     If rd.GetValue(2) < 999 And CheckGreaterMonth(Datfrom.Text, rd.GetValue(1)) = True And CheckGreaterMonth(rd.GetValue(1), Datto.Text) = True Then
+                        cAREA = 0
                         If rd.GetString(10) = "M" Then calculateArea(rd.GetString(7), "Meter")
                         If rd.GetString(10) = "F" Then calculateArea(rd.GetString(7), "Feet")
                         If rd.GetString(10) = "Y" Then calculateArea(rd.GetString(7), "Yard")

@@ -97,9 +97,10 @@ Partial Public Class Payment_summery
                     ' exactly one piece and one multiple of its area.
                     Idn1 = 0
                     chek = False
+                    cAREA = 0
                     Try
                         ' Column 10 holds a unit code; any other code skips calculateArea, so
-                        ' cAREA keeps whatever value it held.
+                        ' cAREA stays 0, as it does when the size cannot be worked out.
                         If Drdpy.GetString(10) = "M" Then
                             calculateArea(Drdpy.GetString(7), "Meter")
                         ElseIf Drdpy.GetString(10) = "F" Then
