@@ -28,7 +28,7 @@ Partial Public Class Payment_summery
         Dim idn As Integer = 0
         If cmbbilno.Text <> "" Then
             ' DISTINCT applies to the bill and date pair, so a bill whose rows carry two dates is
-            ' listed twice and its row and balance are added twice.
+            ' returned twice, and is taken into inpt_list only once.
             bs = "select distinct(challan),dat from purchase where sid= @sid and challan = @bilno"
         Else
             bs = "select distinct(challan),dat from purchase where sid= @sid"
@@ -48,7 +48,7 @@ Partial Public Class Payment_summery
                         Continue Do
                     End If
                 End If
-                inpt_list.Add(Drdpy.GetString(0))
+                If Not inpt_list.Contains(Drdpy.GetString(0)) Then inpt_list.Add(Drdpy.GetString(0))
             Loop
             Drdpy.Close()
         Catch ex As Exception
@@ -297,7 +297,7 @@ Partial Public Class Payment_summery
                         Continue Do
                     End If
                 End If
-                inpt_list.Add(Drdpy.GetString(0))
+                If Not inpt_list.Contains(Drdpy.GetString(0)) Then inpt_list.Add(Drdpy.GetString(0))
             Loop
             Drdpy.Close()
         Catch ex As Exception
