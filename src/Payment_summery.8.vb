@@ -187,7 +187,7 @@ Partial Public Class Payment_summery
                 Drdpy2.Close()
                 con3.Close()
 
-                ListView1.Items.Add(Drdpy.GetString(1))
+                Idnumb = ListView1.Items.Add(Drdpy.GetString(1)).Index
                 ListView1.Items(Idnumb).SubItems.Add(cmbnam.Text & "" & "/" & Tot_pcs & " " & "Pcs")
                 ListView1.Items(Idnumb).SubItems.Add(Drdpy.GetString(2))
                 ListView1.Items(Idnumb).SubItems.Add(gotwt)
@@ -200,8 +200,8 @@ Partial Public Class Payment_summery
                 con1.Close()
                 Drdpy.Close()
             End Try
-            ' Idnumb is the index of the row this bill added and advances even when the Try block
-            ' failed before adding it.
+            ' Idnumb is taken from the row this bill added, so a bill whose Try block failed
+            ' before adding it does not shift the rows of the later bills.
             Idnumb = Idnumb + 1
             intyp = intyp + 1
             ' Tot_pcs is cleared so the next bill counts its own pieces.
@@ -408,7 +408,7 @@ Partial Public Class Payment_summery
                 Drdpy2.Close()
                 con3.Close()
 
-                ListView1.Items.Add(Drdpy.GetString(0))
+                idn = ListView1.Items.Add(Drdpy.GetString(0)).Index
                 ListView1.Items(idn).SubItems.Add(cmbnam.Text)
                 ListView1.Items(idn).SubItems.Add(Drdpy.GetString(9))
                 ListView1.Items(idn).SubItems.Add(gotwt)

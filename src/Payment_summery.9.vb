@@ -333,7 +333,7 @@ Partial Public Class Payment_summery
                 con3.Close()
 
 
-                ListView1.Items.Add(mDat)
+                a = ListView1.Items.Add(mDat).Index
                 ListView1.Items.Item(a).SubItems.Add(mId)
                 ListView1.Items.Item(a).SubItems.Add(mPrice)
                 ListView1.Items.Item(a).SubItems.Add(Z0)
