@@ -303,7 +303,7 @@ Partial Public Class Payment_summery
                 End While
                 dr2.Close()
             Catch ex As Exception
-                TORVAVIK.components.con1.Close()
+                TORVAVIK.components.con3.Close()
                 dr2.Close()
             End Try
             'to calculate the total balance  minus total purchase from total payment only slipnumber

@@ -418,6 +418,7 @@ ff77:
 
             Catch ex As Exception
                 con1.Close()
+                con3.Close()
                 dr4.Close()
             End Try
 

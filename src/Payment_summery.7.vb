@@ -316,7 +316,7 @@ Partial Public Class Payment_summery
                 searchData.Close()
 
             Catch ex As Exception
-                con1.Close()
+                con3.Close()
                 searchData.Close()
             End Try
             If Not l1 = True Then

@@ -197,7 +197,7 @@ Partial Public Class Payment_summery
                 ListView1.Items(Idnumb).SubItems.Add(totBal)
                 Drdpy.Close()
             Catch ex As Exception
-                con1.Close()
+                con3.Close()
                 Drdpy.Close()
             End Try
             ' Idnumb is taken from the row this bill added, so a bill whose Try block failed
@@ -418,7 +418,7 @@ Partial Public Class Payment_summery
                 ListView1.Items(idn).SubItems.Add(totBal)
                 Drdpy.Close()
             Catch ex As Exception
-                con1.Close()
+                con3.Close()
                 Drdpy.Close()
             End Try
             idn = idn + 1
