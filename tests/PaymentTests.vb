@@ -233,4 +233,81 @@ Public Class PaymentTests
         r.Close()
         Sql("delete from finishingtype where finishingname='T17WASH'")
     End Sub
+    <Fact>
+    Public Sub BillWithRowsOnTwoDatesIsListedOnceInTheSummaries()
+        Carpets()
+        Sql("insert into purchase values ('OS17','04/08/2026','171','T17B','T17SUP','Q17','D17','5x8','RED',10,'F',0,'RECT','','0','26','1')")
+        Sql("delete from purchasematerial where name='T17MAT'")
+        Sql("delete from netbal where id='T17MAT'")
+        For Each d In {"14/08/2026", "16/08/2026"}
+            Sql("insert into purchasematerial (dat,name,material,submaterial,quantity,rate,total,chno,vat) values (@p0,'T17MAT','WOOL','W17',10,6,63,'T17-M1',5)", d)
+        Next
+        Dim f = Opened()
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17SUP|171|800|170|0|630", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17SUP|")).Split("|"c).Skip(1).Take(6)))
+        f.cmbnam.Text = "T17SUP"
+        Fire(f.Button2, "Click")
+        Assert.Equal("171|800|170|0|630", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Split("|"c)(2) = "171").Split("|"c).Skip(2).Take(5)))
+        f.RadioButton2.Checked = True
+        f.cmbnam.Text = ""
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17MAT|T17-M1|120|0|6|126", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17MAT|")).Split("|"c).Skip(1).Take(6)))
+        f.cmbnam.Text = "T17MAT"
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17-M1|120|0|6|126", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Split("|"c)(2) = "T17-M1").Split("|"c).Skip(2).Take(5)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FinisherVoucherIsFoundAndUpdatedAsAFinishingPayment()
+        Sql("delete from payments where id='T17F'")
+        Sql("insert into payments values ('05/08/2026','T17-6','By Cash',50,'T17F','1717','fin','Finishing','05/08/2026')")
+        Dim f = Opened()
+        f.rdofinishing.Checked = True
+        f.cmbnam.Text = "T17F" : f.txtmemono.Text = "T17-6" : f.txtdat.Text = "05/08/2026"
+        Fire(f.Button11, "Click")
+        Assert.Equal("50|fin|1717", String.Join("|", f.txtamount.Text, f.txtremrk.Text, f.txtbilno.Text))
+        f.txtamount.Text = "40"
+        Run(Sub() Fire(f.btnUpdate, "Click"))
+        Assert.Equal("40|Finishing", String.Join("|", Sql("select amount, processof from payments where id='T17F'").Rows(0).ItemArray))
+        f.Close()
+    End Sub
+
+    ' Add To List for T17SUP's bill 171 with the amount and memo given.
+    Private Sub Queue(f As Payment_summery, amount As String, memo As String)
+        f.cmbbilno.Text = "171" : f.txtAmt.Text = amount : f.txtDdno.Text = memo
+        Run(Sub() Fire(f.Button7, "Click"))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveTakesTheSelectedQueuedPaymentAfterALedgerClick()
+        Carpets()
+        Dim f = Opened()
+        f.cmbnam.Text = "T17SUP"
+        Fire(f.Button2, "Click")
+        Fire(f.Button6, "Click")
+        Queue(f, "10", "T17-7")
+        Queue(f, "20", "T17-8")
+        f.listPayEntry.Items(1).Selected = True
+        f.ListView1.Items(0).Selected = True
+        Fire(f.btnremove, "Click")
+        Assert.Equal({"T17-7"}, f.listPayEntry.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(3).Text).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CreditWithAMistypedAmountIsRefusedAndLaterEntriesStayWhole()
+        Carpets()
+        Dim f = Opened()
+        Fire(f.Button6, "Click")
+        f.cmbnam.Text = "T17SUP"
+        f.CheckBox3.Checked = True
+        Said.Clear()
+        Queue(f, "1.2.3", "T17-9")
+        Assert.Contains("Please Fill the Value in Amount Field", String.Join(" ", Said))
+        Assert.Equal(0, f.listPayEntry.Items.Count)
+        Queue(f, "30", "T17-9")
+        Assert.Equal("171|T17SUP|T17-9|-30", String.Join("|", f.listPayEntry.Items.Cast(Of ListViewItem).Single().SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Take(4).Select(Function(x) x.Text)))
+        f.Close()
+    End Sub
 End Class
