@@ -327,4 +327,33 @@ Public Class CarpetPurchaseTests
         Assert.Equal("Quality : Q16   Design : D16   Colour : NAVY16|True", shown)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub ProposedChallanFollowsTheLargestNumberPastAChallanThatIsNoNumber()
+        Bill()
+        Sql("insert into purchase values ('OS16','02/04/2026','T16-X','T16X','T16SUP','Q16','D16','5x8','RED',100,'F',0,'RECT','T16 ROAD','3','26','1')")
+        Dim top = Sql("select max(cast(challan as unsigned)) from purchase where challan regexp '^[0-9]+$'").Rows(0)(0)
+        Dim f As New Purchasecarpet
+        f.Show()
+        Assert.Equal(CStr(top + 1), f.txtchallan.Text)
+        f.Close()
+        Sql("delete from purchase where baleno='T16X'")
+    End Sub
+
+    <Fact>
+    Public Sub CarpetWithoutRateIsRefusedWithoutLeavingAHalfRow()
+        Bill()
+        Dim f As New Purchasecarpet
+        f.Show()
+        f.txtnameid.Text = "T16SUP" : f.radfeet.Checked = True
+        f.txtcarpetno.Text = "16905" : f.cmbquality.Text = "Q16" : f.cmbdesign.Text = "D16" : f.cmbcolor.Text = "NAVY16"
+        f.cmbsiz.Text = "5x8" : f.txtrate.Text = ""
+        Said.Clear()
+        Run(Sub() Fire(f.btnaddlist, "Click"))
+        Assert.NotEmpty(Said)
+        Assert.Equal(0, f.ListView1.Items.Count)
+        f.txtrate.Text = "10"
+        Run(Sub() Fire(f.btnaddlist, "Click"))
+        Assert.Equal("16905|10.00|400.00|14", String.Join("|", f.ListView1.Items(0).Text, f.ListView1.Items(0).SubItems(6).Text, f.ListView1.Items(0).SubItems(7).Text, f.ListView1.Items(0).SubItems.Count))
+        f.Close()
+    End Sub
 End Class
