@@ -470,9 +470,11 @@ Partial Public Class Payment_Report
                 cmd5 = New MySqlCommand(query5, con1)
                 cmd5.Parameters.AddWithValue("@fid", chlnidf(dd))
                 dr5 = cmd5.ExecuteReader
-                Do While dr5.Read
+                If dr5.Read Then
                     listDue.Items(aa).SubItems.Add(dr5.GetString(0))
-                Loop
+                Else
+                    listDue.Items(aa).SubItems.Add("--")
+                End If
                 dr5.Close()
                 con1.Close()
             Catch ex As Exception
