@@ -305,6 +305,10 @@ ff77:
 
                         End Try
                         dr5.Close()
+                        If flag12 = False Then
+                            con1.Close()
+                            Continue While
+                        End If
                         sql5 = "select * from isumasterrate where osno=@osno and qlty=@qlty and design=@design and  slipno=@slipno and id= @id"
                         cmd5 = New MySqlCommand(sql5, con1)
                         cmd5.Parameters.AddWithValue("@osno", dr4.GetString(1))
