@@ -248,6 +248,7 @@ ff77:
                     If CheckGreaterMonth(Datfrom.Text, CStr(dr4.GetValue(12))) = True And CheckGreaterMonth(CStr(dr4.GetValue(12)), Datto.Text) = True Then
                         totalrow1 = 0
                         flag12 = False
+                        cAREA = 0
                         Try
                             If dr4.GetString(13) = "M" Then
                                 calculateArea(dr4.GetString(11), "Meter")
