@@ -237,7 +237,7 @@ Partial Public Class Payment_Report
                     Catch ex As Exception
                         listDue.Items(cnt).SubItems.Add("--")
                         ok = True
-                        rd2.Close()
+                        If rd2 IsNot Nothing Then rd2.Close()
                         con1.Close()
                     End Try
                     If ok = False Then
