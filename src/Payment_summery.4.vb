@@ -103,7 +103,7 @@ Partial Public Class Payment_summery
             While dr.Read()
 
                 ' When CheckBox1 is checked, the lower bound comes from TextBox1 instead of
-                ' Datfrom. The received rows read later are still filtered against Datfrom.
+                ' Datfrom, here and for the received rows read later.
                 If CheckBox1.Checked = True Then
                     If CheckGreaterMonth(TextBox1.Text, CStr(dr.GetValue(0))) = True And CheckGreaterMonth(CStr(dr.GetValue(0)), Datto.Text) = True Then
                         updated.Add(dr.GetString(0))
@@ -245,7 +245,7 @@ ff77:
                 While (dr4.Read())
                     ' Columns read from recieved: 1 osno, 2 slip number, 4 wf, 7 piece count, 8
                     ' penalty (amt10, in Rs.), 11 size, 12 date, 13 unit code.
-                    If CheckGreaterMonth(Datfrom.Text, CStr(dr4.GetValue(12))) = True And CheckGreaterMonth(CStr(dr4.GetValue(12)), Datto.Text) = True Then
+                    If CheckGreaterMonth(If(CheckBox1.Checked, TextBox1.Text, Datfrom.Text), CStr(dr4.GetValue(12))) = True And CheckGreaterMonth(CStr(dr4.GetValue(12)), Datto.Text) = True Then
                         totalrow1 = 0
                         flag12 = False
                         cAREA = 0

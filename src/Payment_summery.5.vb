@@ -108,8 +108,8 @@ Partial Public Class Payment_summery
         rscd = cmd.ExecuteReader()
         Try
             While (rscd.Read())
-                ' With CheckBox1 ticked, only this date collection uses TextBox1 as the lower
-                ' bound. Received rows are still checked against Datfrom when the rows are built.
+                ' With CheckBox1 ticked, TextBox1 is the lower bound, here and when the rows are
+                ' built.
                 If CheckBox1.Checked = True Then
                     If CheckGreaterMonth(TextBox1.Text, rscd.GetValue(0)) And CheckGreaterMonth(rscd.GetValue(0), Datto.Text) Then
                         dtls.Add(rscd.GetString(0))
@@ -240,7 +240,7 @@ Partial Public Class Payment_summery
             Try
                 While (rscd.Read())
 
-                    If CheckGreaterMonth(Datfrom.Text, rscd.GetValue(12)) And CheckGreaterMonth(rscd.GetValue(12), Datto.Text) Then
+                    If CheckGreaterMonth(If(CheckBox1.Checked, TextBox1.Text, Datfrom.Text), rscd.GetValue(12)) And CheckGreaterMonth(rscd.GetValue(12), Datto.Text) Then
                         lslpno = 0
                         menuexists = False
                         cAREA = 0
