@@ -310,4 +310,23 @@ Public Class PaymentTests
         Assert.Equal("171|T17SUP|T17-9|-30", String.Join("|", f.listPayEntry.Items.Cast(Of ListViewItem).Single().SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Take(4).Select(Function(x) x.Text)))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub PurchaseListShowsAChallanSharedByTwoSuppliersOncePerSupplier()
+        Sql("delete from purchase where sid in ('T35SA','T35SB')")
+        For Each s In {"T35SA", "T35SB"}
+            Sql("insert into purchase values ('OS35','12/03/2031','351',@p0,@p1,'Q35','D35','5x8','RED',10,'F',0,'RECT','','0','31','1')", s & "1", s)
+        Next
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = New Date(2031, 3, 1)
+        r.Datto.Value = New Date(2031, 3, 31)
+        r.ChkalMtr.Checked = False
+        r.RadioButton3.Checked = True
+        r.cmbnam.Text = ""
+        Fire(r.Button3, "Click")
+        Assert.Equal({"12/03/2031|T35SA|-|351|5x8  D35|1|40|10|400.00|0|400.00|4.00", "12/03/2031|T35SB|-|351|5x8  D35|1|40|10|400.00|0|400.00|4.00"},
+                     Rows(r.listDue).Where(Function(x) x.StartsWith("12/03/2031|T35S")).ToArray())
+        r.Close()
+    End Sub
 End Class
