@@ -329,4 +329,17 @@ Public Class PaymentTests
                      Rows(r.listDue).Where(Function(x) x.StartsWith("12/03/2031|T35S")).ToArray())
         r.Close()
     End Sub
+
+    <Fact>
+    Public Sub WeaverSummaryCountsReceiptsWithTheSecurityBoxLeftBlank()
+        Weaving()
+        Dim f = Opened()
+        f.rdoweavr.Checked = True
+        f.cmbnam.Text = ""
+        f.txtsec.Text = ""
+        f.ChkalMtr.Checked = False
+        Fire(f.Button2, "Click")
+        Assert.Equal("T17W|800.00|30|0|100|8|662.00", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17W|")).Split("|"c).Skip(1)))
+        f.Close()
+    End Sub
 End Class
