@@ -342,4 +342,30 @@ Public Class PaymentTests
         Assert.Equal("T17W|800.00|30|0|100|8|662.00", String.Join("|", Rows(f.ListView1).Single(Function(r) r.Contains("|T17W|")).Split("|"c).Skip(1)))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub FinishingListsKeepTheirColumnsForAFinisherWithoutAddress()
+        Sql("delete from finishingtype where finishingname='T35WASH'")
+        Sql("delete from finishing10 where id='T35F'")
+        Sql("delete from finisher where fid='T35F'")
+        Sql("insert into finishingtype values ('T35WASH','10')")
+        For Each b In {"T35B1", "T35B2"}
+            Sql("insert into finishing10 values ('T35OS','T35F',@p0,1,'F','','05/09/2031',3535,'','','5x8','','2','','06/09/2031','0','')", b)
+        Next
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = New Date(2031, 9, 1)
+        r.Datto.Value = New Date(2031, 9, 30)
+        r.ChkalMtr.Checked = False
+        r.RadioButton2.Checked = True
+        r.cmbId.Text = "T35WASH"
+        Fire(r.Button3, "Click")
+        Dim mine = Rows(r.listDue).Where(Function(x) x.Contains("|T35F|")).ToArray()
+        Assert.Equal({"06/09/2031|T35F|--|3535|5x8|2|80.00  Sq.Ft|2|160|0|160|1.60", "Total.|T35F|--|-|-|2|80|-|160|0|160|1.6"}, mine)
+        r.chksumry.Checked = True
+        Fire(r.Button3, "Click")
+        Assert.Equal("T35F|--|-|-|2|80|-|160|0|160|1.6", String.Join("|", Rows(r.listDue).Single(Function(x) x.Contains("|T35F|")).Split("|"c).Skip(1)))
+        r.Close()
+        Sql("delete from finishingtype where finishingname='T35WASH'")
+    End Sub
 End Class
