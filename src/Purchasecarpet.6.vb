@@ -15,7 +15,7 @@ Partial Public Class Purchasecarpet
     End Function
     Public Function auto_crptno()
         Dim crptno2 As String = ""
-        Dim dr As MySqlDataReader = New MySqlCommand("select distinct(carpetno) from carpetno", con).ExecuteReader
+        Dim dr As MySqlDataReader = New MySqlCommand("select distinct(carpetno) from carpetno order by carpetno+0, carpetno", con).ExecuteReader
         While dr.Read() = True
             crptno2 = dr.GetValue(0)
         End While
