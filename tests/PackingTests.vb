@@ -70,6 +70,24 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub BulkAddStartsANewBaleWhenARollIsFull()
+        Stock("PKT-G", 3)
+        Dim f = Opened()
+        Try
+            f.RadioButton7.Checked = True
+            f.cmbqltyy.Text = "PKT-G"
+            Fire(f.Button24, "Click")
+            f.txtBaleNo.Text = "1"
+            f.TextBox1.Text = "3"
+            f.TextBox2.Text = "2"
+            Fire(f.Button8, "Click")
+            Assert.Equal({"1", "1", "2"}, f.PackingList.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SavesTheListAndMarksTheStockPacked()
         Stock("PKT-S", 2)
         For Each t In {"packinggeneral", "packinginfo", "packingdetail"}
