@@ -88,6 +88,26 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub ASearchThatFindsNoStockEmptiesTheStockList()
+        Stock("PKT-F", 1)
+        Sql("delete from finishedstock where quality='PKT-F0'")
+        Dim f = Opened()
+        Try
+            f.RadioButton7.Checked = True
+            f.cmbqltyy.Text = "PKT-F"
+            Fire(f.Button24, "Click")
+            Assert.Equal(1, f.stocks.Items.Count)
+            f.cmbqltyy.Text = "PKT-F0"
+            Said.Clear()
+            Run(Sub() Fire(f.Button24, "Click"))
+            Assert.Contains("Stock is NOT Available", Said.Single())
+            Assert.Equal(0, f.stocks.Items.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SavesTheListAndMarksTheStockPacked()
         Stock("PKT-S", 2)
         For Each t In {"packinggeneral", "packinginfo", "packingdetail"}
