@@ -193,6 +193,20 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub EnterOnAPackedCarpetTellsOnlyWhereItIsPacked()
+        Saved("990020", "PKT-INV-20", "PKT-K", 1)
+        Dim f = Opened()
+        Try
+            f.txtcarpetno.Text = "PKT-K1"
+            Said.Clear()
+            Run(Sub() Fire(f.txtcarpetno, "KeyDown", New KeyEventArgs(Keys.Enter)))
+            Assert.Contains("Already Packed In Bale No  1  And Packing List No is  990020", Said.Single())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintsThePackingListThroughTheLayoutChooser()
         Dim f = Opened()
         Try
