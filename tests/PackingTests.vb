@@ -207,6 +207,34 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceSheetOfTheListWritesEachSizeAndRateOnce()
+        Saved("990021", "PKT-INV-21", "PKT-M", 3)
+        Sql("update packingdetail set size='3x6', description='Y' where carpetno='PKT-M3'")
+        Dim f = Opened()
+        Try
+            Fire(f.Button11, "Click")
+            f.LoadPacking.Items.Cast(Of ListViewItem).Single(Function(x) x.Text = "990021").Selected = True
+            Fire(f.LoadPacking, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            Do While f.BackgroundWorker1.IsBusy
+                Application.DoEvents()
+            Loop
+            Fire(f.Button5, "Click")
+            f.RadioButton4.Checked = True
+            f.CheckBox1.Checked = True
+            Dim t = DateTime.Now
+            Fire(f.Button14, "Click")
+            Dim text = Report("packing_", t)
+            ' one row for the two 5x8 carpets of one rate; the 3x6 carpet measured in yards
+            Assert.Contains(vbTab & "RED" & vbTab & "PKT-OS" & vbTab & "Rect" & vbTab & "3x6" & vbTab & "1" & vbTab & "2.00" & vbTab & "2.00" & vbTab & "4.00", text)
+            Assert.Contains(vbTab & "TOTAL" & vbTab & "3" & vbTab & "82.00" & vbTab & vbTab & "164.00", text)
+            Assert.Contains(vbLf & vbTab & "Gross Wt." & vbTab & vbTab & "Kgs" & vbTab, text)
+            Assert.Contains(vbLf & vbTab & "Net Wt." & vbTab & vbTab & "Kgs" & vbTab, text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintsThePackingListThroughTheLayoutChooser()
         Dim f = Opened()
         Try
