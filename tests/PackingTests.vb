@@ -235,6 +235,25 @@ Public Class PackingTests
     End Sub
 
     <Fact>
+    Public Sub WithoutStockSuggestsTheNumbersAfterTheLargestOnes()
+        Sql("delete from carpetno where carpetno in ('99999', '100000000')")
+        Sql("delete from purchase where baleno='PKT-CH'")
+        Sql("insert into carpetno values ('100000000'), ('99999')")
+        Sql("insert into purchase (challan, baleno) values ('99999990', 'PKT-CH'), ('PKT-CH', 'PKT-CH')")
+        Dim f = Opened()
+        Try
+            Said.Clear()
+            Run(Sub() f.Onlysiz.Checked = True)
+            Assert.Empty(Said)
+            Assert.Equal("100000001|99999991", f.txtcarpetno.Text & "|" & f.txtchallan.Text)
+        Finally
+            f.Close()
+            Sql("delete from carpetno where carpetno in ('99999', '100000000')")
+            Sql("delete from purchase where baleno='PKT-CH'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintsThePackingListThroughTheLayoutChooser()
         Dim f = Opened()
         Try
