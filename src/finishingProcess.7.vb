@@ -42,9 +42,9 @@ Partial Public Class finishingProcess
         Dim sss As String
         clear_row = True
 
-        ' Each table block has its own Try. Any database or conversion error ends that block,
-        ' silently except in table 1, which shows the error, and d keeps the count reached so
-        ' far. With no row added, the next table is searched.
+        ' Each table block has its own Try. Any database or conversion error ends that block
+        ' with a message, and d keeps the count reached so far. With no row added, the next
+        ' table is searched.
         Try
             'TABLENAME 1 start
             d = 0
@@ -262,7 +262,7 @@ Partial Public Class finishingProcess
             End If
             Dim rawlii As New MySqlCommand(h, con)
             rawlii.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawriii As MySqlDataReader = rawlii.ExecuteReader
+            Using rawriii As MySqlDataReader = rawlii.ExecuteReader
             While rawriii.Read = True
                 con1.Close()
                 con1.Open()
@@ -292,6 +292,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myly.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawriii.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawriii.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawriii.GetValue(1))
@@ -310,10 +314,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawriii.GetValue(11))
                     TextBox6.Text = rawriii.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawriii.GetValue(10))
-                    TextBox6.Text = rawriii.GetString(10)
+                    Dim size10 As String = rawriii.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawriii.GetString(10) = Nothing Or rawriii.GetString(10) = "--" Or rawriii.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         ' The unit is compared here without trimming.
@@ -326,13 +331,13 @@ Partial Public Class finishingProcess
                         End If
 
                     Else
-                        If rawriii.GetValue(4) = "M" Then
+                        If Trim(rawriii.GetValue(4)) = "M" Then
                             m = "Meter"
                             calculateArea(rawriii.GetValue(10), "Meter")
-                        ElseIf rawriii.GetValue(4) = "F" Then
+                        ElseIf Trim(rawriii.GetValue(4)) = "F" Then
                             m = "Feet"
                             calculateArea(rawriii.GetValue(10), "Feet")
-                        ElseIf rawriii.GetValue(4) = "Y" Then
+                        ElseIf Trim(rawriii.GetValue(4)) = "Y" Then
                             m = "Yard"
                             calculateArea(rawriii.GetValue(10), "Yard")
                         ElseIf rawriii.GetValue(4) = "Y " Then
@@ -362,9 +367,10 @@ Partial Public Class finishingProcess
                 myly.Close()
             End While
             rawriii.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         'TABLENAME 2 end
 
@@ -396,7 +402,7 @@ Partial Public Class finishingProcess
 
             Dim rawli1 As New MySqlCommand(h, con)
             rawli1.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii1 As MySqlDataReader = rawli1.ExecuteReader
+            Using rawrii1 As MySqlDataReader = rawli1.ExecuteReader
             While rawrii1.Read = True
                 con1.Close()
                 con1.Open()
@@ -425,6 +431,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli1.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii1.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii1.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii1.GetValue(1))
@@ -449,10 +459,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii1.GetValue(11))
                     TextBox6.Text = rawrii1.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii1.GetValue(10))
-                    TextBox6.Text = rawrii1.GetString(10)
+                    Dim size10 As String = rawrii1.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
                     sss = ""
-                    If rawrii1.GetString(10) = Nothing Or rawrii1.GetString(10) = "--" Or rawrii1.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         sss = rawrii1.GetValue(4)
@@ -495,9 +506,10 @@ Partial Public Class finishingProcess
                 myli1.Close()
             End While
             rawrii1.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         If d <> 0 Then
             cAREA = Nothing
@@ -530,7 +542,7 @@ Partial Public Class finishingProcess
 
             Dim rawli2 As New MySqlCommand(h, con)
             rawli2.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii2 As MySqlDataReader = rawli2.ExecuteReader
+            Using rawrii2 As MySqlDataReader = rawli2.ExecuteReader
             While rawrii2.Read = True
                 con1.Close()
                 con1.Open()
@@ -558,6 +570,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli2.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii2.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii2.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii2.GetValue(1))
@@ -582,10 +598,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii2.GetValue(11))
                     TextBox6.Text = rawrii2.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii2.GetValue(10))
-                    TextBox6.Text = rawrii2.GetString(10)
+                    Dim size10 As String = rawrii2.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawrii2.GetString(10) = Nothing Or rawrii2.GetString(10) = "--" Or rawrii2.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii2.GetValue(4) = "M" Then
@@ -630,9 +647,10 @@ Partial Public Class finishingProcess
                 myli2.Close()
             End While
             rawrii2.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         If d <> 0 Then
             cAREA = Nothing
@@ -665,7 +683,7 @@ Partial Public Class finishingProcess
 
             Dim rawli3 As New MySqlCommand(h, con)
             rawli3.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii3 As MySqlDataReader = rawli3.ExecuteReader
+            Using rawrii3 As MySqlDataReader = rawli3.ExecuteReader
             While rawrii3.Read = True
                 con1.Close()
                 con1.Open()
@@ -693,6 +711,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli3.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii3.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii3.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii3.GetValue(1))
@@ -717,9 +739,10 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii3.GetValue(11))
                     TextBox6.Text = rawrii3.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii3.GetValue(10))
-                    TextBox6.Text = rawrii3.GetString(10)
-                    If rawrii3.GetString(10) = Nothing Or rawrii3.GetString(10) = "--" Or rawrii3.GetString(10) = "" Then
+                    Dim size10 As String = rawrii3.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii3.GetValue(4) = "M" Then
@@ -758,9 +781,10 @@ Partial Public Class finishingProcess
                 myli3.Close()
             End While
             rawrii3.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         If d <> 0 Then
             cAREA = Nothing
@@ -792,7 +816,7 @@ Partial Public Class finishingProcess
 
             Dim rawli4 As New MySqlCommand(h, con)
             rawli4.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii4 As MySqlDataReader = rawli4.ExecuteReader
+            Using rawrii4 As MySqlDataReader = rawli4.ExecuteReader
             While rawrii4.Read = True
                 con1.Close()
                 con1.Open()
@@ -820,6 +844,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli4.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii4.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii4.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii4.GetValue(1))
@@ -844,10 +872,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii4.GetValue(11))
                     TextBox6.Text = rawrii4.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii4.GetValue(10))
-                    TextBox6.Text = rawrii4.GetString(10)
+                    Dim size10 As String = rawrii4.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawrii4.GetString(10) = Nothing Or rawrii4.GetString(10) = "--" Or rawrii4.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii4.GetValue(4) = "M" Then
@@ -887,9 +916,10 @@ Partial Public Class finishingProcess
                 myli4.Close()
             End While
             rawrii4.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
 
         If d <> 0 Then
@@ -923,7 +953,7 @@ Partial Public Class finishingProcess
 
             Dim rawli5 As New MySqlCommand(h, con)
             rawli5.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii5 As MySqlDataReader = rawli5.ExecuteReader
+            Using rawrii5 As MySqlDataReader = rawli5.ExecuteReader
             While rawrii5.Read = True
                 con1.Close()
                 con1.Open()
@@ -951,6 +981,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli5.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii5.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii5.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii5.GetValue(1))
@@ -975,10 +1009,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii5.GetValue(11))
                     TextBox6.Text = rawrii5.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii5.GetValue(10))
-                    TextBox6.Text = rawrii5.GetString(10)
+                    Dim size10 As String = rawrii5.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawrii5.GetString(10) = Nothing Or rawrii5.GetString(10) = "--" Or rawrii5.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii5.GetValue(4) = "M" Then
@@ -1020,9 +1055,10 @@ Partial Public Class finishingProcess
                 myli5.Close()
             End While
             rawrii5.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
 
         If d <> 0 Then
@@ -1056,7 +1092,7 @@ Partial Public Class finishingProcess
 
             Dim rawli6 As New MySqlCommand(h, con)
             rawli6.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii6 As MySqlDataReader = rawli6.ExecuteReader
+            Using rawrii6 As MySqlDataReader = rawli6.ExecuteReader
             While rawrii6.Read = True
                 con1.Close()
                 con1.Open()
@@ -1084,6 +1120,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli6.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii6.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii6.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii6.GetValue(1))
@@ -1108,10 +1148,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii6.GetValue(11))
                     TextBox6.Text = rawrii6.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii6.GetValue(10))
-                    TextBox6.Text = rawrii6.GetString(10)
+                    Dim size10 As String = rawrii6.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawrii6.GetString(10) = Nothing Or rawrii6.GetString(10) = "--" Or rawrii6.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii6.GetValue(4) = "M" Then
@@ -1153,9 +1194,10 @@ Partial Public Class finishingProcess
                 myli6.Close()
             End While
             rawrii6.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         If d <> 0 Then
             cAREA = Nothing
@@ -1188,7 +1230,7 @@ Partial Public Class finishingProcess
 
             Dim rawli7 As New MySqlCommand(h, con)
             rawli7.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii7 As MySqlDataReader = rawli7.ExecuteReader
+            Using rawrii7 As MySqlDataReader = rawli7.ExecuteReader
             While rawrii7.Read = True
                 con1.Close()
                 con1.Open()
@@ -1216,6 +1258,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli7.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii7.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii7.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii7.GetValue(1))
@@ -1240,10 +1286,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii7.GetValue(11))
                     TextBox6.Text = rawrii7.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii7.GetValue(10))
-                    TextBox6.Text = rawrii7.GetString(10)
+                    Dim size10 As String = rawrii7.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawrii7.GetString(10) = Nothing Or rawrii7.GetString(10) = "--" Or rawrii7.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii7.GetValue(4) = "M" Then
@@ -1285,9 +1332,10 @@ Partial Public Class finishingProcess
                 myli7.Close()
             End While
             rawrii7.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
 
 
@@ -1324,7 +1372,7 @@ Partial Public Class finishingProcess
 
             Dim rawli10 As New MySqlCommand(h, con)
             rawli10.Parameters.AddWithValue("@baleno", ComboBox2.Text)
-            Dim rawrii10 As MySqlDataReader = rawli10.ExecuteReader
+            Using rawrii10 As MySqlDataReader = rawli10.ExecuteReader
             While rawrii10.Read = True
                 con1.Close()
                 con1.Open()
@@ -1352,6 +1400,10 @@ Partial Public Class finishingProcess
                 '   stock end
                 'read  rows-----------------------------
 
+                If c = False Then
+                    myli10.Close()
+                    Continue While
+                End If
                 ListView2.Items.Add(rawrii10.GetValue(2))
                 ListView2.Items(irec).SubItems.Add(rawrii10.GetValue(0))
                 ListView2.Items(irec).SubItems.Add(rawrii10.GetValue(1))
@@ -1376,10 +1428,11 @@ Partial Public Class finishingProcess
                     ListView2.Items(irec).SubItems.Add(rawrii10.GetValue(11))
                     TextBox6.Text = rawrii10.GetString(11)
                 Else
-                    ListView2.Items(irec).SubItems.Add(rawrii10.GetValue(10))
-                    TextBox6.Text = rawrii10.GetString(10)
+                    Dim size10 As String = rawrii10.GetValue(10).ToString()
+                    ListView2.Items(irec).SubItems.Add(size10)
+                    TextBox6.Text = size10
 
-                    If rawrii10.GetString(10) = Nothing Or rawrii10.GetString(10) = "--" Or rawrii10.GetString(10) = "" Then
+                    If size10 = Nothing Or size10 = "--" Or size10 = "" Then
                         ListView2.Items(irec).SubItems(6).Text = "0"
                         cAREA = "0"
                         If rawrii10.GetValue(4) = "M" Then
@@ -1421,9 +1474,10 @@ Partial Public Class finishingProcess
                 myli10.Close()
             End While
             rawrii10.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
 
         'TABLENAME 10 end
