@@ -197,6 +197,7 @@ Partial Public Class finishingProcess
             If avail = True Then
                 rt = "0.00"
                 fill_rate = "0.00"
+                rate_found = False
                 txtRate1.Text = "0.00"
             End If
             rt = "0.00"
@@ -243,7 +244,8 @@ Partial Public Class finishingProcess
             Loop
             If avail = False Then
                 ' rate_found is a form field, so a rate typed in once is reused through fill_rate
-                ' for later carpets without asking again.
+                ' for later carpets without asking again, until a carpet with a set rate or one
+                ' already recorded for the finisher clears it.
                 If rate_found = False Then
                     MsgBox("Rate is not Set For This Quality", MsgBoxStyle.Information)
 
