@@ -190,8 +190,6 @@ Partial Public Class finishingProcess
                 n1 = lenText
             End If
 
-            ' Unlike BINDING, the cut-size path here leaves n2 alone. "Length 3" and "Width 3"
-            ' then keep the n2 set from the length.
             For j = 1 To widText.Length
 
                 If Mid(widText, j, 1) = "." Then
@@ -230,7 +228,7 @@ Partial Public Class finishingProcess
                     tarea = 2 * f1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 ElseIf cmblenopt.Text = "Length 3" Then
-                    tarea = 3 * n2
+                    tarea = 3 * f1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 ElseIf cmblenopt.Text = "Width 1" Then
                     tarea = n1
@@ -239,7 +237,7 @@ Partial Public Class finishingProcess
                     tarea = 2 * n1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 ElseIf cmblenopt.Text = "Width 3" Then
-                    tarea = 3 * n2
+                    tarea = 3 * n1
                     Me.ListView1.Items(ival - 1).SubItems(7).Text = CStr(tarea)
                 Else
                     tarea = 2 * n1 + 2 * f1
