@@ -130,6 +130,11 @@ Partial Public Class finishingProcess
                 End If
             End If
         Next
+        ' A length part without a "." after a width part with one is taken as a plain decimal.
+        If lengthc1 = 0 Then
+            lengthc1 = CType(szda2, Decimal)
+            lenthc11 = lengthc1
+        End If
         ' The result goes into column 8 of the last row of ListView1, so that list needs at least
         ' one row. Any other option text gives the perimeter: 2 * 5.25 + 2 * 8.5 = 27.5.
         If cmblenopt.Text <> Nothing Or cmblenopt.Text <> "" Then
