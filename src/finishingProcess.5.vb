@@ -211,7 +211,8 @@ Partial Public Class finishingProcess
                 ' Nothing becomes an empty string so the parameter always has a value.
                 cmd_f.Parameters.AddWithValue("@fintype", If(fi_type, ""))
                 Dim rd_f As MySqlDataReader = cmd_f.ExecuteReader()
-                While rd_f.Read()
+                ' A carpet already recorded for the finisher keeps the zero rate ras gave it.
+                While already = False AndAlso rd_f.Read()
                     ' If several rate rows match, the last one read wins. The rate is column 4 of
                     ' finishingrate and column 3 of finisherrate.
                     rt = rd_f.GetString(If(FinsrRat.Checked, 3, 4))
