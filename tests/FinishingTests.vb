@@ -339,4 +339,19 @@ Public Class FinishingTests
         Assert.Equal("T12-C3", f.ListView2.Items.Cast(Of ListViewItem).Single().Text)
         Assert.Equal("T12-C4", f.listMainRec.Items.Cast(Of ListViewItem).Single().Text)
     End Sub
+
+    <Fact>
+    Public Sub StockFilterByQualityDesignAndSizeListsOnlyThatSize()
+        Carpet("T12-C1") : Carpet("T12-C2")
+        Sql("update rawstock set siz='6x9' where baleno='T12-C2'")
+        Dim f = Open()
+        Pick(f.listFin, "Raw Stock")
+        f.RadioButton7.Checked = True
+        f.ComboBox9.Text = "T12Q"
+        f.ComboBox12.Text = "T12D"
+        f.ComboBox10.Text = "5x8"
+        Fire(f.Button47, "Click")
+        f.Close()
+        Assert.Equal({"T12-C1"}, f.lishMain.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+    End Sub
 End Class
