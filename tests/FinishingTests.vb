@@ -354,4 +354,27 @@ Public Class FinishingTests
         f.Close()
         Assert.Equal({"T12-C1"}, f.lishMain.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
     End Sub
+
+    <Fact>
+    Public Sub IssueGivesACarpetBackFromTheSameFinisherNoRateAndARangeTakesEachCarpetOnce()
+        Carpet("T12-C1")
+        Sql("insert into finishing9 values ('T12-O', 'T12F', 'T12-C1', 0, 'F', 'rem', '02/03/2026', 6, 'Whole Area', '---', '5x8', '40', '10', '0', '05/03/2026', '0', '20/03/2026')")
+        Sql("delete from finishingstock where baleno like 'T12%'")
+        For Each no In {"T12-C7", "T12-C8", "T12-C9"}
+            Sql("insert into finishingstock values ('T12-O', @p0, 'T12Q', 'T12D', '5x8', 'RED', 'R', 1, 'F', '', 'rem', '01/01/2026', '1')", no)
+        Next
+        Dim f = Open()
+        Pick(f.listIssue, "T12 WASH")
+        f.cmbFinId.Text = "T12F"
+        Enter(f.ComboBox1, "T12-C1")
+        Assert.Equal(0, Val(f.ListView1.Items(0).SubItems(8).Text))
+        f.txtRate1.Text = "10"
+        f.ComboBox1.Text = "T12-C8" : f.ComboBox18.Text = "T12-C8"
+        Run(Sub() Fire(f.Button45, "Click"))
+        f.ComboBox1.Text = "T12-C7" : f.ComboBox18.Text = "T12-C9"
+        Run(Sub() Fire(f.Button45, "Click"))
+        f.Close()
+        Sql("delete from finishingstock where baleno like 'T12%'")
+        Assert.Equal({"T12-C1", "T12-C8", "T12-C7", "T12-C9"}, f.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+    End Sub
 End Class
