@@ -377,4 +377,17 @@ Public Class FinishingTests
         Sql("delete from finishingstock where baleno like 'T12%'")
         Assert.Equal({"T12-C1", "T12-C8", "T12-C7", "T12-C9"}, f.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
     End Sub
+
+    <Fact>
+    Public Sub ReceiveSkipsACarpetWithNoStockRowAndListsTheNextWithItsArea()
+        Issued("T12-C3") : Issued("T12-C4")
+        Sql("delete from rawstock where baleno='T12-C3'")
+        Sql("update finishing9 set unit='F ' where baleno='T12-C4'")
+        Dim f = OpenReceive()
+        Run(Sub() Enter(f.ComboBox2, "T12-C3"))
+        Run(Sub() Enter(f.ComboBox2, "T12-C4"))
+        f.Close()
+        Assert.Equal({"T12-C4"}, f.ListView2.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Assert.Equal(40, Val(f.ListView2.Items(0).SubItems(7).Text))
+    End Sub
 End Class
