@@ -390,4 +390,29 @@ Public Class FinishingTests
         Assert.Equal({"T12-C4"}, f.ListView2.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
         Assert.Equal(40, Val(f.ListView2.Items(0).SubItems(7).Text))
     End Sub
+
+    <Fact>
+    Public Sub EditSavesTheOptionChosenWithoutAnEarlierEditsValues()
+        Issued("T12-C3") : Issued("T12-C4")
+        Dim f = OpenReceive()
+        For Each x As ListViewItem In f.listMainRec.Items
+            x.Checked = x.Text = "T12-C3" Or x.Text = "T12-C4"
+        Next
+        Fire(f.Button11, "Click")
+        Dim pick = Sub(no As String) f.listEdit.Items.Cast(Of ListViewItem).First(Function(x) x.Text = no).Selected = True
+        pick("T12-C3")
+        f.rbRunningEdit.Checked = True
+        f.chklenEdit.Checked = True : f.chkHeightEdit.Checked = True
+        f.txtlen1Edit.Text = "8" : f.txtlen2Edit.Text = "5" : f.txtRate2Edit.Text = "3"
+        Run(Sub() Fire(f.btnUpdate, "Click"))
+        pick("T12-C4")
+        Run(Sub() Fire(f.btnUpdate, "Click"))
+        pick("T12-C3")
+        f.rbSquireEdit.Checked = True
+        Run(Sub() Fire(f.btnUpdate, "Click"))
+        f.Close()
+        Dim row = Function(no As String) String.Join("|", Sql("select lenoption, suboption, len1, len2, rate2 from finishing9 where baleno=@p0", no).Rows(0).ItemArray)
+        Assert.Equal("Whole Area|---|5x8|40|0", row("T12-C4"))
+        Assert.StartsWith("Squire|", row("T12-C3"))
+    End Sub
 End Class
