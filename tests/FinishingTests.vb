@@ -415,4 +415,16 @@ Public Class FinishingTests
         Assert.Equal("Whole Area|---|5x8|40|0", row("T12-C4"))
         Assert.StartsWith("Squire|", row("T12-C3"))
     End Sub
+
+    <Fact>
+    Public Sub AddWithNoCarpetOrNoQuantityDoesNotFail()
+        Dim f = Open()
+        Run(Sub() Fire(f.Button12, "Click"))
+        f.RadioButton7.Checked = True
+        f.TextBox7.Text = "two"
+        Run(Sub() Fire(f.Button42, "Click"))
+        f.Close()
+        Assert.Equal(0, f.ListView1.Items.Count)
+        Assert.Contains("Check qnty", Said.Last())
+    End Sub
 End Class
