@@ -253,11 +253,12 @@ Partial Public Class purchasematerial
 
     ''' <summary>Unit, rate and GST % of the item from materials (Kg., 0, 0 when the lookup fails).</summary>
     Function lod_ratGstItm()
+        Dim dr As MySqlDataReader = Nothing
         Try
             Dim cmd As New MySqlCommand("select type,purrate,gst from materials where material=@material and submaterial=@submaterial", con)
             cmd.Parameters.AddWithValue("@material", cmbmaterial.Text)
             cmd.Parameters.AddWithValue("@submaterial", cmbsubmat.Text)
-            Dim dr As MySqlDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             While dr.Read
                 cmbtype.Text = dr.GetString(0)
                 txtrate.Text = dr.GetString(1)
@@ -268,6 +269,7 @@ Partial Public Class purchasematerial
             cmbtype.Text = "Kg."
             txtrate.Text = 0
             txtgst.Text = 0
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Function
 

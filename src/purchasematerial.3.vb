@@ -676,9 +676,9 @@ Partial Public Class purchasematerial
     End Sub
 
     Public Function lodaddrs()
+        Dim rd As MySqlDataReader = Nothing
         Try
             Dim smd As MySqlCommand
-            Dim rd As MySqlDataReader
             Dim str1 As String = "select street,country from contractor where cid=@cid"
             smd = New MySqlCommand(str1, con)
             smd.Parameters.AddWithValue("@cid", txtid.Text)
@@ -690,6 +690,7 @@ Partial Public Class purchasematerial
             End While
             rd.Close()
         Catch ex As Exception
+            If rd IsNot Nothing Then rd.Close()
         End Try
     End Function
 
