@@ -381,12 +381,13 @@ Partial Public Class issueorderReport
             cmd.Parameters.AddWithValue("@osno", txtOrder.Text)
             cmd.Parameters.AddWithValue("@tno", lot(i))
             dr = cmd.ExecuteReader
-            dr.Read()
+            ' A lot without its sheetdetails row is listed with blank design, colour and quality.
+            Dim found As Boolean = dr.Read()
             list.Items.Add(txtOrder.Text)
-            list.Items(i).SubItems.Add(dr.GetString(0))
-            list.Items(i).SubItems.Add(dr.GetString(1))
+            list.Items(i).SubItems.Add(If(found, dr.GetString(0), ""))
+            list.Items(i).SubItems.Add(If(found, dr.GetString(1), ""))
             list.Items(i).SubItems.Add(sz)
-            list.Items(i).SubItems.Add(dr.GetString(2))
+            list.Items(i).SubItems.Add(If(found, dr.GetString(2), ""))
             dr.Close()
             Dim total As Decimal = Format(cAREA * tpcssin, "0.00")
             Dim totalk As Decimal = Format(cAREA * tpcs, "0.00")
