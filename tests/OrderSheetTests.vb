@@ -27,11 +27,11 @@ Public Class OrderSheetTests
         Sql("insert into sheetdetails values (@p0,'4x6','T5D','Rect','Blue',3,'r2',0,2,'3','5','F','1.0',0,'T5Q','12')", osno)
     End Sub
 
-    Private Sub Line(f As ordersheet, design As String, qty As String)
+    Private Sub Line(f As ordersheet, design As String, qty As String, Optional answer As DialogResult = DialogResult.OK)
         f.txtquality.Text = "T5Q" : f.txtdesign.Text = design : f.txtcolor.Text = "Red"
         f.txtsize.Text = "5x8" : f.txtshape.Text = "Rect" : f.txtquantity.Text = qty
         f.txtRate.Text = "10" : f.txtweight.Text = "1.5" : f.txthsn.Text = "T5HSN" : f.txtply.Text = "3"
-        Run(Sub() Fire(f.Button1, "Click"))
+        Run(Sub() Fire(f.Button1, "Click"), answer)
     End Sub
 
     <Fact>
@@ -65,6 +65,27 @@ Public Class OrderSheetTests
         Assert.Equal("T5D|5x8|Red|Rect", f.txtdesign.Text & "|" & f.txtsize.Text & "|" & f.txtcolor.Text & "|" & f.txtshape.Text)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub NewSheetNumbersBalesAfterTheHighestStoredAndStoresANewBuyerBlank()
+        Order("T5OS22")
+        Sql("delete from ordersheet where osno='T5OS22'")
+        Sql("delete from buyer where bcode='T5NB'")
+        Sql("update sheetdetails set endbale='999990' where osno='T5OS22' and tno=1")
+        Sql("update sheetdetails set endbale='1' where osno='T5OS22' and tno=2")
+        Dim f As New ordersheet
+        Try
+            f.Show()
+            f.txtordersheet.Text = "T5OS22" : f.txtbuyercode.Text = "T5NB"
+            f.rdFeet.Checked = True
+            Line(f, "T5D", "2")
+            Assert.Equal("999991-999992", f.list.Items(0).SubItems(7).Text)
+            Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Finally
+            Sql("delete from sheetdetails where osno='T5OS22'")
+        End Try
+        Assert.Equal("T5NB||", String.Join("|", Sql("select bname, city, mobile from buyer where bcode='T5NB'").Rows(0).ItemArray))
+    End Sub
+
     <Fact>
     Public Sub ImportLinesFromBuyersExcelOrder()
         Order("T5OS2")
@@ -117,6 +138,36 @@ Public Class OrderSheetTests
         Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
         Assert.Equal("edited|15", String.Join("|", Sql("select remarks, rate from sheetdetails where osno='T5OS3' and tno=2").Rows(0).ItemArray))
         Assert.Equal("r1|10", String.Join("|", Sql("select remarks, rate from sheetdetails where osno='T5OS3' and tno=1").Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub LineRefusedByValidationAddsNothingToTheTotal()
+        Order("T5OS20")
+        Dim f = Shown("T5OS20")
+        Said.Clear()
+        Line(f, "", "2", DialogResult.Yes)
+        Assert.Contains(Said, Function(m) m.Contains("Please Enter Design"))
+        Assert.Equal(2, f.list.Items.Count)
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Assert.Equal(5.0, Sql("select totqnty from ordersheet where osno='T5OS20'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub RenamedOrderWithAReducedLineMovesItsHeaderToo()
+        Order("T5OS21")
+        Sql("delete from ordersheet where osno='T5OS21N'")
+        Sql("delete from sheetdetails where osno='T5OS21N'")
+        Dim f = Shown("T5OS21")
+        f.list.Items(0).Selected = True
+        Fire(f.list, "DoubleClick")
+        f.Byrcodchng.Checked = True
+        f.TextBox2.Text = "T5OS21N"
+        f.txtPqnty.Text = "1"
+        Run(Sub() Fire(f.btnPupdate, "Click"))
+        Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
+        Assert.Equal(1, Sql("select * from ordersheet where osno='T5OS21N'").Rows.Count)
+        Assert.Equal(2, Sql("select * from sheetdetails where osno='T5OS21N'").Rows.Count)
+        Assert.Equal(0, Sql("select * from ordersheet where osno='T5OS21'").Rows.Count)
     End Sub
 
     <Fact>
