@@ -446,6 +446,27 @@ Public Class VendorOrderTests
         f.Dispose()
     End Sub
 
+    ' Lot 2 of the slip has no order sheet line (issued without one) and comes first.
+    <Fact>
+    Public Sub ContractorBalanceListsTheLotsAfterALotWithoutItsOrderSheetLine()
+        MakeOrder("T7-Q")
+        Sql("delete from issueorder where slipno='7724'")
+        Sql("insert into issueorder values ('W7', 'T7-Q', '01/06/2026', 3, '2', '7724', 'F', '5', '7', '10/06/2026', '4x6', '4x6', 'Weaving', 0, 0)")
+        MakeSlip("T7-Q", "7724")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W7"
+        f.txtOrder.Text = "T7-Q"
+        Fire(f.Button3, "Click")
+        Dim rows = Function(l As ListView) l.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(c) c.Text))).ToArray()
+        Assert.Equal("T7-Q|D7|Red|5x8", rows(f.list)(0))
+        Assert.Equal({"|||4x6", "Q7|D7|Red|5x8"}, rows(f.ListView1))
+        f.txtId.Text = ""
+        Fire(f.Button3, "Click")
+        Assert.Equal({"T7-Q|||4x6", "T7-Q|D7|Red|5x8"}, rows(f.list).Take(2).ToArray())
+        f.Dispose()
+    End Sub
+
     <Fact>
     Public Sub ContractorBalancePrintsToExcel()
         MakeOrder("T7-E")
