@@ -363,9 +363,8 @@ Partial Public Class Issueorder2
         End Try
     End Function
     ''' <summary>
-    ''' Proposes the next bale number: the endbale of the last row the reader returns, plus 1. For
-    ''' example, 37 gives 38, and an empty table gives 1. The query has no ORDER BY, so the row used
-    ''' is whichever the server returns last. Always returns False.
+    ''' Proposes the next bale number: the highest numeric endbale, plus 1. For example, 37 gives
+    ''' 38, and an empty table gives 1. Always returns False.
     ''' </summary>
     Public Function cretBaleNo() As Boolean
         Dim sc As Integer = 0
@@ -374,9 +373,7 @@ Partial Public Class Issueorder2
         Dim dra As MySqlDataReader = cmdk.ExecuteReader
         Try
             While (dra.Read())
-                ' CInt throws on non-numeric text. The Catch then leaves sc at the last value
-                ' converted.
-                sc = CInt(dra.GetString(0))
+                If IsNumeric(dra.GetString(0)) AndAlso CInt(dra.GetString(0)) > sc Then sc = CInt(dra.GetString(0))
             End While
             dra.Close()
         Catch ex As exception

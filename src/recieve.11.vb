@@ -416,9 +416,9 @@ Partial Public Class recieve
     End Function
 
     ''' <summary>
-    ''' Proposes the next bale as the last endbale read from all sheet details plus one, across
+    ''' Proposes the next bale as the highest numeric endbale of all sheet details plus one, across
     ''' every order sheet. Start and end both get this value. Example: 120 gives 121. With no rows
-    ''' the result is 1. If a value fails to convert, sb keeps the last value that did.
+    ''' the result is 1.
     ''' </summary>
     Function cretBaleNo() As Boolean
 
@@ -431,7 +431,7 @@ Partial Public Class recieve
         Dim rdr As MySqlDataReader = cmd.ExecuteReader
         Try
             While rdr.Read()
-                sb = rdr.GetString(0)
+                If IsNumeric(rdr.GetString(0)) AndAlso CInt(rdr.GetString(0)) > sb Then sb = rdr.GetString(0)
             End While
             rdr.Close()
         Catch ex As Exception
