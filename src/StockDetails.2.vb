@@ -89,19 +89,23 @@ Partial Public Class StockDetails
                 tempstr.Add(reader.GetString(0))
             Loop
             ' The reader is closed on both paths because the connection cannot run the delete and
-            ' inserts below while a reader is still open on it.
+            ' inserts below while a reader is still open on it. A read failure is passed on to the
+            ' caller.
             reader.Close()
         Catch ex As Exception
             reader.Close()
+            Throw
         End Try
         Try
             Dim query_del As String
             Dim cmd_del As MySqlCommand
-            ' The table is emptied first so it holds only the bales from this search.
+            ' The table is emptied first so it holds only the bales from this search. A failed
+            ' delete is passed on to the caller.
             query_del = "delete from sort_carpetno"
             cmd_del = New MySqlCommand(query_del, con)
             cmd_del.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         End Try
         Dim j As Integer
         For j = 0 To tempstr.Count - 1
@@ -149,11 +153,11 @@ Partial Public Class StockDetails
                 insert_cmd = New MySqlCommand(insert_q, con)
                 insert_cmd.Parameters.AddWithValue("@lotno", tempstr(j))
                 insert_cmd.Parameters.AddWithValue("@dgn", dgnstr)
-                ' The number is sent as text. A failed insert is skipped, and the rest of the
-                ' bales are still written.
+                ' The number is sent as text. A failed insert is passed on to the caller.
                 insert_cmd.Parameters.AddWithValue("@num", CStr(num))
                 insert_cmd.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
             End Try
         Next j
     End Function

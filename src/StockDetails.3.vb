@@ -82,7 +82,7 @@ Partial Public Class StockDetails
         cmd.Parameters.AddWithValue("@siz", cmbsize.Text)
         Dim dr As MySqlDataReader = cmd.ExecuteReader()
         ' The reader is closed on success and on a read error, so the connection is free for the
-        ' commands below.
+        ' commands below. A read error is passed on to the caller.
         Try
             While dr.Read()
                 arr.Add(dr.GetString(0))
@@ -90,14 +90,16 @@ Partial Public Class StockDetails
             dr.Close()
         Catch ex As Exception
             dr.Close()
+            Throw
         End Try
         Try
-            ' The whole table is emptied before the refill. An error here is ignored and the
-            ' inserts below still run.
+            ' The whole table is emptied before the refill. An error here is passed on to the
+            ' caller.
             Dim sorting As String = "delete from sort_carpetno"
             Dim cmd31 As New MySqlCommand(sorting, con)
             cmd31.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         End Try
         For y As Integer = 0 To arr.Count - 1
             strnum = arr.Item(y)
@@ -146,10 +148,11 @@ b:
                 cmd22.Parameters.AddWithValue("@baleno", arr(y))
                 cmd22.Parameters.AddWithValue("@prefix", strn)
                 ' The number is stored as the text of k, without leading zeros. A failed insert is
-                ' ignored, and that bale is left out of the table.
+                ' passed on to the caller.
                 cmd22.Parameters.AddWithValue("@num", CStr(k))
                 cmd22.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
             End Try
         Next
     End Function

@@ -93,11 +93,12 @@ Partial Public Class StockDetails
         Try
 
             ' The table is emptied first so it holds only the current result. A failed delete is
-            ' ignored and the rebuild still runs.
+            ' passed on to the caller.
             q = "delete from sort_carpetno"
             Dim MCm As New MySql.Data.MySqlClient.MySqlCommand(q, con)
             MCm.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -149,10 +150,10 @@ Partial Public Class StockDetails
                 Dim mcd As New MySql.Data.MySqlClient.MySqlCommand(SQ, con)
                 mcd.Parameters.AddWithValue("@carpetno", list(p))
                 mcd.Parameters.AddWithValue("@prefix", ww)
-                ' A failed insert is ignored, so that bale is just missing from the table and the
-                ' loop goes on.
+                ' A failed insert is passed on to the caller.
                 mcd.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
             End Try
 
         Next
