@@ -210,6 +210,7 @@ Module components
         Else
             strCnctName = "Carpet_" + CStr(CompanyID)
         End If
+        If con IsNot Nothing Then con.Close()
         con = New MySqlConnection
         con.ConnectionString = "database=" & strCnctName & "; data source=" & ServerAddress & ";user id=root ;password=YOUR_DB_PASSWORD;"
 
@@ -395,6 +396,7 @@ Module components
         Else
             strCnctName = "Carpet_" + CStr(CompanyID)
         End If
+        If con IsNot Nothing Then con.Close()
         con = New MySqlConnection
         con.ConnectionString = "database=" & strCnctName & "; data source=" & ServerAddress & ";user id=root ;password=YOUR_DB_PASSWORD;"
 
