@@ -123,6 +123,25 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub ShowStockByOrderAndDesignAloneListsTheirBalesInEachOption()
+        ' Order number and design without quality: a pattern none of the listed filter branches names
+        Dim seen As New List(Of String)
+        Dim ticks As Func(Of StockDetails, CheckBox)() = {Nothing, Function(x) x.CheckBox1, Function(x) x.CheckBox2, Function(x) x.CheckBox3}
+        For Each tick In ticks
+            Dim f As New StockDetails
+            f.Show()
+            Fire(f.btnShowAllStock, "Click")
+            f.cmbosno.Text = "T14OS"
+            f.cmbdgn.Text = "T14D"
+            If tick IsNot Nothing Then tick(f).Checked = True
+            Fire(f.Button4, "Click")
+            seen.Add(String.Join(",", f.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).Where(Function(b) b.StartsWith("T14-"))))
+            f.Close()
+        Next
+        Assert.Equal({"T14-1,T14-2", "T14-1,T14-2,T14-6", "T14-3", "T14-1,T14-2,T14-3"}, seen)
+    End Sub
+
+    <Fact>
     Public Sub StockDetailShowsTheCarpetInEachStock()
         Dim seen As String() = Nothing
         FromListing(Of StockDetail)(Function(f) f.Button5, Sub(d)
