@@ -290,6 +290,25 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub CollectionsUpdateChangesTheDoubleClickedRowAfterASaveInBetween()
+        Sql("delete from collection where collectionno like 'TM-%'")
+        Sql("insert into collection values ('TM-5711','Q1','D1','5x8','Red','Rect',''), ('TM-5713','Q1','D1','5x8','Red','Rect','')")
+        FromMenu(Function(m) m.CollectionsToolStripMenuItem,
+                 Sub(d)
+                     Dim f = DirectCast(d, createCollection)
+                     Pick(f.ListCollection, "TM-5713")
+                     Fire(f.ListCollection, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+                     ' a new code saved meanwhile sorts in before the double-clicked one
+                     f.txtCollectionNo.Text = "TM-5712" : f.cmbQuality.Text = "Q1" : f.cmbDesign.Text = "D1" : f.cmbColor.Text = "Red" : f.cmbSize.Text = "5x8" : f.cmbShape.Text = "Rect"
+                     Fire(f.btnSave, "Click")
+                     f.txtColor.Text = "Blue"
+                     Fire(f.btnUpdate, "Click")
+                 End Sub)
+        Assert.Equal({"TM-5711|Red", "TM-5712|Red", "TM-5713|Blue"}, Col("select collectionno,color from collection where collectionno like 'TM-%' order by collectionno,color"))
+        Sql("delete from collection where collectionno like 'TM-%'")
+    End Sub
+
+    <Fact>
     Public Sub SizeSettingsAddsReplacesAndDeletesSizes()
         Sql("delete from sizesetting where ms like 'TM%'")
         Sql("delete from sizescale where fsize like 'TM%'")
