@@ -374,20 +374,6 @@ Partial Public Class Payment_summery
                     msno = ysno + 1
                     tchno = tchno + finalbal
                 End If
-                ' These per-worker figures must be zeroed here. Otherwise the next worker's
-                ' amounts, penalties and deductions would start from this worker's values.
-                TDSPER = 0
-                receivedamt = 0.0
-                receivedrate = 0.0
-                advamt = 0.0
-                Closedbal = 0.0
-                openbal = 0.0
-                TWAMT = 0.0
-                finalbal = 0.0
-                TIDS = 0.0
-                rectotal = 0.0
-                TTDS = 0.0
-                jrate = 0.0
                 rdd.Close()
             Catch ex As Exception
                 ' Any failure while reading a worker's records skips the rest of that worker,
@@ -395,6 +381,9 @@ Partial Public Class Payment_summery
                 con1.Close()
                 con3.Close()
                 rdd.Close()
+            Finally
+                ' These per-worker figures must be zeroed here. Otherwise the next worker's
+                ' amounts, penalties and deductions would start from this worker's values.
                 TDSPER = 0
                 receivedamt = 0.0
                 receivedrate = 0.0
