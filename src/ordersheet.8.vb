@@ -40,10 +40,10 @@ Partial Public Class ordersheet
                         sizlen = Mid(siz, i + 1)
                     End If
                 Next
+                Try
                 If rdFeet.Checked = True Or RadioButton1.Checked = True Then
                     ' The text before the "x" is converted to a number here. If that text is not
-                    ' numeric, the comparison throws, the catch closes the reader, and the list
-                    ' keeps only the rows added before that point.
+                    ' numeric, the comparison throws, and that row is left out of the list.
                     If size <= 28 Then
                         txtsize.Items.Add(siz)
                         txtsize.AutoCompleteCustomSource.Add(siz)
@@ -56,6 +56,8 @@ Partial Public Class ordersheet
                         txtsize.AutoCompleteCustomSource.Add(siz)
                     End If
                 End If
+                Catch ex As Exception
+                End Try
             End While
             dr.Close()
         Catch ex As Exception
@@ -96,7 +98,11 @@ Partial Public Class ordersheet
 
             Dim selectedIndices As ListView.SelectedIndexCollection = list.SelectedIndices
             ' Only the last selected index is kept, so a single line is handled. With nothing
-            ' selected, a stays 0 and the first row of list is used.
+            ' selected, nothing is deleted.
+            If selectedIndices.Count = 0 Then
+                MsgBox("Please Select a Line")
+                GoTo ky
+            End If
             For Each a In selectedIndices
                 ind = a
             Next
@@ -131,10 +137,16 @@ Partial Public Class ordersheet
             Dim ttot As Integer
             Dim emt As Double
 
-            ' This read has no Try. If no ordersheet row matches osno and pono, GetString throws
-            ' before anything has been changed.
-            ttot = dr8.GetString(0)
-            emt = dr8.GetString(1)
+            ' If no ordersheet row matches osno and pono, or a value is missing, the reader is
+            ' closed and nothing is changed.
+            Try
+                ttot = dr8.GetString(0)
+                emt = dr8.GetString(1)
+            Catch ex As Exception
+                dr8.Close()
+                MsgBox("Order totals could not be read")
+                GoTo ky
+            End Try
             dr8.Close()
             ' A line that has any issued quantity is never deleted here.
             If seiz = 0 Then
@@ -214,9 +226,11 @@ ky:
             Dim dr22 As MySqlDataReader = cmd22.ExecuteReader
             Try
                 While dr22.Read
-                    ' isqnty keeps the quantity from the last row read. If there are no issueorder
-                    ' rows, it stays 0 and the order counts as not issued.
-                    isqnty = dr22.GetString(0)
+                    ' isqnty keeps the last non-zero quantity read. If no issueorder row has a
+                    ' non-zero quantity, it stays 0 and the order counts as not issued.
+                    If Not dr22.GetString(0) = 0 Then
+                        isqnty = dr22.GetString(0)
+                    End If
                 End While
                 dr22.Close()
             Catch ex As Exception
