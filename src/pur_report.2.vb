@@ -160,6 +160,8 @@ Partial Public Class pur_report
 
                             cmd2 = New MySqlCommand(rateSql, con3)
                             cmd2.Parameters.AddWithValue("@baleno", dr1.GetString(1))
+                            number = 0
+                            number1 = 0
                             Dim dr2 = cmd2.ExecuteReader
                             Try
                                 Do While dr2.Read
@@ -167,7 +169,6 @@ Partial Public Class pur_report
                                     ' non-numeric value throws, and the Catch below closes dr2 and
                                     ' con3.
                                     number = dr2.GetString(0)
-                                    remark = dr2.GetString(1)
                                     number1 = dr2.GetString(1)
 
                                 Loop
@@ -176,9 +177,10 @@ Partial Public Class pur_report
                             Catch ex As Exception
                                 dr2.Close()
                                 con3.Close()
+                                MsgBox(ex.Message)
                             End Try
 
-                            remark += remark
+                            remark += number1
                             Try
                                 ' Gross is rate times area, and net is gross minus the remarks
                                 ' value. For example, rate 120 and area 6.5 give gross 780, and
@@ -194,15 +196,16 @@ Partial Public Class pur_report
                     dr1.Close()
                     con1.Close()
                 Catch ex As Exception
-                    dr1.Close()
+                    If dr1 IsNot Nothing Then dr1.Close()
                     con1.Close()
+                    con3.Close()
+                    MsgBox(ex.Message)
                 End Try
 
                 If chk = True Then
                     ' Average rate is net over total area, so 750 over 6.5 gives about 115.38. If
-                    ' area is 0, the Decimal division throws and the outer Catch ends the whole
-                    ' report.
-                    number = amt / area
+                    ' area is 0, the average rate is shown as 0.
+                    If area <> 0 Then number = amt / area Else number = 0
                     gg_rate = g_amt
                     ' Format returns a string that is converted back to Decimal, so gross is
                     ' rounded to two places, for example 780.456 to 780.46.
@@ -244,6 +247,7 @@ Partial Public Class pur_report
         Catch ex As Exception
             ' After a failure, the rows gathered so far are still bound and shown below.
             If dr IsNot Nothing Then dr.Close()
+            MsgBox(ex.Message)
         End Try
         BindingSource.DataSource = transreports
         Me.ReportViewer1.RefreshReport()
