@@ -54,6 +54,8 @@ Partial Public Class pur_report
                 q = "select distinct(color) from finishedstock where quality = @quality"
             ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                 q = "select distinct(color) from finishedstock order by color"
+            Else
+                q = "select distinct(color) from finishedstock where (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) order by color"
             End If
 
             ' All four parameters are bound whatever branch ran, so any of the query texts can be
@@ -96,6 +98,8 @@ Partial Public Class pur_report
                             db = "select * from finishedstock where color=@clr and quality = @quality and instock = '1' order by color "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             db = "select * from finishedstock where color=@clr and instock = '1' order by color "
+                        Else
+                            db = "select * from finishedstock where color=@clr and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) and instock = '1' order by color "
                         End If
                     Else
                         If cmbqlity.Text <> "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" And cmbsize.Text <> "" Then
@@ -114,6 +118,8 @@ Partial Public Class pur_report
                             db = "select * from finishedstock where color=@clr and quality = @quality order by color "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             db = "select * from finishedstock where color=@clr order by color "
+                        Else
+                            db = "select * from finishedstock where color=@clr and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) order by color "
                         End If
                     End If
 
@@ -176,7 +182,7 @@ Partial Public Class pur_report
                                     ' The strings are converted to Decimal, so a non-numeric value
                                     ' throws and the catch below closes the reader and connection.
                                     a1 = rd6.GetString(0)
-                                    a2 = rd6.GetString(1)
+                                    a6 = rd6.GetString(1)
                                     a3 = rd6.GetString(1)
 
 
@@ -186,12 +192,16 @@ Partial Public Class pur_report
                                 con3.Close()
 
                             Catch ex As Exception
+                                a1 = 0
+                                a3 = 0
+                                a6 = 0
                                 rd6.Close()
 
                                 con3.Close()
+                                MessageBox.Show(ex.Message)
 
                             End Try
-                            a2 = a2 + a2
+                            a2 = a2 + a6
                             Try
 
                                 ' a4 sums the gross (rate × area) and a5 sums the net. For
@@ -212,6 +222,7 @@ Partial Public Class pur_report
                     ' rd1 can still be Nothing if the failure happens before ExecuteReader.
                     If rd1 IsNot Nothing Then rd1.Close()
                     con1.Close()
+                    con3.Close()
                 End Try
 
                 If check = True Then
@@ -253,6 +264,8 @@ Partial Public Class pur_report
                 unit = ""
                 a1 = 0
                 a2 = 0
+                a3 = 0
+                a6 = 0
                 a4 = 0
                 a5 = 0
 
@@ -261,6 +274,7 @@ Partial Public Class pur_report
             rd.Close()
         Catch ex As Exception
             If rd IsNot Nothing Then rd.Close()
+            MessageBox.Show(ex.Message)
         End Try
 
         ' The list is bound even when it is empty, so the viewer refreshes either way.
