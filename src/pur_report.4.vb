@@ -89,11 +89,11 @@ Partial Public Class pur_report
                         If cmbsize.Text <> "" Then
                             If cmbqlity.Text <> "" And cmbdegn.Text <> "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and design = @design order by quality , siz "
-                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" And cmbsize.Text = "" Then
+                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and design = @design and color = @color order by quality , siz "
-                            ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text <> "" And cmbsize.Text = "" Then
+                            ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text <> "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and color = @color order by quality , siz "
-                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
+                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text = "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and design = @design order by quality , siz "
                             ElseIf cmbqlity.Text <> "" And cmbdegn.Text = "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @qlity order by quality , siz "
@@ -122,11 +122,11 @@ Partial Public Class pur_report
                         If cmbsize.Text <> "" Then
                             If cmbqlity.Text <> "" And cmbdegn.Text <> "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and design = @design and instock = 1 order by quality , siz "
-                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" And cmbsize.Text = "" Then
+                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and design = @design and color = @color and instock = '1' order by quality , siz "
-                            ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text <> "" And cmbsize.Text = "" Then
+                            ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text <> "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and color = @color and instock = '1' order by quality , siz "
-                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
+                            ElseIf cmbqlity.Text = "" And cmbdegn.Text <> "" And cmbcolor.Text = "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @quality and design = @design and instock = 1 order by quality , siz "
                             ElseIf cmbqlity.Text <> "" And cmbdegn.Text = "" Then
                                 strpur = "select * from finishedstock where siz = @siz and quality = @qlity and instock = 1 order by quality , siz "
@@ -281,6 +281,8 @@ Partial Public Class pur_report
                         record6.Close()
                     Catch ex As Exception
                         record6.Close()
+                        con1.Close()
+                        con5.Close()
                     End Try
 
                 Next A
@@ -457,6 +459,8 @@ Partial Public Class pur_report
                         record6.Close()
                     Catch ex As Exception
                         record6.Close()
+                        con1.Close()
+                        con5.Close()
                     End Try
 
                 Next A
