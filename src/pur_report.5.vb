@@ -81,6 +81,8 @@ Partial Public Class pur_report
                             str = "select * from finishedstock where siz = @siz and quality = @quality order by quality , siz "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" Then
                             str = "select * from finishedstock where siz = @siz order by quality , siz "
+                        Else
+                            str = "select * from finishedstock where siz = @siz and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) order by quality , siz "
                         End If
                     End If
                 Else
@@ -93,6 +95,8 @@ Partial Public Class pur_report
                             str = "select * from finishedstock where siz = @siz and quality = @quality and instock = 1 order by quality , siz "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" Then
                             str = "select * from finishedstock where siz = @siz and instock = 1 order by quality , siz "
+                        Else
+                            str = "select * from finishedstock where siz = @siz and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and instock = 1 order by quality , siz "
                         End If
                     End If
                 End If
@@ -213,6 +217,7 @@ Partial Public Class pur_report
                     Loop
                     rdr.Close()
                 Catch ex As Exception
+                    con1.Close()
                     rdr.Close()
                 End Try
             Next
@@ -241,6 +246,7 @@ Partial Public Class pur_report
                 rdr.Close()
             End Try
             For I As Integer = 0 To lst2.Count - 1
+                lst.Clear()
                 Try
                     sqlt = "Select distinct (fsize) from sizescale where msize=@msize"
                     cmd1 = New MySqlCommand(sqlt, con)
@@ -442,6 +448,8 @@ Partial Public Class pur_report
                             scale = rdr.GetString(2)
                             totalArea = totalArea + cAREA
                             pieceArea = cAREA
+                            rate = 0
+                            TotalWeight = 0
                             con3.Open()
                             ' This runs on con3 because rdr and rdr1 already hold con and con1
                             ' open.
@@ -456,7 +464,6 @@ Partial Public Class pur_report
                                     ' and the Catch closes the reader and connection. When a bale
                                     ' has several purchase rows, the last one read wins.
                                     rate = CDec(rdr3.GetString(0))
-                                    Weight = CDec(rdr3.GetString(1))
                                     TotalWeight = CDec(rdr3.GetString(1))
                                 Loop
                                 rdr3.Close()
@@ -465,7 +472,7 @@ Partial Public Class pur_report
                                 rdr3.Close()
                                 con3.Close()
                             End Try
-                            Weight = Weight + Weight
+                            Weight = Weight + TotalWeight
                             Try
                                 ' Gross adds rate times area for each piece. Net also subtracts
                                 ' that piece's penalty. For two pieces of area 6 and 8 at rate
