@@ -38,7 +38,7 @@ Partial Public Class purchasematerial
             Dim sql As String
             sql = "select  distinct(dyrname) from dyngissu"
             Dim ds As MySqlCommand = New MySqlCommand(sql, con)
-            Dim dr As MySqlDataReader = ds.ExecuteReader
+            Using dr As MySqlDataReader = ds.ExecuteReader
             While dr.Read()
                 ' A NULL value makes GetString throw. The catch then ends the load with only the
                 ' rows read so far.
@@ -48,6 +48,7 @@ Partial Public Class purchasematerial
             ' The reader must be closed before the next loader runs, because a MySqlConnection
             ' allows only one open reader at a time.
             dr.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -78,11 +79,12 @@ Partial Public Class purchasematerial
             ' of placed orders.
             sql = "select  distinct(remarks1) from placematorder"
             Dim ds As MySqlCommand = New MySqlCommand(sql, con)
-            Dim dr As MySqlDataReader = ds.ExecuteReader
+            Using dr As MySqlDataReader = ds.ExecuteReader
             While dr.Read()
                 txtaddr.AutoCompleteCustomSource.Add(dr.GetString(0))
             End While
             dr.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -211,9 +213,8 @@ Partial Public Class purchasematerial
             Dim selected As ListView.SelectedIndexCollection = ListView2.SelectedIndices
             For Each ItemCount In selected
             Next
-            ' The empty catch swallows the out-of-range error when ListView2 has no rows.
             Try
-                ListView2.Items.RemoveAt(ItemCount)
+                If selected.Count > 0 Then ListView2.Items.RemoveAt(ItemCount)
             Catch ex As Exception
             End Try
 
