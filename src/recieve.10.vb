@@ -53,8 +53,8 @@ Partial Public Class recieve
         ElseIf txtId.Text <> "" And txtqlity.Text <> "" And txtdesgn.Text <> "" And txtOrderSheet.Text <> "" Then
             sulno = "select distinct wf,osno from isudetails where id=@id and quality =@quality and ph =@ph and osno=@osno"
 
-        ElseIf txtId.Text <> "" And txtqlity.Text <> "" And txtdesgn.Text <> "" And txtOrderSheet.Text <> "" Then
-            sulno = "select distinct wf,osno from isudetails where id=@id and quality =@quality and ph =@ph and osno=@osno"
+        ElseIf txtId.Text <> "" And txtqlity.Text <> "" And txtdesgn.Text = "" And txtOrderSheet.Text <> "" Then
+            sulno = "select distinct wf,osno from isudetails where id=@id and quality =@quality and osno=@osno"
 
         ElseIf txtId.Text <> "" And txtqlity.Text <> "" And txtdesgn.Text <> "" Then
             sulno = "select distinct wf,osno from isudetails where id=@id and quality =@quality and ph =@ph"
@@ -71,6 +71,9 @@ Partial Public Class recieve
         ElseIf txtId.Text <> "" Then
             sulno = "select distinct wf,osno from isudetails where id=@id"
 
+        End If
+        If String.IsNullOrEmpty(sulno) Then
+            Exit Function
         End If
 
         ' All five parameters are always added, even when the chosen query uses only some of them.
