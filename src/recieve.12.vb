@@ -6,15 +6,15 @@ Partial Public Class recieve
     Function SaveDataorder() As Boolean
         Dim prcss = "Weaving"
         Dim gstno As String = ""
-        If RadioButton1.Checked = True Then
+        If RadioButton4.Checked = True Then
             gstno = "M"
-        ElseIf RadioButton2.Checked = True Then
+        ElseIf RadioButton3.Checked = True Then
 
             gstno = "F"
         ElseIf RadioButton5.Checked = True Then
 
             gstno = "Y"
-        ElseIf RadioButton4.Checked = True Then
+        ElseIf RadioButton6.Checked = True Then
 
             gstno = "I"
 
@@ -22,8 +22,6 @@ Partial Public Class recieve
 
             gstno = "P"
         End If
-
-        gstno = "Y"
 
         Dim a As MySqlCommand
         Dim b, c, tot As Integer
@@ -38,7 +36,7 @@ Partial Public Class recieve
         c = 0
         c2 = 0
         ' These conversions run outside any Try. A blank or non-numeric quantity, start bale or
-        ' end bale throws out of this method before anything is saved, and btnsav_Click's empty
+        ' end bale throws out of this method before anything is saved, and btnsav_Click's
         ' Catch then also skips saveReccarpt and savQDSCS.
         c2 = CInt(txtqunt2.Text)
         c1 = CInt(strtbal.Text)
@@ -193,8 +191,8 @@ Partial Public Class recieve
 
             Try
                 re = cmd6.ExecuteReader()
-                ' If no row matches, Read returns False and GetValue throws. cot then stays 0, and
-                ' the update below changes no row.
+                ' If no row matches, Read returns False and GetValue throws, and the issue save
+                ' stops with an error before the update below.
                 re.Read()
                 cot = CInt(re.GetValue(0))
                 mxbal = CInt(re.GetValue(4))
@@ -204,9 +202,10 @@ Partial Public Class recieve
                 re.Close()
 
             Catch e As Exception
+                Throw
             Finally
 
-                ' Closing in Finally frees the connection for the update even when a read fails.
+                ' Closing in Finally frees the connection even when a read fails.
                 re.Close()
 
             End Try
@@ -236,13 +235,13 @@ Partial Public Class recieve
                 cot1 = CInt(re1.GetValue(0))
 
                 ' This follows the same rule for the sheet total, e.g. 30 + 5 = 35. If the read
-                ' throws, cot1 stays 0 and the update writes that 0.
+                ' throws, the issue save stops with an error before the update.
                 cot1 = cot1 + CInt(tot)
 
                 re1.Close()
 
             Catch e As Exception
-
+                Throw
             Finally
                 re1.Close()
 
@@ -357,7 +356,7 @@ saveend:
                 Dim pmsg As DialogResult = MsgBox("Are you sure to save data?", MsgBoxStyle.YesNo, "Conformation")
                 If pmsg = Windows.Forms.DialogResult.Yes Then
                     ' The order is sheet and issue order, then receipt, then lookup values. An
-                    ' exception escaping one of these skips the ones after it, with no message.
+                    ' exception escaping one of these skips the ones after it and shows a message.
                     SaveDataorder()
                     saveReccarpt()
                     savQDSCS()
@@ -370,7 +369,7 @@ saveend:
 
             End If
         Catch ex As Exception
-
+            MsgBox("Error While Saving Data!" & Chr(13) & ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
 
 
