@@ -201,6 +201,20 @@ Partial Public Class recieve
                     wmin2 = (val1 - 0.1)
                 End If
             End If
+            ' When the width has a dot, the block above is skipped, so the height gets the same
+            ' values here.
+            If w1 = 0 Then
+                If (val1 >= 0) And (val1 <= 3) Then
+                    w1 = (val2 - 0.89)
+                    w2 = (val2 - 0.01)
+                ElseIf (val1 > 3) And (val1 <= 8) Then
+                    w1 = Format((val2 - 0.9), "0.00")
+                    w2 = Format((val2 - 0.09), "0.00")
+                ElseIf (val1 > 8) Then
+                    w1 = (val2 - 0.1)
+                    w2 = (val2 - 0.1)
+                End If
+            End If
             ' This runs after the fallback, so a height with a dot overrides the w1 and w2 set
             ' above.
             For j = 1 To val2.Length
@@ -247,7 +261,7 @@ Partial Public Class recieve
                             w1 = (w1 + 0.9)
                             w2 = w1
                         ElseIf s2 = 11 Then
-                            w2 = Format((w1 + 0.1), "0.00")
+                            w2 = Format((w1 + 0.91), "0.00")
                             w1 = Format((w1 + 0.1), "0.00")
                         End If
 
