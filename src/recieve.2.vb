@@ -35,7 +35,7 @@ Partial Public Class recieve
         cmd.Parameters.AddWithValue("@id", txtId.Text)
         cmd.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
         reader = cmd.ExecuteReader
-        reader.Read()
+        If reader.Read() Then
         chk_found = True
         ' Each unit code selects its radio button. Any other code leaves the current choice
         ' unchanged.
@@ -49,6 +49,7 @@ Partial Public Class recieve
             RadioButton6.Checked = True
         ElseIf reader.GetValue(0) = "P" Then
             rbPcs.Checked = True
+        End If
         End If
         reader.Close()
         chk_found = False
@@ -91,10 +92,10 @@ Partial Public Class recieve
             ListView1.Items(i).SubItems.Add(txtOrderSheet.Text)
             ListView1.Items(i).SubItems.Add(reader2.GetValue(2))
             ListView1.Items(i).SubItems.Add(reader2.GetValue(9))
+            dtpDD.Text = reader2.GetValue(9)
+            lblIssueDate.Text = reader2.GetValue(2)
             i = i + 1
         End While
-        dtpDD.Text = reader2.GetValue(9)
-        lblIssueDate.Text = reader2.GetValue(2)
         reader2.Close()
         Dim z1 As New Integer
         z1 = 0
@@ -278,6 +279,7 @@ Partial Public Class recieve
                 khapSize = strsz.Item(i)
                 khapQuery = "select  distinct(khap) from sizesetting where ms=@ms"
             Catch ex As Exception
+                Continue For
             End Try
             Dim cmd3 As MySqlCommand
             Dim reader3 As MySqlDataReader
@@ -470,7 +472,7 @@ Partial Public Class recieve
                     ListView1.Items(i).SubItems(8).Text = txtRecievedWt.Text
                 Next
             ElseIf RadioButton2.Checked Then
-                Dim recievedWt As Decimal = txtRecievedWt.Text / ListView1.Items.Count - 1
+                Dim recievedWt As Decimal = txtRecievedWt.Text / ListView1.Items.Count
                 For Each i In indexes
                     ListView1.Items(i).SubItems(8).Text = recievedWt
                 Next
