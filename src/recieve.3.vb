@@ -102,9 +102,10 @@ Partial Public Class recieve
                 End If
 
             Next
-            ' Uses the last index from the loop. With nothing selected, i stays 0 and the first
-            ' row is checked. An empty list throws, and the Catch ignores it.
-            ListView1.Items(i).Checked = True
+            ' Uses the last index from the loop. With nothing selected, no row is checked.
+            If indexes.Count > 0 Then
+                ListView1.Items(i).Checked = True
+            End If
         Catch ex As Exception
         End Try
         Button1.Enabled = True
@@ -128,7 +129,8 @@ Partial Public Class recieve
             endcno = (txtQnty.Text * 1) + txtcno2.Text - 1
         Catch ex As Exception
             ' Runs when the start number doesn't convert; the typed value is used in its place.
-            endcno = (txtQnty.Text * 1) + InputBox("Please Enter Carpet No.")
+            txtcno2.Text = InputBox("Please Enter Carpet No.")
+            endcno = (txtQnty.Text * 1) + txtcno2.Text - 1
         End Try
 
 
