@@ -63,10 +63,12 @@ Partial Public Class recieve
                 cs1.Parameters.AddWithValue("@s16", ListView2.Items.Item(i).SubItems(16).Text)
                 cs1.Parameters.AddWithValue("@tds", txttds.Text)
                 cs1.Parameters.AddWithValue("@sec", txtsec.Text)
-                ' Any error in this insert is ignored, and the row still goes on to the stock and
-                ' quantity updates.
+                ' An error in this insert stops the save before this row's stock and quantity
+                ' updates.
                 cs1.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                Return False
             End Try
 
             ' The quantity text is converted implicitly and must be a whole number. It sets how
@@ -265,9 +267,12 @@ Partial Public Class recieve
             Dim read1 As MySqlDataReader
             read1 = cs7.ExecuteReader
             Dim br As Integer
-            read1.Read()
-            br = read1.GetValue(0)
-            read1.Close()
+            Try
+                read1.Read()
+                br = read1.GetValue(0)
+            Finally
+                read1.Close()
+            End Try
             ' The new total is the stored total plus this row. For example, a stored 5 plus a row
             ' quantity of 3 gives 8.
             br = br + ListView2.Items.Item(i).Text
