@@ -272,7 +272,7 @@ Partial Public Class recieve
                     ListView1.Items(j).SubItems.Add("-")
                 End Try
                 ' st is overwritten on every pass. After the loop it holds only the last bale's
-                ' osno, or "No Data", and the rate lookup below uses that one value for every row.
+                ' osno, or "No Data". The rate lookup below takes each row's osno from column 15.
                 Try
                     st = sd.GetValue(5)
                 Catch ex As Exception
@@ -415,7 +415,7 @@ Partial Public Class recieve
                 sql = "select * from isumasterrate where osno=@osno and slipno=@slipno" & _
                 " and id=@id and qlty=@qlty and design=@design"
                 cmdo = New MySqlCommand(sql, con)
-                cmdo.Parameters.AddWithValue("@osno", st)
+                cmdo.Parameters.AddWithValue("@osno", ListView1.Items(i).SubItems(15).Text)
                 cmdo.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
                 cmdo.Parameters.AddWithValue("@id", txtId.Text)
                 cmdo.Parameters.AddWithValue("@qlty", ListView1.Items(i).SubItems(2).Text)
