@@ -55,13 +55,15 @@ Partial Public Class recieve
         Dim lst2 As List(Of String) = New List(Of String)
 
         ' Any exception ends the loop for all remaining rows. Rows already written stay written,
-        ' and the empty Catch shows no message.
+        ' and the Catch shows the error message.
         Try
             For i = 0 To ListView1.Items.Count - 1
                 If ListView1.Items(i).Checked = True Then
                     ' The reject column is read as comma-separated numbers. Only entries followed
                     ' by a comma are collected: "12,15," gives 12 and 15, while "12,15" gives only
                     ' 12.
+                    a = 0
+                    lst2.Clear()
                     b = ListView1.Items(i).SubItems(14).Text.ToCharArray
                     For k = 0 To b.Length - 1
                         If b(k) = "," Then
@@ -233,7 +235,7 @@ Partial Public Class recieve
             txtQnty.Enabled = True
             txtBaleNo.Enabled = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Unable To Update")
         End Try
     End Sub
     Dim strqnty As Integer, strlc As String
@@ -410,7 +412,7 @@ Partial Public Class recieve
             End With
             Return True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Carpet No Error")
         End Try
 
     End Function
