@@ -54,6 +54,7 @@ Partial Public Class recieve
             command.Parameters.AddWithValue("@tno", CStr(osnumbr(i)))
             command.Parameters.AddWithValue("@startbale", CStr(startbl(i)))
             dr = command.ExecuteReader
+            Try
             While (dr.Read)
                 cntr = cntr + 1
                 ' Only the first matching row sets the start bale. checkStrt is reset for each
@@ -93,7 +94,9 @@ Partial Public Class recieve
             End While
             dtpDD.Text = dr.GetValue(9)
             lblIssueDate.Text = dr.GetValue(2)
-            dr.Close()
+            Finally
+                dr.Close()
+            End Try
         Next
         For i = 0 To osnumbr.Count - 1
             ' With CheckBox4 ticked, the values come from sheetdetails, which is not keyed by slip
