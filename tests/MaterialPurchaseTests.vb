@@ -202,6 +202,24 @@ Public Class MaterialPurchaseTests
         f.Close()
     End Sub
     <Fact>
+    Public Sub LineTypedInLeavesUnpickedOrderLinesListed()
+        PlacedOrder()
+        Dim f As New purchasematerial
+        f.Show()
+        f.txtid.SelectedItem = "T9SUP"
+        f.cmbosno.Text = "T9IPO"
+        Fire(f.cmbosno, "KeyDown", New KeyEventArgs(Keys.Enter))
+        f.cmbmaterial.Text = "T9CAT"
+        f.cmbsubmat.SelectedItem = "T9WOOL"
+        f.txtqnty.Text = "2"
+        f.txtinvno.Text = "INV9"
+        f.txtchallan.Text = "99907"
+        Run(Sub() Fire(f.btnadd, "Click"))
+        Assert.Equal(1, f.listview1.Items.Count)
+        Assert.Equal("12.000 0.000 T9CAT T9WOOL 901 T9SUP T9IPO", Row(f.ListView2, 0))
+        f.Close()
+    End Sub
+    <Fact>
     Public Sub OpeningStockEntrySavedAsOpeningStock()
         Material()
         Sql("delete from purchasematerial where name='OPENING STOCK' and material='T9CAT'")
