@@ -6,8 +6,9 @@ Partial Public Class pur_report
 
     ''' <summary>
     ''' Builds one report row per design that passes the filters and the date range, then binds the
-    ''' list to BindingSource and refreshes ReportViewer1. Only eight combinations of filled or
-    ''' blank quality, design, color and size are handled by the If chains.
+    ''' list to BindingSource and refreshes ReportViewer1. Eight combinations of filled or blank
+    ''' quality, design, color and size have their own queries; any other combination takes the
+    ''' Else query, which skips the blank filters.
     ''' </summary>
     Public Function load_data_dgn()
         Dim cmd As New MySqlCommand
@@ -55,6 +56,8 @@ Partial Public Class pur_report
                 sql3 = "select distinct(design) from finishedstock where quality = @quality order by design"
             ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                 sql3 = "select distinct(design) from finishedstock order by design"
+            Else
+                sql3 = "select distinct(design) from finishedstock where (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) order by design"
             End If
             ' con is not opened here, so it must already be open. All four parameters are always
             ' added, even when the chosen query does not use them.
@@ -94,6 +97,8 @@ Partial Public Class pur_report
                             sql1 = "select * from finishedstock where design=@dsgn and quality = @quality and instock = '1' order by design "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             sql1 = "select * from finishedstock where design=@dsgn and instock = '1' order by color "
+                        Else
+                            sql1 = "select * from finishedstock where design=@dsgn and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) and instock = '1' order by design "
                         End If
                     Else
                         If cmbqlity.Text <> "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" And cmbsize.Text <> "" Then
@@ -112,6 +117,8 @@ Partial Public Class pur_report
                             sql1 = "select * from finishedstock where design=@dsgn and quality = @quality order by design "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             sql1 = "select * from finishedstock where design=@dsgn order by design "
+                        Else
+                            sql1 = "select * from finishedstock where design=@dsgn and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) order by design "
                         End If
                     End If
                     cmd1 = New MySqlCommand(sql1, con1)
