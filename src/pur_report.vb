@@ -63,6 +63,8 @@ Partial Public Class pur_report
             ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                 tstr4 = "select distinct(quality) from finishedstock order by design"
 
+            Else
+                tstr4 = "select distinct(quality) from finishedstock where (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) order by quality"
             End If
             ' All four parameters are bound whatever branch ran, so each query text may use any
             ' subset of them.
@@ -112,6 +114,8 @@ Partial Public Class pur_report
 
                             tstr1 = "select * from finishedstock where quality=@stockquality and instock = '1' order by color "
 
+                        Else
+                            tstr1 = "select * from finishedstock where quality=@stockquality and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) and instock = '1' order by design "
                         End If
                     Else
                         If cmbqlity.Text <> "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" And cmbsize.Text <> "" Then
@@ -137,6 +141,8 @@ Partial Public Class pur_report
 
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             tstr1 = "select * from finishedstock where quality=@stockquality order by design "
+                        Else
+                            tstr1 = "select * from finishedstock where quality=@stockquality and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and (@size = '' or siz in (select distinct(fsize) from sizescale where msize = @size)) order by design "
                         End If
                     End If
 
@@ -277,7 +283,8 @@ Partial Public Class pur_report
 
             rdr1.Close()
         Catch ex As Exception
-            rdr1.Close()
+            If rdr1 IsNot Nothing Then rdr1.Close()
+            MsgBox(ex.Message)
         End Try
 
         ' The list is bound even when it is empty, so the viewer then refreshes to a report with
