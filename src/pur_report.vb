@@ -186,18 +186,19 @@ Partial Public Class pur_report
                             str = "select rate,remarks from purchase where baleno = @baleno"
                             cmd = New MySqlCommand(str, con3)
                             cmd.Parameters.AddWithValue("@baleno", rdr.GetString(1))
+                            cRATE = 0
+                            vDAMT = 0
                             rdr2 = cmd.ExecuteReader
                             Try
                                 ' If several purchase rows share the bale number, the last one's
                                 ' rate and deduction are used. If there is none, cRATE and vDAMT
-                                ' keep the previous piece's values.
+                                ' stay 0.
                                 While rdr2.Read
                                     ' A rate or remarks value that will not convert to Decimal
-                                    ' throws. The Catch below only closes the reader, so the piece
-                                    ' is still totalled with whatever values were set before the
-                                    ' failure.
+                                    ' throws. The Catch below closes the reader and shows the
+                                    ' error, and the piece is still totalled with whatever values
+                                    ' were set before the failure.
                                     cRATE = CType(rdr2.GetString(0), Decimal)
-                                    fdval = CType(rdr2.GetString(1), Decimal)
                                     vDAMT = CType(rdr2.GetString(1), Decimal)
 
                                 End While
@@ -206,8 +207,9 @@ Partial Public Class pur_report
                             Catch ex As Exception
                                 rdr2.Close()
                                 con3.Close()
+                                MsgBox(ex.Message)
                             End Try
-                            fdval = fdval + fdval
+                            fdval = fdval + vDAMT
                             Try
                                 ' Per piece, gross is rate times area and net subtracts that
                                 ' piece's deduction. For example, rate 120 and area 6 give 720,
