@@ -225,15 +225,16 @@ Partial Public Class pur_report
                     rdr.Close()
                     con1.Close()
                 Catch ex As Exception
-                    rdr.Close()
+                    If rdr IsNot Nothing Then rdr.Close()
                     con1.Close()
+                    con3.Close()
+                    MsgBox(ex.Message)
                 End Try
 
                 If proceed = True Then
 
-                    ' If the total area is zero this division throws, and the outer Catch ends the
-                    ' loop, so the report shows only the rows added before that quality.
-                    cRATE = ctmpAMOUNT / tGAREA
+                    ' If the total area is zero, the average rate is shown as 0.
+                    If tGAREA <> 0 Then cRATE = ctmpAMOUNT / tGAREA Else cRATE = 0
 
                     tGROSSAMT = tmpAMOUNT
 
