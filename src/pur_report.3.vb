@@ -171,12 +171,14 @@ Partial Public Class pur_report
                             db2 = "select rate,remarks from purchase where baleno = @baleno"
                             cmd2 = New MySql.Data.MySqlClient.MySqlCommand(db2, con3)
                             cmd2.Parameters.AddWithValue("@baleno", rd1.GetString(1))
+                            a1 = 0
+                            a3 = 0
+                            a6 = 0
                             rd6 = cmd2.ExecuteReader
                             Try
 
                                 ' If several purchase rows share the bale number, the last one
-                                ' read supplies the values; if none match, a1 and a3 keep their
-                                ' earlier values.
+                                ' read supplies the values; if none match, a1, a3 and a6 stay 0.
                                 While rd6.Read
 
                                     ' The strings are converted to Decimal, so a non-numeric value
@@ -223,13 +225,14 @@ Partial Public Class pur_report
                     If rd1 IsNot Nothing Then rd1.Close()
                     con1.Close()
                     con3.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
 
                 If check = True Then
 
                     ' The average rate is the net total over the total area. For example, 45.00 /
-                    ' 4.00 = 11.25.
-                    a1 = a5 / TotA
+                    ' 4.00 = 11.25. A total area of 0 gives 0.
+                    If TotA <> 0 Then a1 = a5 / TotA Else a1 = 0
 
                     NetAmount = a4
                     ' Format followed by CDec rounds the gross to two decimals.
