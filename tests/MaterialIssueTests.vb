@@ -478,4 +478,36 @@ Public Class MaterialIssueTests
         Assert.Equal({"Size|T10IVORY|T10NAVY|Tot.Color: 2", "T10M|1|1|2"}, Report(" stock_chart_qnty_").Skip(3).ToArray())
         reg.Dispose()
     End Sub
+
+    ' Quality and size chosen, design and colour blank: by design and by colour each list the one
+    ' design / colour. Deductions 10 and 30 add to a penalty of 40; the third bale has no purchase
+    ' row, so it adds its area and no amount.
+    <Fact>
+    Public Sub StockSummaryByDesignAndColourTakesQualityWithSizeAndSumsPenalties()
+        Sql("delete from finishedstock where baleno like 'T10C%'")
+        Sql("delete from purchase where baleno like 'T10C%'")
+        Sql("delete from sizescale where msize='T10CM'")
+        For Each b In {"T10C1", "T10C2", "T10C3"}
+            Sql("insert into finishedstock values ('T10-PO',@p0,'T10CQ','T10CD','5x8','T10CRED','RECT','1','F','','','05/06/2026','1')", b)
+        Next
+        Sql("insert into purchase values ('T10-PO','05/06/2026','9172','T10C1','T10SUP','T10CQ','T10CD','5x8','T10CRED',100,'F',10,'RECT','','3','26','1'), ('T10-PO','05/06/2026','9172','T10C2','T10SUP','T10CQ','T10CD','5x8','T10CRED',100,'F',30,'RECT','','3','26','1')")
+        Sql("insert into sizescale values ('5x8','T10CM','T10CY')")
+        Dim reg As New Bazar_Regester
+        Dim rows As New List(Of String)
+        Run(Sub() Fire(reg.Button5, "Click"), onDialog:=Sub(d)
+                                                              Dim r = DirectCast(d, pur_report)
+                                                              r.Datfrom.Value = New Date(2026, 6, 1)
+                                                              r.Datto.Value = New Date(2026, 6, 30)
+                                                              r.cmbqlity.Text = "T10CQ"
+                                                              r.cmbsize.Text = "T10CM"
+                                                              For Each c In {r.CheckBox3, r.CheckBox4}
+                                                                  c.Checked = True
+                                                                  Run(Sub() Fire(r.Button3, "Click"))
+                                                                  rows.AddRange(CType(r.BindingSource.DataSource, List(Of classPayReport)).Select(Function(x) x.Pcs & ";" & x.Area & ";" & x.GrossAmount & ";" & x.Penalty & ";" & x.NetAmount))
+                                                              Next
+                                                              r.Close()
+                                                          End Sub)
+        Assert.Equal({"3;120.00;8000.00;40;7960.00", "3;120.00;8000.00;40;7960.00"}, rows)
+        reg.Dispose()
+    End Sub
 End Class
