@@ -271,6 +271,8 @@ Partial Public Class pur_report
                             str = "select * from finishedstock where siz = @siz and quality = @quality order by quality , siz "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             str = "select * from finishedstock where siz = @siz order by quality , siz "
+                        Else
+                            str = "select * from finishedstock where siz = @siz and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) order by quality , siz "
                         End If
                     Else
                         If cmbqlity.Text <> "" And cmbdegn.Text <> "" And cmbcolor.Text <> "" And cmbsize.Text <> "" Then
@@ -283,6 +285,8 @@ Partial Public Class pur_report
                             str = "select * from finishedstock where siz = @siz and quality = @quality and instock = 1 order by quality , siz "
                         ElseIf cmbqlity.Text = "" And cmbdegn.Text = "" And cmbcolor.Text = "" And cmbsize.Text = "" Then
                             str = "select * from finishedstock where siz = @siz and instock = 1 order by quality , siz "
+                        Else
+                            str = "select * from finishedstock where siz = @siz and (@quality = '' or quality = @quality) and (@design = '' or design = @design) and (@color = '' or color = @color) and instock = 1 order by quality , siz "
                         End If
                     End If
                     cmdf = New MySqlCommand(str, con)
