@@ -385,6 +385,7 @@ Partial Public Class pur_report
                         Loop
                         rdr.Close()
                     Catch ex As Exception
+                        con1.Close()
                         rdr.Close()
                     End Try
                 Next
