@@ -510,4 +510,29 @@ Public Class MaterialIssueTests
         Assert.Equal({"3;120.00;8000.00;40;7960.00", "3;120.00;8000.00;40;7960.00"}, rows)
         reg.Dispose()
     End Sub
+
+    ' By Size with a size, a design and a colour but no quality: the colour's one piece is totalled.
+    <Fact>
+    Public Sub StockSummaryBySizeTakesDesignAndColourWithoutQuality()
+        Sql("delete from finishedstock where baleno like 'T10B%'")
+        Sql("delete from purchase where baleno like 'T10B%'")
+        Sql("delete from sizescale where msize='T10M'")
+        For Each p In {"T10B1|T10IVORY", "T10B2|T10NAVY"}.Select(Function(x) x.Split("|"c))
+            Sql("insert into finishedstock values ('T10-PO',@p0,'T10PQ','T10PD','5x8',@p1,'RECT',1,'F','','','03/06/2026','1')", p(0), p(1))
+            Sql("insert into purchase values ('T10-PO','03/06/2026','9171',@p0,'T10SUP','T10PQ','T10PD','5x8','RED',100,'F',50,'RECT','T10 ROAD','3','26','1')", p(0))
+        Next
+        Sql("insert into sizescale values ('5x8','T10M','T10Y')")
+        Dim r As New pur_report
+        r.Show()
+        r.Datfrom.Value = New Date(2026, 6, 1)
+        r.Datto.Value = New Date(2026, 6, 30)
+        r.CheckBox2.Checked = True
+        r.cmbsize.Text = "T10M"
+        r.cmbdegn.Text = "T10PD"
+        r.cmbcolor.Text = "T10IVORY"
+        Fire(r.Button3, "Click")
+        Dim summary = CType(r.BindingSource.DataSource, List(Of classPayReport)).Select(Function(x) x.Pcs & ";" & x.Area & ";" & x.GrossAmount & ";" & x.Penalty & ";" & x.NetAmount).ToArray()
+        r.Close()
+        Assert.Equal({"1;40.00;4000.00;50;3950.00"}, summary)
+    End Sub
 End Class
