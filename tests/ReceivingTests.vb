@@ -101,6 +101,25 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
+    Public Sub EditRaisesTwoRowsMarkingEachRowsOwnRejects()
+        Issued()
+        Received("T8CH7", 701, 2)
+        Received("T8CH7", 711, 2)
+        Dim f = Opened()
+        Challan(f, "T8CH7")
+        For Each row In {f.ListView1.Items(0), f.ListView1.Items(1)}
+            Dim first = row.SubItems(1).Text.Substring(3, 3)
+            row.Checked = True
+            row.Text = "3"
+            row.SubItems(1).Text = "T8 " & first & "-T8 " & (first + 2)
+            row.SubItems(14).Text = (first + 2) & ","
+        Next
+        Run(Sub() Fire(f.btnUpdate, "Click"), DialogResult.Yes)
+        Assert.Equal({"T8 703|Yes", "T8 713|Yes"}, Sql("select baleno, rejected from rawstock where baleno in ('T8 703', 'T8 713') order by baleno").Rows.Cast(Of DataRow).Select(Function(x) x(0) & "|" & x(1)))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DeletesReceiptRows()
         Issued()
         Received("T8CH3", 301, 3)
