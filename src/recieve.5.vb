@@ -77,7 +77,8 @@ Partial Public Class recieve
             ' 101 gives 105. A non-numeric start number is asked for by prompt.
             frc = (CDbl(txtqunt2.Text) * 1 + CDbl(txtcno.Text)) - 1
         Catch ex As Exception
-            frc = (CDbl(txtqunt2.Text) * 1 + CDbl(InputBox("Please Enter Carpet No.")))
+            txtcno.Text = InputBox("Please Enter Carpet No.")
+            frc = (CDbl(txtqunt2.Text) * 1 + CDbl(txtcno.Text)) - 1
         End Try
 
         ' With a code the range reads like "AB 101-AB 105"; without one it reads "101-105".
