@@ -78,6 +78,22 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
+    Public Sub BulkWeightOfASlipsOnlyLineGoesWholeToIt()
+        Issued()
+        Dim f = Opened()
+        f.listID.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W").Selected = True
+        Fire(f.listID, "DoubleClick")
+        f.listOrdersheet.Items(0).Selected = True
+        Fire(f.listOrdersheet, "DoubleClick")
+        f.txtOrderSheet.SelectedIndex = 0
+        f.RadioButton2.Checked = True
+        f.ListView1.Items(0).Selected = True
+        f.txtRecievedWt.Text = "10"
+        Assert.Equal("10", f.ListView1.Items(0).SubItems(8).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub EditsAChallanAndPrintsIt()
         Issued()
         Received("T8CH2", 201, 2)
