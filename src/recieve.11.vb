@@ -35,7 +35,7 @@ Partial Public Class recieve
             End While
             rdr.Close()
         Catch ex As Exception
-            rdr.Close()
+            If rdr IsNot Nothing Then rdr.Close()
         End Try
         If CheckBox9.Checked = False Then
             Dim prt
@@ -196,7 +196,11 @@ Partial Public Class recieve
             i = 0
             Dim recqty As Integer = 0
             Dim issueqty As Integer = 0
+            Dim recqtys As New System.Collections.Generic.Dictionary(Of ListViewItem, Integer)
+            Dim issueqtys As New System.Collections.Generic.Dictionary(Of ListViewItem, Integer)
             For Each i In indexes
+                recqty = 0
+                issueqty = 0
                 Dim cmd As New MySqlCommand
                 Dim str As String
 
@@ -232,18 +236,32 @@ Partial Public Class recieve
                 Finally
                     rdr.Close()
                 End Try
+                recqtys(ListView1.Items(i)) = recqty
+                issueqtys(ListView1.Items(i)) = issueqty
 
             Next
-            ' txtQnty is converted to a number here and in the subtractions below. Text that does
-            ' not convert throws.
-            If txtQnty.Text > recqty Then
-                MsgBox("Quantity is greater than Received Quantity", MsgBoxStyle.Information, "Check Quantity  ")
+            ' txtQnty is converted to a number once here and used in the subtractions below. Text
+            ' that does not convert stops the return with a message.
+            Dim retqty As Integer
+            If Not Integer.TryParse(txtQnty.Text, retqty) Then
+                MsgBox("Please enter a valid quantity.", MsgBoxStyle.Exclamation, "Check Quantity  ")
                 Exit Sub
             End If
+            For Each rq As Integer In recqtys.Values
+                If retqty > rq Then
+                    MsgBox("Quantity is greater than Received Quantity", MsgBoxStyle.Information, "Check Quantity  ")
+                    Exit Sub
+                End If
+            Next
 
             Dim d As Integer
             i = 0
-            For Each i In indexes
+            Dim selItems(ListView1.SelectedItems.Count - 1) As ListViewItem
+            ListView1.SelectedItems.CopyTo(selItems, 0)
+            For Each selItem As ListViewItem In selItems
+                i = selItem.Index
+                recqty = recqtys(selItem)
+                issueqty = issueqtys(selItem)
                 Dim a As String
                 ' Stops at the first row with no bale number. Rows handled in earlier passes stay
                 ' written.
@@ -253,7 +271,7 @@ Partial Public Class recieve
                 End If
 
                 ' Example: 10 received and 3 returned leaves 7.
-                Dim netrecqty As Integer = recqty - txtQnty.Text
+                Dim netrecqty As Integer = recqty - retqty
                 Try
                     ' netrecqty is an Integer, so it can be joined into the SQL without quotes.
                     a = "update recieved set quantity=" & netrecqty & " where slipno=@slipno and id=@id and osno=@osno and  tno=@tno"
@@ -269,14 +287,14 @@ Partial Public Class recieve
                 End Try
                 Try
                     ' Example: a sheet total of 25 with 3 returned becomes 22.
-                    a = "update sheetdetails set recqnty=" & issueqty - txtQnty.Text & " where  osno=@osno and  tno=@tno"
+                    a = "update sheetdetails set recqnty=" & issueqty - retqty & " where  osno=@osno and  tno=@tno"
                     Dim cmd As New MySqlCommand(a, con)
                     cmd.Parameters.AddWithValue("@osno", txtOrderSheet.Text)
                     cmd.Parameters.AddWithValue("@tno", ListView1.Items(i).SubItems(13).Text)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox("Error")
-                    a = "update recieved set quantity=" & recqty + txtQnty.Text & " where slipno=@slipno and id=@id and osno=@osno and  tno=@tno"
+                    a = "update recieved set quantity=" & recqty & " where slipno=@slipno and id=@id and osno=@osno and  tno=@tno"
                     Dim cmd As New MySqlCommand(a, con)
                     cmd.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
                     cmd.Parameters.AddWithValue("@id", txtId.Text)
@@ -300,8 +318,8 @@ Partial Public Class recieve
                 cmd1.Parameters.AddWithValue("@tno", ListView1.Items(i).SubItems(13).Text)
                 cmd1.Parameters.AddWithValue("@item17", ListView1.Items(i).SubItems(17).Text)
                 cmd1.Parameters.AddWithValue("@challan", txtChallanNo.Text)
-                ' The logged quantity comes from the row's first column, not from txtQnty.
-                cmd1.Parameters.AddWithValue("@qty", ListView1.Items(i).Text)
+                ' The logged quantity is the quantity returned from txtQnty.
+                cmd1.Parameters.AddWithValue("@qty", retqty)
                 cmd1.Parameters.AddWithValue("@item9", ListView1.Items(i).SubItems(9).Text)
                 cmd1.Parameters.AddWithValue("@item10", ListView1.Items(i).SubItems(10).Text)
                 cmd1.Parameters.AddWithValue("@item8", ListView1.Items(i).SubItems(8).Text)
@@ -338,7 +356,7 @@ Partial Public Class recieve
 
 
                 For j = 0 To ListView1.Items.Count - 1
-                    If ListView1.Items(j).Checked = True Then
+                    If j = i Then
                         ListView1.Items.RemoveAt(j)
                         Exit For
 
@@ -386,9 +404,8 @@ Partial Public Class recieve
     End Sub
 
     ''' <summary>
-    ''' Proposes the next serial as the last tno returned for the order sheet plus one. The query
-    ''' has no ORDER BY, so "last" means the last row the server sends. Example: rows 1, 2, 3 give
-    ''' 4. No rows give 1, and a value that does not convert gives 1.
+    ''' Proposes the next serial as the highest tno returned for the order sheet plus one. Example:
+    ''' rows 1, 3, 2 give 4. No rows give 1, and a value that does not convert gives 1.
     ''' </summary>
     Function cmplt_tno() As Boolean
 
@@ -403,7 +420,7 @@ Partial Public Class recieve
         rdr = cmd.ExecuteReader
         Try
             While rdr.Read
-                tno = rdr.GetString(0)
+                tno = Math.Max(tno, CInt(rdr.GetString(0)))
             End While
             rdr.Close()
         Catch ex As Exception
