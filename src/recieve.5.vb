@@ -50,13 +50,13 @@ Partial Public Class recieve
         p = ""
         Dim gen As String = ""
 
-        If RadioButton1.Checked = True Then
+        If RadioButton4.Checked = True Then
             gen = "M"
-        ElseIf RadioButton2.Checked = True Then
+        ElseIf RadioButton3.Checked = True Then
             gen = "F"
         ElseIf RadioButton5.Checked = True Then
             gen = "Y"
-        ElseIf RadioButton4.Checked = True Then
+        ElseIf RadioButton6.Checked = True Then
             gen = "I"
         Else : gen = "P"
         End If
