@@ -607,9 +607,8 @@ Partial Public Class Issueorder2
     End Sub
 
     ''' <summary>
-    ''' The next piece number is the last tno the reader returns plus one. Returned tnos 1, 2, 3
-    ''' give 4. No rows, or an error while reading, gives 1. The query sets no order, so "last" is
-    ''' whatever row the server sends last.
+    ''' The next piece number is the highest tno the reader returns plus one. Returned tnos 1, 3, 2
+    ''' give 4. No rows, or an error while reading, gives 1.
     ''' </summary>
     Function cmplt_tno() As Boolean
 
@@ -625,7 +624,7 @@ Partial Public Class Issueorder2
         Dim dr2 As MySqlDataReader = cmd.ExecuteReader
         Try
             While dr2.Read
-                intCount = dr2.GetString(0)
+                intCount = Math.Max(intCount, CInt(dr2.GetString(0)))
             End While
             dr2.Close()
         Catch ex As Exception
