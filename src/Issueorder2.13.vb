@@ -428,8 +428,9 @@ Partial Public Class Issueorder2
                 End If
             End If
         Catch ex As Exception
-            ' Any exception from the save, including a bad number in a text box, ends here with no
+            ' Any exception from the save, including a bad number in a text box, ends here with a
             ' message.
+            MsgBox("Error While Saving Data!" & Chr(13) & ex.Message, MsgBoxStyle.Critical, "Error")
             Exit Sub
         End Try
 
