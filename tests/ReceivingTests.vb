@@ -166,6 +166,26 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
+    Public Sub ReturnsFromEachHighlightedRowItsOwnQuantity()
+        Issued()
+        Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, isueqnty, tno, startbale, endbale, recqnty, quality) values ('T8OS', '5x8', 'D8', 'Rect', 'C8', 5, 5, 2, '6', '10', 0, 'Q8')")
+        Received("T8CH7", 701, 3)
+        Sql("insert into recieved values ('T8W', 'T8OS', 'T8/1', 'T8 711-T8 711', '2', '30/04/2026', 'T8CH7', 1, 0, '---', 0, '5x8', '05/04/2026', 'F', 1, 0)")
+        Sql("insert into rawstock values ('T8OS', 'T8 711', 'Q8', 'D8', '5x8', 'C8', 'Rect', 1, 'F', 'No', '', '05/04/2026', '2')")
+        Sql("update sheetdetails set recqnty = 1 where osno = 'T8OS' and tno = 2")
+        Dim f = Opened()
+        f.CheckBox6.Checked = True
+        Challan(f, "T8CH7")
+        f.ListView1.Items(1).Selected = True
+        f.txtQnty.Text = "1"
+        Run(Sub() Fire(f.Button4, "Click"), DialogResult.Yes)
+        Assert.Equal({"2", "0"}, Sql("select quantity from recieved where challan = 'T8CH7' order by tno").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Assert.Equal({"2", "0"}, Sql("select recqnty from sheetdetails where osno = 'T8OS' order by tno").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Assert.Equal(0, f.ListView1.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ReceivesWithoutAnIssueOrder()
         Issued()
         Dim f = Opened()
