@@ -212,6 +212,31 @@ Public Class ReceivingTests
         Assert.Equal(2, Sql("select * from carpetno where carpetno in ('83001', '83002')").Rows.Count)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub ReceivesWithoutAnIssueOrderInTheChosenUnit()
+        Issued()
+        Dim f = Opened()
+        f.CheckBox9.Checked = True
+        f.RadioButton4.Checked = True
+        f.txtId.Text = "T8W"
+        f.txtSlipNo.Text = "T8S3"
+        f.txtOrderSheet.Text = "T8OS2"
+        f.txtbuyercode.Text = "B8"
+        For Each c In {f.txtquality, f.txtdesign, f.txtcolor, f.txtshape}
+            c.Text = "X8"
+        Next
+        f.cmbsize.Text = "4x6"
+        f.TextBox2.Text = "4x6"
+        f.txtqunt2.Text = "1"
+        Fire(f.txtqunt2, "LostFocus")
+        f.txtChallanNo.Text = "T8CH8"
+        f.txtcno.Text = "83003"
+        Run(Sub() Fire(f.btnsav, "Click"), DialogResult.Yes)
+        Assert.Equal("M", Sql("select len from issueorder where slipno = 'T8S3'").Rows(0)(0))
+        Assert.Equal("M", Sql("select len from recieved where challan = 'T8CH8'").Rows(0)(0))
+        f.Close()
+    End Sub
     ''' <summary>Order T8OS of buyer B8, bales 1-5 on sheet line 1; bales 1-5 issued on slip T8/1, 2 received.</summary>
     Private Sub Ordered()
         Issued()
