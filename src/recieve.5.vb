@@ -193,10 +193,13 @@ Partial Public Class recieve
         cmd.Parameters.AddWithValue("@osno", txtOrderSheet.Text)
         cmd.Parameters.AddWithValue("@tno", txttno.Text)
         Dim read As MySqlDataReader = cmd.ExecuteReader
-        read.Read()
+        Try
+            read.Read()
 
-        obegh = read.GetValue(0)
-        read.Close()
+            obegh = read.GetValue(0)
+        Finally
+            read.Close()
+        End Try
         obegh = obegh + txtqunt2.Text
         apc = "update sheetdetails set recqnty=@recqnty where osno=@osno and tno=@tno"
         cmd = New MySql.Data.MySqlClient.MySqlCommand(apc, con)
