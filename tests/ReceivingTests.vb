@@ -237,6 +237,20 @@ Public Class ReceivingTests
         Assert.Equal("M", Sql("select len from recieved where challan = 'T8CH8'").Rows(0)(0))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub ChallanOverTwoOrdersShowsEachBalesOwnRate()
+        Issued()
+        Received("T8CH6", 601, 1)
+        Sql("insert into recieved values ('T8W', 'T8OS2', 'T8/1', 'T8 602-T8 602', '1', '30/04/2026', 'T8CH6', 1, 0, '---', 0, '5x8', '05/04/2026', 'F', 1, 0)")
+        Sql("insert into rawstock values ('T8OS2', 'T8 602', 'Q8', 'D8', '5x8', 'C8', 'Rect', 1, 'F', 'No', '', '05/04/2026', '1')")
+        Sql("insert into isumasterrate values ('T8W', 'T8OS2', 'T8/1', '120', '0', '7', 'Q8', 'D8', '5x8')")
+        Dim f = Opened()
+        Challan(f, "T8CH6")
+        Dim rows = f.ListView1.Items.Cast(Of ListViewItem)
+        Assert.Equal({"T8OS 100 5", "T8OS2 120 7"}, rows.Select(Function(x) x.SubItems(15).Text & " " & x.SubItems(18).Text & " " & x.SubItems(19).Text))
+        f.Close()
+    End Sub
     ''' <summary>Order T8OS of buyer B8, bales 1-5 on sheet line 1; bales 1-5 issued on slip T8/1, 2 received.</summary>
     Private Sub Ordered()
         Issued()
