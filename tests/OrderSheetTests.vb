@@ -189,6 +189,16 @@ Public Class OrderSheetTests
     End Sub
 
     <Fact>
+    Public Sub DeleteLineWithNoLineSelectedDeletesNothing()
+        Order("T5OS23")
+        Dim f = Shown("T5OS23")
+        Run(Sub() Fire(f.Button7, "Click"), DialogResult.Yes)
+        Assert.Equal(2, Sql("select * from sheetdetails where osno='T5OS23'").Rows.Count)
+        Assert.Equal("5|5", String.Join("|", Sql("select totqnty, endbale from ordersheet where osno='T5OS23'").Rows(0).ItemArray))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DeleteWholeOrder()
         Order("T5OS5")
         Sql("insert into ordrstruction (osno) values ('T5OS5')")
