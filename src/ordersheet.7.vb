@@ -203,9 +203,12 @@ Partial Public Class ordersheet
                     cmd31.Parameters.AddWithValue("@osno", txtordersheet.Text)
                     cmd31.Parameters.AddWithValue("@pono", txtpono.Text)
                     cmdr31 = cmd31.ExecuteReader
-                    cmdr31.Read()
-                    ptn = cmdr31.GetString(0)
-                    cmdr31.Close()
+                    Try
+                        cmdr31.Read()
+                        ptn = cmdr31.GetString(0)
+                    Finally
+                        cmdr31.Close()
+                    End Try
 
                     ' The header's new end bale is the stored endbale plus totqnty, e.g. 120 + 30
                     ' = 150. The text from GetString is converted implicitly to Integer, so a
@@ -219,9 +222,12 @@ Partial Public Class ordersheet
                     cmd31.Parameters.AddWithValue("@osno", txtordersheet.Text)
                     cmd31.Parameters.AddWithValue("@pono", txtpono.Text)
                     cmdr31 = cmd31.ExecuteReader
-                    cmdr31.Read()
-                    bsp = cmdr31.GetString(0)
-                    cmdr31.Close()
+                    Try
+                        cmdr31.Read()
+                        bsp = cmdr31.GetString(0)
+                    Finally
+                        cmdr31.Close()
+                    End Try
 
                     ' The header's total quantity is the stored total plus totqnty, e.g. 500 + 30
                     ' = 530.
@@ -296,9 +302,12 @@ Partial Public Class ordersheet
                     cmd31.Parameters.AddWithValue("@osno", txtordersheet.Text)
                     cmd31.Parameters.AddWithValue("@pono", txtpono.Text)
                     cmdr31 = cmd31.ExecuteReader
-                    cmdr31.Read()
-                    tbl = cmdr31.GetString(0)
-                    cmdr31.Close()
+                    Try
+                        cmdr31.Read()
+                        tbl = cmdr31.GetString(0)
+                    Finally
+                        cmdr31.Close()
+                    End Try
 
                     tbl = tbl + totqnty
 
@@ -307,9 +316,12 @@ Partial Public Class ordersheet
                     cmd31.Parameters.AddWithValue("@osno", txtordersheet.Text)
                     cmd31.Parameters.AddWithValue("@pono", txtpono.Text)
                     cmdr31 = cmd31.ExecuteReader
-                    cmdr31.Read()
-                    bsp = cmdr31.GetString(0)
-                    cmdr31.Close()
+                    Try
+                        cmdr31.Read()
+                        bsp = cmdr31.GetString(0)
+                    Finally
+                        cmdr31.Close()
+                    End Try
                     totq = bsp + totqnty
 
                     Dim q2 As String = "update ordersheet set totqnty=@totqnty,endbale=@endbale where osno=@osno and pono=@pono"
