@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Carpet purchase, its bill and edit, bazar register and production status (issue 16).</summary>
+''' <summary>Carpet purchase, its bill and edit, bazar register and production status.</summary>
 Public Class CarpetPurchaseTests
     Public Sub New()
         Start()

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Yarn and canvas-yarn issue to dyers and receipt from them, edits, dyeing prints (issue 11).</summary>
+''' <summary>Yarn and canvas-yarn issue to dyers and receipt from them, edits, dyeing prints.</summary>
 Public Class DyeingTests
     ' Dyer T11D; order T11-1: two 5x8 ft carpets (80 sq ft) of T11Q/T11G needing 0.5 (+0.1 wastage)
     ' T11Y/Raw dyed T11S and 0.25 T11W/Raw dyed T11R per sq ft; stock T11Y/T11S 100, T11W/T11R 30.

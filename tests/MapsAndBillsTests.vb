@@ -1,4 +1,4 @@
-''' <summary>Maps (Map_Details, Edit_Map_Details2) and item bills (Map_Details2, Edit_Map_Details) (issue 6).</summary>
+''' <summary>Maps (Map_Details, Edit_Map_Details2) and item bills (Map_Details2, Edit_Map_Details).</summary>
 Public Class MapsAndBillsTests
     Public Sub New()
         Start()

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Material issue, returns, gate pass, edits, stock statement, registers, ledgers and the stock summary (issue 10).</summary>
+''' <summary>Material issue, returns, gate pass, edits, stock statement, registers, ledgers and the stock summary.</summary>
 Public Class MaterialIssueTests
     Public Sub New()
         Start()

@@ -1,4 +1,4 @@
-''' <summary>Material settings, material orders against requirements, material purchase and bills (issue 9).</summary>
+''' <summary>Material settings, material orders against requirements, material purchase and bills.</summary>
 Public Class MaterialPurchaseTests
     Public Sub New()
         Start()

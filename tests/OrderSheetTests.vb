@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Buyer order sheet, costing, carpet finder and map reports (issue 5).</summary>
+''' <summary>Buyer order sheet, costing, carpet finder and map reports.</summary>
 Public Class OrderSheetTests
     Public Sub New()
         Start()

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Party ledgers, payment entry and payment lists (issue 17).</summary>
+''' <summary>Party ledgers, payment entry and payment lists.</summary>
 Public Class PaymentTests
     Public Sub New()
         Start()

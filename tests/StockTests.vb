@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Stock listing, stock reports and the stock summary (issue 14).</summary>
+''' <summary>Stock listing, stock reports and the stock summary.</summary>
 Public Class StockTests
     ReadOnly Today As String = Format(Date.Today, "dd/MM/yyyy")
 
