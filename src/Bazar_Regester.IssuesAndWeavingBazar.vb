@@ -52,9 +52,8 @@ Partial Public Class Bazar_Regester
         While lod_rd.Read
             ' A date is kept only when both checks pass, with Datfrom first and Datto last, so the
             ' range includes both ends.
-            Dim a As Boolean = CheckGreaterMonth(Datfrom.Text, lod_rd.GetValue(0)) And _
-                CheckGreaterMonth(lod_rd.GetValue(0), Datto.Text)
-            If a = True Then
+            If CheckGreaterMonth(Datfrom.Text, lod_rd.GetValue(0)) And _
+                CheckGreaterMonth(lod_rd.GetValue(0), Datto.Text) Then
                 lstd.Add(lod_rd.GetString(0))
             End If
         End While
@@ -63,8 +62,7 @@ Partial Public Class Bazar_Regester
         ' order that check accepts; n dates take n-1 passes.
         For i = 1 To lstd.Count - 1
             For j = 1 To lstd.Count - i
-                Dim b As Boolean = CheckGreaterMonth(lstd(j - 1), lstd(j))
-                If b = True Then
+                If CheckGreaterMonth(lstd(j - 1), lstd(j)) Then
                 Else
                     Dim ch As String = lstd(j)
                     lstd(j) = lstd(j - 1)
@@ -314,17 +312,15 @@ Partial Public Class Bazar_Regester
         lod_rd = lod_cmd.ExecuteReader
 
         While lod_rd.Read
-            Dim a As Boolean = CheckGreaterMonth(Datfrom.Text, lod_rd.GetValue(0)) And _
-                CheckGreaterMonth(lod_rd.GetValue(0), Datto.Text)
-            If a = True Then
+            If CheckGreaterMonth(Datfrom.Text, lod_rd.GetValue(0)) And _
+                CheckGreaterMonth(lod_rd.GetValue(0), Datto.Text) Then
                 lstd.Add(lod_rd.GetString(0))
             End If
         End While
         lod_rd.Close()
         For i = 1 To lstd.Count - 1
             For j = 1 To lstd.Count - i
-                Dim b As Boolean = CheckGreaterMonth(lstd(j - 1), lstd(j))
-                If b = True Then
+                If CheckGreaterMonth(lstd(j - 1), lstd(j)) Then
                 Else
                     Dim ch As String = lstd(j)
                     lstd(j) = lstd(j - 1)

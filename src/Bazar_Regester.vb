@@ -220,12 +220,10 @@ Partial Public Class Bazar_Regester
                     If dr1 IsNot Nothing Then dr1.Close()
                 End Try
                 Dim pcal As Decimal = 0
-                Dim area1 As Decimal = 0
                 ' cAREA now holds the purchase size, not the sale size, so both columns show
                 ' purchase values. For example, an area of 2.5 at a rate of 120 gives 300.00.
                 pcal = Format(cAREA * pord, "0.00")
-                area1 = cAREA
-                ListView3.Items(cnt).SubItems.Add(area1)
+                ListView3.Items(cnt).SubItems.Add(cAREA)
                 ListView3.Items(cnt).SubItems.Add(pcal)
                 cnt += 1
             End While
