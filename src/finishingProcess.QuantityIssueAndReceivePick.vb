@@ -132,7 +132,7 @@ Partial Public Class finishingProcess
                 ' The label shows the sum of column 7 over every issued row, to two decimals.
                 For indexh As Integer = 0 To ListView1.Items.Count - 1
 
-                    total = total + CStr(ListView1.Items(indexh).SubItems(7).Text)
+                    total = total + ListView1.Items(indexh).SubItems(7).Text
 
                 Next
 
@@ -397,7 +397,7 @@ last:
             Next
             Dim total As Double = 0
             For indexh As Integer = 0 To ListView2.Items.Count - 1
-                total = total + CStr(ListView2.Items(indexh).SubItems(7).Text)
+                total = total + ListView2.Items(indexh).SubItems(7).Text
             Next
             ' Unlike fill_list, this total is shown without two-decimal formatting.
             Label36.Text = total

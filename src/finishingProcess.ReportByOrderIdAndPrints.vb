@@ -180,35 +180,35 @@ Partial Public Class finishingProcess
                 If cmbfntyp.Text = "BINDING" Then
                     ' Amount is stored area times rate (column 12), rounded to two places: 12.5 ×
                     ' 8 gives "100.00", and the same rounded value goes into amt.
-                    ListView3.Items(i).SubItems.Add(Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00"))
+                    ListView3.Items(i).SubItems.Add(Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00"))
 
-                    amt += Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00")
+                    amt += Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00")
 
                 ElseIf cmbfntyp.Text = "KHATTI" Then
-                    ListView3.Items(i).SubItems.Add(Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00"))
+                    ListView3.Items(i).SubItems.Add(Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00"))
 
-                    amt += Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00")
+                    amt += Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00")
 
                 ElseIf cmbfntyp.Text = "CHARA" Then
-                    ListView3.Items(i).SubItems.Add(Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00"))
+                    ListView3.Items(i).SubItems.Add(Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00"))
 
-                    amt += Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00")
+                    amt += Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00")
 
                 ElseIf cmbfntyp.Text = "CHUNAN" Then
-                    ListView3.Items(i).SubItems.Add(Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00"))
+                    ListView3.Items(i).SubItems.Add(Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00"))
 
-                    amt += Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00")
+                    amt += Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00")
 
                 ElseIf cmbfntyp.Text = "THOKAI" Then
 
-                    ListView3.Items(i).SubItems.Add(Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00"))
+                    ListView3.Items(i).SubItems.Add(Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00"))
 
-                    amt += Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00")
+                    amt += Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00")
 
                 ElseIf cmbfntyp.Text = "REPAIR" Then
-                    ListView3.Items(i).SubItems.Add(Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00"))
+                    ListView3.Items(i).SubItems.Add(Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00"))
 
-                    amt += Format(CDbl(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12))), "0.00")
+                    amt += Format(CDbl(rdr1.GetString(11)) * CDbl(rdr1.GetString(12)), "0.00")
                 Else
                     ' For computed types the amount uses cAREA from this row's area step above,
                     ' times the rate.

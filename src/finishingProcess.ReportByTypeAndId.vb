@@ -345,7 +345,7 @@ Partial Public Class finishingProcess
         ListView3.Items(ctr).SubItems.Add("Isu." & j)
         ListView3.Items(ctr).SubItems.Add("Rec." & trec)
         ' Balance is issued minus received. For example, 10 issued and 7 received shows "Bal.3".
-        ListView3.Items(ctr).SubItems.Add("Bal." & CInt(j - trec))
+        ListView3.Items(ctr).SubItems.Add("Bal." & (j - trec))
 
         ListView3.Items(ctr).SubItems.Add("-")
         ' The total of y sits under the size or area column. The total of y1 sits under the weight
