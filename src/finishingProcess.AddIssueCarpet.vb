@@ -435,7 +435,7 @@ Partial Public Class finishingProcess
 
                 ' t stays 0 only when no table returned a row.
                 If t = 0 Then
-                    MsgBox("This Carpet No.Does Not Exists !", 64)
+                    MsgBox("This Carpet No.Does Not Exists !", MsgBoxStyle.Information)
                     ComboBox1.Focus()
                     Return False
 
