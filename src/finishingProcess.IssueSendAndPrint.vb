@@ -75,7 +75,6 @@ Partial Public Class finishingProcess
         Catch ex As Exception
 
         End Try
-        '::--- end task packing no. 
         issueto()
         show_carpetno()
         Dim MyValue, MyId As String
@@ -166,7 +165,6 @@ Partial Public Class finishingProcess
             ElseIf rbTempStock.Checked = True Then
                 toTable = "tempstock"
             End If
-            ''begin task baleavailable 
             Dim i As Integer
             For i = 0 To ListView1.Items.Count - 1 Step 1
                 str = "select * from " & toTable & " where baleno=@baleno "
