@@ -181,7 +181,6 @@ Partial Public Class finishingProcess
         Dim selQry As String = "select * from finisher where fid=@fid"
         Try
             Dim cmd As New MySqlCommand(selQry, con)
-            ' The finisher id is passed as a parameter, not pasted into the SQL text.
             cmd.Parameters.AddWithValue("@fid", Me.cmbFinId.Text)
             readerFin = cmd.ExecuteReader()
             ' If no row matches, GetString throws and the empty Catch swallows it. The labels and

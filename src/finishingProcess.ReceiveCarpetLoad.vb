@@ -75,7 +75,6 @@ Partial Public Class finishingProcess
             ' This reader stays open on con for the whole row loop, so every stock lookup inside
             ' the loop has to run on con1.
             Dim rawli As New MySqlCommand(h, con)
-            ' The bale number is bound as a parameter rather than joined into the SQL text.
             rawli.Parameters.AddWithValue("@baleno", ComboBox2.Text)
             Using rawrii As MySqlDataReader = rawli.ExecuteReader
             While rawrii.Read = True
