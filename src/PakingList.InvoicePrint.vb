@@ -57,15 +57,15 @@ Partial Public Class PakingList
                 oTextBox.Multiline = True
                 oTextBox.Text = drExcel.GetString(2)
                 For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                    oSheet.Cells(3 + i, 1) = oTextBox.Lines(i).ToString
+                    oSheet.Cells(3 + i, 1) = oTextBox.Lines(i)
                 Next
                 oTextBox.Text = drExcel.GetString(4)
                 For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                    oSheet.Cells(9 + i, 1) = oTextBox.Lines(i).ToString
+                    oSheet.Cells(9 + i, 1) = oTextBox.Lines(i)
                 Next
                 oTextBox.Text = drExcel.GetString(3)
                 For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                    oSheet.Cells(9 + i, 5) = oTextBox.Lines(i).ToString
+                    oSheet.Cells(9 + i, 5) = oTextBox.Lines(i)
                 Next
                 oSheet.Cells(14, 3) = drExcel.GetString(11)
                 oSheet.Cells(14, 5) = drExcel.GetString(9)
@@ -238,17 +238,17 @@ Partial Public Class PakingList
             oTextBox.Multiline = True
             oTextBox.Text = name1
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                oSheet.Cells(8 + i, 2) = oTextBox.Lines(i).ToString
+                oSheet.Cells(8 + i, 2) = oTextBox.Lines(i)
             Next
 
             oTextBox.Text = drExcel.GetString(2)
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                oSheet.Cells(3 + i, 2) = oTextBox.Lines(i).ToString
+                oSheet.Cells(3 + i, 2) = oTextBox.Lines(i)
             Next
 
             oTextBox.Text = drExcel.GetString(3)
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                oSheet.Cells(7 + i, 6) = oTextBox.Lines(i).ToString
+                oSheet.Cells(7 + i, 6) = oTextBox.Lines(i)
             Next
             oSheet.Cells(9, 9) = drExcel.GetString(9)
             oSheet.Cells(10, 9) = drExcel.GetString(10)
@@ -264,17 +264,17 @@ Partial Public Class PakingList
 
             oTextBox.Text = drExcel.GetString(16)
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                oSheet.Cells(19 + i, 2) = oTextBox.Lines(i).ToString
+                oSheet.Cells(19 + i, 2) = oTextBox.Lines(i)
             Next
 
             oTextBox.Text = drExcel.GetString(17)
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                oSheet.Cells(19 + i, 3) = oTextBox.Lines(i).ToString
+                oSheet.Cells(19 + i, 3) = oTextBox.Lines(i)
             Next
 
             oTextBox.Text = drExcel.GetString(18)
             For i As Integer = 0 To oTextBox.Lines.Length() - 1
-                oSheet.Cells(19 + i, 5) = oTextBox.Lines(i).ToString
+                oSheet.Cells(19 + i, 5) = oTextBox.Lines(i)
             Next
             End If
             drExcel.Close()

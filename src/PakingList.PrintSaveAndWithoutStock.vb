@@ -47,16 +47,16 @@ Partial Public Class PakingList
                 ' Multiline text such as an address is split with TextBox.Lines so each line fills
                 ' its own row. Fields 2 and 4 go down column A from rows 3 and 9, and field 3 goes
                 ' down column E from row 9. A long value runs into the cells below it.
-                For k As Integer = 0 To CInt(x.Lines.Length - 1)
-                    xlws.Cells(3 + k, 1) = x.Lines(k).ToString
+                For k As Integer = 0 To x.Lines.Length - 1
+                    xlws.Cells(3 + k, 1) = x.Lines(k)
                 Next
                 x.Text = dr.GetString(4)
-                For k As Integer = 0 To CInt(x.Lines.Length - 1)
-                    xlws.Cells(9 + k, 1) = x.Lines(k).ToString
+                For k As Integer = 0 To x.Lines.Length - 1
+                    xlws.Cells(9 + k, 1) = x.Lines(k)
                 Next
                 x.Text = dr.GetString(3)
-                For k As Integer = 0 To CInt(x.Lines.Length - 1)
-                    xlws.Cells(9 + k, 5) = x.Lines(k).ToString
+                For k As Integer = 0 To x.Lines.Length - 1
+                    xlws.Cells(9 + k, 5) = x.Lines(k)
                 Next
                 xlws.Cells(14, 3) = dr.GetString(11)
                 xlws.Cells(14, 5) = dr.GetString(9)
@@ -80,7 +80,7 @@ Partial Public Class PakingList
         ' Blanking column 1 compares each row only with the row before it. A repeated column-0
         ' value is hidden only when the rows are next to each other, so the list is expected to be
         ' ordered by that column.
-        For k As Integer = 0 To CInt(PackingList.Items.Count - 1)
+        For k As Integer = 0 To PackingList.Items.Count - 1
             If k = 0 Then
                 nn = nn + 1
                 i = PackingList.Items(k).SubItems(0).Text
@@ -440,7 +440,7 @@ Partial Public Class PakingList
                 TextBox1.Text = 1
                 ' The match against column 0 of the stock list is exact, and the first matching
                 ' row wins.
-                For i As Integer = 0 To CInt(stocks.Items.Count - 1)
+                For i As Integer = 0 To stocks.Items.Count - 1
                     If stocks.Items(i).SubItems(0).Text = txtcarpetno.Text Then
                         n = True
                         If Onlysiz.Checked Then
