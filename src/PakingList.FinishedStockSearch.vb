@@ -3,8 +3,7 @@ Partial Public Class PakingList
     Inherits System.Windows.Forms.Form
 
     Private Sub cmbSelectedOrderNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbccno.KeyDown
-        ' Key code 13 is Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             load_data()
         End If
     End Sub

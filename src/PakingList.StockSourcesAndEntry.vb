@@ -697,8 +697,7 @@ Partial Public Class PakingList
     End Sub
 
     Private Sub ComboBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbbilno.KeyDown
-        ' Key code 13 is Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             load_data1()
         End If
     End Sub
