@@ -364,9 +364,6 @@ Partial Public Class PakingList
         Else
             pak_len_type = "P"
         End If
-        Dim company As String
-        company = ""
-        company = cmbcomp.Text
 
         Try
             Dim query As String
@@ -375,7 +372,7 @@ Partial Public Class PakingList
             ' Positional insert, so this order must match the packinggeneral columns. Errors are
             ' passed on to the caller.
             Dim values() As String = {txtpakno.Text, txtInvoiceNo.Text, txtOrderNo.Text, dtpPackingDate.Text, dtpOrderDate.Text, pak_len_type, cmbFOB.Text, cmbEURO.Text, _
-                    company, currat.Text}
+                    cmbcomp.Text, currat.Text}
             For p As Integer = 0 To values.Length - 1
                 command.Parameters.AddWithValue("@p" & p, values(p))
             Next
