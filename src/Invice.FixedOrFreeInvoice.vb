@@ -72,19 +72,19 @@ Partial Public Class Invice
         txt.Text = consignee
         Dim ln As Integer
         For ln = 0 To txt.Lines.Length - 1
-            XlSheet.Cells(8 + ln, 2) = txt.Lines(ln).ToString
+            XlSheet.Cells(8 + ln, 2) = txt.Lines(ln)
         Next
         ' This block is written after the consignee. From its sixth line on it reaches row 8 and
         ' replaces consignee lines.
         txt.Text = readerInfo.GetString(2)
         For ln = 0 To txt.Lines.Length - 1
-            XlSheet.Cells(3 + ln, 2) = txt.Lines(ln).ToString
+            XlSheet.Cells(3 + ln, 2) = txt.Lines(ln)
         Next
         XlSheet.Cells(3, 6) = Inv_No & "  Dt: " & invdate
         XlSheet.Cells(5, 6) = odrno_dat
         txt.Text = readerInfo.GetString(3)
         For ln = 0 To txt.Lines.Length - 1
-            XlSheet.Cells(7 + ln, 6) = txt.Lines(ln).ToString
+            XlSheet.Cells(7 + ln, 6) = txt.Lines(ln)
         Next
         XlSheet.Cells(9, 9) = readerInfo.GetString(9)
         XlSheet.Cells(10, 9) = readerInfo.GetString(10)
@@ -97,15 +97,15 @@ Partial Public Class Invice
         XlSheet.Cells(17, 4) = readerInfo.GetString(14)
         txt.Text = readerInfo.GetString(16)
         For ln = 0 To txt.Lines.Length - 1
-            XlSheet.Cells(19 + ln, 2) = txt.Lines(ln).ToString
+            XlSheet.Cells(19 + ln, 2) = txt.Lines(ln)
         Next
         txt.Text = readerInfo.GetString(17)
         For ln = 0 To txt.Lines.Length - 1
-            XlSheet.Cells(19 + ln, 3) = txt.Lines(ln).ToString
+            XlSheet.Cells(19 + ln, 3) = txt.Lines(ln)
         Next
         txt.Text = readerInfo.GetString(18)
         For ln = 0 To txt.Lines.Length - 1
-            XlSheet.Cells(19 + ln, 5) = txt.Lines(ln).ToString
+            XlSheet.Cells(19 + ln, 5) = txt.Lines(ln)
         Next
         readerInfo.Close()
 

@@ -59,7 +59,7 @@ Partial Public Class Invice
             TBaddress.Text = rDR.GetString(4)
 
             For i As Integer = 0 To TBaddress.Lines.Length - 1
-                C_X_L_sheet.Cells(9 + i, 2) = TBaddress.Lines(i).ToString()
+                C_X_L_sheet.Cells(9 + i, 2) = TBaddress.Lines(i)
 
             Next
 
@@ -68,7 +68,7 @@ Partial Public Class Invice
             TBaddress.Text = rDR.GetString(3)
 
             For i As Integer = 0 To TBaddress.Lines.Length - 1
-                C_X_L_sheet.Cells(9 + i, 6) = TBaddress.Lines(i).ToString()
+                C_X_L_sheet.Cells(9 + i, 6) = TBaddress.Lines(i)
 
             Next
 
@@ -89,21 +89,21 @@ Partial Public Class Invice
             TBaddress.Text = rDR.GetString(16)
 
             For i As Integer = 0 To TBaddress.Lines.Length - 1
-                C_X_L_sheet.Cells(27 + i, 1) = TBaddress.Lines(i).ToString()
+                C_X_L_sheet.Cells(27 + i, 1) = TBaddress.Lines(i)
 
             Next
 
             TBaddress.Text = rDR.GetString(17)
 
             For i As Integer = 0 To TBaddress.Lines.Length - 1
-                C_X_L_sheet.Cells(27 + i, 2) = TBaddress.Lines(i).ToString()
+                C_X_L_sheet.Cells(27 + i, 2) = TBaddress.Lines(i)
 
             Next
 
             TBaddress.Text = rDR.GetString(18)
 
             For i As Integer = 0 To TBaddress.Lines.Length - 1
-                C_X_L_sheet.Cells(27 + i, 3) = TBaddress.Lines(i).ToString()
+                C_X_L_sheet.Cells(27 + i, 3) = TBaddress.Lines(i)
 
             Next
 

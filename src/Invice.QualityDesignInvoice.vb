@@ -87,12 +87,12 @@ Partial Public Class Invice
         tx.Multiline = True
         tx.Text = str
         For i = 0 To tx.Lines.Length - 1
-            excelsheet.Cells(10 + i, 1) = tx.Lines(i).ToString
+            excelsheet.Cells(10 + i, 1) = tx.Lines(i)
         Next
 
         tx.Text = m.GetString(2)
         For i = 0 To tx.Lines.Length - 1
-            excelsheet.Cells(3 + i, 1) = tx.Lines(i).ToString
+            excelsheet.Cells(3 + i, 1) = tx.Lines(i)
         Next
 
 
@@ -103,7 +103,7 @@ Partial Public Class Invice
 
         tx.Text = m.GetString(3)
         For i = 0 To tx.Lines.Length - 1
-            excelsheet.Cells(10 + i, 4) = tx.Lines(i).ToString
+            excelsheet.Cells(10 + i, 4) = tx.Lines(i)
         Next
 
         excelsheet.Cells(15, 6) = m.GetString(10)
@@ -118,17 +118,17 @@ Partial Public Class Invice
 
         tx.Text = m.GetString(16)
         For i = 0 To tx.Lines.Length - 1
-            excelsheet.Cells(24 + i, 1) = tx.Lines(i).ToString
+            excelsheet.Cells(24 + i, 1) = tx.Lines(i)
         Next
 
         tx.Text = m.GetString(17)
         For i = 0 To tx.Lines.Length - 1
-            excelsheet.Cells(24 + i, 2) = tx.Lines(i).ToString
+            excelsheet.Cells(24 + i, 2) = tx.Lines(i)
         Next
 
         tx.Text = m.GetString(18)
         For i = 0 To tx.Lines.Length - 1
-            excelsheet.Cells(24 + i, 3) = tx.Lines(i).ToString
+            excelsheet.Cells(24 + i, 3) = tx.Lines(i)
         Next
 
         'excell printing satrts

@@ -127,7 +127,7 @@ Partial Public Class Invice
         UpperLow.Text = UpperStr
 
         For i = 0 To (UpperLow.Lines.Length - 1) Step 1
-            xlWorkSheet1.Cells(9 + i, 2) = UpperLow.Lines(i).ToString
+            xlWorkSheet1.Cells(9 + i, 2) = UpperLow.Lines(i)
         Next i
 
         xlWorkSheet1.Cells(7, 2) = v

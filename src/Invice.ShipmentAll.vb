@@ -102,21 +102,21 @@ Partial Public Class Invice
         Dim coll_type As MySqlDataReader
         tab_br.Text = uname
         For je = 0 To tab_br.Lines.Length - 1
-            ws.Cells(8 + je, 2) = tab_br.Lines(je).ToString
+            ws.Cells(8 + je, 2) = tab_br.Lines(je)
         Next
 
         ' This block starts at row 3 and is written after the name block. From a sixth line on, it
         ' lands on row 8 or below and replaces name lines already written there.
         tab_br.Text = colll.GetString(2)
         For je = 0 To tab_br.Lines.Length - 1
-            ws.Cells(3 + je, 2) = tab_br.Lines(je).ToString
+            ws.Cells(3 + je, 2) = tab_br.Lines(je)
         Next
         ws.Cells(3, 8) = Inv_No
         ws.Cells(5, 8) = odrno_dat
 
         tab_br.Text = colll.GetString(3)
         For je = 0 To tab_br.Lines.Length - 1
-            ws.Cells(10 + je, 8) = tab_br.Lines(je).ToString
+            ws.Cells(10 + je, 8) = tab_br.Lines(je)
         Next
 
         ws.Cells(13, 2) = colll.GetString(9)

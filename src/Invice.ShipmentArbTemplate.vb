@@ -83,7 +83,7 @@ Partial Public Class Invice
         txt_lines.Text = code_coment
 
         For i As Integer = 0 To txt_lines.Lines.Length - 1
-            ws.Cells(12 + i, 2) = txt_lines.Lines(i).ToString()
+            ws.Cells(12 + i, 2) = txt_lines.Lines(i)
         Next
 
         Dim v As Integer = 0

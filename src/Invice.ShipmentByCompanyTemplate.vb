@@ -92,7 +92,7 @@ Partial Public Class Invice
         TextBox10.Text = str
         Dim k6 As Integer
         For k6 = 0 To TextBox10.Lines.Length - 1
-            oSheet1.Cells(12 + k6, 2) = TextBox10.Lines(k6).ToString
+            oSheet1.Cells(12 + k6, 2) = TextBox10.Lines(k6)
         Next
         Dim a As Integer = 0
         indexes = ListView2.SelectedIndices

@@ -119,14 +119,14 @@ Partial Public Class Invice
         ' Get shipper name and address (keep this position)
         txt_box.Text = customer_ord_no
         For temp_jj = 0 To txt_box.Lines.Length - 1
-            ExSheet.Cells(8 + temp_jj, 2) = txt_box.Lines(temp_jj).ToString
+            ExSheet.Cells(8 + temp_jj, 2) = txt_box.Lines(temp_jj)
         Next
 
         ' The shipper block starts at row 3 and is written after the customer order block at row
         ' 8. A shipper text of more than five lines overwrites rows 8 and below.
         txt_box.Text = rd.GetString(2)
         For temp_jj = 0 To txt_box.Lines.Length - 1
-            ExSheet.Cells(3 + temp_jj, 2) = txt_box.Lines(temp_jj).ToString
+            ExSheet.Cells(3 + temp_jj, 2) = txt_box.Lines(temp_jj)
         Next
         ' shift order no
 
@@ -143,7 +143,7 @@ Partial Public Class Invice
 
         txt_box.Text = rd.GetString(3)
         For temp_jj = 0 To txt_box.Lines.Length - 1
-            ExSheet.Cells(11 + temp_jj, 6) = txt_box.Lines(temp_jj).ToString
+            ExSheet.Cells(11 + temp_jj, 6) = txt_box.Lines(temp_jj)
         Next
 
         ExSheet.Cells(14, 2) = rd.GetString(9)

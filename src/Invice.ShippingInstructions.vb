@@ -35,7 +35,7 @@ Partial Public Class Invice
             ' lower in the same column. A two-line value lands in rows 36 and 37, column A.
             tx.Text = Bk_Instr
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(36 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(36 + r1, 1) = tx.Lines(r1)
             Next
             'Invoice  No
             tx.Text = dr0.GetString(2)
@@ -56,7 +56,7 @@ Partial Public Class Invice
                     'Buyer  Address
                     tx.Text = dr5.GetString(4)
                     For r1 = 0 To tx.Lines.Length - 1 Step 1
-                        excelworksheet.Cells(4 + r1, 6) = tx.Lines(r1).ToString
+                        excelworksheet.Cells(4 + r1, 6) = tx.Lines(r1)
                     Next
                     Exit While
                 End While
@@ -71,7 +71,7 @@ Partial Public Class Invice
             'ProductInfo
             tx.Text = dr0.GetString(18)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(21 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(21 + r1, 1) = tx.Lines(r1)
             Next
             'Invoice Number
             excelworksheet.Cells(24, 1) = Inv_No
@@ -80,28 +80,28 @@ Partial Public Class Invice
             For r1 = 0 To tx.Lines.Length - 1 Step 1
                 ' Column I, so these lines sit beside the invoice number in A24 without
                 ' overwriting it.
-                excelworksheet.Cells(24 + r1, 9) = tx.Lines(r1).ToString
+                excelworksheet.Cells(24 + r1, 9) = tx.Lines(r1)
             Next
             'Desired Shipping Date
             tx.Text = dr0.GetString(15)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(28 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(28 + r1, 1) = tx.Lines(r1)
             Next
             'Desired carrier
             tx.Text = dr0.GetString(14)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(32 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(32 + r1, 1) = tx.Lines(r1)
             Next
             'carrier
             tx.Text = dr0.GetString(14)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
                 ' The same carrier text as column A, written again into column D.
-                excelworksheet.Cells(32 + r1, 4) = tx.Lines(r1).ToString
+                excelworksheet.Cells(32 + r1, 4) = tx.Lines(r1)
             Next
             'packing instruction
             tx.Text = dr0.GetString(6)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(36 + r1, 6) = tx.Lines(r1).ToString
+                excelworksheet.Cells(36 + r1, 6) = tx.Lines(r1)
             Next
             Exit While
         End While
@@ -183,21 +183,21 @@ Partial Public Class Invice
             tx.Text = inv_txt
             For r1 = 0 To tx.Lines.Length - 1 Step 1
                 ' Cells are (row, column), counted from 1, so (9, 6) is F9.
-                excelworksheet.Cells(9 + r1, 6) = tx.Lines(r1).ToString
+                excelworksheet.Cells(9 + r1, 6) = tx.Lines(r1)
             Next
             inv_txt = dr0.GetString(5)
             tx.Text = inv_txt
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(10 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(10 + r1, 1) = tx.Lines(r1)
             Next
             tx.Text = dr0.GetString(3)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(12 + r1, 6) = tx.Lines(r1).ToString
+                excelworksheet.Cells(12 + r1, 6) = tx.Lines(r1)
             Next
 
             tx.Text = dr0.GetString(18)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(23 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(23 + r1, 1) = tx.Lines(r1)
             Next
 
             'Invoice Number
@@ -205,30 +205,30 @@ Partial Public Class Invice
 
             tx.Text = dr0.GetString(15)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(26 + r1, 6) = tx.Lines(r1).ToString
+                excelworksheet.Cells(26 + r1, 6) = tx.Lines(r1)
             Next
             tx.Text = dr0.GetString(11)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(26 + r1, 8) = tx.Lines(r1).ToString
+                excelworksheet.Cells(26 + r1, 8) = tx.Lines(r1)
             Next
             'packingdate
             excelworksheet.Cells(27, 1) = packingdate
             tx.Text = dr0.GetString(16)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(30 + r1, 6) = tx.Lines(r1).ToString
+                excelworksheet.Cells(30 + r1, 6) = tx.Lines(r1)
             Next
             excelworksheet.Cells(33, 1) = dr0.GetString(14)
             excelworksheet.Cells(33, 3) = dr0.GetString(10)
             excelworksheet.Cells(33, 8) = odrno_dat
             tx.Text = dr0.GetString(4)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(44 + r1, 6) = tx.Lines(r1).ToString
+                excelworksheet.Cells(44 + r1, 6) = tx.Lines(r1)
             Next
 
             'pi remarks
             tx.Text = dr0.GetString(6)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(44 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(44 + r1, 1) = tx.Lines(r1)
             Next
             Exit While
         End While
@@ -329,7 +329,7 @@ Partial Public Class Invice
             Bk_Instr = dr0.GetString(4)
             tx.Text = Bk_Instr
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(9 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(9 + r1, 1) = tx.Lines(r1)
             Next
             'Invoice  No
             tx.Text = dr0.GetString(2)
@@ -345,7 +345,7 @@ Partial Public Class Invice
 
             tx.Text = dr0.GetString(16)
             For r1 = 0 To tx.Lines.Length - 1 Step 1
-                excelworksheet.Cells(14 + r1, 1) = tx.Lines(r1).ToString
+                excelworksheet.Cells(14 + r1, 1) = tx.Lines(r1)
             Next
 
         End While

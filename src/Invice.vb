@@ -157,14 +157,14 @@ Partial Public Class Invice
         ' Blocks written later overwrite earlier ones where they overlap. For example, more than
         ' seven lines starting at row 3 reach row 10.
         For i = 0 To tb.Lines.Length - 1
-            xlWorkSheet.Cells(10 + i, 1) = tb.Lines(i).ToString
+            xlWorkSheet.Cells(10 + i, 1) = tb.Lines(i)
 
         Next
 
         tb.Text = dr.GetString(2)
 
         For i = 0 To tb.Lines.Length - 1
-            xlWorkSheet.Cells(3 + i, 1) = tb.Lines(i).ToString
+            xlWorkSheet.Cells(3 + i, 1) = tb.Lines(i)
 
         Next
 
@@ -173,7 +173,7 @@ Partial Public Class Invice
 
         tb.Text = dr.GetString(3)
         For i = 0 To tb.Lines.Length - 1
-            xlWorkSheet.Cells(10 + i, 4) = tb.Lines(i).ToString
+            xlWorkSheet.Cells(10 + i, 4) = tb.Lines(i)
 
         Next
 
@@ -191,19 +191,19 @@ Partial Public Class Invice
 
         tb.Text = dr.GetString(16)
         For i = 0 To tb.Lines.Length - 1
-            xlWorkSheet.Cells(24 + i, 1) = tb.Lines(i).ToString
+            xlWorkSheet.Cells(24 + i, 1) = tb.Lines(i)
 
         Next
 
         tb.Text = dr.GetString(17)
         For i = 0 To tb.Lines.Length - 1
-            xlWorkSheet.Cells(24 + i, 2) = tb.Lines(i).ToString
+            xlWorkSheet.Cells(24 + i, 2) = tb.Lines(i)
 
         Next
 
         tb.Text = dr.GetString(18)
         For i = 0 To tb.Lines.Length - 1
-            xlWorkSheet.Cells(24 + i, 3) = tb.Lines(i).ToString
+            xlWorkSheet.Cells(24 + i, 3) = tb.Lines(i)
 
         Next
         Finally
