@@ -74,9 +74,7 @@ Partial Public Class Invice
         Try
             ws.Cells(23, 9) = coll.GetString(6)
             ws.Cells(23, 10) = coll.GetString(7)
-            Dim l_c As String = ""
-            l_c = coll.GetString(4)
-            ws.Cells(3, 9) = l_c
+            ws.Cells(3, 9) = coll.GetString(4)
         Catch ex As Exception
             ws.Cells(23, 9) = "F.O.B.per sq."
             ws.Cells(23, 10) = "EURO"

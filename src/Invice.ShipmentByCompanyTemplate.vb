@@ -426,11 +426,9 @@ Partial Public Class Invice
         End Try
 
         samount = ttl_amt
-        Dim lm As String
-        lm = samount
         Dim pp As String
         ' The result of TextNumber for the total amount goes to B65.
-        pp = TORVAVIK.components.TextNumber(lm)
+        pp = TORVAVIK.components.TextNumber(samount)
         oSheet1.Cells(64, 12) = TextBox7.Text
         oSheet1.Cells(65, 2) = pp
         oSheet1.Cells(65, 12) = TextBox8.Text

@@ -71,7 +71,6 @@ Partial Public Class Invice
 
         Dim cmd As New MySqlCommand
         Dim cmd1 As New MySqlCommand
-        Dim li_ind As String
         Dim query1 As String
         Dim dr As MySqlDataReader
 
@@ -120,8 +119,7 @@ Partial Public Class Invice
             xlWorkSheet.Cells(24, 6) = dr.GetString(6)
             xlWorkSheet.Cells(25, 6) = dr.GetString(7)
 
-            li_ind = dr.GetString(3)
-            xlWorkSheet.Cells(3, 5) = li_ind
+            xlWorkSheet.Cells(3, 5) = dr.GetString(3)
 
         Catch ex As Exception
             xlWorkSheet.Cells(24, 6) = "FOB"
