@@ -442,7 +442,7 @@ Partial Public Class Order_Tally
         row_count = row_count + 1
 
         xlWorkSheet.Cells(row_count, 4) = "Total Kg."
-        xlWorkSheet.Cells(row_count, 5) = Format(CDec(tot_qty_isr), "0.00")
+        xlWorkSheet.Cells(row_count, 5) = Format(tot_qty_isr, "0.00")
         row_count += 1
 
         xlWorkSheet.Cells(isrow, 7) = "Material"
@@ -786,9 +786,9 @@ Partial Public Class Order_Tally
             xlWorkSheet.Cells(isrow, 8) = " " & uniq_submat(uni_flag)
 
             If RadioButton1.Checked = True Then
-                xlWorkSheet.Cells(isrow, 9) = Format(CDec(matnew(uni_flag)), "0.00")
+                xlWorkSheet.Cells(isrow, 9) = Format(matnew(uni_flag), "0.00")
             Else
-                xlWorkSheet.Cells(isrow, 9) = Format(CDec(amntrec(uni_flag)), "0.00")
+                xlWorkSheet.Cells(isrow, 9) = Format(amntrec(uni_flag), "0.00")
             End If
 
             'MATERIAL SUBMATERIAL Part
@@ -814,19 +814,19 @@ Partial Public Class Order_Tally
                     Try
                         ' Quantities that cannot be converted are skipped instead of ending
                         ' the sum.
-                        unique_qty = CDec(unique_qty) + CDbl(matrd.GetString(0))
+                        unique_qty = unique_qty + CDbl(matrd.GetString(0))
                     Catch ex As Exception
 
                     End Try
                 End While
                 matrd.Close()
 
-                xlWorkSheet.Cells(isrow, 10) = Format(CDec(unique_qty), "0.000")
+                xlWorkSheet.Cells(isrow, 10) = Format(unique_qty, "0.000")
 
                 If RadioButton1.Checked = True Then
-                    xlWorkSheet.Cells(isrow, 11) = Format(CDec(matnew(uni_flag) - unique_qty), "0.000")
+                    xlWorkSheet.Cells(isrow, 11) = Format(matnew(uni_flag) - unique_qty, "0.000")
                 Else
-                    xlWorkSheet.Cells(isrow, 11) = Format(CDec(amntrec(uni_flag) - unique_qty), "0.000")
+                    xlWorkSheet.Cells(isrow, 11) = Format(amntrec(uni_flag) - unique_qty, "0.000")
                 End If
 
                 xlWorkSheet.Cells(isrow, 12) = 0
@@ -907,7 +907,7 @@ Partial Public Class Order_Tally
         If area_amount_rec = 0 Or area_tot_wt_rec = 0 Then
             xlWorkSheet.Cells(row_count, 3) = 0
         Else
-            xlWorkSheet.Cells(row_count, 3) = Format(CDec(area_amount_rec / area_tot_wt_rec), "0.00")
+            xlWorkSheet.Cells(row_count, 3) = Format(area_amount_rec / area_tot_wt_rec, "0.00")
         End If
         xlWorkSheet.Cells(row_count, 4) = area_amount_rec
         row_count = row_count + 2
