@@ -124,8 +124,8 @@ Partial Public Class Form7
                     Exit While
                 End While
 
-                ws.Cells(rowIndex, 1) = CInt(i)
-                iryds = CInt(i)
+                ws.Cells(rowIndex, 1) = i
+                iryds = i
                 warname = reader1.GetString(1)
                 ordsrno = CInt(reader1.GetString(3))
                 ws.Cells(rowIndex, 2) = reader1.GetString(1)

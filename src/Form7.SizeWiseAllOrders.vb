@@ -179,7 +179,7 @@ Partial Public Class Form7
                 dat3 = datespace(1)
                 Dim dat4 As String = datespace(2)
                 dt = Date.Parse(dat3 + "/" + dat2 + "/" + dat4, System.Globalization.CultureInfo.InvariantCulture)
-                osdate = CDate(dt)
+                osdate = dt
                 Dim difference As System.TimeSpan = DateTime.Today.Subtract(osdate)
                 ' Age in whole days up to today. If parsing fails, days keeps the previous row's
                 ' value, or 0 on the first row.
