@@ -403,23 +403,21 @@ Partial Public Class Form7
             Catch ex As Exception
             End Try
 
-            Dim yr As String = rng
             Dim tdate As String
             Dim sp() As String
             ' dat is stored as day/month/year and is reordered to month/day/year, then parsed with the invariant culture.
-            sp = yr.Split("/")
+            sp = rng.Split("/")
             Dim ps1 As String = sp(0)
             Dim ms1 As String = sp(1)
             Dim ys1 As String = sp(2)
             tdate = ms1 & "/" & ps1 & "/" & ys1
             Dim d1 As Date
-            Dim tkt, odt As Date
+            Dim tkt As Date
             Dim tdif As TimeSpan
             d1 = Date.Parse(tdate, System.Globalization.CultureInfo.InvariantCulture)
             Try
-                odt = d1
                 tkt = System.DateTime.Today
-                tdif = tkt.Subtract(odt)
+                tdif = tkt.Subtract(d1)
                 ' od is the age of the order in days up to today.
                 od = tdif.Days + 0
 

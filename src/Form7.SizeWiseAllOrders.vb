@@ -12,7 +12,6 @@ Partial Public Class Form7
     ''' </summary>
     Public Function load_pobalszbcod4()
         Dim dat1, dat2, dat3 As String
-        Dim osdate As Date
         Dim datespace() As String
         Dim dt As Date
         Dim cmd As MySqlCommand
@@ -179,8 +178,7 @@ Partial Public Class Form7
                 dat3 = datespace(1)
                 Dim dat4 As String = datespace(2)
                 dt = Date.Parse(dat3 + "/" + dat2 + "/" + dat4, System.Globalization.CultureInfo.InvariantCulture)
-                osdate = dt
-                Dim difference As System.TimeSpan = DateTime.Today.Subtract(osdate)
+                Dim difference As System.TimeSpan = DateTime.Today.Subtract(dt)
                 ' Age in whole days up to today. If parsing fails, days keeps the previous row's
                 ' value, or 0 on the first row.
                 days = difference.Days + 0

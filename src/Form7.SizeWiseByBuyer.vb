@@ -177,9 +177,8 @@ Partial Public Class Form7
             buy = date6(2)
             d3 = Date.Parse(orno & "/" & tno1 & "/" & buy, System.Globalization.CultureInfo.InvariantCulture)
             Try
-                Dim dat1 As Date = d3
                 Dim dat2 As Date = Date.Today
-                Dim ts1 As TimeSpan = dat2.Subtract(dat1)
+                Dim ts1 As TimeSpan = dat2.Subtract(d3)
                 ' d is 0, so the value is the order's age in whole days up to today.
                 days2 = ts1.Days + d
             Catch ex As Exception
