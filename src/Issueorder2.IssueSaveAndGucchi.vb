@@ -387,8 +387,8 @@ Partial Public Class Issueorder2
 
             Dim q As String = "select submaterial from materialsetting where quality=@quality and design=@design and color=@color"
             Dim objcmd As New MySqlCommand(q, con)
-            objcmd.Parameters.AddWithValue("@quality", gloQltyL(i).ToString)
-            objcmd.Parameters.AddWithValue("@design", gloDesignL(i).ToString)
+            objcmd.Parameters.AddWithValue("@quality", gloQltyL(i))
+            objcmd.Parameters.AddWithValue("@design", gloDesignL(i))
             objcmd.Parameters.AddWithValue("@color", gloCol(i))
             Dim dtr As MySqlDataReader = objcmd.ExecuteReader()
             Try
@@ -423,7 +423,7 @@ Partial Public Class Issueorder2
         ' are lost.
         listGucchi.Items.Clear()
         For i = 0 To distinct.Count - 1
-            listGucchi.Items.Add(distinct(i).ToString)
+            listGucchi.Items.Add(distinct(i))
             listGucchi.Items(i).SubItems.Add("0.00")
         Next
     End Function

@@ -126,7 +126,7 @@ Partial Public Class Issueorder2
             dr.Close()
             ' Adds this line's quantity to the stored total. For example, 10 already ordered plus
             ' 5 entered gives 15. With no row, odd stays 0 and the update below matches nothing.
-            Dim tQntt As Double = CDbl(odd * 1 + CDbl(txtqunt.Text))
+            Dim tQntt As Double = odd * 1 + CDbl(txtqunt.Text)
             Dim ddd As String = "update ordersheet set totqnty=@totqnty where osno=@osno"
             Dim cd As MySqlCommand = New MySqlCommand(ddd, con)
             cd.Parameters.AddWithValue("@totqnty", CStr(tQntt))
@@ -262,7 +262,7 @@ Partial Public Class Issueorder2
                 ' Running issued total for this order line. For example, 4 already issued plus 6
                 ' now gives 10. With no row, Read returns False, GetValue throws into the empty
                 ' Catch, eldl stays 0, and the update at 256 matches nothing.
-                eldl = CInt(eldl * 1 + isu)
+                eldl = eldl * 1 + isu
                 Dim strsd As String = drd.GetString(2)
                 drd.Close()
 
@@ -291,7 +291,7 @@ Partial Public Class Issueorder2
                 eld = dtd.GetValue(0)
                 ' Same accumulation at order-sheet level. With no matching row, eld stays 0 and
                 ' the update at 280 changes nothing.
-                eld = CInt(eld + isu)
+                eld = eld + isu
                 dtd.Close()
 
             Catch ex As exception
@@ -383,8 +383,8 @@ Partial Public Class Issueorder2
         End Try
         Dim send As Integer = sc + 1
         ' Start and end bale both get the same proposed number.
-        strtbal.Text = CInt(send)
-        endbal.Text = CInt(send)
+        strtbal.Text = send
+        endbal.Text = send
     End Function
     ''' <summary>
     ''' Checks required fields in this order and focuses the first empty one. The save runs only
