@@ -458,8 +458,7 @@ Partial Public Class Issueorder2
                     While (gots4.Read())
                         Try
 
-                            Dim vkx As String = gots4.GetString(0)
-                            kqty3 = kqty3 + vkx
+                            kqty3 = kqty3 + gots4.GetString(0)
                         Catch ex As Exception
 
                         End Try
@@ -483,8 +482,7 @@ Partial Public Class Issueorder2
                     While (gots5.Read())
                         Try
 
-                            Dim cv As String = gots5.GetString(0)
-                            kqty4 = kqty4 + cv
+                            kqty4 = kqty4 + gots5.GetString(0)
                         Catch ex As Exception
 
                         End Try
@@ -533,8 +531,7 @@ Partial Public Class Issueorder2
                     While (gots4.Read())
                         Try
 
-                            Dim vkx As String = gots4.GetString(0)
-                            kqty3 = kqty3 + vkx
+                            kqty3 = kqty3 + gots4.GetString(0)
                         Catch ex As Exception
 
                         End Try
@@ -556,8 +553,7 @@ Partial Public Class Issueorder2
                     While (gots5.Read())
                         Try
 
-                            Dim cv As String = gots5.GetString(0)
-                            kqty4 = kqty4 + cv
+                            kqty4 = kqty4 + gots5.GetString(0)
                         Catch ex As Exception
 
                         End Try

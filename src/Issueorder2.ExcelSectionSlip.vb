@@ -119,8 +119,7 @@ Partial Public Class Issueorder2
                 linestr = "select quality, ph, wp,wp, knots from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno"
             End If
 
-            Dim str2 As String = linestr
-            Dim cmd1 As MySqlCommand = New MySqlCommand(str2, con1)
+            Dim cmd1 As MySqlCommand = New MySqlCommand(linestr, con1)
             cmd1.Parameters.AddWithValue("@osno", osno)
             cmd1.Parameters.AddWithValue("@tno", rd.GetString(1))
             cmd1.Parameters.AddWithValue("@wf", tno)

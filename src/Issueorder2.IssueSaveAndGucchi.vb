@@ -183,8 +183,7 @@ Partial Public Class Issueorder2
             osm = carpet(1)
             lod = carpet(0)
             ' Carpet-number tracking happens only when CheckBox4 is checked.
-            Dim ch As Boolean = CheckBox4.Checked
-            If ch = True Then
+            If CheckBox4.Checked = True Then
                 Try
                     tbl = "insert into carpetno values(@carpetno)"
                     cmdr7 = New MySqlCommand(tbl, con)
@@ -260,8 +259,7 @@ Partial Public Class Issueorder2
     End Sub
 
     Private Sub txtquantity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtqnt.KeyDown
-        Dim ch As Boolean = CheckBox4.Checked
-        If ch = True Then
+        If CheckBox4.Checked = True Then
             Try
 
                 Dim i As Integer
@@ -434,8 +432,7 @@ Partial Public Class Issueorder2
     ''' </summary>
     Private Sub txtquantity_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqnt.LostFocus
 
-        Dim ch As Boolean = CheckBox4.Checked
-        If ch = True Then
+        If CheckBox4.Checked = True Then
             Try
 
                 Dim i As Integer

@@ -562,8 +562,7 @@ Partial Public Class Issueorder2
     ''' </summary>
     Private Sub list_MouseClick(sender As Object, e As MouseEventArgs) Handles list.MouseClick
         If isSlipNo = True Then
-            Dim c1 As ListView.SelectedIndexCollection = list.SelectedIndices
-            For Each idx As Integer In c1
+            For Each idx As Integer In list.SelectedIndices
                 ind = idx
                 txtqnt.Text = list.Items(idx).Text
                 txtqnt2.Text = list.Items(idx).Text
