@@ -649,8 +649,8 @@ Partial Public Class Issueorder2
     End Sub
 
     Private Sub txtsize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtsize.KeyPress, txtissuesize.KeyPress
-        ' Chr(8) is backspace. It is let through so the field can still be edited.
-        If CStr(e.KeyChar) = "X" Or CStr(e.KeyChar) = "x" Or CStr(e.KeyChar) = "." Or IsNumeric(e.KeyChar) Or CStr(e.KeyChar) = Chr(8) Then
+        ' Backspace is let through so the field can still be edited.
+        If CStr(e.KeyChar) = "X" Or CStr(e.KeyChar) = "x" Or CStr(e.KeyChar) = "." Or IsNumeric(e.KeyChar) Or CStr(e.KeyChar) = vbBack Then
             e.Handled = False
         Else
             e.Handled = True

@@ -198,7 +198,7 @@ Partial Public Class Issueorder2
             MsgBox(" Save Order Sheet Succssesfully!", MsgBoxStyle.Information)
 
         Catch myerror As MySqlException
-            MsgBox("Error While Saving Order Sheet Data!" & Chr(13) & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
+            MsgBox("Error While Saving Order Sheet Data!" & vbCr & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
             Exit Function
         End Try
         Dim isu As Integer = 0
@@ -308,7 +308,7 @@ Partial Public Class Issueorder2
             MsgBox(" Save Issue Order Succssesfully!", MsgBoxStyle.Information)
 
         Catch ex As Exception
-            MsgBox("Error While Saving Issue Order Data!" & Chr(13) & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
+            MsgBox("Error While Saving Issue Order Data!" & vbCr & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
 
         End Try
         ' Runs whatever happened above, so lookup values are added even when the save failed.
@@ -393,28 +393,28 @@ Partial Public Class Issueorder2
     Private Sub btnsav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsav.Click
         Try
             If txtquality.Text = "" Then
-                MsgBox("Please Enter Quality Field .", 48, "Required")
+                MsgBox("Please Enter Quality Field .", MsgBoxStyle.Exclamation, "Required")
                 txtquality.Focus()
             ElseIf txtdesign.Text = "" Then
-                MsgBox("Please Enter Design Field .", 48, "Required")
+                MsgBox("Please Enter Design Field .", MsgBoxStyle.Exclamation, "Required")
                 txtdesign.Focus()
             ElseIf txtcolor.Text = "" Then
-                MsgBox("Please Enter Colour Field .", 48, "Required")
+                MsgBox("Please Enter Colour Field .", MsgBoxStyle.Exclamation, "Required")
                 txtcolor.Focus()
             ElseIf txtsize.Text = "" Then
-                MsgBox("Please Enter Size Field .", 48, "Required")
+                MsgBox("Please Enter Size Field .", MsgBoxStyle.Exclamation, "Required")
                 txtsize.Focus()
             ElseIf txtqunt.Text = "" Then
-                MsgBox("Please Enter Quantity Field .", 48, "Required")
+                MsgBox("Please Enter Quantity Field .", MsgBoxStyle.Exclamation, "Required")
                 txtqunt.Focus()
             ElseIf txtId.Text = "" Then
-                MsgBox("Please Enter Issue to Weaver .", 48, "Required")
+                MsgBox("Please Enter Issue to Weaver .", MsgBoxStyle.Exclamation, "Required")
                 txtId.Focus()
             ElseIf txtSlipNo.Text = "" Then
                 MsgBox("Please Enter Slip No.", vbExclamation, "Required")
                 txtSlipNo.Focus()
             ElseIf txtordersheet.Text = "" Then
-                MsgBox("Please Enter Order Sheet No.", 48, "Required")
+                MsgBox("Please Enter Order Sheet No.", MsgBoxStyle.Exclamation, "Required")
                 txtordersheet.Focus()
             ElseIf txtbuyercode.Text = "" Then
                 MsgBox("Please Enter Buyer Code!", vbExclamation, "Required")
@@ -430,7 +430,7 @@ Partial Public Class Issueorder2
         Catch ex As Exception
             ' Any exception from the save, including a bad number in a text box, ends here with a
             ' message.
-            MsgBox("Error While Saving Data!" & Chr(13) & ex.Message, MsgBoxStyle.Critical, "Error")
+            MsgBox("Error While Saving Data!" & vbCr & ex.Message, MsgBoxStyle.Critical, "Error")
             Exit Sub
         End Try
 
