@@ -197,7 +197,7 @@ Partial Public Class recieve
                 cot = CInt(re.GetValue(0))
                 mxbal = CInt(re.GetValue(4))
                 ' The issued count grows by this issue's quantity, e.g. 20 + 5 = 25.
-                cot = cot * 1 + CInt(tot)
+                cot = cot * 1 + tot
                 sbale = re.GetString(2)
                 re.Close()
 
@@ -236,7 +236,7 @@ Partial Public Class recieve
 
                 ' This follows the same rule for the sheet total, e.g. 30 + 5 = 35. If the read
                 ' throws, the issue save stops with an error before the update.
-                cot1 = cot1 + CInt(tot)
+                cot1 = cot1 + tot
 
                 re1.Close()
 

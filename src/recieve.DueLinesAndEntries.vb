@@ -372,7 +372,7 @@ Partial Public Class recieve
             ' received 3, range "1-10": remaining 7, range "4-10".
             asta = asta + (quantity - finalQnty)
             ListView1.Items(i).Text = finalQnty
-            ListView1.Items(i).SubItems(1).Text = CInt(asta) & "-" & CInt(aend)
+            ListView1.Items(i).SubItems(1).Text = asta & "-" & aend
             ' With CheckBox2 ticked, fully received or over-received rows stay in the list and
             ' show zero or a negative remainder.
             If CheckBox2.Checked = False Then
