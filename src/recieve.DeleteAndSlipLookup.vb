@@ -266,9 +266,8 @@ Partial Public Class recieve
 
         Dim flag As Boolean = False
         Dim n As Integer = 0
-        Dim n1 As Integer = 0
 
-        For n = n1 To ListView1.Items.Count - 1 Step 1
+        For n = 0 To ListView1.Items.Count - 1 Step 1
 
             If ListView1.Items(n).Checked = True Then
 

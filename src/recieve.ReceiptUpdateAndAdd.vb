@@ -399,8 +399,7 @@ Partial Public Class recieve
             dir1 = cmd1.ExecuteReader
             With dir1
                 While .Read
-                    Dim vve As String = .GetString(0)
-                    If vve = crpno Then
+                    If .GetString(0) = crpno Then
                         cno_exst = 1
                         MsgBox("This carpetno already Exists!")
                         txtcno2.Focus()
