@@ -129,7 +129,7 @@ Partial Public Class recieve
             MsgBox(" Save Order Sheet Succssesfully!", MsgBoxStyle.Information)
         Catch ex As MySqlException
 
-            MsgBox("Error While Saving Order Sheet Data!" & Chr(13) & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
+            MsgBox("Error While Saving Order Sheet Data!" & vbCr & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
         End Try
 
         tot = 0
@@ -255,7 +255,7 @@ Partial Public Class recieve
 
             MsgBox(" Save Issue Order Succssesfully!", MsgBoxStyle.Information)
         Catch ex As Exception
-            MsgBox("Error While Saving Issue Order Data!" & Chr(13) & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
+            MsgBox("Error While Saving Issue Order Data!" & vbCr & "This May Be Due To Dublicate Order Sheet No.!", MsgBoxStyle.Critical, "Error")
         End Try
 
         txtquality.Focus()
@@ -369,7 +369,7 @@ saveend:
 
             End If
         Catch ex As Exception
-            MsgBox("Error While Saving Data!" & Chr(13) & ex.Message, MsgBoxStyle.Critical, "Error")
+            MsgBox("Error While Saving Data!" & vbCr & ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
 
 
