@@ -62,8 +62,8 @@ Partial Public Class Map_Details2
     End Sub
 
     Private Sub cmbqlty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbqlty.KeyDown
-        ' Key code 13 is Enter, which moves input on to the design box.
-        If e.KeyCode = 13 Then
+        ' Enter moves input on to the design box.
+        If e.KeyCode = Keys.Enter Then
             cmbdsgn.Focus()
         End If
     End Sub
