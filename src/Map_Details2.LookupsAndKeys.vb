@@ -148,7 +148,6 @@ Partial Public Class Map_Details2
         cmbsize.AutoCompleteCustomSource.Clear()
         cmbsize.Text = ""
 
-        Dim qry As String
         Try
             Dim qry1 As String
 
@@ -161,10 +160,9 @@ Partial Public Class Map_Details2
                     qry1 = "select distinct(siz) from sheetdetails where quality=@quality and  design=@design and  color=@color order by siz "
                 End If
             End If
-            qry = qry1
             ' con is not opened here, so it must already be open or ExecuteReader throws and the
             ' list stays empty.
-            Dim str As New MySqlCommand(qry, con)
+            Dim str As New MySqlCommand(qry1, con)
             ' All four parameters are added whichever query was chosen; queries that lack a
             ' placeholder just ignore the extra ones.
             str.Parameters.AddWithValue("@quality", cmbqlt2.Text)
