@@ -259,7 +259,7 @@ Partial Public Class ordersheet
 
                     Next
                     If totBales = js Then
-                        MsgBox("This Bale No Already Exists !", 64, "Bale No Exists")
+                        MsgBox("This Bale No Already Exists !", MsgBoxStyle.Information, "Bale No Exists")
                         Exit Sub
                     End If
                 Next
@@ -367,7 +367,7 @@ closeExcel:
 
                 Next
                 If totBales = js Then
-                    MsgBox("This Bale No Already Exists !", 64, "Bale No Exists")
+                    MsgBox("This Bale No Already Exists !", MsgBoxStyle.Information, "Bale No Exists")
                     Exit Sub
                 End If
             Next
