@@ -62,7 +62,6 @@ Partial Public Class ordersheet
             End If
             If Not txtbuyercode.Text = "" Then
                 Dim count As Integer = 0
-                Dim buyercode As String = 0
                 ' q1 is reused to hold the bcode read back. With no matching row it still holds
                 ' the SQL text, the comparison fails and count stays 0.
                 Dim q1 As String = "select bcode from buyer where bcode=@p1"
@@ -72,8 +71,7 @@ Partial Public Class ordersheet
                 While r.Read()
                     q1 = r.GetString(0)
                 End While
-                buyercode = txtbuyercode.Text
-                If q1 = buyercode Then count = 1
+                If q1 = txtbuyercode.Text Then count = 1
                 r.Close()
                 If count = 0 Then
                     Dim tpwt As String = "N"
