@@ -19,8 +19,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
     Function pur_date22()
         Dim iotm As String = False
         Dim iotm2 As String = False
-        Dim chk As Boolean = CheckBox3.Checked
-        If (chk = True) Then
+        If CheckBox3.Checked = True Then
             Label4.Text = " Please Wait Material Stock Data Updatinng "
         End If
         Dim c1 As MySqlCommand = New MySqlCommand
