@@ -115,7 +115,7 @@ Partial Public Class Issuematerial2
                 com.Parameters.AddWithValue("@sno", txtsno.Text)
                 com.ExecuteNonQuery()
             Catch ex As Exception
-                MsgBox(If(TypeOf ex Is MySqlException AndAlso CType(ex, MySqlException).Number = 1062, "This Map No allready Exist", ex.Message), MsgBoxStyle.Information, "allready Saved")
+                MsgBox(If(TypeOf ex Is MySqlException AndAlso CType(ex, MySqlException).Number = MySqlErrorCode.DuplicateKeyEntry, "This Map No allready Exist", ex.Message), MsgBoxStyle.Information, "allready Saved")
                 Exit Function
             End Try
             MsgBox("Map Record saved", MsgBoxStyle.Information, "Saved")

@@ -66,7 +66,7 @@ Partial Public Class Issuematerial2
                     cmd.Parameters.AddWithValue("@sno", txtsno.Text)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    MsgBox(If(TypeOf ex Is MySqlException AndAlso CType(ex, MySqlException).Number = 1062, "This Map No allready Exist", ex.Message), MsgBoxStyle.Information, ("errer"))
+                    MsgBox(If(TypeOf ex Is MySqlException AndAlso CType(ex, MySqlException).Number = MySqlErrorCode.DuplicateKeyEntry, "This Map No allready Exist", ex.Message), MsgBoxStyle.Information, ("errer"))
                     TextBox1.Focus()
                     Exit Sub
                 End Try
@@ -186,8 +186,7 @@ Partial Public Class Issuematerial2
     End Sub
 
     Private Sub txtrate_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtrate.KeyDown
-        ' Key code 13 is Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             btnAdd.Focus()
         End If
     End Sub
