@@ -164,7 +164,7 @@ Partial Public Class Issuematerial2
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(ListView1.Items(i).SubItems.Item(1).Text)
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(ListView1.Items(i).SubItems.Item(2).Text)
             tempArea = ListView1.Items(i).SubItems.Item(4).Text
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format(CDec(tempArea), "0.00"))
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format(tempArea, "0.00"))
             ' RadioButton1 chooses materialsetting over materialsetting2; chkcolr adds a color
             ' match.
             If RadioButton1.Checked = True Then
@@ -236,14 +236,14 @@ ff:
             ' they are not matched.
             For i1 = 0 To ListView2.Items.Count - 1
                 If materialType = ListView2.Items(i1).SubItems.Item(0).Text And subMaterialType = ListView2.Items(i1).SubItems.Item(1).Text Then
-                    arealoop = CDec(arealoop) + CDbl(ListView2.Items(i1).SubItems.Item(2).Text)
+                    arealoop = arealoop + CDbl(ListView2.Items(i1).SubItems.Item(2).Text)
                 End If
             Next
             tempArea = "0"
             tempArea = arealoop
             ListView2.Items.Add("TOTAL  " + materialType + " " + subMaterialType)
             ListView2.Items(ListView2.Items.Count - 1).BackColor = Color.LightGreen
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format(CDec(tempArea), "0.000"))
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format(tempArea, "0.000"))
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add("")
 
             Dim issuedQuantity, creditQuantity As Decimal
