@@ -127,9 +127,9 @@ Partial Public Class material_ordr_agnst_req
     End Function
 
     Private Sub cmbquality_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbquality.KeyDown
-        ' Key code 13 is Enter. The form's Enter handlers move focus along a fixed chain: date,
+        ' The form's Enter handlers move focus along a fixed chain: date,
         ' order date, supplier, IPO, and type, rate, colour, add.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             cmblot.Focus()
         End If
     End Sub
@@ -140,7 +140,7 @@ Partial Public Class material_ordr_agnst_req
 
     Private Sub txtid_KeyDown1(sender As Object, e As KeyEventArgs) Handles txtid.KeyDown
 
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             ' The address is loaded before focus moves on, so it shows for the IPO step.
             lodaddrs()
             cmbodno.Focus()
@@ -223,7 +223,7 @@ Partial Public Class material_ordr_agnst_req
     End Sub
 
     Private Sub cmbcatgry_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbcatgry.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             LoadSlipData()
             cmbmaterial.Focus()
         End If
@@ -376,7 +376,7 @@ Partial Public Class material_ordr_agnst_req
         End Try
     End Function
     Private Sub cmbtype_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbtype.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             txtrate.Focus()
         End If
 
@@ -387,7 +387,7 @@ Partial Public Class material_ordr_agnst_req
     End Sub
 
     Private Sub txtrate_KeyDown(sender As Object, e As KeyEventArgs) Handles txtrate.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             txtcolor.Focus()
         End If
     End Sub
@@ -415,7 +415,7 @@ Partial Public Class material_ordr_agnst_req
     End Sub
 
     Private Sub cmbdate_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbdate.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Me.DateTimePicker1.Focus()
         End If
     End Sub
@@ -425,7 +425,7 @@ Partial Public Class material_ordr_agnst_req
     End Sub
 
     Private Sub DateTimePicker1_KeyDown(sender As Object, e As KeyEventArgs) Handles DateTimePicker1.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Me.txtid.Focus()
         End If
     End Sub
@@ -439,7 +439,7 @@ Partial Public Class material_ordr_agnst_req
     End Sub
 
     Private Sub ComboBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles txtcolor.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Me.btnadd.Focus()
 
 
