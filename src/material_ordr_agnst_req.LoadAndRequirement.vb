@@ -354,7 +354,7 @@ Partial Public Class material_ordr_agnst_req
             ' ListView4 column 4 is area per piece times issued quantity, as filled in
             ' LoadSlipData.
             total_load_qnty = CDec(ListView4.Items(i).SubItems(4).Text)
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(CType(total_load_qnty, Decimal), "0.00"))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(total_load_qnty, "0.00"))
 
             ' RadioButton2 picks the materialsetting2 table instead of materialsetting, for
             ' both the colour match and the fallback without colour.
@@ -484,7 +484,7 @@ Partial Public Class material_ordr_agnst_req
             total_load_qnty = total_issue_qunty
             ListView3.Items.Add("TOTAL  " & c_qnty & " " & m_qnty)
             ListView3.Items(ListView3.Items.Count - 1).BackColor = Color.LightGreen
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(CType(total_load_qnty, Decimal), "0.000"))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(total_load_qnty, "0.000"))
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("")
             Dim placed_qnty As New Decimal
             Try
@@ -512,7 +512,7 @@ Partial Public Class material_ordr_agnst_req
             ' The amount still to order is the required total minus what is already placed for
             ' this order sheet, for example 12.500 − 10 = 2.500. It is negative when more has
             ' been placed than required.
-            ListView2.Items.Add(Format(CType(total_load_qnty - placed_qnty, Decimal), "0.000"))
+            ListView2.Items.Add(Format(total_load_qnty - placed_qnty, "0.000"))
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(c_qnty)
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(m_qnty)
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(placed_qnty)
