@@ -400,7 +400,7 @@ Partial Public Class Form5
 
                 sql = "select distinct(productionmmanager) from orderoptions where osno=@osno  "
                 cmd = New MySqlCommand(sql, con)
-                cmd.Parameters.AddWithValue("@osno", CStr(gp1))
+                cmd.Parameters.AddWithValue("@osno", gp1)
                 dr = cmd.ExecuteReader
                 ' Only the first production manager found is written.
                 While dr.Read
@@ -418,7 +418,7 @@ Partial Public Class Form5
 
                 sql = "select distinct(design) from sheetdetails where osno=@osno  "
                 cmd = New MySqlCommand(sql, con)
-                cmd.Parameters.AddWithValue("@osno", CStr(gp1))
+                cmd.Parameters.AddWithValue("@osno", gp1)
                 dr = cmd.ExecuteReader
                 ' Designs are listed in column A from row 10 down.
                 While dr.Read
