@@ -176,9 +176,8 @@ Partial Public Class Form5
     End Sub
 
     Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbordno.KeyDown
-        ' 13 is the Enter key. The list reloads only when RadioButton1 or RadioButton5 is
-        ' selected.
-        If e.KeyCode = 13 Then
+        ' The list reloads only when RadioButton1 or RadioButton5 is selected.
+        If e.KeyCode = Keys.Enter Then
             If RadioButton1.Checked Or RadioButton5.Checked Then
 
                 load_req()
@@ -235,7 +234,7 @@ Partial Public Class Form5
     ''' ListView2 lines in proportion to their issued quantities (column 3), which the shares replace.
     ''' </summary>
     Private Sub TextBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
 
             If RadioButton2.Checked Then
                 If TextBox5.Text <> "" Then
