@@ -52,13 +52,11 @@ Partial Public Class Form5
                     ins_values = {TextBox2.Text, tdt, TextBox1.Text, cmbitm.Text, cmbsubitm.Text, txtrecqnt.Text * 1, cmbcolr.Text, rdt, cmbordno.Text, txtremark.Text}
 
                 ElseIf RadioButton2.Checked = True Then
-                    Dim drdt As String = DateTimePicker1.Text
                     str_ins_item = "insert into dyngrec values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12)"
-                    ins_values = {TextBox2.Text, TextBox1.Text, drdt, cmbprogm.Text, txtpchno.Text, cmbitm.Text, cmbsubitm.Text, cmbcolr.Text, txtrecqnt.Text, txtactqnt.Text, txtrt.Text, txtremark.Text, cmbordno.Text}
+                    ins_values = {TextBox2.Text, TextBox1.Text, DateTimePicker1.Text, cmbprogm.Text, txtpchno.Text, cmbitm.Text, cmbsubitm.Text, cmbcolr.Text, txtrecqnt.Text, txtactqnt.Text, txtrt.Text, txtremark.Text, cmbordno.Text}
                 ElseIf RadioButton6.Checked = True Then
-                    Dim drdt As String = DateTimePicker1.Text
                     str_ins_item = "insert into dyngrec2 values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11)"
-                    ins_values = {TextBox2.Text, TextBox1.Text, drdt, TextBox1.Text, ComboBox3.Text, cmbitm.Text, cmbsubitm.Text, cmbordno.Text, txtrecqnt.Text, txtactqnt.Text, txtrt.Text, txtremark.Text}
+                    ins_values = {TextBox2.Text, TextBox1.Text, DateTimePicker1.Text, TextBox1.Text, ComboBox3.Text, cmbitm.Text, cmbsubitm.Text, cmbordno.Text, txtrecqnt.Text, txtactqnt.Text, txtrt.Text, txtremark.Text}
                 End If
                 Dim cmd_ins_item As New MySqlCommand(str_ins_item, con)
                 For i As Integer = 0 To ins_values.Length - 1
