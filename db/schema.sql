@@ -14,7 +14,7 @@ CREATE TABLE IF NOT EXISTS bindrec (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Buyer.add_data; ordersheet.5 adds unknown buyers
+-- Buyer.add_data; ordersheet.SaveAndBuyerInfo adds unknown buyers
 CREATE TABLE IF NOT EXISTS buyer (
   bcode VARCHAR(255) NOT NULL DEFAULT '',
   bname VARCHAR(255) NOT NULL DEFAULT '',
@@ -37,7 +37,7 @@ CREATE TABLE IF NOT EXISTS buyerrate (
   length VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.3 (15 values; read back by PakingList.3 and Invice.11)
+-- PakingList.LoadAndBuyerTemplates (15 values; read back by PakingList.LoadAndBuyerTemplates and Invice.QualitySizeSheetAndSelection)
 CREATE TABLE IF NOT EXISTS buyertemplates (
   buyercode VARCHAR(255) NOT NULL DEFAULT '',
   exporter VARCHAR(1000) NOT NULL DEFAULT '',
@@ -56,7 +56,7 @@ CREATE TABLE IF NOT EXISTS buyertemplates (
   termofpayment VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- recieve.4/.5, Issueorder2.4 (a repeated number must fail)
+-- recieve.SaveReceived/.DirectReceiptSave, Issueorder2.IssueSaveAndGucchi (a repeated number must fail)
 CREATE TABLE IF NOT EXISTS carpetno (
   carpetno VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (carpetno)
@@ -104,7 +104,7 @@ CREATE TABLE IF NOT EXISTS cno (
   cno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- createCollection, ordersheet.5
+-- createCollection, ordersheet.SaveAndBuyerInfo
 CREATE TABLE IF NOT EXISTS collection (
   collectionno VARCHAR(255) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -115,7 +115,7 @@ CREATE TABLE IF NOT EXISTS collection (
   noofply VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- lookup: ordersheet.5, Issueorder2.13, recieve.12, PakingList.12
+-- lookup: ordersheet.SaveAndBuyerInfo, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups, PakingList.StockSourcesAndEntry
 CREATE TABLE IF NOT EXISTS color (
   color VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (color)
@@ -129,7 +129,7 @@ CREATE TABLE IF NOT EXISTS color_code (
   dgn VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Contractor; Issueorder2.3 (id only)
+-- Contractor; Issueorder2.IssueSplitAndMaterials (id only)
 CREATE TABLE IF NOT EXISTS contractor (
   cid VARCHAR(255) NOT NULL DEFAULT '',
   nam VARCHAR(255) NOT NULL DEFAULT '',
@@ -163,7 +163,7 @@ CREATE TABLE IF NOT EXISTS creditmaterial (
   challan VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- lookup: ordersheet.5 (its 2-value try falls back to 1), Issueorder2.13, recieve.12, PakingList.12
+-- lookup: ordersheet.SaveAndBuyerInfo (its 2-value try falls back to 1), Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups, PakingList.StockSourcesAndEntry
 CREATE TABLE IF NOT EXISTS design (
   design VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (design)
@@ -242,7 +242,7 @@ CREATE TABLE IF NOT EXISTS dyrrawmaterial (
   issueqnty DOUBLE NOT NULL DEFAULT 0
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- recieve.4/.5, frmFinishingOrder.4, finishingProcess.6/.9
+-- recieve.SaveReceived/.DirectReceiptSave, frmFinishingOrder.SaveReceiveAndPrint, finishingProcess.IssueSendAndPrint/.ReceiveSendMoveEdit
 CREATE TABLE IF NOT EXISTS finishedstock (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   baleno VARCHAR(255) NOT NULL DEFAULT '',
@@ -259,7 +259,7 @@ CREATE TABLE IF NOT EXISTS finishedstock (
   tno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Finisher; finishingProcess.6 (id only)
+-- Finisher; finishingProcess.IssueSendAndPrint (id only)
 CREATE TABLE IF NOT EXISTS finisher (
   fid VARCHAR(255) NOT NULL DEFAULT '',
   nam VARCHAR(255) NOT NULL DEFAULT '',
@@ -278,7 +278,7 @@ CREATE TABLE IF NOT EXISTS finisher (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Finishing_Rate, finishingProcess.5, .11, .13
+-- Finishing_Rate, finishingProcess.AddIssueCarpet, .IssueLengthAndRate, .IssueByDoubleClick
 CREATE TABLE IF NOT EXISTS finisherrate (
   fid VARCHAR(255) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -288,7 +288,7 @@ CREATE TABLE IF NOT EXISTS finisherrate (
   fintype VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- frmFinishingOrder.4 (name = Finishi & finishingtype2.tablename)
+-- frmFinishingOrder.SaveReceiveAndPrint (name = Finishi & finishingtype2.tablename)
 CREATE TABLE IF NOT EXISTS finishi1 (
   challan VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -316,7 +316,7 @@ CREATE TABLE IF NOT EXISTS finishi8 LIKE finishi1;
 CREATE TABLE IF NOT EXISTS finishi9 LIKE finishi1;
 CREATE TABLE IF NOT EXISTS finishi10 LIKE finishi1;
 
--- finishingProcess.8/.9 (name = finishing & finishingtype.tablename)
+-- finishingProcess.ReceiveUpdateAndReissue/.ReceiveSendMoveEdit (name = finishing & finishingtype.tablename)
 CREATE TABLE IF NOT EXISTS finishing1 (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   id VARCHAR(255) NOT NULL DEFAULT '',
@@ -347,7 +347,7 @@ CREATE TABLE IF NOT EXISTS finishing8 LIKE finishing1;
 CREATE TABLE IF NOT EXISTS finishing9 LIKE finishing1;
 CREATE TABLE IF NOT EXISTS finishing10 LIKE finishing1;
 
--- Finishing_Rate, finishingProcess.11
+-- Finishing_Rate, finishingProcess.IssueLengthAndRate
 CREATE TABLE IF NOT EXISTS finishingrate (
   fintype VARCHAR(255) NOT NULL DEFAULT '',
   qulty VARCHAR(255) NOT NULL DEFAULT '',
@@ -356,7 +356,7 @@ CREATE TABLE IF NOT EXISTS finishingrate (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- recieve.4/.5
+-- recieve.SaveReceived/.DirectReceiptSave
 CREATE TABLE IF NOT EXISTS finishingstock (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   baleno VARCHAR(255) NOT NULL DEFAULT '',
@@ -457,7 +457,7 @@ CREATE TABLE IF NOT EXISTS finrec (
   adjustment VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- frmFinishingOrder.4 (name = fRecieve & finishingtype.tablename)
+-- frmFinishingOrder.SaveReceiveAndPrint (name = fRecieve & finishingtype.tablename)
 CREATE TABLE IF NOT EXISTS frecieve1 (
   slipno VARCHAR(255) NOT NULL DEFAULT '',
   challanno VARCHAR(255) NOT NULL DEFAULT '',
@@ -507,7 +507,7 @@ CREATE TABLE IF NOT EXISTS invoice (
   content VARCHAR(1000) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issuematerial2.6
+-- Issuematerial2.IssueEntryAndSave
 CREATE TABLE IF NOT EXISTS issuedmaterial (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -523,7 +523,7 @@ CREATE TABLE IF NOT EXISTS issuedmaterial (
   PRIMARY KEY (sno)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4.saveData, .3 (sub job), .13 (without order sheet), recieve.12 (15 values)
+-- Issueorder2.IssueSaveAndGucchi.saveData, .IssueSplitAndMaterials (sub job), .NewOrderSave (without order sheet), recieve.DirectOrderAndLookups (15 values)
 CREATE TABLE IF NOT EXISTS issueorder (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -558,7 +558,7 @@ CREATE TABLE IF NOT EXISTS isucancel (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4/.3/.13, recieve.12
+-- Issueorder2.IssueSaveAndGucchi/.IssueSplitAndMaterials/.NewOrderSave, recieve.DirectOrderAndLookups
 CREATE TABLE IF NOT EXISTS isudetails (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -571,7 +571,7 @@ CREATE TABLE IF NOT EXISTS isudetails (
   knots VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4/.3/.13, recieve.12 (col 8 is siz)
+-- Issueorder2.IssueSaveAndGucchi/.IssueSplitAndMaterials/.NewOrderSave, recieve.DirectOrderAndLookups (col 8 is siz)
 CREATE TABLE IF NOT EXISTS isumasterrate (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -594,7 +594,7 @@ CREATE TABLE IF NOT EXISTS isumaterialreq (
   quantity DOUBLE NOT NULL DEFAULT 0
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4/.3
+-- Issueorder2.IssueSaveAndGucchi/.IssueSplitAndMaterials
 CREATE TABLE IF NOT EXISTS isumatrate (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -638,7 +638,7 @@ CREATE TABLE IF NOT EXISTS mapissu (
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issuematerial2.8 and .6 (9 values)
+-- Issuematerial2.MapSaveAndFind and .IssueEntryAndSave (9 values)
 CREATE TABLE IF NOT EXISTS mapno (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   slipno VARCHAR(255) NOT NULL DEFAULT '',
@@ -706,7 +706,7 @@ CREATE TABLE IF NOT EXISTS mapretweav (
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form5.2 (9 values); the 4-value inserts elsewhere do not fit
+-- Form5.SaveAndPickLists (9 values); the 4-value inserts elsewhere do not fit
 CREATE TABLE IF NOT EXISTS materials (
   material VARCHAR(255) NOT NULL DEFAULT '',
   submaterial VARCHAR(255) NOT NULL DEFAULT '',
@@ -719,7 +719,7 @@ CREATE TABLE IF NOT EXISTS materials (
   gst VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- purchasematerial.3, material_ordr_agnst_req, Material_Purchase_and_Issue_Report
+-- purchasematerial.TotalsAndSave, material_ordr_agnst_req, Material_Purchase_and_Issue_Report
 CREATE TABLE IF NOT EXISTS materials2 (
   material VARCHAR(255) NOT NULL DEFAULT '',
   submaterial VARCHAR(255) NOT NULL DEFAULT '',
@@ -788,7 +788,7 @@ CREATE TABLE IF NOT EXISTS miscpur (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Payment_summery.14
+-- Payment_summery.SaveAndEditPayments
 CREATE TABLE IF NOT EXISTS netbal (
   id VARCHAR(255) NOT NULL DEFAULT '',
   dat VARCHAR(20) NOT NULL DEFAULT '',
@@ -797,7 +797,7 @@ CREATE TABLE IF NOT EXISTS netbal (
   remark2 VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- ordersheet.5/.7, Issueorder2.13, recieve.12
+-- ordersheet.SaveAndBuyerInfo/.UpdateAndEntryKeys, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups
 CREATE TABLE IF NOT EXISTS orderoptions (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   tno VARCHAR(255) NOT NULL DEFAULT '',
@@ -809,7 +809,7 @@ CREATE TABLE IF NOT EXISTS orderoptions (
   airno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4
+-- Issueorder2.IssueSaveAndGucchi
 CREATE TABLE IF NOT EXISTS orderoptions2 (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   slipno VARCHAR(255) NOT NULL DEFAULT '',
@@ -821,7 +821,7 @@ CREATE TABLE IF NOT EXISTS orderoptions2 (
   airno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- ordersheet.5, Issueorder2.13, recieve.12
+-- ordersheet.SaveAndBuyerInfo, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups
 CREATE TABLE IF NOT EXISTS ordersheet (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   dat VARCHAR(20) NOT NULL DEFAULT '',
@@ -838,7 +838,7 @@ CREATE TABLE IF NOT EXISTS ordersheet (
   auth VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- ordersheet.5
+-- ordersheet.SaveAndBuyerInfo
 CREATE TABLE IF NOT EXISTS ordrstruction (
   dd VARCHAR(20) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -852,7 +852,7 @@ CREATE TABLE IF NOT EXISTS ordrstruction (
   totlabel VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- ordersheet.5 (SaveOsDates)
+-- ordersheet.SaveAndBuyerInfo (SaveOsDates)
 CREATE TABLE IF NOT EXISTS osdates (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   pono VARCHAR(255) NOT NULL DEFAULT '',
@@ -860,7 +860,7 @@ CREATE TABLE IF NOT EXISTS osdates (
   ocomp VARCHAR(20) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.4
+-- PakingList.AddAndSave
 CREATE TABLE IF NOT EXISTS packingdetail (
   baleno VARCHAR(255) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -908,7 +908,7 @@ CREATE TABLE IF NOT EXISTS packingdetail2 (
   hsn VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.6 (return)
+-- PakingList.PurchaseStockAndReturns (return)
 CREATE TABLE IF NOT EXISTS packingdetail_ret (
   baleno VARCHAR(255) NOT NULL DEFAULT '',
   quality VARCHAR(255) NOT NULL DEFAULT '',
@@ -929,7 +929,7 @@ CREATE TABLE IF NOT EXISTS packingdetail_ret (
   retdate VARCHAR(20) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.4
+-- PakingList.AddAndSave
 CREATE TABLE IF NOT EXISTS packinggeneral (
   packinglistno VARCHAR(255) NOT NULL DEFAULT '',
   invoiceno VARCHAR(255) NOT NULL DEFAULT '',
@@ -943,7 +943,7 @@ CREATE TABLE IF NOT EXISTS packinggeneral (
   currat VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- PakingList.4
+-- PakingList.AddAndSave
 CREATE TABLE IF NOT EXISTS packinginfo (
   packinglistno VARCHAR(255) NOT NULL DEFAULT '',
   buyercode VARCHAR(255) NOT NULL DEFAULT '',
@@ -966,7 +966,7 @@ CREATE TABLE IF NOT EXISTS packinginfo (
   descriptionofgoods VARCHAR(1000) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Payment_summery.14
+-- Payment_summery.SaveAndEditPayments
 CREATE TABLE IF NOT EXISTS payments (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   ddno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1042,7 +1042,7 @@ CREATE TABLE IF NOT EXISTS purchase2 (
   sno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Purchasecarpet.4 return_carpet (16 values; sno is named by StockSummery only)
+-- Purchasecarpet.ReturnPrintAndSearch return_carpet (16 values; sno is named by StockSummery only)
 CREATE TABLE IF NOT EXISTS purchase_ret (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   dat VARCHAR(20) NOT NULL DEFAULT '',
@@ -1105,7 +1105,7 @@ CREATE TABLE IF NOT EXISTS purchasebranch_ret (
   sno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- purchasematerial.3 (column list, sno 0 = next number)
+-- purchasematerial.TotalsAndSave (column list, sno 0 = next number)
 CREATE TABLE IF NOT EXISTS purchasematerial (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   invoice VARCHAR(255) NOT NULL DEFAULT '',
@@ -1127,13 +1127,13 @@ CREATE TABLE IF NOT EXISTS purchasematerial (
   PRIMARY KEY (sno)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- lookup: ordersheet.5, Issueorder2.13, recieve.12, PakingList.12
+-- lookup: ordersheet.SaveAndBuyerInfo, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups, PakingList.StockSourcesAndEntry
 CREATE TABLE IF NOT EXISTS quality (
   quality VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (quality)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- recieve.4/.5/.7, finishingProcess.6
+-- recieve.SaveReceived/.DirectReceiptSave/.ReceiptUpdateAndAdd, finishingProcess.IssueSendAndPrint
 CREATE TABLE IF NOT EXISTS rawstock (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   baleno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1150,7 +1150,7 @@ CREATE TABLE IF NOT EXISTS rawstock (
   tno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- recieve.4/.5
+-- recieve.SaveReceived/.DirectReceiptSave
 CREATE TABLE IF NOT EXISTS recieved (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1170,7 +1170,7 @@ CREATE TABLE IF NOT EXISTS recieved (
   sec DOUBLE NOT NULL DEFAULT 0
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- recieve.11 (return)
+-- recieve.ReturnsAndDirectMode (return)
 CREATE TABLE IF NOT EXISTS recieved_ret (
   id VARCHAR(255) NOT NULL DEFAULT '',
   osno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1188,13 +1188,13 @@ CREATE TABLE IF NOT EXISTS recieved_ret (
   len VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- lookup: ordersheet.5, Issueorder2.13, recieve.12, PakingList.12
+-- lookup: ordersheet.SaveAndBuyerInfo, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups, PakingList.StockSourcesAndEntry
 CREATE TABLE IF NOT EXISTS shape (
   shape VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (shape)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- ordersheet.5/.7, Issueorder2.13, recieve.12
+-- ordersheet.SaveAndBuyerInfo/.UpdateAndEntryKeys, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups
 CREATE TABLE IF NOT EXISTS sheetdetails (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
@@ -1214,7 +1214,7 @@ CREATE TABLE IF NOT EXISTS sheetdetails (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- lookup: ordersheet.5, Issueorder2.13, recieve.12, PakingList.12
+-- lookup: ordersheet.SaveAndBuyerInfo, Issueorder2.NewOrderSave, recieve.DirectOrderAndLookups, PakingList.StockSourcesAndEntry
 CREATE TABLE IF NOT EXISTS siz (
   siz VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (siz)
@@ -1241,14 +1241,14 @@ CREATE TABLE IF NOT EXISTS sizesetting (
   len VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- StockDetails.2-.5 (rebuilt on each listing)
+-- StockDetails.SplitAllBales, .SplitPackedBales, .SplitInStockBales, .RawBalesAndFilters (rebuilt on each listing)
 CREATE TABLE IF NOT EXISTS sort_carpetno (
   carpetno VARCHAR(255) NOT NULL DEFAULT '',
   prefix VARCHAR(255) NOT NULL DEFAULT '',
   num BIGINT NOT NULL DEFAULT 0
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- pur_report.5 (rebuilt)
+-- pur_report.ByStandardSize (rebuilt)
 CREATE TABLE IF NOT EXISTS stdsiz (
   baleno VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
@@ -1256,7 +1256,7 @@ CREATE TABLE IF NOT EXISTS stdsiz (
   quality VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- pur_report.4, Invice.11, invice.10 (rebuilt)
+-- pur_report.BySizePerQuality, Invice.QualitySizeSheetAndSelection, Invice.DesignSizeSheet (rebuilt)
 CREATE TABLE IF NOT EXISTS stdsiz2 (
   baleno VARCHAR(255) NOT NULL DEFAULT '',
   siz VARCHAR(255) NOT NULL DEFAULT '',
@@ -1271,7 +1271,7 @@ CREATE TABLE IF NOT EXISTS strerec (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- finishingProcess.15, finishingProcess.6/.9
+-- finishingProcess.ReceiveReturnDelete, finishingProcess.IssueSendAndPrint/.ReceiveSendMoveEdit
 CREATE TABLE IF NOT EXISTS tempstock (
   osno VARCHAR(255) NOT NULL DEFAULT '',
   baleno VARCHAR(255) NOT NULL DEFAULT '',
@@ -1288,7 +1288,7 @@ CREATE TABLE IF NOT EXISTS tempstock (
   tno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Issueorder2.4
+-- Issueorder2.IssueSaveAndGucchi
 CREATE TABLE IF NOT EXISTS trackbale (
   orignial VARCHAR(255) NOT NULL DEFAULT '',
   changed VARCHAR(255) NOT NULL DEFAULT ''
