@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Dyeing issue challan: pick a dyer and one of its gate passes (dyngissu) and print it with
-''' Form5's challan print (Mat_twst_report.xls).
+''' DyeingIssueReceive's challan print (Mat_twst_report.xls).
 ''' </summary>
 Public Class frmDyingIssueReport
     Inherits System.Windows.Forms.Form
@@ -45,7 +45,7 @@ Public Class frmDyingIssueReport
             MsgBox("Please select dyer and gate pass", MsgBoxStyle.Information, "Blank Fields")
             Exit Sub
         End If
-        Using f As New Form5
+        Using f As New DyeingIssueReceive
             f.cmbid.Text = cmbid.Text
             f.cmbchallan.Text = cmbchallan.Text
             f.print_if_list_empty()

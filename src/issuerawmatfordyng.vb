@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Raw yarn given to a dyer against a pass: one dyrrawmaterial row (pchno, chno, dyrname,
-''' material, address = sub material, quantity, issueqnty 0) per line. Form5 lists a dyer's passes
+''' material, address = sub material, quantity, issueqnty 0) per line. DyeingIssueReceive lists a dyer's passes
 ''' (pchno) and issues against them, adding to issueqnty.
 ''' </summary>
 Public Class issuerawmatfordyng

@@ -455,12 +455,12 @@ Partial Public Class prntrec
 
     Private Sub IssueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IssueToolStripMenuItem.Click
         rbutn = 0
-        Form5.Show()
+        DyeingIssueReceive.Show()
     End Sub
 
     Private Sub ReceiveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReceiveToolStripMenuItem.Click
         rbutn = 2
-        Form5.Show()
+        DyeingIssueReceive.Show()
     End Sub
 
     Private Sub MaterialSettingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaterialSettingToolStripMenuItem.Click, MaterialSettingsToolStripMenuItem.Click
@@ -499,7 +499,7 @@ Partial Public Class prntrec
 
     Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
         rbutn = 0
-        Dim f As New Form5
+        Dim f As New DyeingIssueReceive
         f.ShowDialog()
         f.Focus()
     End Sub

@@ -3,7 +3,7 @@ Imports System.Globalization
 
 ''' <summary>
 ''' Yarn dyeing issue / receive report: every dyngissu line (of one dyer, or all; by issue date when
-''' chkdate is ticked) with what came back for it in dyngrec (matched as Form5 matches receipts:
+''' chkdate is ticked) with what came back for it in dyngrec (matched as DyeingIssueReceive matches receipts:
 ''' chno = gate pass, item, color, loss = shade): received weight, actual weight, balance; totals.
 ''' </summary>
 Public Class twistng_dyng_report

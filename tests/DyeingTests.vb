@@ -27,11 +27,11 @@ Public Class DyeingTests
         Sql("insert into users values ('T11A','pw','ADMIN')")
     End Sub
 
-    Private Function Menu(item As String) As Form5
+    Private Function Menu(item As String) As DyeingIssueReceive
         Dim main As New prntrec
         Fire(GetType(prntrec).GetProperty(item, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(main), "Click")
         main.Dispose()
-        Return My.Forms.Form5
+        Return My.Forms.DyeingIssueReceive
     End Function
 
     Private Function Rows(lv As ListView) As String()
@@ -163,7 +163,7 @@ Public Class DyeingTests
     <Fact>
     Public Sub ModeButtonSwitchesBetweenIssueAndReceive()
         Dim f = Menu("IssueToolStripMenuItem")
-        Dim reopened As Form5 = Nothing
+        Dim reopened As DyeingIssueReceive = Nothing
         Run(Sub() Fire(f.Button2, "Click"), onDialog:=Sub(d)
                                                             reopened = d
                                                             d.Close()
@@ -176,7 +176,7 @@ Public Class DyeingTests
     <Fact>
     Public Sub CanvasYarnIssueAndReceipt()
         rbutn = 3
-        Dim f As New Form5
+        Dim f As New DyeingIssueReceive
         f.Show()
         f.TextBox2.Text = "T11D"
         f.cmbitm.Text = "T11Y"
@@ -188,7 +188,7 @@ Public Class DyeingTests
         Assert.Equal("90", Stock("T11Y", "T11S"))
         f.Close()
         rbutn = 4
-        f = New Form5
+        f = New DyeingIssueReceive
         f.Show()
         Assert.False(f.cmbcolr.Visible)
         f.TextBox2.Text = "T11D"
@@ -236,7 +236,7 @@ Public Class DyeingTests
         f.Close()
     End Sub
 
-    ' Runs Form5's button and hands the dialog it opens to work, which answers its own message
+    ' Runs DyeingIssueReceive's button and hands the dialog it opens to work, which answers its own message
     ' boxes through Yes.
     Private Sub Dialog(button As Button, work As Action(Of Form))
         Run(Sub() Fire(button, "Click"), onDialog:=Sub(d)
@@ -247,7 +247,7 @@ Public Class DyeingTests
 
     ' Runs a step of an open dialog, answering Yes to its message boxes.
     Private Sub Yes(stepToRun As Action)
-        Run(stepToRun, onDialog:=Sub(m) If m.GetType().Assembly IsNot GetType(Form5).Assembly Then m.DialogResult = DialogResult.Yes)
+        Run(stepToRun, onDialog:=Sub(m) If m.GetType().Assembly IsNot GetType(DyeingIssueReceive).Assembly Then m.DialogResult = DialogResult.Yes)
     End Sub
 
     <Fact>

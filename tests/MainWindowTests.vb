@@ -111,9 +111,9 @@ Public Class MainWindowTests
         Next
     End Sub
 
-    ' Control, form it opens, and for Form5 / Map_Details2 the mode (rbutn / dbtnot) it opens in.
+    ' Control, form it opens, and for DyeingIssueReceive / Map_Details2 the mode (rbutn / dbtnot) it opens in.
     Private ReadOnly Launches As String = "Button17 purchasematerial, Button18 MaterialSetting, Button19 Buyer, Button20 ordersheet,
-        Button21 issueorderReport, Button22 Form5 0, Button23 Issueorder2, Button24 Issuematerial2, Button25 Map_Details2 True,
+        Button21 issueorderReport, Button22 DyeingIssueReceive 0, Button23 Issueorder2, Button24 Issuematerial2, Button25 Map_Details2 True,
         Button13 Map_Details2 False, Button10 Form7, Button11 Find_Carpet_Info, Button12 Payment_summery, Button14 Form73,
         Button7 finishingProcess, Maporder Map_Details, BuyerOrderPrintToolStripMenuItem printOrderSheet,
         IssueOrderPrintToolStripMenuItem Issuorder_Prnt, DyeingOrderPrintToolStripMenuItem frmDyingIssueReport,
@@ -133,7 +133,7 @@ Public Class MainWindowTests
         MaterialPurchaseToolStripMenuItem purchasematerial, ReceivePurchaseOrderToolStripMenuItem purchasematerial,
         MaterialSettingToolStripMenuItem MaterialSetting, MaterialRequirementsToolStripMenuItem Mat_req_forPO,
         IssueMaterialToolStripMenuItem Issuematerial2, ReturnMaterialToolStripMenuItem DebitCreditMaterials,
-        IssueToolStripMenuItem Form5 0, ReceiveToolStripMenuItem Form5 2, Dreport twistng_dyng_report,
+        IssueToolStripMenuItem DyeingIssueReceive 0, ReceiveToolStripMenuItem DyeingIssueReceive 2, Dreport twistng_dyng_report,
         Dlegr Material_Purchase_and_Issue_Report, OrderToolStripMenuItem Map_Details, ReceiveToolStripMenuItem1 Map_Details,
         PurchaseCarpetToolStripMenuItem Purchasecarpet, SellCarpetToolStripMenuItem PakingList,
         IssueOrderToolStripMenuItem issueorderReport, IssueMaterialToolStripMenuItem1 Material_report,
@@ -157,7 +157,7 @@ Public Class MainWindowTests
                 End Sub)
             If opened Is Nothing Then opened = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Assembly Is GetType(prntrec).Assembly AndAlso Not TypeOf x Is prntrec)
             Dim seen As String = If(opened Is Nothing, "nothing", opened.GetType().Name)
-            If TypeOf opened Is Form5 Then seen &= " " & rbutn
+            If TypeOf opened Is DyeingIssueReceive Then seen &= " " & rbutn
             If TypeOf opened Is Map_Details2 Then seen &= " " & dbtnot
             If seen <> String.Join(" ", words.Skip(1)) Then wrong.Add(words(0) & " opened " & seen)
             If opened IsNot Nothing AndAlso Not opened.IsDisposed Then Run(Sub() opened.Close())

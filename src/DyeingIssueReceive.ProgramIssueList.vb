@@ -1,4 +1,4 @@
-Partial Public Class Form5
+Partial Public Class DyeingIssueReceive
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker

@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 Imports Microsoft.Office.Interop
 
-Partial Public Class Form5
+Partial Public Class DyeingIssueReceive
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer

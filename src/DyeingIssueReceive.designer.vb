@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Form5
+Partial Class DyeingIssueReceive
     Inherits System.Windows.Forms.Form
 
     Public Sub New()

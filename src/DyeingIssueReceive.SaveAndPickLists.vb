@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 Imports TORVAVIK.components
-Partial Public Class Form5
+Partial Public Class DyeingIssueReceive
     Inherits System.Windows.Forms.Form
 
     Public Function save_data() As Boolean

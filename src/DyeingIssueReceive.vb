@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-Partial Public Class Form5
+Partial Public Class DyeingIssueReceive
     Inherits System.Windows.Forms.Form
 
     Private components As System.ComponentModel.IContainer

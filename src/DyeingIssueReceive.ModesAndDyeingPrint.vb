@@ -5,7 +5,7 @@ Imports System.Text
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Math
 
-Partial Public Class Form5
+Partial Public Class DyeingIssueReceive
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer
@@ -123,7 +123,7 @@ Partial Public Class Form5
         ' Reopens the screen as a fresh modal instance, dropping any list rows and entries from
         ' this one.
         Me.Close()
-        Dim c As New Form5
+        Dim c As New DyeingIssueReceive
         c.ShowDialog()
         c.Focus()
     End Sub
@@ -575,25 +575,25 @@ Partial Public Class Form5
         ' 1 and 2.
         If RadioButton5.Checked = True Then
             rbutn = 4
-            Dim c As New Form5
+            Dim c As New DyeingIssueReceive
             c.ShowDialog()
             c.Focus()
         ElseIf RadioButton6.Checked = True Then
             rbutn = 3
-            Dim c As New Form5
+            Dim c As New DyeingIssueReceive
             c.ShowDialog()
             c.Focus()
 
         ElseIf RadioButton1.Checked = True Then
             rbutn = 2
-            Dim c As New Form5
+            Dim c As New DyeingIssueReceive
             c.ShowDialog()
             c.Focus()
 
 
         ElseIf RadioButton2.Checked = True Then
             rbutn = 0
-            Dim c As New Form5
+            Dim c As New DyeingIssueReceive
             c.ShowDialog()
             c.Focus()
         End If
