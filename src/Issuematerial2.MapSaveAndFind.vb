@@ -109,7 +109,7 @@ Partial Public Class Issuematerial2
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        Dim f7 As New Form7
+        Dim f7 As New OrderStatus
         f7.ShowDialog()
         f7.Focus()
     End Sub

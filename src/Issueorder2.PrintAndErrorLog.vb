@@ -19,7 +19,7 @@ Partial Public Class Issueorder2
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
-        Dim frm As New Form7
+        Dim frm As New OrderStatus
         frm.ShowDialog()
         frm.Focus()
     End Sub

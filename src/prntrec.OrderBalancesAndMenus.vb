@@ -760,7 +760,7 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
-        Dim f As New Form7
+        Dim f As New OrderStatus
         f.ShowDialog()
         f.Focus()
     End Sub

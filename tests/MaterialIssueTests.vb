@@ -196,7 +196,7 @@ Public Class MaterialIssueTests
                                                       d.DialogResult = DialogResult.Yes
                                                   End Sub)
         Next
-        Assert.Equal({"Creatematerial", "Editissuematerials", "Material_report", "Form7", "MessageBoxForm", "DebitCreditMaterials"}, names)
+        Assert.Equal({"Creatematerial", "Editissuematerials", "Material_report", "OrderStatus", "MessageBoxForm", "DebitCreditMaterials"}, names)
         Assert.False(f.Visible)
     End Sub
     <Fact>

@@ -262,7 +262,7 @@ Public Class ReceivingTests
     <Fact>
     Public Sub Form7ReportsBaleStatusOfAnOrder()
         Ordered()
-        Dim f As New Form7
+        Dim f As New OrderStatus
         f.Show()
         f.txtodrno.Text = "T8OS"
         Fire(f.Button2, "Click")
@@ -275,7 +275,7 @@ Public Class ReceivingTests
     <Fact>
     Public Sub Form7ReportsOpenPOBalanceOfABuyer()
         Ordered()
-        Dim f As New Form7
+        Dim f As New OrderStatus
         f.Show()
         f.byercode.Text = "B8"
         Fire(f.Button5, "Click")
@@ -289,7 +289,7 @@ Public Class ReceivingTests
         Sql("update issueorder set quantity = 2, endbale = '2' where slipno = 'T8/1'")
         Sql("insert into issueorder values ('T8W', 'T8OS', '02/04/2026', 3, '1', 'T8/2', 'F', '3', '5', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
         Sql("update recieved set baleno = '3-5' where challan = 'T8CH6'")
-        Dim f As New Form7
+        Dim f As New OrderStatus
         f.Show()
         f.byercode.Text = "B8"
         Fire(f.Button4, "Click")
@@ -302,7 +302,7 @@ Public Class ReceivingTests
     <Fact>
     Public Sub Form7OpenPOBalanceBySizeCountsTheOrdersAge()
         Ordered()
-        Dim f As New Form7
+        Dim f As New OrderStatus
         f.Show()
         f.txtodrno.Text = "T8OS"
         f.CheckBox1.Checked = True

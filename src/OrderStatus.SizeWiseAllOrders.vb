@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 Imports Microsoft.Office.Interop
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer

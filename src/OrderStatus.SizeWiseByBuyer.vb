@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 Imports System.ComponentModel
 Imports Microsoft.Office.Interop
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 Imports Excel = Microsoft.Office.Interop.Excel
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

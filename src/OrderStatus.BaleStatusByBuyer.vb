@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,5 +1,5 @@
 Imports MySql.Data.MySqlClient
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer

@@ -8,7 +8,7 @@ Imports System.ComponentModel
 Imports dbBR
 Imports Num2Alpha
 
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
 

@@ -2,7 +2,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Text
 Imports MySql.Data.MySqlClient
 
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

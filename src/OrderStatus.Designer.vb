@@ -1,4 +1,4 @@
-Partial Class Form7
+Partial Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     Public Sub New()
@@ -108,13 +108,13 @@ Partial Class Form7
         Me.Button5.Size = New System.Drawing.Size(170, 30)
         Me.Button5.Text = "Open P.O. Balance"
         '
-        'Form7
+        'OrderStatus
         '
         Me.ClientSize = New System.Drawing.Size(375, 215)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.byercode, Me.Label2, Me.txtodrno, Me.Label46, Me.Datfrom, Me.Label47, Me.Datto, Me.CheckBox1, Me.CheckBox2, Me.CheckBox3, Me.Button2, Me.Button3, Me.Button4, Me.Button5})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
-        Me.Name = "Form7"
+        Me.Name = "OrderStatus"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Order Status"
         Me.ResumeLayout(False)

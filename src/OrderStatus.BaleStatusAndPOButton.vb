@@ -5,7 +5,7 @@ Imports TORVAVIK.components
 Imports System.Data.DataSet
 Imports Microsoft.Office.Interop
 Imports Num2Alpha
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox

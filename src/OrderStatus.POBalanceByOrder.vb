@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 Imports System.Text
 Imports Excel = Microsoft.Office.Interop.Excel
 
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox

@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 Imports Microsoft.Office.Interop
 
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer
@@ -486,7 +486,7 @@ Partial Public Class Form7
     End Sub
 
     ''' <summary>
-    ''' Form7's own start step for its Load. The program's start (Module1.Main) runs once and leaves
+    ''' OrderStatus's own start step for its Load. The program's start (Module1.Main) runs once and leaves
     ''' con open for these reports, so nothing more is needed here.
     ''' </summary>
     Private Sub Main()

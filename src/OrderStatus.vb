@@ -3,7 +3,7 @@ Imports Microsoft.Office.Interop
 Imports System.Runtime.InteropServices.Marshal
 Imports MySql.Data
 
-Partial Public Class Form7
+Partial Public Class OrderStatus
     Inherits System.Windows.Forms.Form
 
     Private components As System.ComponentModel.IContainer
