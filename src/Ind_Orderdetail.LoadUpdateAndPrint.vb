@@ -100,7 +100,7 @@ Partial Class Ind_Orderdetail
         Aq = txtqulty.Text
         Ac = txtcolor.Text
         Ad = txtdesgnno.Text
-        Dim f As New Form47
+        Dim f As New DesignImage
         f.ShowDialog()
 
     End Sub

@@ -152,7 +152,7 @@ Partial Public Class Purchasecarpet
         aoto_nam()
     End Sub
 
-    ' Shows the design picture of the quality / design / colour entered (Form47, where a picture can be loaded).
+    ' Shows the design picture of the quality / design / colour entered (DesignImage, where a picture can be loaded).
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If cmbquality.Text = "" Or cmbdesign.Text = "" Then
             MsgBox("Please Fill quality,Design", MsgBoxStyle.Exclamation, "Define quality, Design")
@@ -162,7 +162,7 @@ Partial Public Class Purchasecarpet
         Aq = Trim(cmbquality.Text)
         Ad = Trim(cmbdesign.Text)
         Ac = Trim(cmbcolor.Text)
-        Dim f As New Form47
+        Dim f As New DesignImage
         f.ShowDialog()
     End Sub
 

@@ -646,7 +646,7 @@ jo:
             txtquality.Focus()
             MsgBox("Please Fill quality,Design", MsgBoxStyle.Exclamation, "Define quality, Design")
         Else
-            ' The values are stored trimmed in Aq, Ac and Ad before Form47 opens.
+            ' The values are stored trimmed in Aq, Ac and Ad before DesignImage opens.
             Aq = txtquality.Text
             Ac = txtcolor.Text
             Ad = txtdesign.Text
@@ -655,7 +655,7 @@ jo:
             Ac = Trim(Ac)
             Ad = Trim(Ad)
 
-            Dim search As New Form47
+            Dim search As New DesignImage
             search.ShowDialog()
 
 

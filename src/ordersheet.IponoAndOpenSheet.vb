@@ -478,7 +478,7 @@ Partial Public Class ordersheet
                     Exit Sub
                 End Try
             End If
-            Dim f As New Form47
+            Dim f As New DesignImage
             f.ShowDialog()
             Panel12.Visible = False
             Clear()

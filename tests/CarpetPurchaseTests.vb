@@ -320,7 +320,7 @@ Public Class CarpetPurchaseTests
         f.cmbquality.Text = "Q16" : f.cmbdesign.Text = "D16" : f.cmbcolor.Text = "NAVY16"
         Dim shown As String = Nothing
         Run(Sub() Fire(f.Button4, "Click"), onDialog:=Sub(d)
-                                                         Dim p = CType(d, Form47)
+                                                         Dim p = CType(d, DesignImage)
                                                          shown = p.Label1.Text & "|" & (p.PictureBox1.Image IsNot Nothing)
                                                          d.Close()
                                                      End Sub)

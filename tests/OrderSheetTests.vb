@@ -299,14 +299,14 @@ Public Class OrderSheetTests
         End Using
         Aq = "T5/Q" : Ad = "T5D" : Ac = "Red"
         File.Delete(GetImageDir() & "T5@Q_T5D_Red.img")
-        Dim p As New Form47
+        Dim p As New DesignImage
         p.Show()
         p.TextBox1.Text = png
         Run(Sub() Fire(p.Button2, "Click"))
         p.Close()
         Dim shown As New List(Of Boolean)
         Dim look As Action(Of Form) = Sub(d)
-                                          shown.Add(CType(d, Form47).PictureBox1.Image IsNot Nothing)
+                                          shown.Add(CType(d, DesignImage).PictureBox1.Image IsNot Nothing)
                                           d.Close()
                                       End Sub
         Dim f As New ordersheet

@@ -5,7 +5,7 @@ Imports System.IO
 ''' GetImageDir() &amp; quality (with "/" as "@") &amp; "_" &amp; design &amp; "_" &amp; colour &amp; ".img" and stores a
 ''' picked picture file under that name.
 ''' </summary>
-Public Class Form47
+Public Class DesignImage
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Label1 As New Label With {.Location = New Point(20, 15), .Size = New Size(460, 20)}
