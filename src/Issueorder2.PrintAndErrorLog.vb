@@ -54,13 +54,13 @@ Partial Public Class Issueorder2
 
             If chkprntdgn.Checked = True Then
                 ' The outer check tests the untrimmed text, so a slip number of only spaces gets
-                ' here and is stopped before Form50 opens.
+                ' here and is stopped before DesignWisePrint opens.
                 If Trim(cmbchallan.Text) = "" Then
                     MsgBox("Please Enter Slip No.!", MsgBoxStyle.Exclamation, "Order No.")
                     Exit Sub
                 Else
                     prntdgn = 1
-                    Dim frm As New Form50
+                    Dim frm As New DesignWisePrint
                     frm.IsuslipNo = Trim(cmbchallan.Text)
                     frm.Show()
 

@@ -462,7 +462,7 @@ Partial Public Class StockDetails
             Load_AllData2()
 
         ElseIf CheckBox4.Checked = True Then
-            ' These fields are set from the combo boxes before Form50 is created and shown.
+            ' These fields are set from the combo boxes before DesignWisePrint is created and shown.
             prntdgn = 11
             cmbosn = cmbosno.Text
             cmbqlt = cmbqlty.Text
@@ -482,7 +482,7 @@ Partial Public Class StockDetails
                 cmbssiz = cmbsize.Text
             End If
 
-            Dim sf As New Form50
+            Dim sf As New DesignWisePrint
 
             sf.Show()
 

@@ -373,7 +373,7 @@ Public Class VendorOrderTests
         f.cmbchallan.Text = "7708"
         f.chkprntdgn.Checked = True
         Fire(f.Button12, "Click")
-        Dim d = Application.OpenForms.OfType(Of Form50).Single()
+        Dim d = Application.OpenForms.OfType(Of DesignWisePrint).Single()
         Dim g = CType(d.ReportViewer1.Controls(0), DataGridView)
         Assert.Equal("D7|Q7|Red|5x8|4", String.Join("|", CType(g.Rows(0).DataBoundItem, DataRowView).Row.ItemArray))
         d.Close()

@@ -4,7 +4,7 @@ Imports MySql.Data.MySqlClient
 ''' prntdgn = 11: the finished stock by design, for the order / quality / design / colour / size
 ''' in cmbosn, cmbqlt, cmbdsgn, cmbcolr, cmbssiz (blank = all) (StockDetails).
 ''' </summary>
-Public Class Form50
+Public Class DesignWisePrint
     Inherits System.Windows.Forms.Form
 
     Public IsuslipNo As String
@@ -16,7 +16,7 @@ Public Class Form50
         Me.ReportViewer1.Name = "ReportViewer1"
         Me.ClientSize = New System.Drawing.Size(800, 500)
         Me.Controls.Add(Me.ReportViewer1)
-        Me.Name = "Form50"
+        Me.Name = "DesignWisePrint"
         Me.Text = "Design Wise"
     End Sub
 
@@ -34,10 +34,10 @@ Public Class Form50
             cmd.Parameters.AddWithValue("@color", cmbcolr)
             cmd.Parameters.AddWithValue("@siz", cmbssiz)
         End If
-        Dim t As New DataTable("Form50")
+        Dim t As New DataTable("DesignWisePrint")
         t.Load(cmd.ExecuteReader())
         Dim rds As New Microsoft.Reporting.WinForms.ReportDataSource()
-        rds.Name = "Form50"
+        rds.Name = "DesignWisePrint"
         rds.Value = t
         ReportViewer1.LocalReport.DataSources.Add(rds)
         ReportViewer1.RefreshReport()
