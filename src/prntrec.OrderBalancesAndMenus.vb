@@ -748,7 +748,7 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
-        Dim f As New Form73
+        Dim f As New BarcodePrinter
         f.ShowDialog()
         f.Focus()
     End Sub

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Finishing orders (frmFinishingOrder), barcode labels (Form73), misc payments (Form76). Keys start with T13 / 913.</summary>
+''' <summary>Finishing orders (frmFinishingOrder), barcode labels (BarcodePrinter), misc payments (Form76). Keys start with T13 / 913.</summary>
 Public Class FinishingOrderTests
     ''' <summary>Process T13 WASH (finishi7 / frecieve7); order T13-OS line 1: Q13 D13 RED 5x8, 10 ordered; finisher T13F.</summary>
     Private Sub Order()
@@ -150,11 +150,11 @@ Public Class FinishingOrderTests
     End Sub
 
     ''' <summary>Order T13-BC: two lines of 2 carpets each, numbered from 913001 and 913003.</summary>
-    Private Function Barcodes() As Form73
+    Private Function Barcodes() As BarcodePrinter
         Start()
         Sql("delete from sheetdetails where osno='T13-BC'")
         Sql("insert into sheetdetails (osno,tno,design,color,siz,quantity,startbale,endbale) values('T13-BC',1,'D13','RED','5x8',2,'913001','913002'),('T13-BC',2,'D13','BLUE','4x6',2,'913003','913004')")
-        Dim f As New Form73
+        Dim f As New BarcodePrinter
         f.Show()
         Return f
     End Function

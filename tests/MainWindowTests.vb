@@ -114,7 +114,7 @@ Public Class MainWindowTests
     ' Control, form it opens, and for DyeingIssueReceive / Map_Details2 the mode (rbutn / dbtnot) it opens in.
     Private ReadOnly Launches As String = "Button17 purchasematerial, Button18 MaterialSetting, Button19 Buyer, Button20 ordersheet,
         Button21 issueorderReport, Button22 DyeingIssueReceive 0, Button23 Issueorder2, Button24 Issuematerial2, Button25 Map_Details2 True,
-        Button13 Map_Details2 False, Button10 OrderStatus, Button11 Find_Carpet_Info, Button12 Payment_summery, Button14 Form73,
+        Button13 Map_Details2 False, Button10 OrderStatus, Button11 Find_Carpet_Info, Button12 Payment_summery, Button14 BarcodePrinter,
         Button7 finishingProcess, Maporder Map_Details, BuyerOrderPrintToolStripMenuItem printOrderSheet,
         IssueOrderPrintToolStripMenuItem Issuorder_Prnt, DyeingOrderPrintToolStripMenuItem frmDyingIssueReport,
         MaterialOrderPrintToolStripMenuItem purchase_mat_bill, MaterialPurchasePrintToolStripMenuItem purchase_mat_bill,

@@ -1,5 +1,5 @@
 Imports Microsoft.Office.Interop
-Public Class Form73
+Public Class BarcodePrinter
 
     Private b1 As String
     Private b2 As String
