@@ -802,7 +802,7 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub PersonsReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PersonsReportToolStripMenuItem.Click
-        Dim f As New Form76
+        Dim f As New MiscPayments
         f.ShowDialog()
         f.Focus()
     End Sub

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Finishing orders (frmFinishingOrder), barcode labels (BarcodePrinter), misc payments (Form76). Keys start with T13 / 913.</summary>
+''' <summary>Finishing orders (frmFinishingOrder), barcode labels (BarcodePrinter), misc payments (MiscPayments). Keys start with T13 / 913.</summary>
 Public Class FinishingOrderTests
     ''' <summary>Process T13 WASH (finishi7 / frecieve7); order T13-OS line 1: Q13 D13 RED 5x8, 10 ordered; finisher T13F.</summary>
     Private Sub Order()
@@ -211,21 +211,21 @@ Public Class FinishingOrderTests
         f.Close()
     End Sub
 
-    ''' <summary>Form76 on party T13 PARTY, invoice T13-INV: 2.5 x 10 - 1 and 1 x 6 (30 in all), 10 paid.</summary>
-    Private Function Payments() As Form76
+    ''' <summary>MiscPayments on party T13 PARTY, invoice T13-INV: 2.5 x 10 - 1 and 1 x 6 (30 in all), 10 paid.</summary>
+    Private Function Payments() As MiscPayments
         Start()
         Sql("delete from miscpur where party='T13 PARTY'")
         Sql("delete from miscpayment where name='T13 PARTY'")
         Sql("insert into miscpur values('T13 PARTY','01/04/2026','T13-INV','Chem','Soap','Kg','2.5','10','1',''),('T13 PARTY','01/04/2026','T13-INV','Chem','Salt','Kg','1','6','0','')")
         Sql("insert into miscpayment values('02/04/2026','T13 PARTY','10','','V0','T13-INV')")
-        Dim f As New Form76
+        Dim f As New MiscPayments
         f.Show()
         f.partname.SelectedItem = "T13 PARTY"
         f.chno.SelectedItem = "T13-INV"
         Return f
     End Function
 
-    Private Function Total(f As Form76) As String
+    Private Function Total(f As MiscPayments) As String
         Return Row(f.list, f.list.Items.Count - 1, 10)
     End Function
 

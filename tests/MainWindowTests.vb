@@ -138,7 +138,7 @@ Public Class MainWindowTests
         PurchaseCarpetToolStripMenuItem Purchasecarpet, SellCarpetToolStripMenuItem PakingList,
         IssueOrderToolStripMenuItem issueorderReport, IssueMaterialToolStripMenuItem1 Material_report,
         MaterialConsumptionToolStripMenuItem material_consumption, AllOrderToolStripMenuItem Allorder,
-        FinishingToolStripMenuItem frmFinishingOrder, PersonsReportToolStripMenuItem Form76,
+        FinishingToolStripMenuItem frmFinishingOrder, PersonsReportToolStripMenuItem MiscPayments,
         CarpetPurchaseToolStripMenuItem StockSummery, ReceiveToolStripMenuItem2 Bazar_Regester,
         CompleteOrderToolStripMenuItem Order_Tally"
 

@@ -3,7 +3,7 @@ Imports System.Data.Odbc
 Imports MySql.Data.MySqlClient
 Imports dbBR.CIS757365722073657474696e67.userdef
 Imports System.Globalization.CultureInfo
-Public Class Form76
+Public Class MiscPayments
 
     ''' <summary>
     ''' Fills the party list from the distinct parties in miscpur. A query or read error is

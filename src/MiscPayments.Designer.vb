@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Form76
+Partial Class MiscPayments
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -314,7 +314,7 @@ Partial Class Form76
         Me.list.UseCompatibleStateImageBehavior = False
         Me.list.View = System.Windows.Forms.View.Details
         '
-        'Form76
+        'MiscPayments
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -323,7 +323,7 @@ Partial Class Form76
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
-        Me.Name = "Form76"
+        Me.Name = "MiscPayments"
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
