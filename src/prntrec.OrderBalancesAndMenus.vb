@@ -595,7 +595,7 @@ Partial Public Class prntrec
     End Sub
 
     Private Sub CarpetBazarPrintToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CarpetBazarPrintToolStripMenuItem1.Click
-        Form101.Show()
+        CarpetReceiptPrint.Show()
     End Sub
 
     Private Sub CarpetPurchaseBillToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CarpetPurchaseBillToolStripMenuItem.Click

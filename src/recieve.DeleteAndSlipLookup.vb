@@ -143,7 +143,7 @@ Partial Public Class recieve
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
-        Dim frm As New Form101()
+        Dim frm As New CarpetReceiptPrint()
         frm.ShowDialog()
         frm.Focus()
     End Sub

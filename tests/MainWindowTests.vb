@@ -119,7 +119,7 @@ Public Class MainWindowTests
         IssueOrderPrintToolStripMenuItem Issuorder_Prnt, DyeingOrderPrintToolStripMenuItem frmDyingIssueReport,
         MaterialOrderPrintToolStripMenuItem purchase_mat_bill, MaterialPurchasePrintToolStripMenuItem purchase_mat_bill,
         LocalInvPrintToolStripMenuItem purchase_mat_bill, CarpetBazarPrintToolStripMenuItem frmProductionStatusReport,
-        ProductionStatusToolStripMenuItem frmProductionStatusReport, CarpetBazarPrintToolStripMenuItem1 Form101,
+        ProductionStatusToolStripMenuItem frmProductionStatusReport, CarpetBazarPrintToolStripMenuItem1 CarpetReceiptPrint,
         CarpetPurchaseBillToolStripMenuItem PurchaseBillForm, FinishingChallanPrintToolStripMenuItem finishing_print,
         InvoicePrintToolStripMenuItem Invice, SplitVendorOrderToolStripMenuItem Map_Details2 False,
         BuyersOrderSheetToolStripMenuItem ordersheet, VendorOrderSheetToolStripMenuItem Issueorder2,

@@ -105,8 +105,8 @@ Public Class ReceivingTests
         Run(Sub() Fire(f.btnUpdate, "Click"), DialogResult.Yes)
         Assert.Equal({"12.5", "ok", "2"}, Sql("select weight, remarks, quantity from recieved where challan = 'T8CH2'").Rows(0).ItemArray.Select(Function(x) x.ToString()))
         Run(Sub() Fire(f.btnPrint, "Click"), onDialog:=Sub(d)
-                                                           CType(d, Form101).cmbchallan.Text = "T8CH2"
-                                                           Fire(CType(d, Form101).Button1, "Click")
+                                                           CType(d, CarpetReceiptPrint).cmbchallan.Text = "T8CH2"
+                                                           Fire(CType(d, CarpetReceiptPrint).Button1, "Click")
                                                            d.Close()
                                                        End Sub)
         Dim text = Report("Recieve_")

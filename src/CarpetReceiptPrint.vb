@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop
 ''' Carpet receipt print: the recieved rows of one challan with the weaver's name, written into the
 ''' Print_Recieve.xls template and saved in Common Files\XL_report.
 ''' </summary>
-Public Class Form101
+Public Class CarpetReceiptPrint
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Label1 As System.Windows.Forms.Label
@@ -39,7 +39,7 @@ Public Class Form101
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.cmbchallan, Me.Button1, Me.Button2})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
-        Me.Name = "Form101"
+        Me.Name = "CarpetReceiptPrint"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Carpet Receipt Print"
     End Sub
