@@ -169,7 +169,7 @@ CREATE TABLE IF NOT EXISTS design (
   PRIMARY KEY (design)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form5 (yarn issue)
+-- DyeingIssueReceive (yarn issue)
 CREATE TABLE IF NOT EXISTS dyngissu (
   dyrname VARCHAR(255) NOT NULL DEFAULT '',
   dat VARCHAR(20) NOT NULL DEFAULT '',
@@ -184,7 +184,7 @@ CREATE TABLE IF NOT EXISTS dyngissu (
   rate VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form5 (canvas issue)
+-- DyeingIssueReceive (canvas issue)
 CREATE TABLE IF NOT EXISTS dyngissu2 (
   dyrname VARCHAR(255) NOT NULL DEFAULT '',
   dat VARCHAR(20) NOT NULL DEFAULT '',
@@ -198,7 +198,7 @@ CREATE TABLE IF NOT EXISTS dyngissu2 (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form5 (yarn receipt)
+-- DyeingIssueReceive (yarn receipt)
 CREATE TABLE IF NOT EXISTS dyngrec (
   dyrname VARCHAR(255) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -215,7 +215,7 @@ CREATE TABLE IF NOT EXISTS dyngrec (
   osno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form5 (canvas receipt)
+-- DyeingIssueReceive (canvas receipt)
 CREATE TABLE IF NOT EXISTS dyngrec2 (
   dyrname VARCHAR(255) NOT NULL DEFAULT '',
   gpno VARCHAR(255) NOT NULL DEFAULT '',
@@ -231,7 +231,7 @@ CREATE TABLE IF NOT EXISTS dyngrec2 (
   remarks VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no insert in code; Form5 updates issueqnty
+-- no insert in code; DyeingIssueReceive updates issueqnty
 CREATE TABLE IF NOT EXISTS dyrrawmaterial (
   pchno VARCHAR(255) NOT NULL DEFAULT '',
   chno VARCHAR(255) NOT NULL DEFAULT '',
@@ -706,7 +706,7 @@ CREATE TABLE IF NOT EXISTS mapretweav (
   ordno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form5.SaveAndPickLists (9 values); the 4-value inserts elsewhere do not fit
+-- DyeingIssueReceive.SaveAndPickLists (9 values); the 4-value inserts elsewhere do not fit
 CREATE TABLE IF NOT EXISTS materials (
   material VARCHAR(255) NOT NULL DEFAULT '',
   submaterial VARCHAR(255) NOT NULL DEFAULT '',
@@ -764,7 +764,7 @@ CREATE TABLE IF NOT EXISTS materialsetting2 (
   item_color VARCHAR(255) NOT NULL DEFAULT '' INVISIBLE
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Form76
+-- MiscPayments
 CREATE TABLE IF NOT EXISTS miscpayment (
   dat VARCHAR(20) NOT NULL DEFAULT '',
   name VARCHAR(255) NOT NULL DEFAULT '',
@@ -774,7 +774,7 @@ CREATE TABLE IF NOT EXISTS miscpayment (
   inno VARCHAR(255) NOT NULL DEFAULT ''
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- no writer in code; Form76 reads
+-- no writer in code; MiscPayments reads
 CREATE TABLE IF NOT EXISTS miscpur (
   party VARCHAR(255) NOT NULL DEFAULT '',
   dat VARCHAR(20) NOT NULL DEFAULT '',
