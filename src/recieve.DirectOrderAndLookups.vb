@@ -5,22 +5,22 @@ Partial Public Class recieve
 
     Function SaveDataorder() As Boolean
         Dim prcss = "Weaving"
-        Dim gstno As String = ""
+        Dim unit As String = ""
         If RadioButton4.Checked = True Then
-            gstno = "M"
+            unit = "M"
         ElseIf RadioButton3.Checked = True Then
 
-            gstno = "F"
+            unit = "F"
         ElseIf RadioButton5.Checked = True Then
 
-            gstno = "Y"
+            unit = "Y"
         ElseIf RadioButton6.Checked = True Then
 
-            gstno = "I"
+            unit = "I"
 
         Else
 
-            gstno = "P"
+            unit = "P"
         End If
 
         Dim a As MySqlCommand
@@ -80,7 +80,7 @@ Partial Public Class recieve
 
                 ' The values are positional, so they must follow the table's column order. The
                 ' same holds for every insert in this method.
-                Dim cmd As New MySqlCommand("insert into ordersheet values(@osno,@odate,@bcode," & c2 & ",0,'" & gstno & "',0,'" & c1 & "','" & c & "',@dd,@ostart,@ocomp,0)", con)
+                Dim cmd As New MySqlCommand("insert into ordersheet values(@osno,@odate,@bcode," & c2 & ",0,'" & unit & "',0,'" & c1 & "','" & c & "',@dd,@ostart,@ocomp,0)", con)
                 cmd.Parameters.AddWithValue("@osno", txtOrderSheet.Text)
                 cmd.Parameters.AddWithValue("@odate", txtdate.Text)
                 cmd.Parameters.AddWithValue("@bcode", txtbuyercode.Text)
@@ -142,7 +142,7 @@ Partial Public Class recieve
 
             ' This runs even when the sheet line insert above failed, since that handler only
             ' shows a message.
-            Dim cmd4 As New MySqlCommand("insert into issueorder values(@id, @osno,@idate, '" & tot & "',@tno,@slip,'" & gstno & "','" & b & "','" & c & "',@dd,@size,@asize,'" & prcss & "',0,0)", con)
+            Dim cmd4 As New MySqlCommand("insert into issueorder values(@id, @osno,@idate, '" & tot & "',@tno,@slip,'" & unit & "','" & b & "','" & c & "',@dd,@size,@asize,'" & prcss & "',0,0)", con)
             cmd4.Parameters.AddWithValue("@id", txtId.Text)
             cmd4.Parameters.AddWithValue("@osno", txtOrderSheet.Text)
             cmd4.Parameters.AddWithValue("@idate", dtpDate.Text)

@@ -42,7 +42,7 @@ Partial Public Class recieve
 
         Dim penc As Decimal = txtpenolty2.Text
         Dim tqun As String
-        Dim obegh As Integer
+        Dim recqnty As Integer
         Dim remc As String = txtremark2.Text
         Dim gnc As String
         Dim recwt As Decimal = txtrecwt.Text
@@ -196,14 +196,14 @@ Partial Public Class recieve
         Try
             read.Read()
 
-            obegh = read.GetValue(0)
+            recqnty = read.GetValue(0)
         Finally
             read.Close()
         End Try
-        obegh = obegh + txtqunt2.Text
+        recqnty = recqnty + txtqunt2.Text
         apc = "update sheetdetails set recqnty=@recqnty where osno=@osno and tno=@tno"
         cmd = New MySql.Data.MySqlClient.MySqlCommand(apc, con)
-        cmd.Parameters.AddWithValue("@recqnty", obegh.ToString())
+        cmd.Parameters.AddWithValue("@recqnty", recqnty.ToString())
         cmd.Parameters.AddWithValue("@osno", txtOrderSheet.Text)
         cmd.Parameters.AddWithValue("@tno", txttno.Text)
         cmd.ExecuteNonQuery()
@@ -245,10 +245,10 @@ Partial Public Class recieve
 
     ''' <summary>
     ''' Binds the parameters shared by the rawstock, finishingstock and finishedstock inserts, so
-    ''' all three tables get the same values per piece. Only the carpet number, gender, status and
+    ''' all three tables get the same values per piece. Only the carpet number, unit, status and
     ''' remark vary per call.
     ''' </summary>
-    Private Sub AddStockParameters(ByVal command As MySqlCommand, ByVal carpetNo As String, ByVal gender As String, ByVal status As String, ByVal remark As String)
+    Private Sub AddStockParameters(ByVal command As MySqlCommand, ByVal carpetNo As String, ByVal unit As String, ByVal status As String, ByVal remark As String)
         command.Parameters.AddWithValue("@osno", txtOrderSheet.Text)
         command.Parameters.AddWithValue("@cno", carpetNo)
         command.Parameters.AddWithValue("@qlty", txtquality.Text)
@@ -256,7 +256,7 @@ Partial Public Class recieve
         command.Parameters.AddWithValue("@size", cmbsize.Text)
         command.Parameters.AddWithValue("@color", txtcolor.Text)
         command.Parameters.AddWithValue("@shape", txtshape.Text)
-        command.Parameters.AddWithValue("@gen", gender)
+        command.Parameters.AddWithValue("@gen", unit)
         command.Parameters.AddWithValue("@status", status)
         command.Parameters.AddWithValue("@remark", remark)
         command.Parameters.AddWithValue("@date", dtpDate.Text)

@@ -19,7 +19,7 @@ Partial Public Class recieve
     ''' </summary>
     Function saveRecieved() As Boolean
         Dim d, d1, d2, d4, d5 As String
-        Dim dtasak, dtasak2 As String
+        Dim siz, siz2 As String
         Dim intC() As Integer
         Dim c As Integer = 0
         Dim lst As New List(Of String)
@@ -104,12 +104,12 @@ Partial Public Class recieve
                         Next
                     End If
 
-                    Dim dtas, dtase As String
+                    Dim carpetNo, dtase As String
                     Dim cmd As New MySqlCommand
-                    dtas = cbalf & " " & inbalf
+                    carpetNo = cbalf & " " & inbalf
                     dtase = cbals & " " & inbals
                     ' When several sheetdetails rows match, the last siz read wins. When none
-                    ' match, dtasak keeps its earlier value.
+                    ' match, siz keeps its earlier value.
                     cmd = New MySqlCommand("select siz from sheetdetails where osno= @osno and tno= @tno", con)
                     cmd.Parameters.AddWithValue("@osno", ListView2.Items.Item(i).SubItems(15).Text)
                     cmd.Parameters.AddWithValue("@tno", ListView2.Items.Item(i).SubItems(11).Text)
@@ -117,12 +117,12 @@ Partial Public Class recieve
                     read = cmd.ExecuteReader
                     While read.Read
 
-                        dtasak = read.GetString(0)
+                        siz = read.GetString(0)
                     End While
                     read.Close()
                     ' Trim removes the joining space when the prefix is empty, so a bare number is
                     ' stored without a leading space.
-                    dtas = Trim(dtas)
+                    carpetNo = Trim(carpetNo)
 
 
                     ' Each stock table has its own Try, so a failure in one table does not stop
@@ -137,7 +137,7 @@ Partial Public Class recieve
                         End If
                         Dim cs2 As New MySqlCommand(d1, con)
                         ' This must be called while i still points at the current row.
-                        addStockParameters(cs2, dtas, dtasak, d3)
+                        addStockParameters(cs2, carpetNo, siz, d3)
                         cs2.ExecuteNonQuery()
                     Catch ex As Exception
                     End Try
@@ -151,7 +151,7 @@ Partial Public Class recieve
                             d1 = "insert into finishingstock values(@osno, @cno, @qlty, @design, @siz, @s4, @s6, '1', @s7, @d3, @s10, @dt, @tno)"
                         End If
                         Dim cs2 As New MySqlCommand(d1, con)
-                        addStockParameters(cs2, dtas, dtasak, d3)
+                        addStockParameters(cs2, carpetNo, siz, d3)
                         cs2.ExecuteNonQuery()
                     Catch ex As Exception
                     End Try
@@ -164,7 +164,7 @@ Partial Public Class recieve
                             ' count is fixed at '1'.
                             d1 = "insert into finishedstock values(@osno, @cno, @qlty, @design, @siz, @s4, @s6, '1', @s7, @d3, @s10, @dt, @tno)"
                             Dim cs2 As New MySqlCommand(d1, con)
-                            addStockParameters(cs2, dtas, dtasak, d3)
+                            addStockParameters(cs2, carpetNo, siz, d3)
                             cs2.ExecuteNonQuery()
                         End If
                     Catch ex As Exception
@@ -176,7 +176,7 @@ Partial Public Class recieve
                         Dim d9 As Object
                         d9 = "insert into carpetno values(@cno)"
                         Dim d91 As New MySqlCommand(d9, con)
-                        d91.Parameters.AddWithValue("@cno", dtas)
+                        d91.Parameters.AddWithValue("@cno", carpetNo)
                         d91.ExecuteNonQuery()
                     Catch ex As Exception
                     End Try
@@ -203,7 +203,7 @@ Partial Public Class recieve
                 read2 = cmd1.ExecuteReader
                 While read2.Read
 
-                    dtasak2 = read2.GetString(0)
+                    siz2 = read2.GetString(0)
                 End While
                 read2.Close()
 
@@ -214,7 +214,7 @@ Partial Public Class recieve
                         d1 = "insert into rawstock values(@osno, @cno, @qlty, @design, @siz, @s4, @s6, '1', @s7, @d3, @s10, @dt, @tno)"
                     End If
                     Dim cs2 As New MySqlCommand(d1, con)
-                    addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, dtasak2, d3)
+                    addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, siz2, d3)
                     cs2.ExecuteNonQuery()
                 Catch ex As Exception
                 End Try
@@ -227,7 +227,7 @@ Partial Public Class recieve
                         d1 = "insert into finishingstock values(@osno, @cno, @qlty, @design, @siz, @s4, @s6, '1', @s7, @d3, @s10, @dt, @tno)"
                     End If
                     Dim cs2 As New MySqlCommand(d1, con)
-                    addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, dtasak2, d3)
+                    addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, siz2, d3)
                     cs2.ExecuteNonQuery()
                 Catch ex As Exception
                 End Try
@@ -239,7 +239,7 @@ Partial Public Class recieve
                         ' stored instead of 1.
                         d1 = "insert into finishedstock values(@osno, @cno, @qlty, @design, @siz, @s4, @s6, @num, @s7, @d3, @s10, @dt, @tno)"
                         Dim cs2 As New MySqlCommand(d1, con)
-                        addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, dtasak2, d3)
+                        addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, siz2, d3)
                         cs2.Parameters.AddWithValue("@num", num)
                         cs2.ExecuteNonQuery()
                     End If

@@ -14,8 +14,8 @@ Partial Public Class recieve
     Function load_info()
         Dim i As Integer = 0
         ListView1.Items.Clear()
-        Dim osnumbr As New List(Of Integer)
-        Dim tnumbr As New List(Of String)
+        Dim tnoList As New List(Of Integer)
+        Dim osnoList As New List(Of String)
         Dim startbl As New List(Of Integer)
         Dim checkStrt As Boolean = False
         Dim cntr As Integer = 0
@@ -25,7 +25,7 @@ Partial Public Class recieve
         Label16.Visible = False
 
         strsz.Clear()
-        tnumbr.Clear()
+        osnoList.Clear()
 
         Dim info As Object = "select tno,startbale,osno from issueorder where id=@id and slipno=@slipno "
         Dim command As New MySqlCommand(info, con)
@@ -34,24 +34,24 @@ Partial Public Class recieve
         Dim dr As MySqlDataReader
         dr = command.ExecuteReader
         While (dr.Read)
-            ' The columns arrive as tno, startbale, osno, so osnumbr holds tno values and tnumbr
-            ' holds osno values. Every later query binds @osno from tnumbr and @tno from osnumbr.
-            osnumbr.Add(dr.GetValue(0))
+            ' The columns arrive as tno, startbale, osno. Every later query binds @osno from osnoList
+            ' and @tno from tnoList.
+            tnoList.Add(dr.GetValue(0))
             startbl.Add(dr.GetValue(1))
-            tnumbr.Add(dr.GetString(2))
+            osnoList.Add(dr.GetString(2))
         End While
         ' The connection can have only one open reader, so each reader is closed before the next
         ' command runs.
         dr.Close()
-        For i = 0 To osnumbr.Count - 1
+        For i = 0 To tnoList.Count - 1
             cntr = 0
             checkStrt = False
             info = "select * from issueorder where osno=@osno and id=@id and slipno=@slipno and tno=@tno and startbale=@startbale"
             command = New MySqlCommand(info, con)
-            command.Parameters.AddWithValue("@osno", tnumbr(i))
+            command.Parameters.AddWithValue("@osno", osnoList(i))
             command.Parameters.AddWithValue("@id", txtId.Text)
             command.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
-            command.Parameters.AddWithValue("@tno", CStr(osnumbr(i)))
+            command.Parameters.AddWithValue("@tno", CStr(tnoList(i)))
             command.Parameters.AddWithValue("@startbale", CStr(startbl(i)))
             dr = command.ExecuteReader
             Try
@@ -80,11 +80,11 @@ Partial Public Class recieve
                 ListView1.Items(i).SubItems.Add("0.00") 'slab
                 ListView1.Items(i).SubItems.Add("0.00") 'slabrate
                 ListView1.Items(i).SubItems.Add("---") 'reject
-                ListView1.Items(i).SubItems.Add(osnumbr(i))
+                ListView1.Items(i).SubItems.Add(tnoList(i))
                 ListView1.Items(i).SubItems.Add(startbal & "-" & endbale)
                 ListView1.Items(i).SubItems.Add(" ")
                 ListView1.Items(i).SubItems.Add(" ")
-                ListView1.Items(i).SubItems.Add(tnumbr(i))
+                ListView1.Items(i).SubItems.Add(osnoList(i))
                 ListView1.Items(i).SubItems.Add(dr.GetValue(2))
                 ListView1.Items(i).SubItems.Add(dr.GetValue(9))
                 ListView1.Items(i).SubItems.Add(" ")
@@ -98,7 +98,7 @@ Partial Public Class recieve
                 dr.Close()
             End Try
         Next
-        For i = 0 To osnumbr.Count - 1
+        For i = 0 To tnoList.Count - 1
             ' With CheckBox4 ticked, the values come from sheetdetails, which is not keyed by slip
             ' or weaver, so those two parameters are added only otherwise.
             If CheckBox4.Checked = False Then
@@ -108,8 +108,8 @@ Partial Public Class recieve
             End If
 
             Dim command4 As New MySqlCommand(info, con)
-            command4.Parameters.AddWithValue("@osno", tnumbr(i))
-            command4.Parameters.AddWithValue("@tno", CStr(osnumbr(i)))
+            command4.Parameters.AddWithValue("@osno", osnoList(i))
+            command4.Parameters.AddWithValue("@tno", CStr(tnoList(i)))
             If CheckBox4.Checked = False Then
                 command4.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
                 command4.Parameters.AddWithValue("@id", txtId.Text)
@@ -124,8 +124,8 @@ Partial Public Class recieve
             dr4.Close()
             info = "select shape,siz from sheetdetails where osno=@osno and tno=@tno"
             Dim command3 As New MySqlCommand(info, con)
-            command3.Parameters.AddWithValue("@osno", tnumbr(i))
-            command3.Parameters.AddWithValue("@tno", CStr(osnumbr(i)))
+            command3.Parameters.AddWithValue("@osno", osnoList(i))
+            command3.Parameters.AddWithValue("@tno", CStr(tnoList(i)))
             Dim dr3 As MySqlDataReader
             dr3 = command3.ExecuteReader
             While (dr3.Read)
@@ -138,7 +138,7 @@ Partial Public Class recieve
         Next
         ' This must run after quality, design and color are filled in, because those cells are the
         ' lookup keys.
-        For i = 0 To osnumbr.Count - 1
+        For i = 0 To tnoList.Count - 1
             info = "select collectionno from collection where quality=@quality and design=@design and color=@color"
 
             Dim command4 As New MySqlCommand(info, con)
@@ -156,10 +156,10 @@ Partial Public Class recieve
             End Try
             dr4.Close()
         Next
-        For i = 0 To osnumbr.Count - 1
+        For i = 0 To tnoList.Count - 1
             Dim infoQC As String = "select * from isumasterrate where osno=@osno and slipno=@slipno and id=@id and qlty=@qlty and design=@design"
             Dim cmm2QC As New MySqlCommand(infoQC, con)
-            cmm2QC.Parameters.AddWithValue("@osno", tnumbr(i))
+            cmm2QC.Parameters.AddWithValue("@osno", osnoList(i))
             cmm2QC.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
             cmm2QC.Parameters.AddWithValue("@id", txtId.Text)
             cmm2QC.Parameters.AddWithValue("@qlty", ListView1.Items(i).SubItems(2).Text)
