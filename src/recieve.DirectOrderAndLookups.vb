@@ -375,7 +375,7 @@ saveend:
 
     End Sub
 
-    Private Sub txtqunt_KeyDown(sender As Object, e As KeyEventArgs) Handles txtqunt2.KeyDown
+    Private Sub txtqunt2_KeyDown(sender As Object, e As KeyEventArgs) Handles txtqunt2.KeyDown
 
 
         If e.KeyCode = Keys.Enter Then
@@ -395,7 +395,7 @@ saveend:
         End If
     End Sub
 
-    Private Sub txtqunt_LostFocus(sender As Object, e As EventArgs) Handles txtqunt2.LostFocus
+    Private Sub txtqunt2_LostFocus(sender As Object, e As EventArgs) Handles txtqunt2.LostFocus
         cretBaleNo()
 
         cmplt_tno()
