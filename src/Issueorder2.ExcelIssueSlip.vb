@@ -12,18 +12,18 @@ Partial Public Class Issueorder2
     ''' then warnings and signatures.
     ''' </summary>
     Public Function printfinIssueOrder() As Boolean
-        Dim cuuststrr As String
+        Dim street As String
         Dim mobr As String
-        Dim re_alytr As String
+        Dim orderNo As String
         Dim l As Integer
         Dim newlist2 As New List(Of String)
         Dim newlist6 As New List(Of String)
         Dim newlist4 As New List(Of String)
         Dim newlist3 As New List(Of Decimal)
-        Dim cuulist As New List(Of String)
-        Dim essarea As New List(Of String)
+        Dim designs As New List(Of String)
+        Dim qualities As New List(Of String)
         Dim r_area1 As Decimal
-        Dim cislist As New List(Of String)
+        Dim colors As New List(Of String)
         Dim clist As New List(Of Decimal)
         Dim newlist5 As New List(Of String)
         Dim newlist10 As New List(Of String)
@@ -61,22 +61,22 @@ Partial Public Class Issueorder2
         CisSht.Cells(7, 2) = " " & Me.cmbid.Text
         CisSht.Cells(6, 2) = " " & Me.cmbchallan.Text
 
-        Dim kiirs, cuuststr, deldtr As String
-        kiirs = "select dat,dd,osno from issueorder where id=@id and slipno=@slipno"
-        Dim cam6 As New MySqlCommand(kiirs, TORVAVIK.components.con)
-        cam6.Parameters.AddWithValue("@id", Me.cmbid.Text)
-        cam6.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
-        Dim dar7 As MySqlDataReader = cam6.ExecuteReader
+        Dim query, issueDate, deldtr As String
+        query = "select dat,dd,osno from issueorder where id=@id and slipno=@slipno"
+        Dim headerCmd As New MySqlCommand(query, TORVAVIK.components.con)
+        headerCmd.Parameters.AddWithValue("@id", Me.cmbid.Text)
+        headerCmd.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
+        Dim dar7 As MySqlDataReader = headerCmd.ExecuteReader
         ' If several rows match, the last one wins. If none match, the labels are written with
         ' empty values.
         While (dar7.Read())
-            cuuststr = dar7.GetString(0)
+            issueDate = dar7.GetString(0)
             deldtr = dar7.GetString(1)
-            re_alytr = dar7.GetString(2)
+            orderNo = dar7.GetString(2)
         End While
 
-        CisSht.Cells(6, 7) = "Isu.Date: " & cuuststr
-        CisSht.Cells(6, 4) = "Order No: " & re_alytr
+        CisSht.Cells(6, 7) = "Isu.Date: " & issueDate
+        CisSht.Cells(6, 4) = "Order No: " & orderNo
         CisSht.Cells(7, 7) = "Del.Date: " & deldtr
         dar7.Close()
         Dim cs2 As String = "select street,mobile from contractor where Cid=@cid"
@@ -85,14 +85,14 @@ Partial Public Class Issueorder2
         Dim dar3 As MySqlDataReader = cam12.ExecuteReader
         ' Only the street is written to the sheet.
         While (dar3.Read())
-            cuuststrr = dar3.GetString(0)
+            street = dar3.GetString(0)
             mobr = dar3.GetString(1)
         End While
-        CisSht.Cells(8, 2) = cuuststrr
+        CisSht.Cells(8, 2) = street
         dar3.Close()
 
-        kiirs = "select osno,tno,quantity,len,startbale,endbale,paymode from issueorder where id=@id and slipno=@slipno"
-        Dim cam0 As New MySqlCommand(kiirs, TORVAVIK.components.con)
+        query = "select osno,tno,quantity,len,startbale,endbale,paymode from issueorder where id=@id and slipno=@slipno"
+        Dim cam0 As New MySqlCommand(query, TORVAVIK.components.con)
         cam0.Parameters.AddWithValue("@id", Me.cmbid.Text)
         cam0.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
         Dim dar2 As MySqlDataReader = cam0.ExecuteReader
@@ -110,7 +110,7 @@ Partial Public Class Issueorder2
             ' tno is converted to Integer for the wf match in isudetails, but passed as text for
             ' the sheetdetails match.
             Dim yno As Integer = dar2.GetString(1)
-            re_alytr = dar2.GetString(0)
+            orderNo = dar2.GetString(0)
             ' MySQL Connector allows only one open reader per connection, and dar2 keeps
             ' TORVAVIK.components.con busy. So each nested query level uses its own connection: con1 for
             ' line details, con2 for material settings and con3 for requirements.
@@ -118,23 +118,23 @@ Partial Public Class Issueorder2
             ' Both queries share one parameter set below, so all four parameters are added
             ' whichever query is used.
             If Me.RadioButton6.Checked = True Then
-                kiirs = "select quality, design, color, siz, shape from sheetdetails where osno=@osno and tno=@tno"
+                query = "select quality, design, color, siz, shape from sheetdetails where osno=@osno and tno=@tno"
             Else
-                kiirs = "select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno"
+                query = "select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno"
             End If
-            Dim cms0 As New MySqlCommand(kiirs, TORVAVIK.components.con1)
-            cms0.Parameters.AddWithValue("@osno", re_alytr)
+            Dim cms0 As New MySqlCommand(query, TORVAVIK.components.con1)
+            cms0.Parameters.AddWithValue("@osno", orderNo)
             cms0.Parameters.AddWithValue("@tno", dar2.GetString(1))
             cms0.Parameters.AddWithValue("@wf", yno)
             cms0.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
-            Dim gots0 As MySqlDataReader = cms0.ExecuteReader
+            Dim lineReader As MySqlDataReader = cms0.ExecuteReader
 
-            While (gots0.Read())
+            While (lineReader.Read())
                 ' The leading apostrophe makes Excel keep quality and design as text, so codes
                 ' with leading zeros or number-like values are not converted.
-                CisSht.Cells(l, 1) = "'" & gots0.GetString(0)
-                CisSht.Cells(l, 2) = "'" & gots0.GetString(1)
-                CisSht.Cells(l, 3) = gots0.GetString(2)
+                CisSht.Cells(l, 1) = "'" & lineReader.GetString(0)
+                CisSht.Cells(l, 2) = "'" & lineReader.GetString(1)
+                CisSht.Cells(l, 3) = lineReader.GetString(2)
                 CisSht.Cells(l, 4) = dar2.GetString(6)
                 CisSht.Cells(l, 5) = dar2.GetString(2)
                 ' Quantity arrives as a string and is converted implicitly. ks ends as the total
@@ -167,30 +167,30 @@ Partial Public Class Issueorder2
                 ' leave con2 closed.
                 TORVAVIK.components.con2.Open()
                 If Me.RadioButton7.Checked = True Then
-                    kiirs = "select * from sheetdetails where quality=@quality and design=@design and color=@color"
+                    query = "select * from sheetdetails where quality=@quality and design=@design and color=@color"
                 Else
-                    kiirs = "select * from sheetdetails where quality=@quality and design=@design"
+                    query = "select * from sheetdetails where quality=@quality and design=@design"
                 End If
 
-                Dim ncm2 As New MySqlCommand(kiirs, TORVAVIK.components.con2)
-                ncm2.Parameters.AddWithValue("@quality", gots0.GetString(0))
-                ncm2.Parameters.AddWithValue("@design", gots0.GetString(1))
-                ncm2.Parameters.AddWithValue("@color", gots0.GetString(2))
+                Dim ncm2 As New MySqlCommand(query, TORVAVIK.components.con2)
+                ncm2.Parameters.AddWithValue("@quality", lineReader.GetString(0))
+                ncm2.Parameters.AddWithValue("@design", lineReader.GetString(1))
+                ncm2.Parameters.AddWithValue("@color", lineReader.GetString(2))
                 Dim ndt2 As MySqlDataReader = ncm2.ExecuteReader
                 While (ndt2.Read())
                     n = n + 1
                 End While
                 ndt2.Close()
                 If Me.RadioButton7.Checked = True Then
-                    kiirs = "select quantity,material,submaterial from materialsetting2 where quality=@quality and design=@design and color=@color "
+                    query = "select quantity,material,submaterial from materialsetting2 where quality=@quality and design=@design and color=@color "
                 Else
-                    kiirs = "select quantity,material,submaterial from materialsetting2 where quality=@quality and design=@design"
+                    query = "select quantity,material,submaterial from materialsetting2 where quality=@quality and design=@design"
                 End If
 
-                Dim ncm1 As New MySqlCommand(kiirs, TORVAVIK.components.con2)
-                ncm1.Parameters.AddWithValue("@quality", gots0.GetString(0))
-                ncm1.Parameters.AddWithValue("@design", gots0.GetString(1))
-                ncm1.Parameters.AddWithValue("@color", gots0.GetString(2))
+                Dim ncm1 As New MySqlCommand(query, TORVAVIK.components.con2)
+                ncm1.Parameters.AddWithValue("@quality", lineReader.GetString(0))
+                ncm1.Parameters.AddWithValue("@design", lineReader.GetString(1))
+                ncm1.Parameters.AddWithValue("@color", lineReader.GetString(2))
                 Dim ndt1 As MySqlDataReader = ncm1.ExecuteReader
                 While (ndt1.Read())
                     newlist6.Add(ndt1.GetString(1))
@@ -201,12 +201,12 @@ Partial Public Class Issueorder2
                 TORVAVIK.components.con2.Open()
                 ' Unlike the queries above, this sum always filters by color, whatever
                 ' RadioButton7 says.
-                kiirs = "select sum(quantity) from materialsetting2 where quality=@quality and design=@design and color=@color "
+                query = "select sum(quantity) from materialsetting2 where quality=@quality and design=@design and color=@color "
 
-                Dim ncm As New MySqlCommand(kiirs, TORVAVIK.components.con2)
-                ncm.Parameters.AddWithValue("@quality", gots0.GetString(0))
-                ncm.Parameters.AddWithValue("@design", gots0.GetString(1))
-                ncm.Parameters.AddWithValue("@color", gots0.GetString(2))
+                Dim ncm As New MySqlCommand(query, TORVAVIK.components.con2)
+                ncm.Parameters.AddWithValue("@quality", lineReader.GetString(0))
+                ncm.Parameters.AddWithValue("@design", lineReader.GetString(1))
+                ncm.Parameters.AddWithValue("@color", lineReader.GetString(2))
                 Dim ndt As MySqlDataReader = ncm.ExecuteReader
                 Try
 
@@ -230,16 +230,16 @@ Partial Public Class Issueorder2
 
                 ' The same index in newlist2, newlist4, newlist5 and newlist3 describes one
                 ' printed line. All four lists get exactly one entry per line.
-                newlist2.Add(gots0.GetString(0))
-                newlist4.Add(gots0.GetString(1))
+                newlist2.Add(lineReader.GetString(0))
+                newlist4.Add(lineReader.GetString(1))
                 If Me.RadioButton6.Checked = True Then
-                    newlist5.Add(gots0.GetString(3))
+                    newlist5.Add(lineReader.GetString(3))
                 Else
-                    newlist5.Add(gots0.GetString(2))
+                    newlist5.Add(lineReader.GetString(2))
                 End If
                 newlist3.Add(dar2.GetString(2) * Convert.ToDouble(TORVAVIK.components.cAREA))
             End While
-            gots0.Close()
+            lineReader.Close()
 
             TORVAVIK.components.con1.Close()
         End While
@@ -249,9 +249,9 @@ Partial Public Class Issueorder2
         CisSht.Cells(l, 6) = coss1
         ks = 0
         coss1 = 0
-        cuulist = New List(Of String)
-        essarea = New List(Of String)
-        cislist = New List(Of String)
+        designs = New List(Of String)
+        qualities = New List(Of String)
+        colors = New List(Of String)
         clist = New List(Of Decimal)
         r_area1 = 0
 
@@ -261,9 +261,9 @@ Partial Public Class Issueorder2
         ' A 6 give A 16 and B 5.
         For a = 0 To newlist4.Count - 1
             If a = 0 Then
-                cuulist.Add(newlist4(a))
-                essarea.Add(newlist2(a))
-                cislist.Add(newlist5(a))
+                designs.Add(newlist4(a))
+                qualities.Add(newlist2(a))
+                colors.Add(newlist5(a))
                 For Q = 0 To newlist3.Count - 1
                     If newlist4(a) = newlist4(Q) And newlist5(a) = newlist5(Q) And newlist2(a) = newlist2(Q) Then
                         r_area1 = r_area1 + newlist3(Q)
@@ -271,8 +271,8 @@ Partial Public Class Issueorder2
                 Next
                 clist.Add(r_area1)
             Else
-                For R = 0 To cuulist.Count - 1
-                    If cuulist(R) = newlist4(a) And cislist(R) = newlist5(a) And essarea(R) = newlist2(a) Then
+                For R = 0 To designs.Count - 1
+                    If designs(R) = newlist4(a) And colors(R) = newlist5(a) And qualities(R) = newlist2(a) Then
                         ck2 = True
                     End If
                 Next
@@ -282,9 +282,9 @@ Partial Public Class Issueorder2
                             r_area1 = r_area1 + newlist3(R)
                         End If
                     Next
-                    cuulist.Add(newlist4(a))
-                    essarea.Add(newlist2(a))
-                    cislist.Add(newlist5(a))
+                    designs.Add(newlist4(a))
+                    qualities.Add(newlist2(a))
+                    colors.Add(newlist5(a))
                     clist.Add(r_area1)
                 End If
             End If
@@ -308,14 +308,14 @@ Partial Public Class Issueorder2
         ' Runs one requirement query per distinct design, color and quality key. newlist6,
         ' newlist10, newlist11 and newlist3 are rebuilt here as material, submaterial, make_color
         ' and required quantity.
-        For a = 0 To cuulist.Count - 1
+        For a = 0 To designs.Count - 1
             TORVAVIK.components.con3.Open()
             Dim reqtys As Decimal = 0
             st2 = "select quantity,material,submaterial,make_color from materialsetting2 where quality=@quality and design=@design and color=@color"
             cmbb = New MySqlCommand(st2, TORVAVIK.components.con3)
-            cmbb.Parameters.AddWithValue("@quality", essarea(a))
-            cmbb.Parameters.AddWithValue("@design", cuulist(a))
-            cmbb.Parameters.AddWithValue("@color", cislist(a))
+            cmbb.Parameters.AddWithValue("@quality", qualities(a))
+            cmbb.Parameters.AddWithValue("@design", designs(a))
+            cmbb.Parameters.AddWithValue("@color", colors(a))
 
             Dim dar As MySqlDataReader = cmbb.ExecuteReader
             While (dar.Read())
@@ -448,8 +448,8 @@ Partial Public Class Issueorder2
 
                     ' Issued quantity is summed over every matching issuedmaterial row. Rows whose
                     ' value does not convert are skipped.
-                    Dim kiirs4 As String = "select quantity from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slipno and id=@id"
-                    Dim cms4 As New MySqlCommand(kiirs4, TORVAVIK.components.con)
+                    Dim issuedQuery As String = "select quantity from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slipno and id=@id"
+                    Dim cms4 As New MySqlCommand(issuedQuery, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
@@ -472,8 +472,8 @@ Partial Public Class Issueorder2
                 End Try
                 Try
                     ' Returns are stored against challan, which holds the same slip number.
-                    Dim kiirs1 As String = "select quantity from creditmaterial where material=@material and submaterial=@submaterial and challan=@challan and id=@id"
-                    Dim cms4 As New MySqlCommand(kiirs1, TORVAVIK.components.con)
+                    Dim returnedQuery As String = "select quantity from creditmaterial where material=@material and submaterial=@submaterial and challan=@challan and id=@id"
+                    Dim cms4 As New MySqlCommand(returnedQuery, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@challan", cmbchallan.Text)
@@ -520,8 +520,8 @@ Partial Public Class Issueorder2
                 Try
                     ' In the colour layout, issued and returned rows are matched on remarks
                     ' against make_color.
-                    Dim kiirs4 As String = "select quantity from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slipno and id=@id and remarks=@remarks"
-                    Dim cms4 As New MySqlCommand(kiirs4, TORVAVIK.components.con)
+                    Dim issuedQuery As String = "select quantity from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slipno and id=@id and remarks=@remarks"
+                    Dim cms4 As New MySqlCommand(issuedQuery, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@slipno", Me.cmbchallan.Text)
@@ -542,8 +542,8 @@ Partial Public Class Issueorder2
                 Catch ex As Exception
                 End Try
                 Try
-                    Dim kiirs1 As String = "select quantity from creditmaterial where material=@material and submaterial=@submaterial and challan=@challan and id=@id and remarks=@remarks"
-                    Dim cms4 As New MySqlCommand(kiirs1, TORVAVIK.components.con)
+                    Dim returnedQuery As String = "select quantity from creditmaterial where material=@material and submaterial=@submaterial and challan=@challan and id=@id and remarks=@remarks"
+                    Dim cms4 As New MySqlCommand(returnedQuery, TORVAVIK.components.con)
                     cms4.Parameters.AddWithValue("@material", cuust(p))
                     cms4.Parameters.AddWithValue("@submaterial", cuudst(p))
                     cms4.Parameters.AddWithValue("@challan", cmbchallan.Text)

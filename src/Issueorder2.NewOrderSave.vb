@@ -79,7 +79,7 @@ Partial Public Class Issueorder2
     Public Function SaveDataorder() As Boolean
         Dim stbal As Integer = 0
         Dim enbal As Integer = 0
-        Dim youareqntt, unit, oiss As String
+        Dim totalQuery, unit, oiss As String
         Dim qntt As Integer
 
 
@@ -106,14 +106,14 @@ Partial Public Class Issueorder2
         qntt = txtqunt.Text
         stbal = strtbal.Text
         enbal = endbal.Text
-        Dim rates As Decimal = CDec(txtweight.Text)
+        Dim weight As Decimal = CDec(txtweight.Text)
         Dim odd As Double
         ' oiss is a String, so this stores "False". CBool at 129 turns the text back into a
         ' Boolean.
         oiss = False
         ' Finds whether this order sheet already exists and reads its current total quantity.
-        youareqntt = "select distinct(totqnty) from ordersheet where osno=@osno"
-        Dim cmdd As MySqlCommand = New MySqlCommand(youareqntt, con)
+        totalQuery = "select distinct(totqnty) from ordersheet where osno=@osno"
+        Dim cmdd As MySqlCommand = New MySqlCommand(totalQuery, con)
         cmdd.Parameters.AddWithValue("@osno", txtordersheet.Text)
         Dim dr As MySqlDataReader = cmdd.ExecuteReader
         Try
@@ -167,34 +167,34 @@ Partial Public Class Issueorder2
         End If
         Try
             Dim aq As Integer = 0
-            Dim dam As String = "insert into sheetdetails values(@osno,@size,@design,@shape,@color,@qnty,@remarks,0,@tno,@strtbale,@endbale,'0',@weight,0,@quality,@rate)"
-            Dim i As MySqlCommand = New MySqlCommand(dam, con)
-            i.Parameters.AddWithValue("@osno", txtordersheet.Text)
-            i.Parameters.AddWithValue("@size", txtsize.Text)
-            i.Parameters.AddWithValue("@design", txtdesign.Text)
-            i.Parameters.AddWithValue("@shape", txtshape.Text)
-            i.Parameters.AddWithValue("@color", txtcolor.Text)
-            i.Parameters.AddWithValue("@qnty", txtqunt.Text)
-            i.Parameters.AddWithValue("@remarks", txtremarks.Text)
-            i.Parameters.AddWithValue("@tno", txttno.Text)
-            i.Parameters.AddWithValue("@strtbale", CStr(stbal))
-            i.Parameters.AddWithValue("@endbale", CStr(enbal))
-            i.Parameters.AddWithValue("@weight", rates)
-            i.Parameters.AddWithValue("@quality", txtquality.Text)
-            i.Parameters.AddWithValue("@rate", txtratt.Text)
-            i.ExecuteNonQuery()
-            Dim dez As String = "insert into orderoptions values(@osno,@optno,@warp,@weft,@pht,@grswt,@prodmangr,@dispno)"
-            Dim pee As MySqlCommand = New MySqlCommand(dez, con)
-            pee.Parameters.AddWithValue("@osno", txtordersheet.Text)
+            Dim sheetQuery As String = "insert into sheetdetails values(@osno,@size,@design,@shape,@color,@qnty,@remarks,0,@tno,@strtbale,@endbale,'0',@weight,0,@quality,@rate)"
+            Dim sheetCmd As MySqlCommand = New MySqlCommand(sheetQuery, con)
+            sheetCmd.Parameters.AddWithValue("@osno", txtordersheet.Text)
+            sheetCmd.Parameters.AddWithValue("@size", txtsize.Text)
+            sheetCmd.Parameters.AddWithValue("@design", txtdesign.Text)
+            sheetCmd.Parameters.AddWithValue("@shape", txtshape.Text)
+            sheetCmd.Parameters.AddWithValue("@color", txtcolor.Text)
+            sheetCmd.Parameters.AddWithValue("@qnty", txtqunt.Text)
+            sheetCmd.Parameters.AddWithValue("@remarks", txtremarks.Text)
+            sheetCmd.Parameters.AddWithValue("@tno", txttno.Text)
+            sheetCmd.Parameters.AddWithValue("@strtbale", CStr(stbal))
+            sheetCmd.Parameters.AddWithValue("@endbale", CStr(enbal))
+            sheetCmd.Parameters.AddWithValue("@weight", weight)
+            sheetCmd.Parameters.AddWithValue("@quality", txtquality.Text)
+            sheetCmd.Parameters.AddWithValue("@rate", txtratt.Text)
+            sheetCmd.ExecuteNonQuery()
+            Dim optionsQuery As String = "insert into orderoptions values(@osno,@optno,@warp,@weft,@pht,@grswt,@prodmangr,@dispno)"
+            Dim optionsCmd As MySqlCommand = New MySqlCommand(optionsQuery, con)
+            optionsCmd.Parameters.AddWithValue("@osno", txtordersheet.Text)
             ' aq is never changed, so every option row is saved with optno "1".
-            pee.Parameters.AddWithValue("@optno", CStr(aq + 1))
-            pee.Parameters.AddWithValue("@warp", txtWarp.Text)
-            pee.Parameters.AddWithValue("@weft", txtWeft.Text)
-            pee.Parameters.AddWithValue("@pht", txtpht.Text)
-            pee.Parameters.AddWithValue("@grswt", txtgrswt.Text)
-            pee.Parameters.AddWithValue("@prodmangr", cmbprodmangr.Text)
-            pee.Parameters.AddWithValue("@dispno", cmbdispno.Text)
-            pee.ExecuteNonQuery()
+            optionsCmd.Parameters.AddWithValue("@optno", CStr(aq + 1))
+            optionsCmd.Parameters.AddWithValue("@warp", txtWarp.Text)
+            optionsCmd.Parameters.AddWithValue("@weft", txtWeft.Text)
+            optionsCmd.Parameters.AddWithValue("@pht", txtpht.Text)
+            optionsCmd.Parameters.AddWithValue("@grswt", txtgrswt.Text)
+            optionsCmd.Parameters.AddWithValue("@prodmangr", cmbprodmangr.Text)
+            optionsCmd.Parameters.AddWithValue("@dispno", cmbdispno.Text)
+            optionsCmd.ExecuteNonQuery()
             MsgBox(" Save Order Sheet Succssesfully!", MsgBoxStyle.Information)
 
         Catch myerror As MySqlException
@@ -209,8 +209,8 @@ Partial Public Class Issueorder2
         Try
             ' The three issue inserts take effect one by one. If a later one fails, the earlier
             ' rows stay and the message at 288 is shown.
-            Dim id As String = "insert into issueorder values(@id,@osno,@isudate,@qnty,@tno,@slipno,@unit,@strtbale,@endbale,@ddate,@size,@size,@typ,0,0)"
-            Dim cmdst As MySqlCommand = New MySqlCommand(id, con)
+            Dim issueQuery As String = "insert into issueorder values(@id,@osno,@isudate,@qnty,@tno,@slipno,@unit,@strtbale,@endbale,@ddate,@size,@size,@typ,0,0)"
+            Dim cmdst As MySqlCommand = New MySqlCommand(issueQuery, con)
             cmdst.Parameters.AddWithValue("@id", txtId.Text)
             cmdst.Parameters.AddWithValue("@osno", txtordersheet.Text)
             cmdst.Parameters.AddWithValue("@isudate", dt.Text)
@@ -224,8 +224,8 @@ Partial Public Class Issueorder2
             cmdst.Parameters.AddWithValue("@size", txtsize.Text)
             cmdst.Parameters.AddWithValue("@typ", cmbtyp.Text)
             cmdst.ExecuteNonQuery()
-            Dim nyeh As String = "insert into isudetails values(@id,@osno,@slipno,@quality,@design,@color,@tno,@rate,@comission)"
-            Dim cmdstm As MySqlCommand = New MySqlCommand(nyeh, con)
+            Dim isudetailsQuery As String = "insert into isudetails values(@id,@osno,@slipno,@quality,@design,@color,@tno,@rate,@comission)"
+            Dim cmdstm As MySqlCommand = New MySqlCommand(isudetailsQuery, con)
             cmdstm.Parameters.AddWithValue("@id", txtId.Text)
             cmdstm.Parameters.AddWithValue("@osno", txtordersheet.Text)
             cmdstm.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
@@ -236,8 +236,8 @@ Partial Public Class Issueorder2
             cmdstm.Parameters.AddWithValue("@rate", txtratt.Text)
             cmdstm.Parameters.AddWithValue("@comission", txtComission.Text)
             cmdstm.ExecuteNonQuery()
-            Dim nyeh6 As String = "insert into isumasterrate values(@id,@osno,@slipno,@rate,0,@comission,@quality,@design,@size)"
-            Dim cmdstm1 As MySqlCommand = New MySqlCommand(nyeh6, con)
+            Dim rateQuery As String = "insert into isumasterrate values(@id,@osno,@slipno,@rate,0,@comission,@quality,@design,@size)"
+            Dim cmdstm1 As MySqlCommand = New MySqlCommand(rateQuery, con)
             cmdstm1.Parameters.AddWithValue("@id", txtId.Text)
             cmdstm1.Parameters.AddWithValue("@osno", txtordersheet.Text)
             cmdstm1.Parameters.AddWithValue("@slipno", txtSlipNo.Text)
@@ -280,8 +280,8 @@ Partial Public Class Issueorder2
             cmdtd.Parameters.AddWithValue("@osno", txtordersheet.Text)
             cmdtd.Parameters.AddWithValue("@tno", txttno.Text)
             cmdtd.ExecuteNonQuery()
-            Dim nyehwq As String = "select issueqnty from ordersheet where osno=@osno"
-            Dim cmdtl As MySqlCommand = New MySqlCommand(nyehwq, con)
+            Dim issuedQuery As String = "select issueqnty from ordersheet where osno=@osno"
+            Dim cmdtl As MySqlCommand = New MySqlCommand(issuedQuery, con)
             cmdtl.Parameters.AddWithValue("@osno", txtordersheet.Text)
             Dim eld As Integer
             Dim dtd As MySqlDataReader = cmdtl.ExecuteReader
@@ -300,8 +300,8 @@ Partial Public Class Issueorder2
             Finally
                 dtd.Close()
             End Try
-            Dim weqd As String = "update ordersheet set issueqnty=@issueqnty where osno=@osno"
-            Dim cmdtkl As MySqlCommand = New MySqlCommand(weqd, con)
+            Dim issuedUpdate As String = "update ordersheet set issueqnty=@issueqnty where osno=@osno"
+            Dim cmdtkl As MySqlCommand = New MySqlCommand(issuedUpdate, con)
             cmdtkl.Parameters.AddWithValue("@issueqnty", CStr(eld))
             cmdtkl.Parameters.AddWithValue("@osno", txtordersheet.Text)
             cmdtkl.ExecuteNonQuery()
