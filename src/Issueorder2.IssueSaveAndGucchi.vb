@@ -258,7 +258,7 @@ Partial Public Class Issueorder2
         Next
     End Sub
 
-    Private Sub txtquantity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtqnt.KeyDown
+    Private Sub txtqnt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtqnt.KeyDown
         If CheckBox4.Checked = True Then
             Try
 
@@ -430,7 +430,7 @@ Partial Public Class Issueorder2
     ''' The bale text written here as "first-last" is the form saveData splits at "-". With
     ''' listFirstBale 21 and quantity 4, ch1 is 21 + 3 = 24 and each selected row shows "21-24".
     ''' </summary>
-    Private Sub txtquantity_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqnt.LostFocus
+    Private Sub txtqnt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqnt.LostFocus
 
         If CheckBox4.Checked = True Then
             Try
@@ -439,7 +439,7 @@ Partial Public Class Issueorder2
                 Dim indxrang As Double
                 Dim indexRang As ListView.SelectedIndexCollection = list.SelectedIndices
                 Try
-                    ' Same rule as txtquantity_KeyDown. The lost-focus path applies it without
+                    ' Same rule as txtqnt_KeyDown. The lost-focus path applies it without
                     ' waiting for Enter.
                     indxrang = CDbl(txtLcno.Text) * 1 + CDbl(txtqnt.Text)
                 Catch ex As Exception

@@ -257,7 +257,7 @@ Partial Public Class Issueorder2
 
     End Sub
 
-    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdays.KeyDown
+    Private Sub txtdays_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdays.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             If txtdays.Text = "" Then
@@ -744,14 +744,14 @@ Partial Public Class Issueorder2
 
     End Sub
 
-    Private Sub ComboBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbdispno.KeyDown
+    Private Sub cmbdispno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbdispno.KeyDown
 
         If e.KeyCode = Keys.Enter Then
             txtremarks.Focus()
         End If
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbdispno.SelectedIndexChanged
+    Private Sub cmbdispno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbdispno.SelectedIndexChanged
 
     End Sub
 
