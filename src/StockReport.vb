@@ -208,7 +208,7 @@ Partial Public Class StockReport
     ''' changes and then reads RadioButton2's state. It only ever shows the second date, never hides
     ''' it.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
+    Private Sub RadioButton1_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton2.Checked = True Then
             Label3.Text = "From"
             Label4.Visible = True
