@@ -7,7 +7,7 @@ Partial Public Class StockSummery
     ''' Builds one StockSummeryClass row per colour, honouring the colour and grade filters and the
     ''' optional date range, then binds the list to the report. No value is returned.
     ''' </summary>
-    Function load_Data_gradeWise2()
+    Function load_Data_ColorWise()
         ' The previous report is cleared first so stale rows are not shown while the list is
         ' rebuilt.
         ReportViewer1.Clear()

@@ -95,13 +95,13 @@ Partial Public Class StockSummery
         Else
 
             If CheckBox1.Checked = True Then
-                load_Data_gradeWise2()
+                load_Data_ColorWise()
             Else
                 ' With neither CheckBox2 nor CheckBox1 checked, RadioButton2 selects
-                ' load_Data_gradeWise3. If none of the three is checked, the quality-wise
+                ' load_Data_SizeWise. If none of the three is checked, the quality-wise
                 ' load_Data_SummeryWise2 runs as the default.
                 If RadioButton2.Checked = True Then
-                    load_Data_gradeWise3()
+                    load_Data_SizeWise()
                 Else
                     load_Data_SummeryWise2()
                 End If

@@ -8,7 +8,7 @@ Partial Public Class StockSummery
     ''' refreshes ReportViewer1. It needs con and con1 to con6 already created. con must be
     ''' open, and the others must be closed on entry, because each is opened and closed here.
     ''' </summary>
-    Function load_Data_gradeWise3()
+    Function load_Data_SizeWise()
 
         ' The previous rendering is cleared first, so a run that adds no rows shows an empty
         ' report rather than old figures.
