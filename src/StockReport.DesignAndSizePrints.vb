@@ -216,7 +216,7 @@ Partial Public Class StockReport
         Dim j As Integer = 0
         Dim grandsum As Double = 0
         Dim grandqty As Integer = 0
-        Dim desgn As String
+        Dim unit As String
 
         'creating instance of excel
         Dim xlApp As Excel.Application = New Excel.ApplicationClass
@@ -255,16 +255,16 @@ Partial Public Class StockReport
                 mycmd2.Parameters.AddWithValue("@osno", ComboBox3.Text)
                 dr2 = mycmd2.ExecuteReader
                 While dr2.Read
-                    desgn = ""
-                    desgn = dr2.GetValue(8)
-                    desgn = Trim(desgn)
+                    unit = ""
+                    unit = dr2.GetValue(8)
+                    unit = Trim(unit)
                     counter += 1
-                    If desgn = "M" Then
+                    If unit = "M" Then
                         calculateArea(dr2.GetValue(4), "Meter")
-                    ElseIf desgn = "F" Then
+                    ElseIf unit = "F" Then
                         ' Here F is passed to calculateArea as Feet.
                         calculateArea(dr2.GetValue(4), "Feet")
-                    ElseIf desgn = "Y" Then
+                    ElseIf unit = "Y" Then
                         calculateArea(dr2.GetValue(4), "Yard")
                     Else
                         cAREA = 0
@@ -318,14 +318,14 @@ Partial Public Class StockReport
                     dr2 = mycmd2.ExecuteReader
                     While dr2.Read
                         counter += 1
-                        desgn = ""
-                        desgn = dr2.GetValue(8)
-                        desgn = Trim(desgn)
-                        If desgn = "M" Then
+                        unit = ""
+                        unit = dr2.GetValue(8)
+                        unit = Trim(unit)
+                        If unit = "M" Then
                             calculateArea(dr2.GetValue(4), "Meter")
-                        ElseIf desgn = "F" Then
+                        ElseIf unit = "F" Then
                             calculateArea(dr2.GetValue(4), "Feet")
-                        ElseIf desgn = "Y" Then
+                        ElseIf unit = "Y" Then
                             calculateArea(dr2.GetValue(4), "Yard")
                         Else
                             cAREA = 0

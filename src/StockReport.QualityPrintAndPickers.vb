@@ -146,8 +146,8 @@ Partial Public Class StockReport
         cWs.Cells(1, 1) = ""
         cWs.Cells(2, 1) = ""
         If RadioButton4.Checked Then
-            Dim quryrecovery As MySqlDataReader = Nothing
-            Dim del As MySqlDataReader = Nothing
+            Dim qualityreader As MySqlDataReader = Nothing
+            Dim rowreader As MySqlDataReader = Nothing
             Try
                 Dim ordQuery As String
                 Dim com As MySqlCommand
@@ -161,9 +161,9 @@ Partial Public Class StockReport
                 ' @osno is added on both paths. The query without the order filter never
                 ' references it.
                 com.Parameters.AddWithValue("@osno", ComboBox6.Text)
-                quryrecovery = com.ExecuteReader
-                Dim delcommand As MySqlCommand
-                While quryrecovery.Read
+                qualityreader = com.ExecuteReader
+                Dim rowcommand As MySqlCommand
+                While qualityreader.Read
                     ' The inner query runs on con1 because the outer reader still holds con open.
                     ' Connector/NET allows only one open reader per connection. con1 is opened and
                     ' closed once per quality.
@@ -173,21 +173,21 @@ Partial Public Class StockReport
                     Else
                         ordQuery = "select * from finishedstock where quality=@quality and instock=1 "
                     End If
-                    delcommand = New MySqlCommand(ordQuery, con1)
-                    delcommand.Parameters.AddWithValue("@quality", quryrecovery.GetValue(0))
-                    delcommand.Parameters.AddWithValue("@osno", ComboBox6.Text)
-                    del = delcommand.ExecuteReader
-                    While del.Read
+                    rowcommand = New MySqlCommand(ordQuery, con1)
+                    rowcommand.Parameters.AddWithValue("@quality", qualityreader.GetValue(0))
+                    rowcommand.Parameters.AddWithValue("@osno", ComboBox6.Text)
+                    rowreader = rowcommand.ExecuteReader
+                    While rowreader.Read
                         pcs += 1
                         ' Column 8 holds the unit code. "M" is measured in meters, and both "F"
                         ' and "Y" in yards. Column 4 is the size handed to calculateArea, which
                         ' leaves its result in cAREA.
-                        If Trim(del.GetValue(8)) = "M" Then
-                            Call calculateArea(del.GetValue(4), "Meter")
-                        ElseIf Trim(del.GetValue(8)) = "F" Then
-                            Call calculateArea(del.GetValue(4), "Yard")
-                        ElseIf Trim(del.GetValue(8)) = "Y" Then
-                            Call calculateArea(del.GetValue(4), "Yard")
+                        If Trim(rowreader.GetValue(8)) = "M" Then
+                            Call calculateArea(rowreader.GetValue(4), "Meter")
+                        ElseIf Trim(rowreader.GetValue(8)) = "F" Then
+                            Call calculateArea(rowreader.GetValue(4), "Yard")
+                        ElseIf Trim(rowreader.GetValue(8)) = "Y" Then
+                            Call calculateArea(rowreader.GetValue(4), "Yard")
                         Else
                             cAREA = 0
                         End If
@@ -199,17 +199,17 @@ Partial Public Class StockReport
                         cWs.Cells(6, 8) = "Order No"
                         ' The leading apostrophe makes Excel store the quality as text, so it is
                         ' not turned into a number.
-                        cWs.Cells(r, 5) = "'" & quryrecovery.GetValue(0)
+                        cWs.Cells(r, 5) = "'" & qualityreader.GetValue(0)
                         cWs.Cells(r, 6) = pcs
                         cWs.Cells(r, 7) = area
-                        cWs.Cells(r, 8) = del.GetValue(0)
+                        cWs.Cells(r, 8) = rowreader.GetValue(0)
                     Else
-                        cWs.Cells(r, 5) = "'" & quryrecovery.GetValue(0)
+                        cWs.Cells(r, 5) = "'" & qualityreader.GetValue(0)
                         cWs.Cells(r, 6) = pcs
                         cWs.Cells(r, 7) = area
                     End If
 
-                    del.Close()
+                    rowreader.Close()
                     con1.Close()
                     ' Add this quality into the grand totals, then reset the per-quality counters
                     ' before the next row.
@@ -221,11 +221,11 @@ Partial Public Class StockReport
 
                 End While
 
-                quryrecovery.Close()
+                qualityreader.Close()
             Catch ex As Exception
-                If del IsNot Nothing AndAlso Not del.IsClosed Then del.Close()
+                If rowreader IsNot Nothing AndAlso Not rowreader.IsClosed Then rowreader.Close()
                 If con1.State <> System.Data.ConnectionState.Closed Then con1.Close()
-                If quryrecovery IsNot Nothing AndAlso Not quryrecovery.IsClosed Then quryrecovery.Close()
+                If qualityreader IsNot Nothing AndAlso Not qualityreader.IsClosed Then qualityreader.Close()
                 MsgBox(ex.Message)
                 cWb.Close(False)
                 cApp.Quit()
@@ -240,7 +240,7 @@ Partial Public Class StockReport
             ' quality with no in-stock rows, or none in the chosen order, gives no row.
             For i = 0 To ListBox2.Items.Count - 1
                 Dim ordQuery As String
-                Dim quryrecovery As MySqlDataReader
+                Dim qualityreader As MySqlDataReader
                 Dim com As MySqlCommand
                 If CheckBox20.Checked Then
                     ordQuery = "select distinct(quality) from finishedstock where instock=1 and quality= @quality and osno=@osno"
@@ -250,29 +250,29 @@ Partial Public Class StockReport
                 com = New MySqlCommand(ordQuery, con)
                 com.Parameters.AddWithValue("@quality", ListBox2.Items(i))
                 com.Parameters.AddWithValue("@osno", ComboBox6.Text)
-                quryrecovery = com.ExecuteReader
-                Dim del As MySqlDataReader
-                Dim delcommand As MySqlCommand
-                While quryrecovery.Read
+                qualityreader = com.ExecuteReader
+                Dim rowreader As MySqlDataReader
+                Dim rowcommand As MySqlCommand
+                While qualityreader.Read
                     con1.Open()
                     If CheckBox20.Checked Then
                         ordQuery = "select * from finishedstock where quality=@quality and instock=1 and osno=@osno"
                     Else
                         ordQuery = "select * from finishedstock where quality=@quality and instock=1 "
                     End If
-                    delcommand = New MySqlCommand(ordQuery, con1)
-                    delcommand.Parameters.AddWithValue("@quality", quryrecovery.GetValue(0))
-                    delcommand.Parameters.AddWithValue("@osno", ComboBox6.Text)
-                    del = delcommand.ExecuteReader
+                    rowcommand = New MySqlCommand(ordQuery, con1)
+                    rowcommand.Parameters.AddWithValue("@quality", qualityreader.GetValue(0))
+                    rowcommand.Parameters.AddWithValue("@osno", ComboBox6.Text)
+                    rowreader = rowcommand.ExecuteReader
 
-                    While del.Read
+                    While rowreader.Read
                         pcs += 1
-                        If Trim(del.GetValue(8)) = "M" Then
-                            Call calculateArea(del.GetValue(4), "Meter")
-                        ElseIf Trim(del.GetValue(8)) = "F" Then
-                            Call calculateArea(del.GetValue(4), "Yard")
-                        ElseIf Trim(del.GetValue(8)) = "Y" Then
-                            Call calculateArea(del.GetValue(4), "Yard")
+                        If Trim(rowreader.GetValue(8)) = "M" Then
+                            Call calculateArea(rowreader.GetValue(4), "Meter")
+                        ElseIf Trim(rowreader.GetValue(8)) = "F" Then
+                            Call calculateArea(rowreader.GetValue(4), "Yard")
+                        ElseIf Trim(rowreader.GetValue(8)) = "Y" Then
+                            Call calculateArea(rowreader.GetValue(4), "Yard")
                         Else
                             cAREA = 0
                         End If
@@ -280,17 +280,17 @@ Partial Public Class StockReport
                     End While
                     If CheckBox20.Checked Then
                         cWs.Cells(6, 8) = "Order No"
-                        cWs.Cells(r, 5) = "'" & quryrecovery.GetValue(0)
+                        cWs.Cells(r, 5) = "'" & qualityreader.GetValue(0)
                         cWs.Cells(r, 6) = pcs
                         cWs.Cells(r, 7) = area
-                        cWs.Cells(r, 8) = del.GetValue(0)
+                        cWs.Cells(r, 8) = rowreader.GetValue(0)
                     Else
-                        cWs.Cells(r, 5) = "'" & quryrecovery.GetValue(0)
+                        cWs.Cells(r, 5) = "'" & qualityreader.GetValue(0)
                         cWs.Cells(r, 6) = pcs
                         cWs.Cells(r, 7) = area
                     End If
 
-                    del.Close()
+                    rowreader.Close()
                     con1.Close()
                     oparea += area
                     opqty += pcs
@@ -300,7 +300,7 @@ Partial Public Class StockReport
 
                 End While
 
-                quryrecovery.Close()
+                qualityreader.Close()
             Next
 
         End If

@@ -17,7 +17,7 @@ Partial Public Class StockReport
         Dim i As Integer = 5
         Dim row, cnt As Integer
         Dim mystr As String
-        Dim weight As Integer = 0
+        Dim totqnty As Integer = 0
         cnt = 0
         Dim ind As Integer = 0
         Dim inst As Integer = 0
@@ -46,18 +46,18 @@ Partial Public Class StockReport
                 ' refers to the same combination as index n in its parent lists. Every Add at one
                 ' level must be matched by Adds to the carried-along lists, or the later lookups
                 ' by row pair the wrong values.
-                Dim strquality, strdesign, struom, strsize, strcolor, quality8, design8, size8, des8, qty, wt, clor As List(Of String)
+                Dim strquality, strdesign, struom, strsize, strcolor, quality8, design8, size8, sizequality, qty, linequality, sizedesign As List(Of String)
                 quality8 = New List(Of String)()
                 design8 = New List(Of String)()
                 size8 = New List(Of String)()
-                des8 = New List(Of String)()
+                sizequality = New List(Of String)()
                 strquality = New List(Of String)()
                 strdesign = New List(Of String)()
                 strsize = New List(Of String)()
-                clor = New List(Of String)()
+                sizedesign = New List(Of String)()
                 qty = New List(Of String)()
                 strcolor = New List(Of String)()
-                wt = New List(Of String)()
+                linequality = New List(Of String)()
                 struom = New List(Of String)()
                 mystr = "select distinct(quality) from finishedstock where instock=1 "
                 cmd = New MySqlCommand(mystr, con)
@@ -81,7 +81,7 @@ Partial Public Class StockReport
                     End While
                     dtr.Close()
                 Next
-                ' Expands each (quality, design) pair into its sizes. des8 and clor carry the
+                ' Expands each (quality, design) pair into its sizes. sizequality and sizedesign carry the
                 ' quality and design alongside size8.
                 For row = 0 To strquality.Count - 1
                     mystr = "select distinct(siz) from finishedstock where quality=@quality and design=@design and instock=1"
@@ -91,24 +91,24 @@ Partial Public Class StockReport
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         size8.Add(dtr.GetString(0))
-                        des8.Add(strquality(row))
-                        clor.Add(design8(row))
+                        sizequality.Add(strquality(row))
+                        sizedesign.Add(design8(row))
                     End While
                     dtr.Close()
                 Next
-                ' Expands each (quality, design, size) triple into its colours. After this, wt,
+                ' Expands each (quality, design, size) triple into its colours. After this, linequality,
                 ' strdesign, strsize and strcolor give one report line per index.
-                For row = 0 To des8.Count - 1
+                For row = 0 To sizequality.Count - 1
                     mystr = "select distinct(color) from finishedstock where quality=@quality and design=@design and siz=@siz and instock=1"
                     cmd = New MySqlCommand(mystr, con)
-                    cmd.Parameters.AddWithValue("@quality", des8(row))
-                    cmd.Parameters.AddWithValue("@design", clor(row))
+                    cmd.Parameters.AddWithValue("@quality", sizequality(row))
+                    cmd.Parameters.AddWithValue("@design", sizedesign(row))
                     cmd.Parameters.AddWithValue("@siz", size8(row))
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         strcolor.Add(dtr.GetString(0))
-                        wt.Add(des8(row))
-                        strdesign.Add(clor(row))
+                        linequality.Add(sizequality(row))
+                        strdesign.Add(sizedesign(row))
                         strsize.Add(size8(row))
                     End While
                     dtr.Close()
@@ -131,7 +131,7 @@ Partial Public Class StockReport
                     ' read is kept as the unit for the whole line.
                     mystr = "select instock,len from finishedstock where quality=@quality and design=@design and siz=@siz and color=@color and instock=1"
                     cmd = New MySqlCommand(mystr, con)
-                    cmd.Parameters.AddWithValue("@quality", wt(row))
+                    cmd.Parameters.AddWithValue("@quality", linequality(row))
                     cmd.Parameters.AddWithValue("@design", strdesign(row))
                     cmd.Parameters.AddWithValue("@siz", strsize(row))
                     cmd.Parameters.AddWithValue("@color", strcolor(row))
@@ -143,14 +143,14 @@ Partial Public Class StockReport
                     End While
                     dtr.Close()
                     Dim dsgn As String = ""
-                    Dim colr As String
+                    Dim siz As String
                     Dim s1 As String = ""
                     uom1 = Trim(uom1)
-                    colr = strsize(row)
+                    siz = strsize(row)
                     ' The leading apostrophe makes Excel store quality, design and colour as text,
                     ' so numeric-looking codes are not converted or reformatted. Size is written
                     ' without it.
-                    ws.Cells(i + row, 3) = "'" & wt(row)
+                    ws.Cells(i + row, 3) = "'" & linequality(row)
                     ws.Cells(i + row, 4) = "'" & strdesign(row)
                     ws.Cells(i + row, 5) = "'" & strcolor(row)
                     ws.Cells(i + row, 6) = strsize(row)
@@ -168,13 +168,13 @@ Partial Public Class StockReport
                     ' calculateArea, for example 3 pieces at 2.5 gives 7.5. If this step throws,
                     ' the cell shows 0 and nothing is added to the section total.
                     Try
-                        calculateArea(colr, uom1)
+                        calculateArea(siz, uom1)
                         ws.Cells(i + row, 8) = CDec(product) * cAREA
                         a += cAREA * product
                     Catch ex As Exception
                         ws.Cells(i + row, 8) = 0
                     End Try
-                    weight += product
+                    totqnty += product
                     product = 0
                 Next
                 ' Moves i past the data rows. For example, with the header on row 6 and 4 lines on
@@ -182,7 +182,7 @@ Partial Public Class StockReport
                 ' them, and i = 14 leaves row 13 empty before the next section.
                 i = i + strcolor.Count
                 ws.Cells(i + 1, 1) = "Tot.Qnty"
-                ws.Cells(i + 1, 2) = weight
+                ws.Cells(i + 1, 2) = totqnty
                 ws.Cells(i + 1, 3) = "Tot.Area"
                 ws.Cells(i + 1, 4) = a
                 i = i + 3
@@ -195,18 +195,18 @@ Partial Public Class StockReport
                 a = 0
                 ws.Cells(i, 1) = "Rawstock"
                 i = i + 1
-                Dim strquality, strdesign, struom, strsize, strcolor, quality8, design8, size8, des8, qty, wt, clor As List(Of String)
+                Dim strquality, strdesign, struom, strsize, strcolor, quality8, design8, size8, sizequality, qty, linequality, sizedesign As List(Of String)
                 quality8 = New List(Of String)()
                 design8 = New List(Of String)()
                 size8 = New List(Of String)()
-                des8 = New List(Of String)()
+                sizequality = New List(Of String)()
                 strquality = New List(Of String)()
                 strdesign = New List(Of String)()
                 strsize = New List(Of String)()
-                clor = New List(Of String)()
+                sizedesign = New List(Of String)()
                 qty = New List(Of String)()
                 strcolor = New List(Of String)()
-                wt = New List(Of String)()
+                linequality = New List(Of String)()
                 struom = New List(Of String)()
                 mystr = "select distinct(quality) from rawstock where instock=1 "
                 cmd = New MySqlCommand(mystr, con)
@@ -234,22 +234,22 @@ Partial Public Class StockReport
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         size8.Add(dtr.GetString(0))
-                        des8.Add(strquality(row))
-                        clor.Add(design8(row))
+                        sizequality.Add(strquality(row))
+                        sizedesign.Add(design8(row))
                     End While
                     dtr.Close()
                 Next
-                For row = 0 To des8.Count - 1
+                For row = 0 To sizequality.Count - 1
                     mystr = "select distinct(color) from rawstock where quality=@quality and design=@design and siz=@siz and instock=1"
                     cmd = New MySqlCommand(mystr, con)
-                    cmd.Parameters.AddWithValue("@quality", des8(row))
-                    cmd.Parameters.AddWithValue("@design", clor(row))
+                    cmd.Parameters.AddWithValue("@quality", sizequality(row))
+                    cmd.Parameters.AddWithValue("@design", sizedesign(row))
                     cmd.Parameters.AddWithValue("@siz", size8(row))
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         strcolor.Add(dtr.GetString(0))
-                        wt.Add(des8(row))
-                        strdesign.Add(clor(row))
+                        linequality.Add(sizequality(row))
+                        strdesign.Add(sizedesign(row))
                         strsize.Add(size8(row))
                     End While
                     dtr.Close()
@@ -268,7 +268,7 @@ Partial Public Class StockReport
                     ' the whole line.
                     mystr = "select instock,len from rawstock where quality=@quality and design=@design and siz=@siz and color=@color and instock=1"
                     cmd = New MySqlCommand(mystr, con)
-                    cmd.Parameters.AddWithValue("@quality", wt(row))
+                    cmd.Parameters.AddWithValue("@quality", linequality(row))
                     cmd.Parameters.AddWithValue("@design", strdesign(row))
                     cmd.Parameters.AddWithValue("@siz", strsize(row))
                     cmd.Parameters.AddWithValue("@color", strcolor(row))
@@ -279,7 +279,7 @@ Partial Public Class StockReport
                         Len = Trim(dtr.GetString(1))
                     End While
                     dtr.Close()
-                    ws.Cells(i + row, 3) = "'" & wt(row)
+                    ws.Cells(i + row, 3) = "'" & linequality(row)
                     ws.Cells(i + row, 4) = "'" & strdesign(row)
                     ws.Cells(i + row, 5) = "'" & strcolor(row)
                     ws.Cells(i + row, 6) = strsize(row)
@@ -314,18 +314,18 @@ Partial Public Class StockReport
                 a = 0
                 ws.Cells(i, 1) = "Temp.Stock"
                 i = i + 1
-                Dim strquality, strdesign, struom, strsize, strcolor, quality8, design8, size8, des8, qty, wt, clor As List(Of String)
+                Dim strquality, strdesign, struom, strsize, strcolor, quality8, design8, size8, sizequality, qty, linequality, sizedesign As List(Of String)
                 quality8 = New List(Of String)()
                 design8 = New List(Of String)()
                 size8 = New List(Of String)()
-                des8 = New List(Of String)()
+                sizequality = New List(Of String)()
                 strquality = New List(Of String)()
                 strdesign = New List(Of String)()
                 strsize = New List(Of String)()
-                clor = New List(Of String)()
+                sizedesign = New List(Of String)()
                 qty = New List(Of String)()
                 strcolor = New List(Of String)()
-                wt = New List(Of String)()
+                linequality = New List(Of String)()
                 struom = New List(Of String)()
                 mystr = "select distinct(quality) from tempstock where instock=1 "
                 cmd = New MySqlCommand(mystr, con)
@@ -353,22 +353,22 @@ Partial Public Class StockReport
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         size8.Add(dtr.GetString(0))
-                        des8.Add(strquality(row))
-                        clor.Add(design8(row))
+                        sizequality.Add(strquality(row))
+                        sizedesign.Add(design8(row))
                     End While
                     dtr.Close()
                 Next
-                For row = 0 To des8.Count - 1
+                For row = 0 To sizequality.Count - 1
                     mystr = "select distinct(color) from tempstock where quality=@quality and design=@design and siz=@siz and instock=1"
                     cmd = New MySqlCommand(mystr, con)
-                    cmd.Parameters.AddWithValue("@quality", des8(row))
-                    cmd.Parameters.AddWithValue("@design", clor(row))
+                    cmd.Parameters.AddWithValue("@quality", sizequality(row))
+                    cmd.Parameters.AddWithValue("@design", sizedesign(row))
                     cmd.Parameters.AddWithValue("@siz", size8(row))
                     dtr = cmd.ExecuteReader
                     While dtr.Read
                         strcolor.Add(dtr.GetString(0))
-                        wt.Add(des8(row))
-                        strdesign.Add(clor(row))
+                        linequality.Add(sizequality(row))
+                        strdesign.Add(sizedesign(row))
                         strsize.Add(size8(row))
                     End While
                     dtr.Close()
@@ -385,7 +385,7 @@ Partial Public Class StockReport
                 For row = 0 To strcolor.Count - 1
                     mystr = "select instock,len from tempstock where quality=@quality and design=@design and siz=@siz and color=@color and instock=1"
                     cmd = New MySqlCommand(mystr, con)
-                    cmd.Parameters.AddWithValue("@quality", wt(row))
+                    cmd.Parameters.AddWithValue("@quality", linequality(row))
                     cmd.Parameters.AddWithValue("@design", strdesign(row))
                     cmd.Parameters.AddWithValue("@siz", strsize(row))
                     cmd.Parameters.AddWithValue("@color", strcolor(row))
@@ -396,7 +396,7 @@ Partial Public Class StockReport
                         Len = Trim(dtr.GetString(1))
                     End While
                     dtr.Close()
-                    ws.Cells(i + row, 3) = "'" & wt(row)
+                    ws.Cells(i + row, 3) = "'" & linequality(row)
                     ws.Cells(i + row, 4) = "'" & strdesign(row)
                     ws.Cells(i + row, 5) = "'" & strcolor(row)
                     ws.Cells(i + row, 6) = strsize(row)
