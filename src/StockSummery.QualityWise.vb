@@ -100,19 +100,19 @@ Partial Public Class StockSummery
             ' These are per-row totals, zeroed for each outer row and summed over the lst
             ' entries. puramount gathers the purchase value of stock pieces, StockValue the
             ' packed value, prodval1 the net branch value, rcnt the opening pieces, rcnt1 the
-            ' purchased pieces and aqutyop the packed quantity.
+            ' purchased pieces and packqty the packed quantity.
             Dim StockValue, StockValue1, prodval, prodval1, purval, saleval, puramount, purty As Decimal
             Dim rateap As String
-            Dim aqutyop, prodntyhanger, prodqnty1, saleqty, stockqty, rcnt, rcnt1 As Integer
+            Dim packqty, returnqty, prodqnty1, saleqty, stockqty, rcnt, rcnt1 As Integer
             purval = 0
-            prodntyhanger = 0
+            returnqty = 0
             prodval1 = 0
             prodqnty1 = 0
             purty = 0
             rateap = False
             rcnt = 0
             rcnt1 = 0
-            aqutyop = 0
+            packqty = 0
             prodval = 0
             StockValue = 0
             saleqty = 0
@@ -123,7 +123,7 @@ Partial Public Class StockSummery
             For j = 0 To lst.Count - 1
 
                 ' These are per-entry counters: saleqty2 counts opening pieces, cqunt other
-                ' pieces and pack the packed quantity. prodntyhanger and purval are also
+                ' pieces and pack the packed quantity. returnqty and purval are also
                 ' zeroed here, so after the loop they hold only the last entry's return
                 ' figures.
                 Dim saleqty2, cqunt, pack As Integer
@@ -131,7 +131,7 @@ Partial Public Class StockSummery
                 cqunt = 0
                 pack = 0
                 StockValue1 = 0
-                prodntyhanger = 0
+                returnqty = 0
                 purval = 0
 
                 con1.Open()
@@ -189,9 +189,9 @@ Partial Public Class StockSummery
                     con5.Open()
                     Dim prodr As MySqlDataReader
                     Try
-                        Dim dftt As String = "select * from finishedstock where baleno =@baleno and tno =@tno"
+                        Dim strsqlbale As String = "select * from finishedstock where baleno =@baleno and tno =@tno"
                         Dim cmd11 As MySqlCommand
-                        cmd11 = New MySqlCommand(dftt, con5)
+                        cmd11 = New MySqlCommand(strsqlbale, con5)
                         cmd11.Parameters.AddWithValue("@baleno", r.GetString(1))
                         cmd11.Parameters.AddWithValue("@tno", r.GetString(12))
                         prodr = cmd11.ExecuteReader
@@ -643,29 +643,29 @@ Partial Public Class StockSummery
                                         calculateArea(rd11.GetString(7), units)
 
                                         con6.Open()
-                                        Dim qty As Decimal
+                                        Dim rate As Decimal
                                         ' For a Decimal, Nothing is 0. A missing row, a failed
                                         ' read and a stored rate of 0 therefore all look the
                                         ' same to the check below. When several rows match,
                                         ' the last one read wins.
-                                        qty = Nothing
+                                        rate = Nothing
 
-                                        Dim stbi As String = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
+                                        Dim strsqlrate As String = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
 
-                                        Dim dcmd As MySqlCommand = New MySqlCommand(stbi, con6)
+                                        Dim dcmd As MySqlCommand = New MySqlCommand(strsqlrate, con6)
                                         dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                         dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                         Dim dr As MySqlDataReader = dcmd.ExecuteReader()
                                         Try
                                             Do While dr.Read
-                                                qty = dr.GetValue(0)
+                                                rate = dr.GetValue(0)
                                                 penlty = dr.GetValue(1)
 
                                             Loop
                                             dr.Close()
                                             con6.Close()
                                         Catch ex As Exception
-                                            qty = Nothing
+                                            rate = Nothing
                                             dr.Close()
                                             con6.Close()
 
@@ -675,29 +675,29 @@ Partial Public Class StockSummery
                                         ' purchase is never priced from the branch table. If
                                         ' neither table gives a rate, the return adds no area
                                         ' value.
-                                        If qty = 0 Or qty = 0.0D Then
+                                        If rate = 0 Or rate = 0.0D Then
                                             con6.Open()
-                                            stbi = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
-                                            dcmd = New MySqlCommand(stbi, con6)
+                                            strsqlrate = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
+                                            dcmd = New MySqlCommand(strsqlrate, con6)
                                             dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                             dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                             dr = dcmd.ExecuteReader()
                                             Try
                                                 Do While dr.Read
-                                                    qty = dr.GetValue(0)
+                                                    rate = dr.GetValue(0)
                                                     penlty = dr.GetValue(1)
 
                                                 Loop
                                                 dr.Close()
                                                 con6.Close()
                                             Catch ex As Exception
-                                                qty = Nothing
+                                                rate = Nothing
                                                 dr.Close()
                                                 con6.Close()
 
                                             End Try
                                         End If
-                                        purty = qty
+                                        purty = rate
                                         ' A return's value is area × rate less penalty, as for
                                         ' purchases. For example, area 3 at rate 100 with no
                                         ' penalty gives 300.
@@ -779,52 +779,52 @@ Partial Public Class StockSummery
                                     calculateArea(rd11.GetString(7), units)
 
                                     con6.Open()
-                                    Dim qty As Decimal
-                                    qty = Nothing
+                                    Dim rate As Decimal
+                                    rate = Nothing
 
-                                    Dim stbi As String = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
+                                    Dim strsqlrate As String = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
 
-                                    Dim dcmd As MySqlCommand = New MySqlCommand(stbi, con6)
+                                    Dim dcmd As MySqlCommand = New MySqlCommand(strsqlrate, con6)
                                     dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                     dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                     Dim dr As MySqlDataReader = dcmd.ExecuteReader()
                                     Try
                                         Do While dr.Read
-                                            qty = dr.GetValue(0)
+                                            rate = dr.GetValue(0)
                                             penlty = dr.GetValue(1)
 
                                         Loop
                                         dr.Close()
                                         con6.Close()
                                     Catch ex As Exception
-                                        qty = Nothing
+                                        rate = Nothing
                                         dr.Close()
                                         con6.Close()
 
                                     End Try
-                                    If qty = 0 Or qty = 0.0D Then
+                                    If rate = 0 Or rate = 0.0D Then
                                         con6.Open()
-                                        stbi = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
-                                        dcmd = New MySqlCommand(stbi, con6)
+                                        strsqlrate = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
+                                        dcmd = New MySqlCommand(strsqlrate, con6)
                                         dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                         dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                         dr = dcmd.ExecuteReader()
                                         Try
                                             Do While dr.Read
-                                                qty = dr.GetValue(0)
+                                                rate = dr.GetValue(0)
                                                 penlty = dr.GetValue(1)
 
                                             Loop
                                             dr.Close()
                                             con6.Close()
                                         Catch ex As Exception
-                                            qty = Nothing
+                                            rate = Nothing
                                             dr.Close()
                                             con6.Close()
 
                                         End Try
                                     End If
-                                    purty = qty
+                                    purty = rate
                                     retamt = retamt + (cAREA * purty)
                                     retamt = retamt - penlty
                                     retqnt = retqnt + 1
@@ -905,25 +905,25 @@ Partial Public Class StockSummery
                                         calculateArea(rd11.GetString(7), units)
 
                                         con6.Open()
-                                        Dim qty As Decimal
-                                        qty = Nothing
+                                        Dim rate As Decimal
+                                        rate = Nothing
 
-                                        Dim stbi As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
+                                        Dim strsqlrate As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
 
-                                        Dim dcmd As MySqlCommand = New MySqlCommand(stbi, con6)
+                                        Dim dcmd As MySqlCommand = New MySqlCommand(strsqlrate, con6)
                                         dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                         dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                         Dim dr As MySqlDataReader = dcmd.ExecuteReader()
                                         Try
                                             Do While dr.Read
-                                                qty = dr.GetValue(0)
+                                                rate = dr.GetValue(0)
                                                 penlty = dr.GetValue(1)
 
                                             Loop
                                             dr.Close()
                                             con6.Close()
                                         Catch ex As Exception
-                                            qty = Nothing
+                                            rate = Nothing
                                             dr.Close()
                                             con6.Close()
 
@@ -932,29 +932,29 @@ Partial Public Class StockSummery
                                         ' purchasebranch first, and from purchase only when
                                         ' that gives 0. This is the reverse of the order used
                                         ' for purchase returns.
-                                        If qty = 0 Or qty = 0.0D Then
+                                        If rate = 0 Or rate = 0.0D Then
                                             con6.Open()
-                                            stbi = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
-                                            dcmd = New MySqlCommand(stbi, con6)
+                                            strsqlrate = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
+                                            dcmd = New MySqlCommand(strsqlrate, con6)
                                             dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                             dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                             dr = dcmd.ExecuteReader()
                                             Try
                                                 Do While dr.Read
-                                                    qty = dr.GetValue(0)
+                                                    rate = dr.GetValue(0)
                                                     penlty = dr.GetValue(1)
 
                                                 Loop
                                                 dr.Close()
                                                 con6.Close()
                                             Catch ex As Exception
-                                                qty = Nothing
+                                                rate = Nothing
                                                 dr.Close()
                                                 con6.Close()
 
                                             End Try
                                         End If
-                                        purty = qty
+                                        purty = rate
                                         btamt = btamt + (cAREA * purty)
                                         btamt = btamt - penlty
                                         ' btqnt counts branch transfer pieces. They are later
@@ -1036,52 +1036,52 @@ Partial Public Class StockSummery
                                     calculateArea(rd11.GetString(7), units)
 
                                     con6.Open()
-                                    Dim qty As Decimal
-                                    qty = Nothing
+                                    Dim rate As Decimal
+                                    rate = Nothing
 
-                                    Dim stbi As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
+                                    Dim strsqlrate As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
 
-                                    Dim dcmd As MySqlCommand = New MySqlCommand(stbi, con6)
+                                    Dim dcmd As MySqlCommand = New MySqlCommand(strsqlrate, con6)
                                     dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                     dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                     Dim dr As MySqlDataReader = dcmd.ExecuteReader()
                                     Try
                                         Do While dr.Read
-                                            qty = dr.GetValue(0)
+                                            rate = dr.GetValue(0)
                                             penlty = dr.GetValue(1)
 
                                         Loop
                                         dr.Close()
                                         con6.Close()
                                     Catch ex As Exception
-                                        qty = Nothing
+                                        rate = Nothing
                                         dr.Close()
                                         con6.Close()
 
                                     End Try
-                                    If qty = 0 Or qty = 0.0D Then
+                                    If rate = 0 Or rate = 0.0D Then
                                         con6.Open()
-                                        stbi = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
-                                        dcmd = New MySqlCommand(stbi, con6)
+                                        strsqlrate = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
+                                        dcmd = New MySqlCommand(strsqlrate, con6)
                                         dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                         dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                         dr = dcmd.ExecuteReader()
                                         Try
                                             Do While dr.Read
-                                                qty = dr.GetValue(0)
+                                                rate = dr.GetValue(0)
                                                 penlty = dr.GetValue(1)
 
                                             Loop
                                             dr.Close()
                                             con6.Close()
                                         Catch ex As Exception
-                                            qty = Nothing
+                                            rate = Nothing
                                             dr.Close()
                                             con6.Close()
 
                                         End Try
                                     End If
-                                    purty = qty
+                                    purty = rate
                                     btamt = btamt + (cAREA * purty)
                                     btamt = btamt - penlty
                                     btqnt = btqnt + 1
@@ -1161,52 +1161,52 @@ Partial Public Class StockSummery
                                             calculateArea(rd11.GetString(7), units)
 
                                             con6.Open()
-                                            Dim qty As Decimal
-                                            qty = Nothing
+                                            Dim rate As Decimal
+                                            rate = Nothing
 
-                                            Dim stbi As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
+                                            Dim strsqlrate As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
 
-                                            Dim dcmd As MySqlCommand = New MySqlCommand(stbi, con6)
+                                            Dim dcmd As MySqlCommand = New MySqlCommand(strsqlrate, con6)
                                             dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                             dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                             Dim dr As MySqlDataReader = dcmd.ExecuteReader()
                                             Try
                                                 Do While dr.Read
-                                                    qty = dr.GetValue(0)
+                                                    rate = dr.GetValue(0)
                                                     penlty = dr.GetValue(1)
 
                                                 Loop
                                                 dr.Close()
                                                 con6.Close()
                                             Catch ex As Exception
-                                                qty = Nothing
+                                                rate = Nothing
                                                 dr.Close()
                                                 con6.Close()
 
                                             End Try
-                                            If qty = 0 Or qty = 0.0D Then
+                                            If rate = 0 Or rate = 0.0D Then
                                                 con6.Open()
-                                                stbi = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
-                                                dcmd = New MySqlCommand(stbi, con6)
+                                                strsqlrate = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
+                                                dcmd = New MySqlCommand(strsqlrate, con6)
                                                 dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                                 dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                                 dr = dcmd.ExecuteReader()
                                                 Try
                                                     Do While dr.Read
-                                                        qty = dr.GetValue(0)
+                                                        rate = dr.GetValue(0)
                                                         penlty = dr.GetValue(1)
 
                                                     Loop
                                                     dr.Close()
                                                     con6.Close()
                                                 Catch ex As Exception
-                                                    qty = Nothing
+                                                    rate = Nothing
                                                     dr.Close()
                                                     con6.Close()
 
                                                 End Try
                                             End If
-                                            purty = qty
+                                            purty = rate
                                             btamt = btamt + (cAREA * purty)
                                             btamt = btamt - penlty
                                             btqnt = btqnt + 1
@@ -1279,52 +1279,52 @@ Partial Public Class StockSummery
                                         calculateArea(rd11.GetString(7), units)
 
                                         con6.Open()
-                                        Dim qty As Decimal
-                                        qty = Nothing
+                                        Dim rate As Decimal
+                                        rate = Nothing
 
-                                        Dim stbi As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
+                                        Dim strsqlrate As String = "select rate,remarks from purchasebranch where baleno =@baleno and sno =@sno"
 
-                                        Dim dcmd As MySqlCommand = New MySqlCommand(stbi, con6)
+                                        Dim dcmd As MySqlCommand = New MySqlCommand(strsqlrate, con6)
                                         dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                         dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                         Dim dr As MySqlDataReader = dcmd.ExecuteReader()
                                         Try
                                             Do While dr.Read
-                                                qty = dr.GetValue(0)
+                                                rate = dr.GetValue(0)
                                                 penlty = dr.GetValue(1)
 
                                             Loop
                                             dr.Close()
                                             con6.Close()
                                         Catch ex As Exception
-                                            qty = Nothing
+                                            rate = Nothing
                                             dr.Close()
                                             con6.Close()
 
                                         End Try
-                                        If qty = 0 Or qty = 0.0D Then
+                                        If rate = 0 Or rate = 0.0D Then
                                             con6.Open()
-                                            stbi = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
-                                            dcmd = New MySqlCommand(stbi, con6)
+                                            strsqlrate = "select rate,remarks from purchase where baleno =@baleno and sno =@sno"
+                                            dcmd = New MySqlCommand(strsqlrate, con6)
                                             dcmd.Parameters.AddWithValue("@baleno", r3.GetString(3))
                                             dcmd.Parameters.AddWithValue("@sno", r3.GetString(16))
                                             dr = dcmd.ExecuteReader()
                                             Try
                                                 Do While dr.Read
-                                                    qty = dr.GetValue(0)
+                                                    rate = dr.GetValue(0)
                                                     penlty = dr.GetValue(1)
 
                                                 Loop
                                                 dr.Close()
                                                 con6.Close()
                                             Catch ex As Exception
-                                                qty = Nothing
+                                                rate = Nothing
                                                 dr.Close()
                                                 con6.Close()
 
                                             End Try
                                         End If
-                                        purty = qty
+                                        purty = rate
                                         retamtbtrtn = retamtbtrtn + (cAREA * purty)
                                         retamtbtrtn = retamtbtrtn - penlty
                                         retqntbtrtn = retqntbtrtn + 1
@@ -1358,7 +1358,7 @@ Partial Public Class StockSummery
                 ' the quantity on the line above.
                 prodval1 = prodval1 + (btamt - retamtbtrtn)
 
-                prodntyhanger = prodntyhanger + retqnt
+                returnqty = returnqty + retqnt
                 purval = purval + retamt
 
                 rcnt = rcnt + saleqty2
@@ -1367,9 +1367,9 @@ Partial Public Class StockSummery
                 ' prodqnty1 instead.
                 rcnt1 = rcnt1 + (cqunt - btqnt)
 
-                saleqty = saleqty + prodntyhanger
+                saleqty = saleqty + returnqty
                 stockqty = stockqty + prodqnty1
-                aqutyop = aqutyop + pack
+                packqty = packqty + pack
                 StockValue = StockValue + prodval
 
                 ' These totals are not declared in this method and keep their values between
@@ -1394,15 +1394,15 @@ Partial Public Class StockSummery
             objstok.Design = rd.GetString(0)
             objstok.Opstock = rcnt
             objstok.Purqnty = rcnt1
-            objstok.SaleQnty = aqutyop
+            objstok.SaleQnty = packqty
             ' Returned pieces and net branch pieces are joined as text with ';', for example
             ' "5;8".
-            objstok.ProdQnty = prodntyhanger & ";" & prodqnty1
+            objstok.ProdQnty = returnqty & ";" & prodqnty1
             ' Closing pieces are opening + purchased − packed − returned + net branch, for
             ' example 10 + 50 − 20 − 5 + 8 = 43. Branch pieces are taken out of purchased and
             ' added back in prodqnty1, so the transfer count cancels and only branch returns
             ' lower the total.
-            objstok.CloseStock = rcnt + rcnt1 - aqutyop - prodntyhanger + prodqnty1
+            objstok.CloseStock = rcnt + rcnt1 - packqty - returnqty + prodqnty1
             ' Stock value is purchase value of the pieces − packed value − returned value +
             ' net branch value, for example 10000 − 3000 − 500 + 800 = 7300.
             objstok.StockVal = puramount - StockValue - purval + prodval1
