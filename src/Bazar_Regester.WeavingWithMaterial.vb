@@ -149,9 +149,9 @@ Partial Public Class Bazar_Regester
                     ' open reader at a time, so these lookups run on con1. Each block opens and
                     ' closes con1 so the next row can open it again.
                     con1.Open()
-                    Dim sumtana As String = Nothing
-                    Dim sumsilk As String = Nothing
-                    Dim sumother As String = Nothing
+                    Dim cottonamt As String = Nothing
+                    Dim katiamt As String = Nothing
+                    Dim silkamt As String = Nothing
                     q1 = "select * from isudetails where osno=@osno and wf=@wf order by ph, wp"
                     cmd31 = New MySqlCommand(q1, con1)
                     cmd31.Parameters.AddWithValue("@osno", rd3.GetString(1))
@@ -177,17 +177,17 @@ Partial Public Class Bazar_Regester
                         ' 3.525.
                         If wtype Like "KATI" Or wtype Like "WOOL" = True Then
                             ListView4.Items(count2).SubItems.Item(11).Text = (CDbl(rd.GetString(4)) * a * ptrs)
-                            sumsilk = ListView4.Items(count2).SubItems(11).Text
+                            katiamt = ListView4.Items(count2).SubItems(11).Text
                         ElseIf wtype Like "THARRI" Or wtype Like "THURRY" Then
                             ListView4.Items(count2).SubItems.Item(12).Text = (CDbl(rd.GetString(4)) * a * ptrs)
                         ElseIf wtype Like "TANA" Then
                             ListView4.Items(count2).SubItems.Item(13).Text = (CDbl(rd.GetString(4)) * a * ptrs)
                         ElseIf wtype Like "SILK" Then
                             ListView4.Items(count2).SubItems.Item(14).Text = (CDbl(rd.GetString(4)) * a * ptrs)
-                            sumother = ListView4.Items(count2).SubItems(14).Text
+                            silkamt = ListView4.Items(count2).SubItems(14).Text
                         ElseIf wtype Like "COTTAN" Or wtype Like "SOOT" Then
                             ListView4.Items(count2).SubItems.Item(15).Text = (CDbl(rd.GetString(4)) * a * ptrs)
-                            sumtana = ListView4.Items(count2).SubItems(15).Text
+                            cottonamt = ListView4.Items(count2).SubItems(15).Text
                         End If
                         ' When checked, column 11 becomes issuetotal minus the SOOT/COTTAN and
                         ' SILK amounts found so far, for example 10 - 3 - 2 = 5. This is redone
@@ -195,7 +195,7 @@ Partial Public Class Bazar_Regester
                         ' current material row is used instead.
                         If CheckBox1.Checked = True Then
                             Try
-                                ListView4.Items(count2).SubItems(11).Text = Convert.ToDouble(issuetotal) - sumtana - sumother
+                                ListView4.Items(count2).SubItems(11).Text = Convert.ToDouble(issuetotal) - cottonamt - silkamt
                             Catch ex As Exception
                                 ListView4.Items(count2).SubItems(11).Text = (CDbl(rd.GetString(4)) * a * ptrs)
                             End Try
