@@ -9,11 +9,11 @@ Partial Public Class StockDetails
     ''' </summary>
     Public Function split_carpertnoraw()
         Dim FinalQuery, q As String
-        Dim ff, ww, w As String
-        ww = ""
+        Dim ff, prefix, w As String
+        prefix = ""
         ff = ""
-        Dim a2 As Long
-        a2 = 0
+        Dim number As Long
+        number = 0
 
         Dim type As String
 
@@ -109,7 +109,7 @@ Partial Public Class StockDetails
             ' Example: "AB123" gives prefix "AB" and number 123. "A12B34" fails at "12B34", "2B34"
             ' and "B34", then gives prefix "A12B" and number 34.
             For k1 As Integer = 1 To len
-                ww = ""
+                prefix = ""
                 ff = ""
                 ' At a digit, the text before it becomes the prefix and the rest must convert to a
                 ' Long; otherwise the next position is tried.
@@ -117,39 +117,39 @@ Partial Public Class StockDetails
                     Try
                         ' With a digit in the first position this is an empty prefix, so "123"
                         ' gives prefix "" and number 123.
-                        ww = Mid(w, 1, k1 - 1)
-                        a2 = CType(Mid(w, k1), Long)
+                        prefix = Mid(w, 1, k1 - 1)
+                        number = CType(Mid(w, k1), Long)
                     Catch ex As Exception
-                        ' a2 is reset so a bale where no position converts ends with 0.
-                        a2 = 0
+                        ' number is reset so a bale where no position converts ends with 0.
+                        number = 0
                         Continue For
                     End Try
                     Exit For
                 Else
                     Try
                         ' At a non-digit the whole bale number is tried as a Long under the prefix
-                        ' "-". If no position succeeds, ww and a2 keep the last attempt: "ABC"
+                        ' "-". If no position succeeds, prefix and number keep the last attempt: "ABC"
                         ' ends as "-" and 0.
-                        ww = "-"
-                        a2 = CType(w, Long)
+                        prefix = "-"
+                        number = CType(w, Long)
                     Catch ex As Exception
-                        a2 = 0
+                        number = 0
                         Continue For
                     End Try
                     Exit For
                 End If
             Next
-            ff = Trim(ww)
-            w = Trim(CStr(a2))
+            ff = Trim(prefix)
+            w = Trim(CStr(number))
             Try
                 Dim SQ As String
                 ' The values are positional, so they must follow the column order of
-                ' sort_carpetno: carpet number, prefix, number. a2 is a Long, so it is written
+                ' sort_carpetno: carpet number, prefix, number. number is a Long, so it is written
                 ' straight into the text.
-                SQ = "insert into sort_carpetno values(@carpetno,@prefix," & a2 & ")"
+                SQ = "insert into sort_carpetno values(@carpetno,@prefix," & number & ")"
                 Dim mcd As New MySql.Data.MySqlClient.MySqlCommand(SQ, con)
                 mcd.Parameters.AddWithValue("@carpetno", list(p))
-                mcd.Parameters.AddWithValue("@prefix", ww)
+                mcd.Parameters.AddWithValue("@prefix", prefix)
                 ' A failed insert is passed on to the caller.
                 mcd.ExecuteNonQuery()
             Catch ex As Exception
