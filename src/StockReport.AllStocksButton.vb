@@ -10,7 +10,7 @@ Partial Public Class StockReport
         ElseIf RadioButton18.Checked = True Then
             print_qnty()
         Else
-            change()
+            set_sortcolumn()
             print()
         End If
 

@@ -470,7 +470,7 @@ Partial Public Class StockReport
     ''' Sets str to the database column matching the filter chosen in ComboBox1, for example "Size"
     ''' gives siz. Text that matches no option leaves str as it was.
     ''' </summary>
-    Public Function change() As Boolean
+    Public Function set_sortcolumn() As Boolean
         If ComboBox1.Text = "Carpet No." Then
             str = "baleno"
         ElseIf ComboBox1.Text = "Quality" Then
