@@ -185,15 +185,15 @@ Partial Public Class StockReport
 
                             Dim m As Integer = 4
                             Dim k As Integer = 0
-                            Dim STHt As Decimal = 0
+                            Dim area As Decimal = 0
                             For k = 0 To siztot - 1
 
                                 SeperateSize(sizelistc.Item(k))
                                 ' Worked example: a 6 x 9 size with 2 pieces gives (6 * 9 / 9) * 2
                                 ' = 12.00.
-                                STHt = (Len * Bre / 9) * cntcol
+                                area = (Len * Bre / 9) * cntcol
 
-                                SHEET.Cells(r + 1, j + 5) = Format(STHt, "0.00")
+                                SHEET.Cells(r + 1, j + 5) = Format(area, "0.00")
 
                                 m += 1
                             Next
