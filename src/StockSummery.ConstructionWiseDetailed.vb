@@ -336,10 +336,10 @@ SkipBranch:
                     cid.Parameters.AddWithValue("@quality2", dr2.GetString(0))
                     dr5 = cid.ExecuteReader
                     Do While dr5.Read
-                        ' DN keeps the packing date. It stays empty when there is no
+                        ' packdate stays empty when there is no
                         ' packinggeneral row or the date is out of range, and then the packed
                         ' row is skipped.
-                        Dim DN As String = ""
+                        Dim packdate As String = ""
                         Try
                             con1.Open()
                             purh = "select packingdate from packinggeneral where PackingListNo=@listno"
@@ -354,10 +354,10 @@ SkipBranch:
                                     ' CheckGreaterMonth against both datefrom and dateto to be
                                     ' kept.
                                     If CheckGreaterMonth(datefrom.Text, dr1.GetString(0)) = True And CheckGreaterMonth(dr1.GetString(0), dateto.Text) = True Then
-                                        DN = dr1.GetString(0)
+                                        packdate = dr1.GetString(0)
                                     End If
                                 Else
-                                    DN = dr1.GetString(0)
+                                    packdate = dr1.GetString(0)
                                 End If
 
                             Loop
@@ -369,10 +369,10 @@ SkipBranch:
                             dr1.Close()
                             con1.Close()
                         End Try
-                        If DN <> "" Then
+                        If packdate <> "" Then
                             rateqty1 = 0
                             If (chk_date.Checked = True) Then
-                                If CheckGreaterMonth(datefrom.Text, DN) = True And CheckGreaterMonth(DN, dateto.Text) = True Then
+                                If CheckGreaterMonth(datefrom.Text, packdate) = True And CheckGreaterMonth(packdate, dateto.Text) = True Then
                                     ' Column 7 is a string added to an Integer. A value that
                                     ' is not numeric throws, and the catch at the end of the
                                     ' quality abandons the rest of that quality's rows.
