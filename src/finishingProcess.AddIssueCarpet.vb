@@ -49,8 +49,8 @@ Partial Public Class finishingProcess
 
 
         stor_tbl = ""
-        ' ras() must pass before any lookup.
-        If Not ras() Then Return False
+        ' lookupSizeAndRate() must pass before any lookup.
+        If Not lookupSizeAndRate() Then Return False
         Dim n As Integer = ListView1.Items.Count
         Dim tamount As Decimal = 0
         ' Open throws if the connection is already open, so it is closed first.
@@ -211,7 +211,8 @@ Partial Public Class finishingProcess
                 ' Nothing becomes an empty string so the parameter always has a value.
                 cmd_f.Parameters.AddWithValue("@fintype", If(fi_type, ""))
                 Dim rd_f As MySqlDataReader = cmd_f.ExecuteReader()
-                ' A carpet already recorded for the finisher keeps the zero rate ras gave it.
+                ' A carpet already recorded for the finisher keeps the zero rate
+                ' lookupSizeAndRate gave it.
                 While already = False AndAlso rd_f.Read()
                     ' If several rate rows match, the last one read wins. The rate is column 4 of
                     ' finishingrate and column 3 of finisherrate.

@@ -375,11 +375,11 @@ Partial Public Class finishingProcess
                     rd.Close()
                 End Try
             Next
-            ras()
+            lookupSizeAndRate()
 
 
             ' txtRate1 was reset to 0.00 when the row was added, so subitem 8 holds whatever it
-            ' reads after ras().
+            ' reads after lookupSizeAndRate().
             ListView1.Items.Item(i_q - 1).SubItems(8).Text = txtRate1.Text
 
             ' Zeroed so subitem 7 shows 0.00 unless calculateArea sets cAREA.

@@ -279,8 +279,8 @@ Partial Public Class finishingProcess
     End Sub
 
     ''' <summary>
-    ''' Cm.to Feet (Checkbox1), like the other size options, takes effect when ras sizes the next
-    ''' carpet added; nothing changes on the spot.
+    ''' Cm.to Feet (Checkbox1), like the other size options, takes effect when lookupSizeAndRate
+    ''' sizes the next carpet added; nothing changes on the spot.
     ''' </summary>
     Private Sub rbSqr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbSqr.CheckedChanged, Checkbox1.CheckedChanged
 

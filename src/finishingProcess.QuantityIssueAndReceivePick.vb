@@ -110,7 +110,7 @@ Partial Public Class finishingProcess
                 ' The reader is closed before other commands run on con, because the connection
                 ' allows only one open reader at a time.
                 drs.Close()
-                ras()
+                lookupSizeAndRate()
 
                 ' This runs only when ksz has text, since VB treats Nothing and "" as equal in
                 ' string comparisons.

@@ -6,12 +6,12 @@ Partial Public Class finishingProcess
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
 
     Dim bal As String
-    ' True while the carpet ras last looked up is already recorded for the finisher; fin_issue
-    ' then keeps its zero rate.
+    ' True while the carpet lookupSizeAndRate last looked up is already recorded for the finisher;
+    ' fin_issue then keeps its zero rate.
     Dim already As Boolean
 
     'To Find balno.'
-    Public Function ras() As Boolean
+    Public Function lookupSizeAndRate() As Boolean
         ' Looks up the carpet's stock record, size and finishing rate into ksz, rt, fill_rate and
         ' txtRate1. Returns False only when no carpet number is given; every other path returns
         ' True.

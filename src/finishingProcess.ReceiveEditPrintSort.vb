@@ -66,7 +66,7 @@ Partial Public Class finishingProcess
     ''' these fields, the others keep what an earlier call left, and updateEdit sends all of
     ''' them. The check boxes are tested only when rbSquireEdit is not checked.
     ''' </summary>
-    Public Function checkedit() As Boolean
+    Public Function setEditRateAndLength() As Boolean
         If rbWholeEdit.Checked = True Then
             ' Text is converted to Double implicitly, so a non-numeric rate throws here.
             rateec1 = txtRate1Edit.Text
@@ -104,7 +104,7 @@ Partial Public Class finishingProcess
     End Function
 
     Public Function updateEdit() As Boolean
-        checkedit()
+        setEditRateAndLength()
 
         Dim cmd As MySqlCommand
         Dim Query As String

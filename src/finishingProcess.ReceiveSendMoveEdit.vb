@@ -4,7 +4,7 @@ Partial Public Class finishingProcess
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Target table for moveto, set by checkmove.
+    ''' Target table for moveto, set by lookupMoveTable.
     ''' </summary>
     Dim tablemove As String
 
@@ -228,7 +228,7 @@ Partial Public Class finishingProcess
     ''' tablename. If no row matches, the exception is swallowed and tablemove keeps its previous
     ''' value.
     ''' </summary>
-    Public Function checkmove() As Boolean
+    Public Function lookupMoveTable() As Boolean
         Dim dr6 As MySqlDataReader
         Dim sq6 As String = "select tablename from finishingtype where finishingname=@name"
         Try
@@ -246,8 +246,8 @@ Partial Public Class finishingProcess
     End Function
 
     ''' <summary>
-    ''' Moves each checked bale from tableRec into tablemove. tablemove is set only by checkmove,
-    ''' when a target is picked in cmbMoveTo.
+    ''' Moves each checked bale from tableRec into tablemove. tablemove is set only by
+    ''' lookupMoveTable, when a target is picked in cmbMoveTo.
     ''' </summary>
     Public Function moveto() As Boolean
         Try
@@ -305,7 +305,7 @@ Partial Public Class finishingProcess
     End Function
 
     Private Sub cmbMoveTo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMoveTo.SelectedIndexChanged
-        checkmove()
+        lookupMoveTable()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

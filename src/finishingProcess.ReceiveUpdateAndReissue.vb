@@ -367,7 +367,7 @@ Partial Public Class finishingProcess
     End Function
     ''' <summary>
     ''' This issues every carpet in ListView2 to the chosen finisher under one challan number,
-    ''' taking the rate option from check.
+    ''' taking the rate option from setRecRateAndLength.
     ''' </summary>
     Public Function issuetorec() As Boolean
         Dim tr As MySqlTransaction = Nothing
@@ -378,9 +378,9 @@ Partial Public Class finishingProcess
             Else
 
 
-                ' check only assigns the rate and length fields for the chosen option. The other
-                ' fields are cleared first.
-                Call check()
+                ' setRecRateAndLength clears the rate and length fields, then sets those of the chosen
+                ' option.
+                Call setRecRateAndLength()
                 tr = con.BeginTransaction()
 
                 Dim unityy As String
@@ -452,7 +452,7 @@ Partial Public Class finishingProcess
     ''' Assigning a text box to a Double throws on empty or non-numeric text, and inside issuetorec
     ''' that lands in its generic catch.
     ''' </summary>
-    Public Function check() As Boolean
+    Public Function setRecRateAndLength() As Boolean
         raterec1 = 0
         raterec2 = 0
         lenrec1 = "---"
