@@ -286,7 +286,7 @@ Partial Public Class finishingProcess
 
     End Sub
 
-    Private Sub rbWhole_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbkhap.CheckedChanged
+    Private Sub rbkhap_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbkhap.CheckedChanged
         lbRate.Visible = True
         ChkHeight.Visible = False
         txtLen2.Visible = False
