@@ -52,7 +52,7 @@ Partial Public Class finishingProcess
         ' lookupSizeAndRate() must pass before any lookup.
         If Not lookupSizeAndRate() Then Return False
         Dim n As Integer = ListView1.Items.Count
-        Dim tamount As Decimal = 0
+        Dim totalArea As Decimal = 0
         ' Open throws if the connection is already open, so it is closed first.
         CON.Close()
         CON.Open()
@@ -233,9 +233,9 @@ Partial Public Class finishingProcess
                 ' The running total adds column 7 of every row. Here a non-numeric entry raises an
                 ' exception out of the function; the matching loop further down counts it as zero
                 ' instead.
-                tamount = tamount + ListView1.Items(j).SubItems(7).Text
+                totalArea = totalArea + ListView1.Items(j).SubItems(7).Text
             Next
-            Label36.Text = tamount
+            Label36.Text = totalArea
             ksz = ""
             Return True
         Else
@@ -422,13 +422,13 @@ Partial Public Class finishingProcess
                 End Try
                 For j = 0 To ListView1.Items.Count - 1 Step 1
                     Try
-                        tamount = tamount + ListView1.Items(j).SubItems(7).Text
+                        totalArea = totalArea + ListView1.Items(j).SubItems(7).Text
                     Catch ex As Exception
                         ' A row whose area is not numeric adds zero.
-                        tamount = tamount + "0"
+                        totalArea = totalArea + "0"
                     End Try
                 Next
-                Label36.Text = Format(tamount, "0.00")
+                Label36.Text = Format(totalArea, "0.00")
                 ksz = ""
                 txtRate1.Text = rt
                 Return True

@@ -330,7 +330,7 @@ Partial Public Class finishingProcess
             Next
 
 
-            Dim calcle As String = ""
+            Dim unit As String = ""
             Dim query As String
             Dim cmd As MySqlCommand
             Dim rd As MySqlDataReader
@@ -363,10 +363,10 @@ Partial Public Class finishingProcess
                 Try
                 While rd.Read
                     If CheckBox2.Checked = False Then
-                        calcle = lishMain.Items(idclick).SubItems.Item(8).Text
+                        unit = lishMain.Items(idclick).SubItems.Item(8).Text
                         ksz = rd.GetString(4)
                     Else
-                        calcle = lishMain.Items(idclick).SubItems.Item(8).Text
+                        unit = lishMain.Items(idclick).SubItems.Item(8).Text
                         ksz = rd.GetString(4)
                     End If
 
@@ -389,9 +389,9 @@ Partial Public Class finishingProcess
             ' placeholder.
             If ksz <> Nothing Or ksz <> "" Then
                 ListView1.Items(i_q - 1).SubItems(6).Text = ksz
-                calcle = ListView1.Items(i_q - 1).SubItems(10).Text
-                calcle = calcle.Trim()
-                calculateArea(ListView1.Items(i_q - 1).SubItems(6).Text, calcle)
+                unit = ListView1.Items(i_q - 1).SubItems(10).Text
+                unit = unit.Trim()
+                calculateArea(ListView1.Items(i_q - 1).SubItems(6).Text, unit)
                 ListView1.Items(i_q - 1).SubItems(7).Text = Format(cAREA, "0.00")
             End If
 

@@ -9,7 +9,7 @@ Partial Public Class finishingProcess
     Dim totalcount As Integer
 
     ''' <summary>
-    ''' Works out the chargeable length for the last row of ListView1 from the "LxW" size in
+    ''' Works out the chargeable length for the last row of ListView1 from the "WxL" size in
     ''' TextBox3, and writes it to sub-item 7 of that row. ListView1 must hold at least one row when
     ''' cmblenopt has a value.
     ''' </summary>
@@ -28,15 +28,15 @@ Partial Public Class finishingProcess
         End If
 
         If fi_type = "BINDING" Then
-            Dim sizeText, lenText, widText As String
+            Dim sizeText, widthText, lengthText As String
             sizeText = TextBox3.Text
             Dim i As Integer
             ' The loop does not stop at the first match, so with more than one "x" the split
             ' happens at the last one.
             For i = 1 To sizeText.Length
                 If Mid(sizeText, i, 1) = "x" Or Mid(sizeText, i, 1) = "X" Then
-                    lenText = Mid(sizeText, 1, i - 1)
-                    widText = Mid(sizeText, i + 1, sizeText.Length)
+                    widthText = Mid(sizeText, 1, i - 1)
+                    lengthText = Mid(sizeText, i + 1, sizeText.Length)
                 End If
             Next
             Dim f1 As Decimal
@@ -45,16 +45,16 @@ Partial Public Class finishingProcess
             Dim j As Integer
 
             cen = 0
-            For j = 1 To lenText.Length
+            For j = 1 To widthText.Length
 
-                If Mid(lenText, j, 1) = "." Then
+                If Mid(widthText, j, 1) = "." Then
 
                     ' With cut size on, the digits after the dot are read as a whole number and
                     ' rounded up. 0-3 adds 0.25, 4-8 adds 0.5 and 9-11 adds 1. Example: "5.2"
                     ' gives n1 = 5.25 and n2 = 5.5. A value of 12 or more adds nothing.
                     If chkcutsz.Checked = True Then
-                        n1 = CDec(Mid(lenText, 1, j - 1))
-                        cen = Mid(lenText, j + 1, lenText.Length)
+                        n1 = CDec(Mid(widthText, 1, j - 1))
+                        cen = Mid(widthText, j + 1, widthText.Length)
                         If (cen >= 0 And cen <= 3) Then
 
                             n1 += 0.25
@@ -69,25 +69,25 @@ Partial Public Class finishingProcess
                             n2 = n1 + 1
                         End If
                     Else
-                        n1 = lenText
-                        n2 = lenText
+                        n1 = widthText
+                        n2 = widthText
                     End If
                 End If
             Next
-            ' f1 is still 0 here, so this only tests n1. It catches a length with no dot, and then
+            ' f1 is still 0 here, so this only tests n1. It catches a width with no dot, and then
             ' both sides fall back to the raw texts.
             If f1 = 0 And n1 = 0 Then
-                f1 = widText
-                n1 = lenText
+                f1 = lengthText
+                n1 = widthText
             End If
 
-            For j = 1 To widText.Length
+            For j = 1 To lengthText.Length
 
-                If Mid(widText, j, 1) = "." Then
+                If Mid(lengthText, j, 1) = "." Then
 
                     If chkcutsz.Checked = True Then
-                        f1 = CDec(Mid(widText, 1, j - 1))
-                        cen = Mid(widText, j + 1, widText.Length)
+                        f1 = CDec(Mid(lengthText, 1, j - 1))
+                        cen = Mid(lengthText, j + 1, lengthText.Length)
                         If (cen >= 0 And cen <= 3) Then
 
                             f1 += 0.25
@@ -102,13 +102,13 @@ Partial Public Class finishingProcess
                             n2 = f1 + 1
                         End If
                     Else
-                        f1 = widText
-                        n2 = widText
+                        f1 = lengthText
+                        n2 = lengthText
                     End If
                 End If
             Next
             If f1 = 0 Then
-                f1 = widText
+                f1 = lengthText
             End If
 
             ' Nothing compares equal to "" for strings, so this only skips an empty selection.
@@ -144,13 +144,13 @@ Partial Public Class finishingProcess
 
             End If
         ElseIf fi_type = "KHATTI" Or fi_type = "CHARA" Or fi_type = "CHUNAN" Then
-            Dim sizeText, lenText, widText As String
+            Dim sizeText, widthText, lengthText As String
             sizeText = TextBox3.Text
             Dim i As Integer
             For i = 1 To sizeText.Length
                 If Mid(sizeText, i, 1) = "x" Or Mid(sizeText, i, 1) = "X" Then
-                    lenText = Mid(sizeText, 1, i - 1)
-                    widText = Mid(sizeText, i + 1, sizeText.Length)
+                    widthText = Mid(sizeText, 1, i - 1)
+                    lengthText = Mid(sizeText, i + 1, sizeText.Length)
                 End If
             Next
             Dim f1 As Decimal
@@ -159,13 +159,13 @@ Partial Public Class finishingProcess
             Dim j As Integer
 
             cen = 0
-            For j = 1 To lenText.Length
+            For j = 1 To widthText.Length
 
-                If Mid(lenText, j, 1) = "." Then
+                If Mid(widthText, j, 1) = "." Then
 
                     If chkcutsz.Checked = True Then
-                        n1 = CDec(Mid(lenText, 1, j - 1))
-                        cen = Mid(lenText, j + 1, lenText.Length)
+                        n1 = CDec(Mid(widthText, 1, j - 1))
+                        cen = Mid(widthText, j + 1, widthText.Length)
                         If (cen >= 0 And cen <= 3) Then
 
                             n1 += 0.25
@@ -180,23 +180,23 @@ Partial Public Class finishingProcess
                             n2 = n1 + 1
                         End If
                     Else
-                        n1 = lenText
-                        n2 = lenText
+                        n1 = widthText
+                        n2 = widthText
                     End If
                 End If
             Next
             If f1 = 0 And n1 = 0 Then
-                f1 = widText
-                n1 = lenText
+                f1 = lengthText
+                n1 = widthText
             End If
 
-            For j = 1 To widText.Length
+            For j = 1 To lengthText.Length
 
-                If Mid(widText, j, 1) = "." Then
+                If Mid(lengthText, j, 1) = "." Then
 
                     If chkcutsz.Checked = True Then
-                        f1 = CDec(Mid(widText, 1, j - 1))
-                        cen = Mid(widText, j + 1, widText.Length)
+                        f1 = CDec(Mid(lengthText, 1, j - 1))
+                        cen = Mid(lengthText, j + 1, lengthText.Length)
                         If (cen >= 0 And cen <= 3) Then
 
                             f1 += 0.25
@@ -208,13 +208,13 @@ Partial Public Class finishingProcess
                             f1 += 1
                         End If
                     Else
-                        f1 = widText
-                        n2 = widText
+                        f1 = lengthText
+                        n2 = lengthText
                     End If
                 End If
             Next
             If f1 = 0 Then
-                f1 = widText
+                f1 = lengthText
             End If
 
             If cmblenopt.Text <> Nothing Or cmblenopt.Text <> "" Then

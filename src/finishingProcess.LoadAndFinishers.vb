@@ -62,11 +62,11 @@ Partial Public Class finishingProcess
     End Sub
     ''' <summary>
     ''' Splits TextBox3 text such as "5.2x8.7" at the last "x" or "X": the part before it is the
-    ''' width (lenght) and the part after it is the length (lengthc1). Without an "x", szda1 stays
+    ''' width (widthc1) and the part after it is the length (lengthc1). Without an "x", szda1 stays
     ''' Nothing and the next loop throws.
     ''' </summary>
     Function sprat_len_bre()
-        Dim lenght As Decimal, szda1, szda2 As String
+        Dim widthc1 As Decimal, szda1, szda2 As String
         Dim lenthc11, px, lengthc1 As Decimal
         Dim s1 As String = TextBox3.Text
         Dim nc1 As Integer
@@ -79,7 +79,7 @@ Partial Public Class finishingProcess
         Dim smc1 As Integer = 0
         For i As Integer = 1 To szda1.Length
             If Mid(szda1, i, 1) = "." Then
-                lenght = Mid(szda1, 1, i - 1)
+                widthc1 = Mid(szda1, 1, i - 1)
                 ' Digits after the "." are read as a whole number, so ".10" counts as 10, not 0.1.
                 smc1 = Mid(szda1, i + 1, szda1.Length)
                 ' Cut size rounds up by the fraction: 0–3 adds 0.25, 4–8 adds 0.5, 9–11 adds 1,
@@ -87,26 +87,26 @@ Partial Public Class finishingProcess
                 ' and length 8.5.
                 If chkcutsz.Checked = True Then
                     If smc1 >= 0 And smc1 <= 3 Then
-                        lenght = lenght + 0.25
-                        lenthc11 = lenght + 0.25
+                        widthc1 = widthc1 + 0.25
+                        lenthc11 = widthc1 + 0.25
                     ElseIf smc1 > 3 And smc1 <= 8 Then
-                        lenght = lenght + 0.5
-                        lenthc11 = lenght + 0.5
+                        widthc1 = widthc1 + 0.5
+                        lenthc11 = widthc1 + 0.5
                     ElseIf smc1 > 8 And smc1 < 12 Then
-                        lenght = lenght + 1
-                        lenthc11 = lenght + 1
+                        widthc1 = widthc1 + 1
+                        lenthc11 = widthc1 + 1
                     End If
                 Else
-                    lenght = CType(szda1, Decimal)
+                    widthc1 = CType(szda1, Decimal)
                     lenthc11 = CType(szda1, Decimal)
                 End If
             End If
         Next
-        ' lengthc1 is always 0 here, so this runs only when lenght is still 0, which is when the
+        ' lengthc1 is always 0 here, so this runs only when widthc1 is still 0, which is when the
         ' width part had no ".". It then takes both parts as plain decimals.
-        If lengthc1 = 0 And lenght = 0 Then
+        If lengthc1 = 0 And widthc1 = 0 Then
             lengthc1 = CType(szda2, Decimal)
-            lenght = CType(szda1, Decimal)
+            widthc1 = CType(szda1, Decimal)
             lenthc11 = CType(szda1, Decimal)
         End If
         For i As Integer = 1 To szda2.Length
@@ -151,16 +151,16 @@ Partial Public Class finishingProcess
                 px = 3 * lenthc11
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
             ElseIf cmblenopt.Text = "Width 1" Then
-                px = lenght
+                px = widthc1
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
             ElseIf cmblenopt.Text = "Width 2" Then
-                px = 2 * lenght
+                px = 2 * widthc1
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
             ElseIf cmblenopt.Text = "Width 3" Then
-                px = 3 * lenght
+                px = 3 * widthc1
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
             Else
-                px = 2 * lenght + 2 * lengthc1
+                px = 2 * widthc1 + 2 * lengthc1
                 ListView1.Items().Item(nc1 - 1).SubItems(7).Text = px
 
             End If

@@ -146,13 +146,13 @@ Partial Public Class finishingProcess
                 ' The size comes from column 5 of the source row. It is split at the last "x" or
                 ' "X": the part before it goes to xsz (read into b), the part after it to ysz
                 ' (read into a).
-                Dim texmy As String = TextBox3.Text
+                Dim sizeText As String = TextBox3.Text
 
                 Dim xsz, ysz As String
-                For charindex As Integer = 1 To texmy.Length
-                    If Mid(texmy, charindex, 1) = "x" Or Mid(texmy, charindex, 1) = "X" Then
-                        xsz = Mid(texmy, 1, charindex - 1)
-                        ysz = Mid(texmy, charindex + 1, texmy.Length)
+                For charindex As Integer = 1 To sizeText.Length
+                    If Mid(sizeText, charindex, 1) = "x" Or Mid(sizeText, charindex, 1) = "X" Then
+                        xsz = Mid(sizeText, 1, charindex - 1)
+                        ysz = Mid(sizeText, charindex + 1, sizeText.Length)
                     End If
                 Next
                 Dim a, b As Decimal
@@ -227,13 +227,13 @@ Partial Public Class finishingProcess
             ElseIf fi_type = "KHATTI" Or fi_type = "CHARA" Or fi_type = "CHUNAN" Then
 
                 ' This uses the same size parsing and edge options as BINDING.
-                Dim texmy As String = TextBox3.Text
+                Dim sizeText As String = TextBox3.Text
 
                 Dim xsz, ysz As String
-                For charindex As Integer = 1 To texmy.Length
-                    If Mid(texmy, charindex, 1) = "x" Or Mid(texmy, charindex, 1) = "X" Then
-                        xsz = Mid(texmy, 1, charindex - 1)
-                        ysz = Mid(texmy, charindex + 1, texmy.Length)
+                For charindex As Integer = 1 To sizeText.Length
+                    If Mid(sizeText, charindex, 1) = "x" Or Mid(sizeText, charindex, 1) = "X" Then
+                        xsz = Mid(sizeText, 1, charindex - 1)
+                        ysz = Mid(sizeText, charindex + 1, sizeText.Length)
                     End If
                 Next
                 Dim a, b As Decimal

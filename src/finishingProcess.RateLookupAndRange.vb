@@ -251,11 +251,11 @@ Partial Public Class finishingProcess
 
                     ' The prompt's text is converted to Decimal inside the Try
                     ' block.
-                    Dim tate As String = InputBox("Enter rate", "Rate Required", "0")
+                    Dim typedRate As String = InputBox("Enter rate", "Rate Required", "0")
                     Try
-                        txtRate1.Text = Format(CDec(tate), "0.00")
-                        rt = Format(CDec(tate), "0.00")
-                        fill_rate = Format(CDec(tate), "0.00")
+                        txtRate1.Text = Format(CDec(typedRate), "0.00")
+                        rt = Format(CDec(typedRate), "0.00")
+                        fill_rate = Format(CDec(typedRate), "0.00")
                         rate_found = True
                     Catch ex As Exception
                         txtRate1.Text = "0.00"

@@ -108,7 +108,7 @@ Partial Public Class finishingProcess
         ' Closing first lets Open succeed even if the shared connection was left open elsewhere.
         con.Close()
         con.Open()
-        Dim area As String
+        Dim unit As String
 
 
         ' RadioButton7 turns on the quality/design/color/size filters; otherwise every in-stock
@@ -218,20 +218,20 @@ Partial Public Class finishingProcess
                 ' Column 8 holds the unit as a letter or a full word; both spellings map to the
                 ' same unit. A value matching none of these skips calculateArea for this row.
                 If sdr.GetString(8) = "M" Or sdr.GetString(8) = "Meter" Then
-                    area = "Meter"
+                    unit = "Meter"
                     ' The raw size value from column 4 is passed along with the unit.
                     calculateArea(sdr.GetValue(4), "Meter")
                     ElseIf sdr.GetString(8) = "F" Or sdr.GetString(8) = "Feet" Then
-                        area = "Feet"
+                        unit = "Feet"
                         calculateArea(sdr.GetValue(4), "Feet")
                 ElseIf sdr.GetString(8) = "Y" Or sdr.GetString(8) = "Yard" Then
-                    area = "Yard"
+                    unit = "Yard"
                     calculateArea(sdr.GetValue(4), "Yard")
                 ElseIf sdr.GetString(8) = "I" Or sdr.GetString(8) = "Inch" Then
-                    area = "Inch"
+                    unit = "Inch"
                     calculateArea(sdr.GetValue(4), "Inch")
                     ElseIf sdr.GetString(8) = "P" Or sdr.GetString(8) = "Piece" Then
-                        area = "Piece"
+                        unit = "Piece"
                         calculateArea(sdr.GetValue(4), "Piece")
                 End If
 
@@ -240,7 +240,7 @@ Partial Public Class finishingProcess
                 lishMain.Items(i).SubItems.Add(sdr.GetString(10))
                 lishMain.Items(i).SubItems.Add(sdr.GetString(8))
                 lishMain.Items(i).SubItems.Add(sdr.GetValue(12))
-                area = ""
+                unit = ""
                 i += 1
             End While
             ' Label31 shows the number of pieces listed.
