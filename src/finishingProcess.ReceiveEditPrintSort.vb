@@ -161,7 +161,7 @@ Partial Public Class finishingProcess
             ' Data starts on template row 7. With 3 rows, rows 7 to 9 are filled, k ends at 10,
             ' and the totals go on row 12.
             Dim k As Integer = 7
-            Dim size As Integer = 0
+            Dim qty As Integer = 0
             Dim z As Double = 0.0
 
             objsheet1.Cells(4, 1) = "Finishing Report Of " + tableRec
@@ -175,8 +175,8 @@ Partial Public Class finishingProcess
                 objsheet1.Cells(k, 6) = " " & listMainRec.Items(i).SubItems(4).Text
                 objsheet1.Cells(k, 7) = listMainRec.Items(i).SubItems(5).Text
                 objsheet1.Cells(k, 8) = listMainRec.Items(i).SubItems(6).Text
-                ' size counts printed rows and becomes the Quantity total.
-                size = size + 1
+                ' qty counts printed rows and becomes the Quantity total.
+                qty = qty + 1
                 objsheet1.Cells(k, 9) = listMainRec.Items(i).SubItems(7).Text
                 objsheet1.Cells(k, 10) = listMainRec.Items(i).SubItems(8).Text
                 objsheet1.Cells(k, 11) = listMainRec.Items(i).SubItems(9).Text
@@ -188,7 +188,7 @@ Partial Public Class finishingProcess
             Next
             objsheet1.Cells(k + 2, 2) = "Total"
             objsheet1.Cells(k + 2, 5) = "Quantity:"
-            objsheet1.Cells(k + 2, 6) = size
+            objsheet1.Cells(k + 2, 6) = qty
             objsheet1.Cells(k + 2, 7) = "Area:"
             objsheet1.Cells(k + 2, 8) = z
 
@@ -221,7 +221,7 @@ Partial Public Class finishingProcess
         listMainRec.Items.Clear()
         Dim cmd1 As MySqlCommand
         Dim reader As MySqlDataReader
-        Dim size As Integer = 0
+        Dim row As Integer = 0
         Dim Query As String
         ' sortrec is set only by cmbSortRec, from three fixed column names, and is joined into
         ' ORDER BY as it stands.
@@ -244,15 +244,15 @@ Partial Public Class finishingProcess
                 cmd1.Parameters.AddWithValue("@baleno", reader.GetValue(2).ToString())
                 reader1 = cmd1.ExecuteReader
                 Do While reader1.Read()
-                    ' The list is cleared first, so size always equals the index of the item just
+                    ' The list is cleared first, so row always equals the index of the item just
                     ' added. A bale adds one row per matching rawstock row.
                     listMainRec.Items.Add(reader.GetValue(2))
-                    listMainRec.Items(size).SubItems.Add(reader.GetValue(0))
-                    listMainRec.Items(size).SubItems.Add(reader.GetValue(1))
-                    listMainRec.Items(size).SubItems.Add(reader1.GetValue(2))
-                    listMainRec.Items(size).SubItems.Add(reader1.GetValue(3))
-                    listMainRec.Items(size).SubItems.Add(reader1.GetValue(5))
-                    listMainRec.Items(size).SubItems.Add(reader1.GetValue(4))
+                    listMainRec.Items(row).SubItems.Add(reader.GetValue(0))
+                    listMainRec.Items(row).SubItems.Add(reader.GetValue(1))
+                    listMainRec.Items(row).SubItems.Add(reader1.GetValue(2))
+                    listMainRec.Items(row).SubItems.Add(reader1.GetValue(3))
+                    listMainRec.Items(row).SubItems.Add(reader1.GetValue(5))
+                    listMainRec.Items(row).SubItems.Add(reader1.GetValue(4))
 
                     ' For a unit other than M, F or Y, type and cAREA keep their values from the
                     ' previous row.
@@ -269,11 +269,11 @@ Partial Public Class finishingProcess
                         calculateArea(reader1.GetValue(4), "Yard")
                     End If
                     ' Column 7 holds the area; printRecieve sums this column for its total.
-                    listMainRec.Items(size).SubItems.Add(cAREA)
-                    listMainRec.Items(size).SubItems.Add(reader1.GetValue(10))
-                    listMainRec.Items(size).SubItems.Add(type)
+                    listMainRec.Items(row).SubItems.Add(cAREA)
+                    listMainRec.Items(row).SubItems.Add(reader1.GetValue(10))
+                    listMainRec.Items(row).SubItems.Add(type)
 
-                    size = size + 1
+                    row = row + 1
 
                 Loop
                 reader1.Close()

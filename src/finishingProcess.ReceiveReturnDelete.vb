@@ -44,8 +44,8 @@ Partial Public Class finishingProcess
         Dim ff As Boolean = False
         Dim da As MySqlDataReader
         ss = "tempstock"
-        Dim des As New MySqlCommand, str As String
-        Dim dada As MySqlDataReader
+        Dim findCmd As New MySqlCommand, str As String
+        Dim tempReader As MySqlDataReader
         For k = 0 To ListView2.Items.Count - 1
             ff = False
 
@@ -57,9 +57,9 @@ Partial Public Class finishingProcess
             ' to the finishing table.
             If fi_type <> "LOCAL SALES" Or CheckBox3.Checked = True Then
                 str = "select * from rawstock where baleno=@baleno"
-                des = New MySqlCommand(str, con1)
-                des.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
-                da = des.ExecuteReader
+                findCmd = New MySqlCommand(str, con1)
+                findCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
+                da = findCmd.ExecuteReader
 
                 Dim pens As Integer = 0
 
@@ -73,9 +73,9 @@ Partial Public Class finishingProcess
                 If ff = False Then
                     da.Close()
                     str = "select * from finishedstock where baleno=@baleno"
-                    des = New MySqlCommand(str, con1)
-                    des.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
-                    da = des.ExecuteReader
+                    findCmd = New MySqlCommand(str, con1)
+                    findCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
+                    da = findCmd.ExecuteReader
                     While da.Read
                         ff = True
                         pens = da.GetValue(12)
@@ -88,21 +88,21 @@ Partial Public Class finishingProcess
                         ' con1.
                         Call con4.Open()
                         Dim d As String = "select * from tempstock where baleno=@baleno"
-                        des = New MySqlCommand(d, con4)
-                        des.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
-                        dada = des.ExecuteReader
+                        findCmd = New MySqlCommand(d, con4)
+                        findCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
+                        tempReader = findCmd.ExecuteReader
                         ' From here ff means "a tempstock row already exists", no longer "found in
                         ' stock".
                         ff = False
                         Try
-                            While dada.Read
+                            While tempReader.Read
                                 ff = True
                                 Exit While
                             End While
-                            dada.Close()
+                            tempReader.Close()
                             Call con4.Close()
                         Catch ex As Exception
-                            dada.Close()
+                            tempReader.Close()
                             Call con4.Close()
                         End Try
                         Try
@@ -114,29 +114,29 @@ Partial Public Class finishingProcess
 
 
                                 Dim sj As String = "insert into tempstock values(@osno, @baleno, @col3, @col4, @col6, @col5, @stock6, 1 ,@col9, @colno, @col11, @dat, @pens )"
-                                Dim dese As New MySqlCommand(sj, con)
-                                dese.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
+                                Dim writeCmd As New MySqlCommand(sj, con)
+                                writeCmd.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
                                 ' Most inserted values get a trailing space appended. The
                                 ' finishingtype lookup below also appends one, so lookups against
                                 ' these values depend on it.
-                                dese.Parameters.AddWithValue("@baleno", ListView2.Items(k).SubItems(0).Text & " ")
-                                dese.Parameters.AddWithValue("@col3", ListView2.Items(k).SubItems(3).Text & " ")
-                                dese.Parameters.AddWithValue("@col4", ListView2.Items(k).SubItems(4).Text & " ")
-                                dese.Parameters.AddWithValue("@col6", ListView2.Items(k).SubItems(6).Text & " ")
-                                dese.Parameters.AddWithValue("@col5", ListView2.Items(k).SubItems(5).Text & " ")
-                                dese.Parameters.AddWithValue("@stock6", da.GetValue(6) & " ")
-                                dese.Parameters.AddWithValue("@col9", ListView2.Items(k).SubItems(9).Text & " ")
-                                dese.Parameters.AddWithValue("@colno", "No" & " ")
-                                dese.Parameters.AddWithValue("@col11", ListView2.Items(k).SubItems(11).Text & " ")
-                                dese.Parameters.AddWithValue("@dat", datIssuRec.Text)
-                                dese.Parameters.AddWithValue("@pens", pens & " ")
-                                Call dese.ExecuteNonQuery()
+                                writeCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).SubItems(0).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@col3", ListView2.Items(k).SubItems(3).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@col4", ListView2.Items(k).SubItems(4).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@col6", ListView2.Items(k).SubItems(6).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@col5", ListView2.Items(k).SubItems(5).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@stock6", da.GetValue(6) & " ")
+                                writeCmd.Parameters.AddWithValue("@col9", ListView2.Items(k).SubItems(9).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@colno", "No" & " ")
+                                writeCmd.Parameters.AddWithValue("@col11", ListView2.Items(k).SubItems(11).Text & " ")
+                                writeCmd.Parameters.AddWithValue("@dat", datIssuRec.Text)
+                                writeCmd.Parameters.AddWithValue("@pens", pens & " ")
+                                Call writeCmd.ExecuteNonQuery()
                             Else
                                 Dim sj As Object = "update tempstock set instock = 1  where baleno=@baleno and instock = 0 and osno =@osno"
-                                Dim dese As New MySqlCommand(sj, con)
-                                dese.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
-                                dese.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
-                                Call dese.ExecuteNonQuery()
+                                Dim writeCmd As New MySqlCommand(sj, con)
+                                writeCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
+                                writeCmd.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
+                                Call writeCmd.ExecuteNonQuery()
                             End If
                         Catch ex As Exception
                         End Try
@@ -195,16 +195,16 @@ Partial Public Class finishingProcess
             If CheckBox3.Checked = False Then
                 Try
                     Dim sj As Object = "update tempstock set instock = 1  where baleno=@baleno and instock = 0 and osno =@osno"
-                    Dim dese As New MySqlCommand(sj, con)
-                    dese.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
-                    dese.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
-                    If dese.ExecuteNonQuery() = 0 And CheckBox4.Checked = True Then Throw New Exception("not in tempstock")
+                    Dim writeCmd As New MySqlCommand(sj, con)
+                    writeCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
+                    writeCmd.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
+                    If writeCmd.ExecuteNonQuery() = 0 And CheckBox4.Checked = True Then Throw New Exception("not in tempstock")
                 Catch ex As Exception
                     Dim sj As Object = "update rawstock set instock = 1  where baleno=@baleno and instock = 0 and osno =@osno"
-                    Dim dese As New MySqlCommand(sj, con)
-                    dese.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
-                    dese.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
-                    Call dese.ExecuteNonQuery()
+                    Dim writeCmd As New MySqlCommand(sj, con)
+                    writeCmd.Parameters.AddWithValue("@baleno", ListView2.Items(k).Text)
+                    writeCmd.Parameters.AddWithValue("@osno", ListView2.Items(k).SubItems(1).Text)
+                    Call writeCmd.ExecuteNonQuery()
                 End Try
             End If
             ' On receive the packingdetail row is deleted just below, so this update persists only
@@ -283,17 +283,17 @@ Partial Public Class finishingProcess
             Dim k As String
             Dim cnt As Integer = ListView1.Items.Count
             Dim sj As Object = "select ratein from finishingrate where qulty=@qulty and design=@design and fintype=@fintype"
-            Dim dese As New MySqlCommand(sj, con)
-            dese.Parameters.AddWithValue("@qulty", ListView1.Items(ka).SubItems(2).Text)
-            dese.Parameters.AddWithValue("@design", ListView1.Items(ka).SubItems(3).Text)
+            Dim rateCmd As New MySqlCommand(sj, con)
+            rateCmd.Parameters.AddWithValue("@qulty", ListView1.Items(ka).SubItems(2).Text)
+            rateCmd.Parameters.AddWithValue("@design", ListView1.Items(ka).SubItems(3).Text)
             ' A Nothing fi_type is sent as an empty string.
-            dese.Parameters.AddWithValue("@fintype", If(fi_type, ""))
-            Dim dada As MySqlDataReader = dese.ExecuteReader
-            While dada.Read
+            rateCmd.Parameters.AddWithValue("@fintype", If(fi_type, ""))
+            Dim rateReader As MySqlDataReader = rateCmd.ExecuteReader
+            While rateReader.Read
                 ' With several matching rate rows the last one read is used.
-                k = dada.GetString(0)
+                k = rateReader.GetString(0)
             End While
-            dada.Close()
+            rateReader.Close()
             ' VB treats Nothing as equal to "", so this is true only when a non-empty rate was
             ' found.
             If k <> Nothing Or k <> "" Then

@@ -14,21 +14,21 @@ Partial Public Class finishingProcess
         Dim indexlist As Integer
         Dim img As String
         Dim index As ListView.SelectedIndexCollection = Me.ListView1.SelectedIndices
-        Dim nnn, www, jjj As String
+        Dim colour, design, quality As String
         ' Only the last selected index is kept. With no selection, indexlist stays 0 and the first
         ' row's picture is used.
         For Each n As Integer In index
             indexlist = n
         Next
 
-        jjj = ListView1.Items(indexlist).SubItems(2).Text
-        www = ListView1.Items(indexlist).SubItems(3).Text
-        nnn = ListView1.Items(indexlist).SubItems(4).Text
-        jjj = Trim(jjj)
-        www = Trim(www)
-        nnn = Trim(nnn)
-        jjj = jjj.Replace("/", "@")
-        img = jjj & "_" & www & "_" & nnn
+        quality = ListView1.Items(indexlist).SubItems(2).Text
+        design = ListView1.Items(indexlist).SubItems(3).Text
+        colour = ListView1.Items(indexlist).SubItems(4).Text
+        quality = Trim(quality)
+        design = Trim(design)
+        colour = Trim(colour)
+        quality = quality.Replace("/", "@")
+        img = quality & "_" & design & "_" & colour
 
         ' If the file is missing or unreadable, the error is swallowed and the previous picture
         ' stays shown.
@@ -137,39 +137,39 @@ Partial Public Class finishingProcess
 
         ' Nothing is written unless TextBox4 has a value.
         If TextBox4.Text <> "" Then
-            Dim count, idrtr As Integer
+            Dim count, lastRow As Integer
             count = 0
-            idrtr = 0
+            lastRow = 0
 
 
             'Index of the last row in listview2.
-            idrtr = ListView2.Items.Count - 1
+            lastRow = ListView2.Items.Count - 1
             ' Entries always go to the last row, which is the carpet added most recently.
-            If idrtr < 0 Then
+            If lastRow < 0 Then
                 Exit Sub
             End If
 
 
-            ListView2.Items(idrtr).SubItems(12).Text = TextBox4.Text
-            ListView2.Items(idrtr).SubItems(8).Text = TextBox2.Text
-            ListView2.Items(idrtr).SubItems(10).Text = TextBox5.Text
+            ListView2.Items(lastRow).SubItems(12).Text = TextBox4.Text
+            ListView2.Items(lastRow).SubItems(8).Text = TextBox2.Text
+            ListView2.Items(lastRow).SubItems(10).Text = TextBox5.Text
             Try
                 ' For BINDING, KHATTI, CHARA, CHUNAN, THOKAI and REPAIR the quantity goes to
                 ' column 7. Every other process, or a failure reading column 11, puts it in column
                 ' 6.
-                If ListView2.Items(idrtr).SubItems(11).Text = "BINDING" Then
-                    ListView2.Items(idrtr).SubItems(7).Text = TextBox6.Text
-                ElseIf ListView2.Items(idrtr).SubItems(11).Text = "KHATTI" Or ListView2.Items(idrtr).SubItems(11).Text = "CHARA" Or ListView2.Items(idrtr).SubItems(11).Text = "CHUNAN" Then
-                    ListView2.Items(idrtr).SubItems(7).Text = TextBox6.Text
-                ElseIf ListView2.Items(idrtr).SubItems(11).Text = "THOKAI" Then
-                    ListView2.Items(idrtr).SubItems(7).Text = TextBox6.Text
-                ElseIf ListView2.Items(idrtr).SubItems(11).Text = "REPAIR" Then
-                    ListView2.Items(idrtr).SubItems(7).Text = TextBox6.Text
+                If ListView2.Items(lastRow).SubItems(11).Text = "BINDING" Then
+                    ListView2.Items(lastRow).SubItems(7).Text = TextBox6.Text
+                ElseIf ListView2.Items(lastRow).SubItems(11).Text = "KHATTI" Or ListView2.Items(lastRow).SubItems(11).Text = "CHARA" Or ListView2.Items(lastRow).SubItems(11).Text = "CHUNAN" Then
+                    ListView2.Items(lastRow).SubItems(7).Text = TextBox6.Text
+                ElseIf ListView2.Items(lastRow).SubItems(11).Text = "THOKAI" Then
+                    ListView2.Items(lastRow).SubItems(7).Text = TextBox6.Text
+                ElseIf ListView2.Items(lastRow).SubItems(11).Text = "REPAIR" Then
+                    ListView2.Items(lastRow).SubItems(7).Text = TextBox6.Text
                 Else
-                    ListView2.Items(idrtr).SubItems(6).Text = TextBox6.Text
+                    ListView2.Items(lastRow).SubItems(6).Text = TextBox6.Text
                 End If
             Catch ex As Exception
-                ListView2.Items(idrtr).SubItems(6).Text = TextBox6.Text
+                ListView2.Items(lastRow).SubItems(6).Text = TextBox6.Text
             End Try
             ComboBox2.Focus()
         End If
