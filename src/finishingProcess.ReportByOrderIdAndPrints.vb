@@ -19,7 +19,7 @@ Partial Public Class finishingProcess
         Dim defAREA As Decimal = 0.0
         Dim amt As Decimal = 0.0
         Dim rmtr As Decimal = 0.0
-        Dim sinId As String
+        Dim baleno As String
         Dim tget_tblname As String = ""
         Dim tget_qry As String
         Dim tgcmd As New MySqlCommand
@@ -36,9 +36,9 @@ Partial Public Class finishingProcess
         End While
         tgrdr.Close()
         mycmd1 = New MySqlCommand
-        Dim mycmd, i, j As Integer
+        Dim tot_isu, i, j As Integer
         Dim ftaken, rechar As String
-        mycmd = 0
+        tot_isu = 0
         i = 0
         ' A table name cannot be bound as a parameter, so the name looked up above is built into
         ' the text. Only id and osno are parameters.
@@ -84,18 +84,18 @@ Partial Public Class finishingProcess
             rdr1 = mycmd1.ExecuteReader
             Try
             While rdr1.Read
-                sinId = ""
+                baleno = ""
                 ' Column 6 of the finishing table starts the row. Column 2 is the bale number used
                 ' for the stock lookup.
                 ListView3.Items.Add(rdr1.GetString(6))
                 ListView3.Items(i).SubItems.Add(rdr1.GetString(2))
-                sinId = rdr1.GetString(2)
+                baleno = rdr1.GetString(2)
                 ' con1 is opened for every row and closed on both paths of the Try below. It must
                 ' be closed again before the next row opens it.
                 con1.Open()
                 Dim rstk As String = "select * from rawstock where baleno=@baleno"
                 mycmd2 = New MySqlCommand(rstk, con1)
-                mycmd2.Parameters.AddWithValue("@baleno", sinId)
+                mycmd2.Parameters.AddWithValue("@baleno", baleno)
                 rddr3 = mycmd2.ExecuteReader
                 ' This check records whether the bale exists in rawstock. Otherwise
                 ' finishedstock is read instead.
@@ -106,7 +106,7 @@ Partial Public Class finishingProcess
                     rddr3.Close()
                     rstk = "select * from finishedstock where baleno=@baleno"
                     mycmd1 = New MySqlCommand(rstk, con1)
-                    mycmd1.Parameters.AddWithValue("@baleno", sinId)
+                    mycmd1.Parameters.AddWithValue("@baleno", baleno)
                     rddr3 = mycmd1.ExecuteReader
                     If rddr3.Read Then
                     End If
@@ -232,8 +232,8 @@ Partial Public Class finishingProcess
 
                 ListView3.Items(i).SubItems.Add(rdr1.GetString(7))
                 i += 1
-                ' mycmd counts issued pieces for the totals row.
-                mycmd += 1
+                ' tot_isu counts issued pieces for the totals row.
+                tot_isu += 1
             End While
             Finally
                 If rddr3 IsNot Nothing AndAlso Not rddr3.IsClosed Then rddr3.Close()
@@ -247,9 +247,9 @@ Partial Public Class finishingProcess
         ListView3.Items.Add("-")
         ListView3.Items(i).BackColor = Color.LightSkyBlue
         ListView3.Items(i).SubItems.Add("Tot.Pcs")
-        ListView3.Items(i).SubItems.Add("Isu." & mycmd)
+        ListView3.Items(i).SubItems.Add("Isu." & tot_isu)
         ListView3.Items(i).SubItems.Add("Rec." & trec)
-        ListView3.Items(i).SubItems.Add("Bal." & mycmd - trec)
+        ListView3.Items(i).SubItems.Add("Bal." & tot_isu - trec)
         ListView3.Items(i).SubItems.Add("-")
         ListView3.Items(i).SubItems.Add(rmtr)
         ListView3.Items(i).SubItems.Add("-")
