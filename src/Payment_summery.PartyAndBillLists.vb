@@ -7,7 +7,7 @@ Partial Public Class Payment_summery
     ''' </summary>
     Private Sub Payment_summery_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         loadPID()
-        MaxChallan()
+        next_memono()
         loadchno()
     End Sub
     ''' <summary>

@@ -46,7 +46,7 @@ Partial Public Class Payment_summery
             ' The list is cleared only after the loop finishes, so the rows stay on screen when
             ' any insert throws.
             listPayEntry.Items.Clear()
-            MaxChallan()
+            next_memono()
 
 
             load_datapuramt()

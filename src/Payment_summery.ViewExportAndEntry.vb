@@ -569,7 +569,7 @@ Partial Public Class Payment_summery
     ''' NnN ends as the ddno of the final row the reader returns. The query orders by numeric value,
     ''' so this is the largest value.
     ''' </summary>
-    Function MaxChallan() As Boolean
+    Function next_memono() As Boolean
 
         Try
 
