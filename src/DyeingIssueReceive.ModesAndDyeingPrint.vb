@@ -683,8 +683,8 @@ Partial Public Class DyeingIssueReceive
 
     Private Sub cmbprogm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbprogm.KeyDown
         If e.KeyCode = Keys.Enter Then
-            ' Enter in the programme box loads the requirement for the chosen programme.
-            sho_req()
+            ' Enter in the programme box lists the issued items of the chosen programme.
+            show_prog_issue()
         End If
     End Sub
 

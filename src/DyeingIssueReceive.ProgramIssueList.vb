@@ -7,7 +7,7 @@ Partial Public Class DyeingIssueReceive
     ''' Lists the issued items for the entered program only when RadioButton2 is checked. Otherwise
     ''' it does nothing.
     ''' </summary>
-    Public Function sho_req()
+    Public Function show_prog_issue()
         DateTimePicker1.Focus()
         Try
             ' Closing and then reopening leaves con open whatever state it was in. A failure here
@@ -118,7 +118,7 @@ Partial Public Class DyeingIssueReceive
     End Sub
 
     Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
-        sho_req()
+        show_prog_issue()
     End Sub
 
     Private Sub chkalYd_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkalYd.CheckedChanged

@@ -191,7 +191,7 @@ Partial Public Class DyeingIssueReceive
     ''' Returns this line's proportional share of the amount typed in TextBox5. The share is
     ''' weighted by the line's quantity within the whole programme (gpno in cmbprogm).
     ''' </summary>
-    Function set_rec_qnty(ByVal num As Decimal)
+    Function rec_qnty_share(ByVal num As Decimal)
         Dim cmd As New MySqlCommand
         Dim totqnt As Decimal, stockin As Decimal
         Dim recvt As Decimal
@@ -243,7 +243,7 @@ Partial Public Class DyeingIssueReceive
                     stocksp = 0
                     Dim j As Integer = 0
                     For j = 0 To ListView2.Items.Count - 1
-                        stocksp = (set_rec_qnty(ListView2.Items(j).SubItems(3).Text))
+                        stocksp = (rec_qnty_share(ListView2.Items(j).SubItems(3).Text))
                         ' Each share is rounded to three places on its own, so the rows can differ
                         ' from the entered total by the rounding.
                         stocksp = Format(stocksp, "0.000")
@@ -352,13 +352,13 @@ Partial Public Class DyeingIssueReceive
 
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        print_if_list_empty()
+        print_dyer_challan()
     End Sub
     ''' <summary>
     ''' Builds the dyer challan: header, one row per issued line, a total, then per-item totals and
     ''' a grand total.
     ''' </summary>
-    Function print_if_list_empty() As Boolean
+    Function print_dyer_challan() As Boolean
 
         Try
             Dim dr As MySqlDataReader

@@ -48,7 +48,7 @@ Public Class frmDyingIssueReport
         Using f As New DyeingIssueReceive
             f.cmbid.Text = cmbid.Text
             f.cmbchallan.Text = cmbchallan.Text
-            f.print_if_list_empty()
+            f.print_dyer_challan()
         End Using
     End Sub
 
