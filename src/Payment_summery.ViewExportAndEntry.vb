@@ -285,7 +285,7 @@ Partial Public Class Payment_summery
             GC.Collect()
         End Try
     End Sub
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoweavr.CheckedChanged
+    Private Sub rdoweavr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoweavr.CheckedChanged
         loadchno()
 
         loadPID()
@@ -448,7 +448,7 @@ Partial Public Class Payment_summery
 
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdofinishing.CheckedChanged
+    Private Sub rdofinishing_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdofinishing.CheckedChanged
         loadchno()
 
         loadPID()
