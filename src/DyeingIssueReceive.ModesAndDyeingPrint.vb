@@ -559,13 +559,13 @@ Partial Public Class DyeingIssueReceive
 
     End Sub
 
-    Private Sub TextBox10_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtactqnt.KeyDown
+    Private Sub txtactqnt_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtactqnt.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtrt.Focus()
         End If
     End Sub
 
-    Private Sub TextBox10_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtactqnt.TextChanged
+    Private Sub txtactqnt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtactqnt.TextChanged
 
     End Sub
 
@@ -669,12 +669,12 @@ Partial Public Class DyeingIssueReceive
 
     End Sub
 
-    Private Sub TextBox9_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtosno.LostFocus
+    Private Sub txtosno_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtosno.LostFocus
 
 
     End Sub
 
-    Private Sub TextBox9_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtosno.TextChanged
+    Private Sub txtosno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtosno.TextChanged
 
 
     End Sub

@@ -175,7 +175,7 @@ Partial Public Class DyeingIssueReceive
         Next
     End Sub
 
-    Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbordno.KeyDown
+    Private Sub cmbordno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbordno.KeyDown
         ' The list reloads only when RadioButton1 or RadioButton5 is selected.
         If e.KeyCode = Keys.Enter Then
             If RadioButton1.Checked Or RadioButton5.Checked Then
@@ -225,7 +225,7 @@ Partial Public Class DyeingIssueReceive
     End Function
 
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbordno.SelectedIndexChanged
+    Private Sub cmbordno_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbordno.SelectedIndexChanged
 
     End Sub
 

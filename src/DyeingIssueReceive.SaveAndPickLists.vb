@@ -150,7 +150,7 @@ Partial Public Class DyeingIssueReceive
 
     End Function
 
-    Private Sub Form5_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub DyeingIssueReceive_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' These loaders run before the mode radio buttons are set below, so they see the selection
         ' made in the designer.
@@ -594,13 +594,13 @@ Partial Public Class DyeingIssueReceive
         End Try
     End Sub
 
-    Private Sub ComboBox4_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbitm.KeyDown
+    Private Sub cmbitm_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbitm.KeyDown
         If e.KeyCode = Keys.Return Then
             cmbsubitm.Focus()
         End If
     End Sub
 
-    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbitm.SelectedIndexChanged
+    Private Sub cmbitm_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbitm.SelectedIndexChanged
         Dim str As String
 
         ' The balance checks apply only when a pass number is chosen.
