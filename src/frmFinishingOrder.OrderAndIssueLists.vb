@@ -251,7 +251,7 @@ Partial Public Class frmFinishingOrder
         SetReady()
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         AddForIssue()
         ' The penalty is set back to 0 after every add.
         Me.txtPenalty.Text = 0
