@@ -8,20 +8,20 @@ Partial Public Class Payment_Report
     ''' </summary>
     Function fin_data()
         Dim dr5 As MySqlDataReader
-        Dim addd As String
+        Dim unitCode As String
         listDue.Items.Clear()
         Dim cnt As Integer
         Dim cmd, cmd4, cmd5 As MySqlCommand
         Dim dr, dr4 As MySqlDataReader
         Dim aa As Integer = 0
         Dim ab, dd As Integer
-        Dim msg, counr As String
+        Dim areaUnit, counr As String
         Dim counr3 As Integer
         Dim GrandqtyT As Decimal
         Dim cutamt As Decimal
         Dim Ctin As Integer
-        Dim CAREAT1, CAREAT2, Cname, Crate1, ctin3 As Decimal
-        Dim paymode As String
+        Dim CAREAT1, CAREAT2, tdeduct, Crate1, ctin3 As Decimal
+        Dim fintable As String
 
         Dim primQty1 As New List(Of Integer)
         Dim primarea1 As New List(Of Integer)
@@ -46,11 +46,11 @@ Partial Public Class Payment_Report
         CAREAT1 = 0
         Crate1 = 0
         CAREAT2 = 0
-        Cname = 0
+        tdeduct = 0
         Ctin = 0
         Dim flagmainc As Boolean = False
 
-        paymode = ""
+        fintable = ""
         Dim query, findfin, query5 As String
         findfin = "select tablename from finishingtype where finishingname=@finishingname"
         cmd = New MySqlCommand(findfin, con)
@@ -58,7 +58,7 @@ Partial Public Class Payment_Report
         dr = cmd.ExecuteReader
         ' If several rows match, the last table name wins.
         Do While dr.Read
-            paymode = "finishing" + dr.GetString(0)
+            fintable = "finishing" + dr.GetString(0)
         Loop
         dr.Close()
 
@@ -67,7 +67,7 @@ Partial Public Class Payment_Report
 
         ' The table name is joined into the text because SQL parameters can stand only for values,
         ' not for identifiers.
-        query = "select distinct(rdat) from " + paymode + ""
+        query = "select distinct(rdat) from " + fintable + ""
 
         cmd4 = New MySqlCommand(query, con)
         dr4 = cmd4.ExecuteReader
@@ -109,7 +109,7 @@ Partial Public Class Payment_Report
         ' ascending within a date.
         For dd = 0 To dateF.Count - 1
 
-            query = "select distinct(challan) from " + paymode + " where  rdat=@rdat order by challan"
+            query = "select distinct(challan) from " + fintable + " where  rdat=@rdat order by challan"
 
             cmd4 = New MySqlCommand(query, con)
             cmd4.Parameters.AddWithValue("@rdat", dateF(dd))
@@ -127,15 +127,15 @@ Partial Public Class Payment_Report
         dateF.Clear()
         For dd = 0 To rdatF.Count - 1
             If cmbId.Text = "BINDING" Then
-                query = "select distinct(len1) from " + paymode + " where  rdat=@rdat and challan=@challan "
+                query = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
             ElseIf cmbId.Text = "KHATTI" Then
-                query = "select distinct(len1) from " + paymode + " where  rdat=@rdat and challan=@challan "
+                query = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
             ElseIf cmbId.Text = "THOKAI" Then
-                query = "select distinct(len1) from " + paymode + " where  rdat=@rdat and challan=@challan "
+                query = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
             ElseIf cmbId.Text = "REPAIR" Then
-                query = "select distinct(len1) from " + paymode + " where  rdat=@rdat and challan=@challan "
+                query = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
             Else
-                query = "select distinct(len1) from " + paymode + " where  rdat=@rdat and challan=@challan"
+                query = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan"
             End If
             cmd4 = New MySqlCommand(query, con)
             cmd4.Parameters.AddWithValue("@rdat", rdatF(dd))
@@ -151,9 +151,9 @@ Partial Public Class Payment_Report
 
         ' An empty contractor box reports every contractor in the table, in id order.
         If cmbnam.Text = "" Then
-            query = "select distinct(id) from " + paymode + " order by id"
+            query = "select distinct(id) from " + fintable + " order by id"
         Else
-            query = "select distinct(id) from " + paymode + " where id= @id"
+            query = "select distinct(id) from " + fintable + " where id= @id"
         End If
         cmd4 = New MySqlCommand(query, con)
         cmd4.Parameters.AddWithValue("@id", cmbnam.Text)
@@ -174,15 +174,15 @@ Partial Public Class Payment_Report
                 flagmainc = False
                 counr3 = 0
                 If cmbId.Text = "BINDING" Then
-                    query = "select * from " + paymode + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    query = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 ElseIf cmbId.Text = "KHATTI" Then
-                    query = "select * from " + paymode + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    query = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 ElseIf cmbId.Text = "THOKAI" Then
-                    query = "select * from " + paymode + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    query = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 ElseIf cmbId.Text = "REPAIR" Then
-                    query = "select * from " + paymode + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    query = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 Else
-                    query = "select * from " + paymode + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    query = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 End If
                 cmd4 = New MySqlCommand(query, con)
                 cmd4.Parameters.AddWithValue("@id", uniid(ab))
@@ -243,85 +243,85 @@ Partial Public Class Payment_Report
                             ' This branch handles area work types. The piece work types above use
                             ' column 11 times the count instead.
                             Try
-                                addd = dr4.GetString(4)
-                                addd = Trim(addd)
+                                unitCode = dr4.GetString(4)
+                                unitCode = Trim(unitCode)
                             Catch ex As Exception
                             End Try
                             ' The unit letter from column 4 picks the area unit. Any other letter
                             ' is measured in yards.
-                            If addd = "M" Then
+                            If unitCode = "M" Then
                                 Call calculateArea(tdatlen(dd), "Meter")
-                                msg = "Sq.Mtr"
-                            ElseIf addd = "F" Then
+                                areaUnit = "Sq.Mtr"
+                            ElseIf unitCode = "F" Then
                                 Call calculateArea(tdatlen(dd), "Feet")
-                                msg = "Sq.Ft"
-                            ElseIf addd = "Y" Then
+                                areaUnit = "Sq.Ft"
+                            ElseIf unitCode = "Y" Then
                                 Call calculateArea(tdatlen(dd), "Yard")
-                                msg = "Sq.Yrd"
-                            ElseIf addd = "I" Then
+                                areaUnit = "Sq.Yrd"
+                            ElseIf unitCode = "I" Then
                                 Call calculateArea(tdatlen(dd), "Inch")
-                                msg = "Sq.Inch"
-                            ElseIf addd = "P" Then
+                                areaUnit = "Sq.Inch"
+                            ElseIf unitCode = "P" Then
                                 Call calculateArea(tdatlen(dd), "Piece")
-                                msg = "Piece"
+                                areaUnit = "Piece"
                             Else
                                 Call calculateArea(tdatlen(dd), "Yard")
-                                msg = "Sq.Yrd"
+                                areaUnit = "Sq.Yrd"
                             End If
                             ' With neither box checked the area stays in the unit read from the
                             ' row.
                             If ChkalMtr.Checked Then
-                                If msg = "Sq.Mtr" Then
+                                If areaUnit = "Sq.Mtr" Then
                                     ' Each branch rounds CAREA to two decimals, through the string
                                     ' Format returns, before scaling it.
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Sq.Mtr"
-                                ElseIf msg = "Sq.Ft" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Sq.Ft" Then
                                     ' Feet go to square metres through square yards: 90 sq ft / 9
                                     ' = 10 sq yd, times 0.836 = 8.36 sq m. Inches use 1296 per
                                     ' square yard in the same way.
                                     CAREA = Format(CAREA, "0.00") / 9 * 0.836
-                                    msg = "Sq.Mtr"
-                                ElseIf msg = "Sq.Inch" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Sq.Inch" Then
                                     CAREA = Format(CAREA, "0.00") / 1296 * 0.836
-                                    msg = "Sq.Mtr"
-                                ElseIf msg = "Sq.Yrd" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Sq.Yrd" Then
                                     CAREA = Format(CAREA, "0.00") * 0.836
-                                    msg = "Sq.Mtr"
-                                ElseIf msg = "Piece" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Piece" Then
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Piece"
+                                    areaUnit = "Piece"
                                 Else
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Sq.Mtr"
+                                    areaUnit = "Sq.Mtr"
                                 End If
                             End If
                             ' This block runs after the metre block. With both boxes checked the
                             ' area goes to metres first and then to yards: 10 sq yd becomes 8.36
                             ' sq m, then about 9.999, shown as 10.00.
                             If chkalYd.Checked Then
-                                If msg = "Sq.Mtr" Then
+                                If areaUnit = "Sq.Mtr" Then
                                     CAREA = Format(CAREA, "0.00") * 1.196
-                                    msg = "Sq.Yrd"
-                                ElseIf msg = "Sq.Ft" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Sq.Ft" Then
                                     CAREA = Format(CAREA, "0.00") / 9
-                                    msg = "Sq.Yrd"
-                                ElseIf msg = "Sq.Inch" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Sq.Inch" Then
                                     CAREA = Format(CAREA, "0.00") / 1296
-                                    msg = "Sq.Yrd"
-                                ElseIf msg = "Sq.Yrd" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Sq.Yrd" Then
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Sq.Yrd"
-                                ElseIf msg = "Piece" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Piece" Then
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Piece"
+                                    areaUnit = "Piece"
                                 Else
                                     CAREA = Format(CAREA, "0.00")
-                                    msg = "Sq.Yrd"
+                                    areaUnit = "Sq.Yrd"
                                 End If
                             End If
                             CAREA = Format(CAREA, "0.00")
-                            listDue.Items(aa).SubItems.Add(Format((CAREA * counr3), "0.00") + "  " + msg)
+                            listDue.Items(aa).SubItems.Add(Format((CAREA * counr3), "0.00") + "  " + areaUnit)
 
                         End If
                     Catch
@@ -393,7 +393,7 @@ Partial Public Class Payment_Report
                         CAREAT2 = CAREAT2 + listDue.Items(aa).SubItems(8).Text
                     Catch ex As Exception
                     End Try
-                    Cname = Cname + listDue.Items(aa).SubItems(9).Text
+                    tdeduct = tdeduct + listDue.Items(aa).SubItems(9).Text
                     Ctin = Ctin + listDue.Items(aa).SubItems(5).Text
                     ctin3 = ctin3 + listDue.Items(aa).SubItems(11).Text
                     aa = aa + 1
@@ -417,7 +417,7 @@ Partial Public Class Payment_Report
                 listDue.Items(aa).SubItems.Add(CAREAT1)
                 listDue.Items(aa).SubItems.Add("-")
                 listDue.Items(aa).SubItems.Add(CAREAT2)
-                listDue.Items(aa).SubItems.Add(Cname)
+                listDue.Items(aa).SubItems.Add(tdeduct)
                 listDue.Items(aa).SubItems.Add(Crate1)
                 listDue.Items(aa).SubItems.Add(ctin3)
                 primQty1.Add(cnt)
@@ -426,14 +426,14 @@ Partial Public Class Payment_Report
                 chlnidf.Add(uniid(ab))
                 primarea2.Add(CAREAT2)
                 primroundoff3.Add(Crate1)
-                primQty2.Add(Cname)
+                primQty2.Add(tdeduct)
                 primCarea2.Add(ctin3)
                 cnt = 0
                 CAREAT1 = 0
                 Crate1 = 0
                 ctin3 = 0
                 CAREAT2 = 0
-                Cname = 0
+                tdeduct = 0
                 Ctin = 0
                 CAREAT2 = 0
                 aa = aa + 1
@@ -456,7 +456,7 @@ Partial Public Class Payment_Report
         Crate1 = 0
         ctin3 = 0
         CAREAT2 = 0
-        Cname = 0
+        tdeduct = 0
         Ctin = 0
         CAREAT2 = 0
         GrandqtyT = 0
@@ -499,7 +499,7 @@ Partial Public Class Payment_Report
             CAREAT1 = CAREAT1 + primCarea1(dd)
             Crate1 = Crate1 + primarea2(dd)
             ctin3 = ctin3 + primroundoff3(dd)
-            Cname = Cname + primQty2(dd)
+            tdeduct = tdeduct + primQty2(dd)
             CAREAT2 = CAREAT2 + primCarea2(dd)
         Next
 
@@ -509,14 +509,13 @@ Partial Public Class Payment_Report
         listDue.Items(aa).SubItems.Add(GrandqtyT & "  Items")
         listDue.Items(aa).SubItems.Add("-")
         listDue.Items(aa).SubItems.Add("-")
-        ' The accumulators change meaning here: cnt holds pieces, Crate1 the amount, Cname the
-        ' deduction, ctin3 the net and CAREAT2 the one-percent share, matching the summary column
-        ' each was summed from.
+        ' The accumulators change meaning here: cnt holds pieces, Crate1 the amount, ctin3 the net
+        ' and CAREAT2 the one-percent share, matching the summary column each was summed from.
         listDue.Items(aa).SubItems.Add(cnt)
         listDue.Items(aa).SubItems.Add(CAREAT1)
         listDue.Items(aa).SubItems.Add("-")
         listDue.Items(aa).SubItems.Add(Crate1)
-        listDue.Items(aa).SubItems.Add(Cname)
+        listDue.Items(aa).SubItems.Add(tdeduct)
         listDue.Items(aa).SubItems.Add(ctin3)
         listDue.Items(aa).SubItems.Add(CAREAT2)
 

@@ -46,12 +46,12 @@ Partial Public Class Payment_Report
         Dim ta As Decimal = 0
         Dim tl As Integer = 0
         Dim flag As Boolean = False
-        Dim langth As String = ""
+        Dim fintable As String = ""
         Dim etyp As String
-        Dim area1 As String
+        Dim areaUnit As String
 
         ' The table name comes from finishingtype. If several rows match, the last one read wins.
-        ' If none match, langth stays empty and the queries below have no table name.
+        ' If none match, fintable stays empty and the queries below have no table name.
         sqlType = "select tablename from finishingtype where finishingname=@name"
 
         cmdType = New MySql.Data.MySqlClient.MySqlCommand(sqlType, con)
@@ -59,7 +59,7 @@ Partial Public Class Payment_Report
         rdType = cmdType.ExecuteReader
 
         While rdType.Read
-            langth = "finishing" + rdType.GetString(0)
+            fintable = "finishing" + rdType.GetString(0)
         End While
         rdType.Close()
 
@@ -68,7 +68,7 @@ Partial Public Class Payment_Report
 
         ' The table name is concatenated because an identifier cannot be passed as a parameter.
         ' Only values such as @rdat go in as parameters.
-        sql = "select distinct(rdat) from " + langth + ""
+        sql = "select distinct(rdat) from " + fintable + ""
         cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, con)
         rd = cmd.ExecuteReader
 
@@ -109,7 +109,7 @@ Partial Public Class Payment_Report
         ' challan, in date order and then challan order.
         For idx = 0 To rdats.Count - 1
 
-            sql = "select distinct(challan) from " + langth + " where  rdat=@rdat order by challan"
+            sql = "select distinct(challan) from " + fintable + " where  rdat=@rdat order by challan"
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, con)
             cmd.Parameters.AddWithValue("@rdat", rdats(idx))
             rd = cmd.ExecuteReader
@@ -129,19 +129,19 @@ Partial Public Class Payment_Report
             ' Every branch builds the same query.
             If cmbId.Text = "BINDING" Then
 
-                sql = "select distinct(len1) from " + langth + " where  rdat=@rdat and challan=@challan "
+                sql = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
 
             ElseIf cmbId.Text = "KHATTI" Then
-                sql = "select distinct(len1) from " + langth + " where  rdat=@rdat and challan=@challan "
+                sql = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
 
             ElseIf cmbId.Text = "THOKAI" Then
 
-                sql = "select distinct(len1) from " + langth + " where  rdat=@rdat and challan=@challan "
+                sql = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
             ElseIf cmbId.Text = "REPAIR" Then
 
-                sql = "select distinct(len1) from " + langth + " where  rdat=@rdat and challan=@challan "
+                sql = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan "
             Else
-                sql = "select distinct(len1) from " + langth + " where  rdat=@rdat and challan=@challan"
+                sql = "select distinct(len1) from " + fintable + " where  rdat=@rdat and challan=@challan"
             End If
 
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, con)
@@ -160,9 +160,9 @@ Partial Public Class Payment_Report
         Next
         ' An empty cmbnam selects every finisher in the table. @id is added either way.
         If cmbnam.Text = "" Then
-            sql = "select distinct(id) from " + langth + " order by id"
+            sql = "select distinct(id) from " + fintable + " order by id"
         Else
-            sql = "select distinct(id) from " + langth + " where id= @id"
+            sql = "select distinct(id) from " + fintable + " where id= @id"
         End If
 
         cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, con)
@@ -188,17 +188,17 @@ Partial Public Class Payment_Report
                 flag = False
                 ald = 0
                 If cmbId.Text = "BINDING" Then
-                    sql = "select * from " + langth + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    sql = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
 
                 ElseIf cmbId.Text = "KHATTI" Then
-                    sql = "select * from " + langth + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    sql = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
 
                 ElseIf cmbId.Text = "THOKAI" Then
-                    sql = "select * from " + langth + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    sql = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 ElseIf cmbId.Text = "REPAIR" Then
-                    sql = "select * from " + langth + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    sql = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 Else
-                    sql = "select * from " + langth + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
+                    sql = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 End If
 
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, con)
@@ -249,22 +249,22 @@ Partial Public Class Payment_Report
                             ' not from a return value.
                             If unitCode = "M" Then
                                 TORVAVIK.components.calculateArea(aglen(idx), "Meter")
-                                area1 = "Sq.Mtr"
+                                areaUnit = "Sq.Mtr"
                             ElseIf unitCode = "F" Then
                                 TORVAVIK.components.calculateArea(aglen(idx), "Feet")
-                                area1 = "Sq.Ft"
+                                areaUnit = "Sq.Ft"
                             ElseIf unitCode = "Y" Then
                                 TORVAVIK.components.calculateArea(aglen(idx), "Yard")
-                                area1 = "Sq.Yrd"
+                                areaUnit = "Sq.Yrd"
                             ElseIf unitCode = "I" Then
                                 TORVAVIK.components.calculateArea(aglen(idx), "Inch")
-                                area1 = "Sq.Inch"
+                                areaUnit = "Sq.Inch"
                             ElseIf unitCode = "P" Then
                                 TORVAVIK.components.calculateArea(aglen(idx), "Piece")
-                                area1 = "Piece"
+                                areaUnit = "Piece"
                             Else
                                 TORVAVIK.components.calculateArea(aglen(idx), "Yard")
-                                area1 = "Sq.Yrd"
+                                areaUnit = "Sq.Yrd"
                             End If
 
 
@@ -273,26 +273,26 @@ Partial Public Class Payment_Report
                             ' sq.inch = 1 sq.yd = 0.836 sq.m.
                             If ChkalMtr.Checked = True Then
 
-                                If area1 = "Sq.Mtr" Then
+                                If areaUnit = "Sq.Mtr" Then
 
                                     TORVAVIK.components.cAREA = Format(TORVAVIK.components.cAREA, "0.00")
 
-                                    area1 = "Sq.Mtr"
-                                ElseIf area1 = "Sq.Ft" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Sq.Ft" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00") / 9) * 0.836
-                                    area1 = "Sq.Mtr"
-                                ElseIf area1 = "Sq.Inch" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Sq.Inch" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00") / 1296) * 0.836
-                                    area1 = "Sq.Mtr"
-                                ElseIf area1 = "Sq.Yrd" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Sq.Yrd" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00")) * 0.836
-                                    area1 = "Sq.Mtr"
-                                ElseIf area1 = "Piece" Then
+                                    areaUnit = "Sq.Mtr"
+                                ElseIf areaUnit = "Piece" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
-                                    area1 = "Piece"
+                                    areaUnit = "Piece"
                                 Else
                                     TORVAVIK.components.cAREA = Format(TORVAVIK.components.cAREA, "0.00")
-                                    area1 = "Sq.Mtr"
+                                    areaUnit = "Sq.Mtr"
                                 End If
 
 
@@ -302,31 +302,31 @@ Partial Public Class Payment_Report
                             ' back to yards: 10 sq.yd → 8.36 sq.m → × 1.196 = 9.99856, shown as
                             ' 10.00.
                             If chkalYd.Checked = True Then
-                                If area1 = "Sq.Mtr" Then
+                                If areaUnit = "Sq.Mtr" Then
                                     TORVAVIK.components.cAREA = Format(TORVAVIK.components.cAREA, "0.00") * 1.196
-                                    area1 = "Sq.Yrd"
-                                ElseIf area1 = "Sq.Ft" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Sq.Ft" Then
                                     TORVAVIK.components.cAREA = Format(TORVAVIK.components.cAREA, "0.00") / 9
-                                    area1 = "Sq.Yrd"
-                                ElseIf area1 = "Sq.Inch" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Sq.Inch" Then
                                     TORVAVIK.components.cAREA = Format(TORVAVIK.components.cAREA, "0.00") / 1296
-                                    area1 = "Sq.Yrd"
-                                ElseIf area1 = "Sq.Yrd" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Sq.Yrd" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
-                                    area1 = "Sq.Yrd"
-                                ElseIf area1 = "Piece" Then
+                                    areaUnit = "Sq.Yrd"
+                                ElseIf areaUnit = "Piece" Then
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
-                                    area1 = "Piece"
+                                    areaUnit = "Piece"
                                 Else
                                     TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
-                                    area1 = "Sq.Yrd"
+                                    areaUnit = "Sq.Yrd"
                                 End If
                             End If
                             ' The per-piece area is rounded before it is multiplied by the count,
                             ' so 3 pieces at 2.50 show "7.50 Sq.Yrd".
                             TORVAVIK.components.cAREA = (Format(TORVAVIK.components.cAREA, "0.00"))
 
-                            listDue.Items(pc).SubItems.Add(Format(TORVAVIK.components.cAREA * ald, "0.00") & "  " & area1)
+                            listDue.Items(pc).SubItems.Add(Format(TORVAVIK.components.cAREA * ald, "0.00") & "  " & areaUnit)
                         End If
 
                     Catch ex As Exception

@@ -16,8 +16,8 @@ Partial Public Class Payment_Report
         listDue.Items.Clear()
         Dim adNam As New List(Of String)
         Dim gNam As New List(Of String)
-        Dim gArea As New List(Of Decimal)
-        Dim gQty As New List(Of Decimal)
+        Dim gMasterAmt As New List(Of Decimal)
+        Dim gRateAmt As New List(Of Decimal)
         Dim WaflNam As String
 
         Dim TlQty As Integer = 0
@@ -179,7 +179,7 @@ Partial Public Class Payment_Report
 
         Dim lrpe As Boolean = False
 
-        Dim ggTlKg As Decimal = 0
+        Dim ggTlArea As Decimal = 0
 
 
         ' The outer loop runs over contractors, and the inner loop over every (date, slip,
@@ -467,7 +467,7 @@ Partial Public Class Payment_Report
                     ' area, 8 amount at rate, 9 amount at master rate, 10 net amount, 11 one
                     ' percent. Every branch above must add its sub-items in the same order and
                     ' number, or these indices pick the wrong column.
-                    ggTlKg = ggTlKg + (listDue.Items(cnt).SubItems(6).Text)
+                    ggTlArea = ggTlArea + (listDue.Items(cnt).SubItems(6).Text)
                     ggAmt = ggAmt + (listDue.Items(cnt).SubItems(10).Text)
                     tpenlty = tpenlty + (listDue.Items(cnt).SubItems(8).Text)
                     ggndu = ggndu + (listDue.Items(cnt).SubItems(9).Text)
@@ -502,29 +502,27 @@ Partial Public Class Payment_Report
                 listDue.Items(cnt).SubItems.Add("-")
                 listDue.Items(cnt).SubItems.Add("-")
                 listDue.Items(cnt).SubItems.Add(tQty)
-                listDue.Items(cnt).SubItems.Add(ggTlKg)
+                listDue.Items(cnt).SubItems.Add(ggTlArea)
                 listDue.Items(cnt).SubItems.Add("-")
                 listDue.Items(cnt).SubItems.Add(tpenlty)
                 listDue.Items(cnt).SubItems.Add(ggndu)
                 listDue.Items(cnt).SubItems.Add(ggAmt)
                 listDue.Items(cnt).SubItems.Add(ggTtlArea)
 
-                ' These lists are parallel, with one entry per contractor that had rows. gQty
-                ' holds the amount at rate and gArea the master rate amount, whatever the
-                ' names suggest.
+                ' These lists are parallel, with one entry per contractor that had rows.
                 gNo.Add(trow)
                 gTQty.Add(tQty)
-                gRQty.Add(ggTlKg)
+                gRQty.Add(ggTlArea)
                 gNam.Add(rName(i))
                 ' The contractor's street, from its last detail row, for the summary.
                 adNam.Add(listDue.Items(cnt - 1).SubItems(2).Text)
-                gQty.Add(tpenlty)
+                gRateAmt.Add(tpenlty)
                 gAmt.Add(ggAmt)
-                gArea.Add(ggndu)
+                gMasterAmt.Add(ggndu)
                 gTotal.Add(ggTtlArea)
 
                 trow = 0
-                ggTlKg = 0
+                ggTlArea = 0
                 ggTtlArea = 0
                 tpenlty = 0
                 ggndu = 0
@@ -552,7 +550,7 @@ Partial Public Class Payment_Report
         cnt = cnt + 1
 
         trow = 0
-        ggTlKg = 0
+        ggTlArea = 0
         ggTtlArea = 0
         tpenlty = 0
         ggndu = 0
@@ -576,18 +574,18 @@ Partial Public Class Payment_Report
             listDue.Items(cnt).SubItems.Add(gTQty(j))
             listDue.Items(cnt).SubItems.Add(gRQty(j))
             listDue.Items(cnt).SubItems.Add("-")
-            listDue.Items(cnt).SubItems.Add(gQty(j))
-            listDue.Items(cnt).SubItems.Add(gArea(j))
+            listDue.Items(cnt).SubItems.Add(gRateAmt(j))
+            listDue.Items(cnt).SubItems.Add(gMasterAmt(j))
             listDue.Items(cnt).SubItems.Add(gAmt(j))
             listDue.Items(cnt).SubItems.Add(gTotal(j))
             cnt = cnt + 1
 
             trow = trow + gTQty(j)
             trper = trper + gNo(j)
-            ggTlKg = ggTlKg + gRQty(j)
-            ggAmt = ggAmt + gQty(j)
+            ggTlArea = ggTlArea + gRQty(j)
+            ggAmt = ggAmt + gRateAmt(j)
             ggTtlArea = ggTtlArea + gAmt(j)
-            ggndu = ggndu + gArea(j)
+            ggndu = ggndu + gMasterAmt(j)
             tpenlty = tpenlty + gTotal(j)
 
         Next
@@ -598,7 +596,7 @@ Partial Public Class Payment_Report
         listDue.Items(cnt).SubItems.Add(trper & "  Items")
         listDue.Items(cnt).SubItems.Add("-")
         listDue.Items(cnt).SubItems.Add(trow)
-        listDue.Items(cnt).SubItems.Add(ggTlKg)
+        listDue.Items(cnt).SubItems.Add(ggTlArea)
         listDue.Items(cnt).SubItems.Add("-")
         listDue.Items(cnt).SubItems.Add(ggAmt)
         listDue.Items(cnt).SubItems.Add(ggndu)
