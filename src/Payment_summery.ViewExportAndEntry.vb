@@ -55,22 +55,22 @@ Partial Public Class Payment_summery
                 If cmbnam.Text = "" And cmbbilno.Text = "" Then
 
                     load_datallpur()
-                    ' data records whether the grid lists all parties (False) or one party or bill
+                    ' oneparty records whether the grid lists all parties (False) or one party or bill
                     ' (True). The double-click handler depends on this flag.
-                    data = False
+                    oneparty = False
                 Else
                     load_datapur()
-                    data = True
+                    oneparty = True
                 End If
 
             ElseIf CheckBox4.Checked = True Then
                 If cmbnam.Text = "" And cmbbilno.Text = "" Then
 
                     load_datallpursum()
-                    data = False
+                    oneparty = False
                 Else
                     load_datapursum()
-                    data = True
+                    oneparty = True
                 End If
             End If
 
@@ -102,20 +102,20 @@ Partial Public Class Payment_summery
 
                 If cmbnam.Text = "" And cmbbilno.Text = "" Then
                     load_purmatall()
-                    data = False
+                    oneparty = False
                 Else
                     Call load_purmat()
-                    data = True
+                    oneparty = True
                 End If
 
             ElseIf CheckBox4.Checked = True Then
                 If cmbnam.Text = "" And cmbbilno.Text = "" Then
 
                     load_datallpursummat()
-                    data = False
+                    oneparty = False
                 Else
                     load_datapursummat()
-                    data = True
+                    oneparty = True
 
                 End If
 
@@ -393,10 +393,10 @@ Partial Public Class Payment_summery
         Else
 
 
-            ' data is False after an all-party listing. In that case a double-click reloads the
+            ' oneparty is False after an all-party listing. In that case a double-click reloads the
             ' grid for the party that SelectedIndexChanged copied into cmbnam, and does not open a
             ' bill.
-            If data = True Then
+            If oneparty = True Then
 
                 index = ListView1.SelectedIndices
 
@@ -425,7 +425,7 @@ Partial Public Class Payment_summery
                 End If
             Else
                 showpaymnt()
-                data = True
+                oneparty = True
             End If
         End If
 
@@ -566,7 +566,7 @@ Partial Public Class Payment_summery
 
 
     ''' <summary>
-    ''' NnN ends as the ddno of the final row the reader returns. The query orders by numeric value,
+    ''' lastddno ends as the ddno of the final row the reader returns. The query orders by numeric value,
     ''' so this is the largest value.
     ''' </summary>
     Function next_memono() As Boolean
@@ -578,7 +578,7 @@ Partial Public Class Payment_summery
             Dim cmd As New MySqlCommand(s, con)
             Dim reader As MySqlDataReader
 
-            Dim NnN As String
+            Dim lastddno As String
 
 
             reader = cmd.ExecuteReader
@@ -586,7 +586,7 @@ Partial Public Class Payment_summery
             Try
                 While reader.Read
 
-                    NnN = reader.GetValue(0)
+                    lastddno = reader.GetValue(0)
 
 
                 End While
@@ -594,9 +594,9 @@ Partial Public Class Payment_summery
                 Try
                     ' A numeric memo is incremented, so "104" becomes 105. Text that cannot
                     ' convert is shown unchanged by the Catch.
-                    txtDdno.Text = NnN + 1
+                    txtDdno.Text = lastddno + 1
                 Catch ex As Exception
-                    txtDdno.Text = NnN
+                    txtDdno.Text = lastddno
                 End Try
 
 

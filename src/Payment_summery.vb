@@ -156,7 +156,7 @@ Partial Public Class Payment_summery
     ''' The Boolean is converted to the String "False", so tests on this field compare text. This
     ''' assignment compiles only with Option Strict Off.
     ''' </summary>
-    Dim data As String = False
+    Dim oneparty As String = False
     Dim tbl As String
 
 End Class
