@@ -66,9 +66,9 @@ Partial Public Class DyeingIssueReceive
                 Next
                 cmd_ins_item.ExecuteNonQuery()
                 Dim totquant As Decimal = 0
-                ' rum records whether any materials row matched. It is a String, so True and False
-                ' are stored as text and compared by conversion.
-                Dim rum As String = False
+                ' stockfound is a String, so True and False are stored as text and compared by
+                ' conversion.
+                Dim stockfound As String = False
                 Try
                     ' The stock row is keyed by item and colour (cmbcolr), not by the sub-item.
                     Dim query As String = "select quantity from materials where material=@material and submaterial=@submaterial"
@@ -89,7 +89,7 @@ Partial Public Class DyeingIssueReceive
                         Else
                             totquant = (rs.GetValue(0) * 1) + (txtactqnt.Text * 1)
                         End If
-                        rum = True
+                        stockfound = True
                     End While
                     Finally
                     rs.Close()
@@ -97,7 +97,7 @@ Partial Public Class DyeingIssueReceive
                     ' With no matching row, a new materials row is created in "Kg." holding txtactqnt
                     ' in receive modes, or zero less txtrecqnt in issue modes. The five trailing
                     ' columns start at zero.
-                    If rum = True Then
+                    If stockfound = True Then
 
                         Try
 
