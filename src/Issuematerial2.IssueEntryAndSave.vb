@@ -351,7 +351,7 @@ Partial Public Class Issuematerial2
         Dim charArray(100) As Char
         Dim i As Integer
         Dim j As Integer
-        Dim abc As Boolean = False
+        Dim matched As Boolean = False
         Dim chkM As Boolean = False
 
         charArray = mat.ToCharArray
@@ -370,13 +370,13 @@ Partial Public Class Issuematerial2
                 ' The stored string and the integer add numerically, for example "10" + 5 gives
                 ' 15, which is stored back as text.
                 matArr1(i, 1) = matArr1(i, 1) + (qnty)
-                abc = True
+                matched = True
                 Exit For
             End If
         Next
         ' z is the next free row. The array was sized to the number of issued rows, so distinct
         ' names always fit.
-        If abc = False Then
+        If matched = False Then
             matArr1(z, 0) = matNam
             matArr1(z, 1) = qnty
             z = z + 1

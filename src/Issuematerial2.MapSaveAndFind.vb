@@ -11,7 +11,7 @@ Partial Public Class Issuematerial2
     Public Function chk_mapno() As Boolean
         Dim dr As MySqlDataReader
         Dim cmd As New MySqlCommand
-        Dim tx As String = False
+        Dim exists As String = False
         Dim str As String
         Try
             str = "select mapno from map where mapno = @mapno"
@@ -19,10 +19,10 @@ Partial Public Class Issuematerial2
             cmd.Parameters.AddWithValue("@mapno", TextBox1.Text)
             dr = cmd.ExecuteReader
             Do While dr.Read
-                tx = True
+                exists = True
             Loop
             dr.Close()
-            If Not tx = True Then
+            If Not exists = True Then
                 MsgBox("This Map No is not Exist", MsgBoxStyle.Information, " No Found Map No ")
                 Return True
 

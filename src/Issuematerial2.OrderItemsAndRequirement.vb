@@ -17,7 +17,7 @@ Partial Public Class Issuematerial2
         ListView2.Items.Clear()
         Dim cmd As MySqlCommand
         Dim k As Integer = 0
-        Dim ss As String
+        Dim unit As String
         Dim reader As MySqlDataReader
         Dim sql As String
         sql = "select distinct(tno) from issueorder where id=@id and osno=@osno"
@@ -88,7 +88,7 @@ Partial Public Class Issuematerial2
             End While
             reader.Close()
         Next
-        ss = ""
+        unit = ""
         ' A single unit code read here is applied to every size in the loop below.
         sql = "select len from issueorder where osno=@osno and tno=@tno and id=@id"
         cmd = New MySqlCommand(sql, con)
@@ -97,23 +97,23 @@ Partial Public Class Issuematerial2
         cmd.Parameters.AddWithValue("@id", txtissueto.Text)
         reader = cmd.ExecuteReader
         reader.Read()
-        ss = reader.GetValue(0)
+        unit = reader.GetValue(0)
         reader.Close()
         calc_siz_list.Clear()
         For j As Integer = 0 To size_list.Count - 1
             calc_siz_list.Add(size_list(j))
             ' Each unit code maps to a unit name for calculateArea. area_list then takes cAREA;
             ' with any other code, no call is made for that size.
-            If ss = "M" Then
+            If unit = "M" Then
                 calculateArea(size_list(j), "Meter")
-            ElseIf ss = "F" Then
+            ElseIf unit = "F" Then
                 calculateArea(size_list(j), "Feet")
-            ElseIf ss = "Y" Then
+            ElseIf unit = "Y" Then
                 calculateArea(size_list(j), "Yard")
-            ElseIf ss = "I" Then
+            ElseIf unit = "I" Then
                 calculateArea(size_list(j), "Inch")
 
-            ElseIf ss = "P" Then
+            ElseIf unit = "P" Then
                 calculateArea(size_list(j), "Piece")
             End If
             area_list.Add(cAREA)
@@ -144,7 +144,7 @@ Partial Public Class Issuematerial2
     ''' summary with stock, issued and credited quantities.
     ''' </summary>
     Function Calculate() As Boolean
-        Dim arealoop As Decimal = 0
+        Dim requiredTotal As Decimal = 0
         ListView2.Items.Clear()
         Dim list As New List(Of String)
         list.Clear()
@@ -236,11 +236,11 @@ ff:
             ' they are not matched.
             For i1 = 0 To ListView2.Items.Count - 1
                 If materialType = ListView2.Items(i1).SubItems.Item(0).Text And subMaterialType = ListView2.Items(i1).SubItems.Item(1).Text Then
-                    arealoop = arealoop + CDbl(ListView2.Items(i1).SubItems.Item(2).Text)
+                    requiredTotal = requiredTotal + CDbl(ListView2.Items(i1).SubItems.Item(2).Text)
                 End If
             Next
             tempArea = "0"
-            tempArea = arealoop
+            tempArea = requiredTotal
             ListView2.Items.Add("TOTAL  " + materialType + " " + subMaterialType)
             ListView2.Items(ListView2.Items.Count - 1).BackColor = Color.LightGreen
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format(tempArea, "0.000"))
@@ -335,7 +335,7 @@ ff:
                 ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(creditQuantity, ("0.00")))
             End If
             ' Reset per material so each total covers only its own rows.
-            arealoop = 0
+            requiredTotal = 0
         Next
     End Function
 #End Region

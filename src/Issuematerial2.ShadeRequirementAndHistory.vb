@@ -115,17 +115,17 @@ Partial Public Class Issuematerial2
             Dim pos As Integer
             Dim len As Integer
             Dim Material As String
-            Dim Designvar As String
+            Dim subMaterial As String
 
             pos = 1
             len = ListMaterial.Item(j).Length
             ' Mid is 1-based, and the split happens at the vbNullChar in the key. Material is
-            ' everything before it and Designvar everything after.
+            ' everything before it and subMaterial everything after.
             While pos <= len
 
                 If Mid(ListMaterial.Item(j), pos, 1) = vbNullChar Then
                     Material = Mid(ListMaterial.Item(j), 1, pos - 1)
-                    Designvar = Mid(ListMaterial.Item(j), pos + 1)
+                    subMaterial = Mid(ListMaterial.Item(j), pos + 1)
                     remarks = shdRmrks.Item(j)
                     Exit While
                 End If
@@ -143,7 +143,7 @@ Partial Public Class Issuematerial2
                     ' header rows and TOTAL rows have fewer than five subitems and throw here. The
                     ' empty Catch is what leaves them out of the sum. Only shade rows and the
                     ' "--------" separators get compared.
-                    If (Material = ListView2.Items(counter).SubItems(0).Text And Designvar = ListView2.Items(counter).SubItems(1).Text And remarks = ListView2.Items(counter).SubItems(4).Text) Then
+                    If (Material = ListView2.Items(counter).SubItems(0).Text And subMaterial = ListView2.Items(counter).SubItems(1).Text And remarks = ListView2.Items(counter).SubItems(4).Text) Then
                         totalqnty = totalqnty + CType(ListView2.Items(counter).SubItems(2).Text, Double)
                     End If
 
@@ -155,17 +155,17 @@ Partial Public Class Issuematerial2
             total = "0"
             total = totalqnty
 
-            ListView2.Items.Add("TOTAL  " & Material & " " & Designvar)
+            ListView2.Items.Add("TOTAL  " & Material & " " & subMaterial)
             ListView2.Items(ListView2.Items.Count - 1).BackColor = Color.LightGreen
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(Format(total, "0.000"))
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(remarks)
 
-            Dim txtissue As Decimal = 0
-            Dim txtcredit As Decimal = 0
+            Dim issued As Decimal = 0
+            Dim credited As Decimal = 0
             Dim rate As Decimal = 0
             Try
-                txtissue = 0
-                txtcredit = 0
+                issued = 0
+                credited = 0
                 rate = 0
                 Dim query5 As String
                 ' With no slip number, issues to this party are summed over all slips. With one,
@@ -180,16 +180,16 @@ Partial Public Class Issuematerial2
 
                 cmd = New MySqlCommand(query5, con)
                 cmd.Parameters.AddWithValue("@material", Material)
-                cmd.Parameters.AddWithValue("@submaterial", Designvar)
+                cmd.Parameters.AddWithValue("@submaterial", subMaterial)
                 cmd.Parameters.AddWithValue("@remarks", remarks)
                 If Not txtslipno.Text = "" Then cmd.Parameters.AddWithValue("@slipno", txtslipno.Text)
                 cmd.Parameters.AddWithValue("@id", txtissueto.Text)
                 Dim reader As MySqlDataReader = cmd.ExecuteReader
                 While reader.Read
-                    txtissue = txtissue + CType(reader.GetString(0), Double)
+                    issued = issued + CType(reader.GetString(0), Double)
                 End While
                 reader.Close()
-                txtissue = Format(txtissue, "0.00")
+                issued = Format(issued, "0.00")
             Catch ex As Exception
 
             End Try
@@ -206,22 +206,22 @@ Partial Public Class Issuematerial2
 
                 cmd = New MySqlCommand(query5, con)
                 cmd.Parameters.AddWithValue("@material", Material)
-                cmd.Parameters.AddWithValue("@submaterial", Designvar)
+                cmd.Parameters.AddWithValue("@submaterial", subMaterial)
                 cmd.Parameters.AddWithValue("@remarks", remarks)
                 If Not txtslipno.Text = "" Then cmd.Parameters.AddWithValue("@challan", txtslipno.Text)
                 cmd.Parameters.AddWithValue("@id", txtissueto.Text)
                 Dim reader As MySqlDataReader = cmd.ExecuteReader
                 While reader.Read
-                    txtcredit = txtcredit + CType(reader.GetString(0), Double)
+                    credited = credited + CType(reader.GetString(0), Double)
                 End While
                 reader.Close()
-                txtcredit = Format(txtcredit, "0.00")
+                credited = Format(credited, "0.00")
             Catch ex As Exception
 
             End Try
 
 
-            Dim adpater As New MySqlCommand
+            Dim rateCmd As New MySqlCommand
             Dim reader1 As MySqlDataReader
             Try
                 ' The shade remark is matched against lotno. The quantity column of materials2 is
@@ -229,11 +229,11 @@ Partial Public Class Issuematerial2
                 ' the rate at 0.
                 Dim query4 = "select distinct(quantity) from materials2 where material=@material  and submaterial=@submaterial and lotno=@lotno"
 
-                adpater = New MySqlCommand(query4, con)
-                adpater.Parameters.AddWithValue("@material", Material)
-                adpater.Parameters.AddWithValue("@submaterial", Designvar)
-                adpater.Parameters.AddWithValue("@lotno", remarks)
-                reader1 = adpater.ExecuteReader
+                rateCmd = New MySqlCommand(query4, con)
+                rateCmd.Parameters.AddWithValue("@material", Material)
+                rateCmd.Parameters.AddWithValue("@submaterial", subMaterial)
+                rateCmd.Parameters.AddWithValue("@lotno", remarks)
+                reader1 = rateCmd.ExecuteReader
                 While reader1.Read
                     rate = reader1.GetString(0)
                 End While
@@ -247,20 +247,20 @@ Partial Public Class Issuematerial2
             ' repeated calls add duplicates unless the list is cleared first.
             If ListView4.Items.Count = 0 Then
                 ListView4.Items.Add(Material)
-                ListView4.Items(0).SubItems.Add(Designvar)
+                ListView4.Items(0).SubItems.Add(subMaterial)
                 ListView4.Items(0).SubItems.Add(Format(total, "0.00"))
                 ListView4.Items(0).SubItems.Add(Format(rate, "0.00"))
-                ListView4.Items(0).SubItems.Add(Format(txtissue, "0.00"))
-                ListView4.Items(0).SubItems.Add(Format(txtcredit, "0.00"))
+                ListView4.Items(0).SubItems.Add(Format(issued, "0.00"))
+                ListView4.Items(0).SubItems.Add(Format(credited, "0.00"))
                 ListView4.Items(0).SubItems.Add(remarks)
 
             Else
                 ListView4.Items.Add(Material)
-                ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Designvar)
+                ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(subMaterial)
                 ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(total, "0.00"))
                 ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(rate, "0.00"))
-                ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(txtissue, "0.00"))
-                ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(txtcredit, "0.00"))
+                ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(issued, "0.00"))
+                ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(Format(credited, "0.00"))
                 ListView4.Items(ListView4.Items.Count - 1).SubItems.Add(remarks)
             End If
 

@@ -82,14 +82,14 @@ Partial Public Class Issuematerial2
                 cmd2.Parameters.AddWithValue("@osno", osnobyid.Item(index))
                 cmd2.Parameters.AddWithValue("@id", txtissueto.Text)
                 dr2 = cmd2.ExecuteReader
-                Dim qq As Integer = 0
+                Dim qnty As Integer = 0
                 While dr2.Read
                     ' Each quantity string is implicitly converted to Integer and summed across
                     ' all matching rows (3 and 2 give 5). A non-numeric value throws.
-                    qq = qq + dr2.GetString(0)
+                    qnty = qnty + dr2.GetString(0)
                 End While
                 dr2.Close()
-                isu_qnty.Add(qq)
+                isu_qnty.Add(qnty)
 
             Next
 
@@ -352,14 +352,14 @@ Partial Public Class Issuematerial2
                 cmd2.Parameters.AddWithValue("@tno", tno_list.Item(index2))
                 cmd2.Parameters.AddWithValue("@osno", osnobyid.Item(index))
                 dr2 = cmd2.ExecuteReader
-                Dim qq As Integer = 0
+                Dim qnty As Integer = 0
                 While dr2.Read
                     ' Each quantity string is implicitly converted to Integer and summed. A
                     ' non-numeric value throws.
-                    qq = qq + dr2.GetString(0)
+                    qnty = qnty + dr2.GetString(0)
                 End While
                 dr2.Close()
-                isu_qnty.Add(qq)
+                isu_qnty.Add(qnty)
 
             Next
 
