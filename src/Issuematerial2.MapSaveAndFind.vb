@@ -117,7 +117,7 @@ Partial Public Class Issuematerial2
     ''' <summary>
     ''' Enter on the recipient lists that recipient's slips and orders and enables saving.
     ''' </summary>
-    Private Sub ComboBox1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtissueto.KeyDown
+    Private Sub txtissueto_KeyDown_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtissueto.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             Dim dr As MySqlDataReader
@@ -169,7 +169,7 @@ Partial Public Class Issuematerial2
     End Sub
 
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtissueto.SelectedIndexChanged
+    Private Sub txtissueto_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtissueto.SelectedIndexChanged
 
     End Sub
 
