@@ -258,20 +258,20 @@ Partial Public Class Purchasecarpet
         End If
     End Sub
 
-    ' indxx keeps the last row picked in the collection's list.
+    ' collectionIndex keeps the last row picked in the collection's list.
     Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
-        insxx = ListView2.SelectedIndices
-        For Each indxx In insxx
+        collectionIndexes = ListView2.SelectedIndices
+        For Each collectionIndex In collectionIndexes
         Next
     End Sub
 
     ' The row picked fills quality, design, size, colour and shape.
     Private Sub ListView2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.Click
-        cmbquality.Text = ListView2.Items(indxx).Text
-        cmbdesign.Text = ListView2.Items(indxx).SubItems(1).Text
-        cmbsiz.Text = ListView2.Items(indxx).SubItems(2).Text
-        cmbcolor.Text = ListView2.Items(indxx).SubItems(3).Text
-        cmbShape.Text = ListView2.Items(indxx).SubItems(4).Text
+        cmbquality.Text = ListView2.Items(collectionIndex).Text
+        cmbdesign.Text = ListView2.Items(collectionIndex).SubItems(1).Text
+        cmbsiz.Text = ListView2.Items(collectionIndex).SubItems(2).Text
+        cmbcolor.Text = ListView2.Items(collectionIndex).SubItems(3).Text
+        cmbShape.Text = ListView2.Items(collectionIndex).SubItems(4).Text
     End Sub
 
     Private Sub ListView2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.LostFocus, ListView2.DoubleClick

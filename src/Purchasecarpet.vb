@@ -40,8 +40,8 @@ Partial Public Class Purchasecarpet
     ''' themselves. Removing an item shifts every later position down by one, so a stored index is
     ''' valid only until the list changes.
     ''' </summary>
-    Dim insxx As System.Windows.Forms.ListView.SelectedIndexCollection
-    Dim indxx As Integer
+    Dim collectionIndexes As System.Windows.Forms.ListView.SelectedIndexCollection
+    Dim collectionIndex As Integer
     Dim indexs As System.Windows.Forms.ListView.SelectedIndexCollection
     Dim indx As Integer
     Dim q As Integer = 0
