@@ -19,8 +19,8 @@ Partial Public Class material_ordr_agnst_req
     Public Function Calculate2() As Boolean
         Dim ct As Decimal
         Dim catgry As Boolean
-        Dim rate As Decimal
-        Dim str As New MySqlCommand
+        Dim qnty As Decimal
+        Dim cmd As New MySqlCommand
         Dim found As Boolean
         Dim count As Integer
         Dim count1 As Integer
@@ -36,11 +36,11 @@ Partial Public Class material_ordr_agnst_req
         found = False
         count = 0
         count1 = 0
-        rate = 0.0
-        str = New MySqlCommand
+        qnty = 0.0
+        cmd = New MySqlCommand
         catgry = False
         For m = 0 To ListView4.Items.Count - 1
-            rate = "0"
+            qnty = "0"
             catgry = False
             ListView3.Items.Add(ListView4.Items(m).SubItems(0).Text)
             ListView3.Items(ListView3.Items.Count - 1).BackColor = Color.LightSkyBlue
@@ -48,8 +48,8 @@ Partial Public Class material_ordr_agnst_req
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(ListView4.Items(m).SubItems(2).Text)
             ' Subitem 4 of the ordered item is its quantity. The String to Decimal conversion
             ' throws if the text is not numeric.
-            rate = ListView4.Items(m).SubItems(4).Text
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(rate, "0.00"))
+            qnty = ListView4.Items(m).SubItems(4).Text
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(qnty, "0.00"))
             Dim qry13 As String
             ' RadioButton2 picks which settings table is read. Both tables are read the same way,
             ' with material in column 2, submaterial in column 3 and the per-unit amount in column
@@ -60,13 +60,13 @@ Partial Public Class material_ordr_agnst_req
                 qry13 = "select * from materialsetting where quality=@quality and design=@design and color=@color and categery =@categery"
             End If
 
-            str = New MySqlCommand(qry13, con)
-            str.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
-            str.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
-            str.Parameters.AddWithValue("@color", ListView4.Items(m).SubItems(2).Text)
-            str.Parameters.AddWithValue("@categery", cmbcatgry.Text)
+            cmd = New MySqlCommand(qry13, con)
+            cmd.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
+            cmd.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
+            cmd.Parameters.AddWithValue("@color", ListView4.Items(m).SubItems(2).Text)
+            cmd.Parameters.AddWithValue("@categery", cmbcatgry.Text)
             Dim dr14 As MySqlDataReader
-            dr14 = str.ExecuteReader
+            dr14 = cmd.ExecuteReader
             While dr14.Read
                 catgry = True
                 ListView3.Items.Add(dr14.GetValue(2))
@@ -104,10 +104,10 @@ Partial Public Class material_ordr_agnst_req
                 Else
                     qry13 = "select * from materialsetting where quality=@quality and design=@design"
                 End If
-                str = New MySqlCommand(qry13, con)
-                str.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
-                str.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
-                dr14 = str.ExecuteReader
+                cmd = New MySqlCommand(qry13, con)
+                cmd.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
+                cmd.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
+                dr14 = cmd.ExecuteReader
                 While dr14.Read
                     ListView3.Items.Add(dr14.GetValue(2))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(dr14.GetValue(3))
@@ -141,8 +141,8 @@ Partial Public Class material_ordr_agnst_req
         Dim pair As Integer = 0
         Dim length As Integer
         Dim sum As Decimal = 0
-        Dim marr As String
-        Dim farr As String
+        Dim material As String
+        Dim subMaterial As String
         Dim i As Integer
         Dim j As Integer
         Dim key1 As String = Nothing
@@ -153,8 +153,8 @@ Partial Public Class material_ordr_agnst_req
                 ' The key is split at its first "#". Everything before it is the material and the
                 ' rest is the submaterial.
                 If Mid(key(i), n, 1) = "#" Then
-                    marr = Mid(key(i), 1, n - 1)
-                    farr = Mid(key(i), n + 1)
+                    material = Mid(key(i), 1, n - 1)
+                    subMaterial = Mid(key(i), n + 1)
                     Exit For
                 End If
 
@@ -163,46 +163,46 @@ Partial Public Class material_ordr_agnst_req
             ' rows of 25.000 and 10.000 for the same pair give 35.000. TOTAL rows start with
             ' "TOTAL  " and so never match.
             For j = 0 To ListView3.Items.Count - 1
-                If marr = ListView3.Items(j).SubItems(0).Text And farr = ListView3.Items(j).SubItems(1).Text Then
+                If material = ListView3.Items(j).SubItems(0).Text And subMaterial = ListView3.Items(j).SubItems(1).Text Then
                     total = total + ListView3.Items(j).SubItems(2).Text
                 End If
             Next j
 
-            rate = "0"
-            rate = total
-            ListView3.Items.Add("TOTAL  " & marr & " " & farr)
+            qnty = "0"
+            qnty = total
+            ListView3.Items.Add("TOTAL  " & material & " " & subMaterial)
             ListView3.Items(ListView3.Items.Count - 1).BackColor = Color.LightGreen
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(rate, "0.000"))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(qnty, "0.000"))
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("")
-            Dim sum10 As Decimal = 0
+            Dim placed_qnty As Decimal = 0
             Try
                 Dim str5 As String
                 ' Quantity already ordered against this order number for the same material and
                 ' submaterial, which an order line keeps as its category and material.
                 str5 = "select sum(qunatity) from placematorder where categery=@material and material=@submaterial and osno=@osno"
-                Dim str6 As New MySqlCommand(str5, con)
-                str6.Parameters.AddWithValue("@material", marr)
-                str6.Parameters.AddWithValue("@submaterial", farr)
-                str6.Parameters.AddWithValue("@osno", cmbodno.Text)
+                Dim cmd6 As New MySqlCommand(str5, con)
+                cmd6.Parameters.AddWithValue("@material", material)
+                cmd6.Parameters.AddWithValue("@submaterial", subMaterial)
+                cmd6.Parameters.AddWithValue("@osno", cmbodno.Text)
                 Dim dtr6 As MySqlDataReader
-                dtr6 = str6.ExecuteReader
+                dtr6 = cmd6.ExecuteReader
                 While dtr6.Read
-                    ' SUM returns NULL when nothing has been ordered yet, so sum10 stays 0 in that
+                    ' SUM returns NULL when nothing has been ordered yet, so placed_qnty stays 0 in that
                     ' case.
-                    If Not IsDBNull(dtr6.GetValue(0)) Then sum10 = dtr6.GetValue(0)
+                    If Not IsDBNull(dtr6.GetValue(0)) Then placed_qnty = dtr6.GetValue(0)
                 End While
                 dtr6.Close()
             Catch ex As Exception
                 ' Any failure of the lookup is treated as nothing ordered, so the full requirement
                 ' is shown as the balance.
-                sum10 = 0
+                placed_qnty = 0
             End Try
             ' Balance is requirement minus already ordered, for example 35.000 - 12 = "23.000". It
             ' goes negative when more was ordered than required.
-            ListView2.Items.Add(Format(rate - sum10, "0.000"))
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(marr)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(farr)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(sum10)
+            ListView2.Items.Add(Format(qnty - placed_qnty, "0.000"))
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(material)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(subMaterial)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(placed_qnty)
             ' Reset so the next key's total does not include this one.
             total = 0
         Next i
@@ -214,8 +214,8 @@ Partial Public Class material_ordr_agnst_req
     Public Function Calculate22() As Boolean
         Dim ct As Decimal
         Dim catgry As Boolean
-        Dim rate As Decimal
-        Dim str As New MySqlCommand
+        Dim qnty As Decimal
+        Dim cmd As New MySqlCommand
         Dim found As Boolean
         Dim count As Integer
         Dim count1 As Integer
@@ -231,18 +231,18 @@ Partial Public Class material_ordr_agnst_req
         found = False
         count = 0
         count1 = 0
-        rate = 0.0
-        str = New MySqlCommand
+        qnty = 0.0
+        cmd = New MySqlCommand
         catgry = False
         For m = 0 To ListView4.Items.Count - 1
-            rate = "0"
+            qnty = "0"
             catgry = False
             ListView3.Items.Add(ListView4.Items(m).SubItems(0).Text)
             ListView3.Items(ListView3.Items.Count - 1).BackColor = Color.LightSkyBlue
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(ListView4.Items(m).SubItems(1).Text)
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(ListView4.Items(m).SubItems(2).Text)
-            rate = ListView4.Items(m).SubItems(4).Text
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(rate, "0.00"))
+            qnty = ListView4.Items(m).SubItems(4).Text
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(qnty, "0.00"))
             Dim qry13 As String
             If RadioButton2.Checked = True Then
                 qry13 = "select * from materialsetting2 where quality=@quality and design=@design and color=@color and categery =@categery"
@@ -250,13 +250,13 @@ Partial Public Class material_ordr_agnst_req
                 qry13 = "select * from materialsetting where quality=@quality and design=@design and color=@color and categery =@categery"
             End If
 
-            str = New MySqlCommand(qry13, con)
-            str.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
-            str.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
-            str.Parameters.AddWithValue("@color", ListView4.Items(m).SubItems(2).Text)
-            str.Parameters.AddWithValue("@categery", cmbcatgry.Text)
+            cmd = New MySqlCommand(qry13, con)
+            cmd.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
+            cmd.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
+            cmd.Parameters.AddWithValue("@color", ListView4.Items(m).SubItems(2).Text)
+            cmd.Parameters.AddWithValue("@categery", cmbcatgry.Text)
             Dim dr14 As MySqlDataReader
-            dr14 = str.ExecuteReader
+            dr14 = cmd.ExecuteReader
             While dr14.Read
                 catgry = True
                 ListView3.Items.Add(dr14.GetValue(2))
@@ -291,10 +291,10 @@ Partial Public Class material_ordr_agnst_req
                 Else
                     qry13 = "select * from materialsetting where quality=@quality and design=@design"
                 End If
-                str = New MySqlCommand(qry13, con)
-                str.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
-                str.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
-                dr14 = str.ExecuteReader
+                cmd = New MySqlCommand(qry13, con)
+                cmd.Parameters.AddWithValue("@quality", ListView4.Items(m).Text)
+                cmd.Parameters.AddWithValue("@design", ListView4.Items(m).SubItems(1).Text)
+                dr14 = cmd.ExecuteReader
                 While dr14.Read
                     ListView3.Items.Add(dr14.GetValue(2))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(dr14.GetValue(3))
@@ -328,9 +328,9 @@ Partial Public Class material_ordr_agnst_req
         Dim pair As Integer = 0
         Dim length As Integer
         Dim sum As Decimal = 0
-        Dim marr As String
-        Dim farr As String
-        Dim submaterial As String
+        Dim material As String
+        Dim subMaterial As String
+        Dim wastage As String
         Dim i As Integer
         Dim j As Integer
         Dim k As Integer
@@ -339,48 +339,48 @@ Partial Public Class material_ordr_agnst_req
         For i = 0 To key.Count - 1
             For n = 1 To key(i).Length
                 If Mid(key(i), n, 1) = "#" Then
-                    marr = Mid(key(i), 1, n - 1)
-                    farr = Mid(key(i), n + 1)
+                    material = Mid(key(i), 1, n - 1)
+                    subMaterial = Mid(key(i), n + 1)
                     Exit For
                 Else
                     ' key2 is indexed by the position in the de-duplicated key list. The value is
                     ' set only while scanning characters before the "#".
-                    submaterial = key2(i)
+                    wastage = key2(i)
                 End If
             Next n
             For j = 0 To ListView3.Items.Count - 1
-                If marr = ListView3.Items(j).SubItems(0).Text And farr = ListView3.Items(j).SubItems(1).Text Then
+                If material = ListView3.Items(j).SubItems(0).Text And subMaterial = ListView3.Items(j).SubItems(1).Text Then
                     total = total + ListView3.Items(j).SubItems(2).Text
                 End If
             Next j
-            rate = "0"
-            rate = total
-            ListView3.Items.Add("TOTAL  " & marr & " " & farr)
+            qnty = "0"
+            qnty = total
+            ListView3.Items.Add("TOTAL  " & material & " " & subMaterial)
             ListView3.Items(ListView3.Items.Count - 1).BackColor = Color.LightGreen
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(rate, "0.000"))
-            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(submaterial)
-            Dim sum10 As Decimal = 0
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(qnty, "0.000"))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(wastage)
+            Dim placed_qnty As Decimal = 0
             Try
                 Dim str5 As String
                 str5 = "select sum(qunatity) from placematorder where material=@material and submaterial=@submaterial and osno=@osno"
-                Dim str6 As New MySqlCommand(str5, con)
-                str6.Parameters.AddWithValue("@material", marr)
-                str6.Parameters.AddWithValue("@submaterial", farr)
-                str6.Parameters.AddWithValue("@osno", cmbodno.Text)
+                Dim cmd6 As New MySqlCommand(str5, con)
+                cmd6.Parameters.AddWithValue("@material", material)
+                cmd6.Parameters.AddWithValue("@submaterial", subMaterial)
+                cmd6.Parameters.AddWithValue("@osno", cmbodno.Text)
                 Dim dtr6 As MySqlDataReader
-                dtr6 = str6.ExecuteReader
+                dtr6 = cmd6.ExecuteReader
                 While dtr6.Read
-                    If Not IsDBNull(dtr6.GetValue(0)) Then sum10 = dtr6.GetValue(0)
+                    If Not IsDBNull(dtr6.GetValue(0)) Then placed_qnty = dtr6.GetValue(0)
                 End While
                 dtr6.Close()
             Catch ex As Exception
-                sum10 = 0
+                placed_qnty = 0
             End Try
-            ListView2.Items.Add(Format(rate - sum10, "0.000"))
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(marr)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(farr)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(sum10)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(submaterial)
+            ListView2.Items.Add(Format(qnty - placed_qnty, "0.000"))
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(material)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(subMaterial)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(placed_qnty)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(wastage)
             total = 0
         Next i
     End Function

@@ -324,7 +324,7 @@ Partial Public Class material_ordr_agnst_req
 
         Dim str As String
 
-        Dim c_qnty, m_qnty, m_value As String
+        Dim material, subMaterial, category As String
         Dim total_issue_qunty As New Decimal
         Dim flag As Boolean
 
@@ -382,7 +382,7 @@ Partial Public Class material_ordr_agnst_req
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
 
                 ' Column 11 (categery, named after the visible columns) of each setting row is
-                ' collected in read order, and each total row later takes its m_value from this
+                ' collected in read order, and each total row later takes its category from this
                 ' list by position.
                 m_list1.Add(myreader.GetValue(11))
                 flag = False
@@ -460,20 +460,20 @@ Partial Public Class material_ordr_agnst_req
         For index2 = 0 To m_list.Count - 1
             For index1 = 1 To m_list(index2).Length
 
-                ' The key is split at its first "#", so "THREAD#COTTON" gives c_qnty "THREAD"
-                ' and m_qnty "COTTON".
+                ' The key is split at its first "#", so "THREAD#COTTON" gives material "THREAD"
+                ' and subMaterial "COTTON".
                 If Mid(m_list(index2), index1, 1) = "#" Then
-                    c_qnty = Mid(m_list(index2), 1, index1 - 1)
-                    m_qnty = Mid(m_list(index2), index1 + 1)
+                    material = Mid(m_list(index2), 1, index1 - 1)
+                    subMaterial = Mid(m_list(index2), index1 + 1)
                     Exit For
                 End If
-                m_value = m_list1(index2)
+                category = m_list1(index2)
             Next
             ' Every ListView3 row whose first two columns equal this material pair is summed.
             ' Item header rows, separator rows and TOTAL rows carry other text in those
             ' columns, so only material rows usually match.
             For z = 0 To ListView3.Items.Count - 1
-                If ListView3.Items(z).SubItems(0).Text = c_qnty And ListView3.Items(z).SubItems(1).Text = m_qnty Then
+                If ListView3.Items(z).SubItems(0).Text = material And ListView3.Items(z).SubItems(1).Text = subMaterial Then
 
                     ' Column 2 of a material row is text formatted "0.000", and it is
                     ' converted to Decimal as it is added.
@@ -482,7 +482,7 @@ Partial Public Class material_ordr_agnst_req
             Next
             total_load_qnty = "0"
             total_load_qnty = total_issue_qunty
-            ListView3.Items.Add("TOTAL  " & c_qnty & " " & m_qnty)
+            ListView3.Items.Add("TOTAL  " & material & " " & subMaterial)
             ListView3.Items(ListView3.Items.Count - 1).BackColor = Color.LightGreen
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(total_load_qnty, "0.000"))
             ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("")
@@ -490,8 +490,8 @@ Partial Public Class material_ordr_agnst_req
             Try
                 Dim str5 As String = "select sum(qunatity) from placematorder where categery=@material and material=@submaterial and osno=@osno"
                 Dim cmd1 As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(str5, con)
-                cmd1.Parameters.AddWithValue("@material", c_qnty)
-                cmd1.Parameters.AddWithValue("@submaterial", m_qnty)
+                cmd1.Parameters.AddWithValue("@material", material)
+                cmd1.Parameters.AddWithValue("@submaterial", subMaterial)
                 cmd1.Parameters.AddWithValue("@osno", cmbodno.Text)
                 Dim myreader2 As MySql.Data.MySqlClient.MySqlDataReader
                 myreader2 = cmd1.ExecuteReader()
@@ -513,10 +513,10 @@ Partial Public Class material_ordr_agnst_req
             ' this order sheet, for example 12.500 − 10 = 2.500. It is negative when more has
             ' been placed than required.
             ListView2.Items.Add(Format(total_load_qnty - placed_qnty, "0.000"))
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(c_qnty)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(m_qnty)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(material)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(subMaterial)
             ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(placed_qnty)
-            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(m_value)
+            ListView2.Items(ListView2.Items.Count - 1).SubItems.Add(category)
             ' The running total is reset here, otherwise each material's total would include
             ' every earlier material.
             total_issue_qunty = CType(Nothing, Decimal)
