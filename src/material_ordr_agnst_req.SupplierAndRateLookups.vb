@@ -438,7 +438,7 @@ Partial Public Class material_ordr_agnst_req
 
     End Sub
 
-    Private Sub ComboBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles txtcolor.KeyDown
+    Private Sub txtcolor_KeyDown(sender As Object, e As KeyEventArgs) Handles txtcolor.KeyDown
         If e.KeyCode = Keys.Enter Then
             Me.btnadd.Focus()
 
@@ -446,7 +446,7 @@ Partial Public Class material_ordr_agnst_req
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtcolor.SelectedIndexChanged
+    Private Sub txtcolor_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtcolor.SelectedIndexChanged
 
     End Sub
 End Class
