@@ -90,7 +90,7 @@ Partial Public Class purchasematerial
         Return False
     End Function
 
-    Private Sub txtvat_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtgst.KeyDown
+    Private Sub txtgst_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtgst.KeyDown
         Try
             ' This is the same calculation as in btnadd_Click and the other txtgst handlers, so
             ' change them together.
@@ -111,7 +111,7 @@ Partial Public Class purchasematerial
 
     End Sub
 
-    Private Sub txtpaid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgst.TextChanged
+    Private Sub txtgst_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgst.TextChanged
         Try
             Dim qnty As New Decimal(txtqnty.Text * 1)
             Dim rate As New Decimal(txtrate.Text * 1)
@@ -351,7 +351,7 @@ Partial Public Class purchasematerial
         End If
     End Sub
 
-    Private Sub txtpaid_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtgst.KeyPress
+    Private Sub txtgst_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtgst.KeyPress
         If Char.IsLetter(e.KeyChar) Then
             e.Handled = True
 
@@ -424,7 +424,7 @@ Partial Public Class purchasematerial
 
     End Sub
 
-    Private Sub txtvat_TabIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgst.TabIndexChanged
+    Private Sub txtgst_TabIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgst.TabIndexChanged
         Try
             Dim qnty As New Decimal(txtqnty.Text * 1)
             Dim rate As New Decimal(txtrate.Text * 1)
@@ -438,7 +438,7 @@ Partial Public Class purchasematerial
         End Try
     End Sub
 
-    Private Sub txtvat_TabStopChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgst.TabStopChanged
+    Private Sub txtgst_TabStopChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgst.TabStopChanged
         Try
             Dim qnty As New Decimal(txtqnty.Text * 1)
             Dim rate As New Decimal(txtrate.Text * 1)
@@ -452,7 +452,7 @@ Partial Public Class purchasematerial
         End Try
     End Sub
 
-    Private Sub cmbodno_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbosno.KeyDown
+    Private Sub cmbosno_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbosno.KeyDown
         If e.KeyCode = Keys.Enter Then
             ad1 = False
             ListView2.Focus()
@@ -461,7 +461,7 @@ Partial Public Class purchasematerial
 
     End Sub
 
-    Private Sub cmbodno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbosno.SelectedIndexChanged
+    Private Sub cmbosno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbosno.SelectedIndexChanged
 
     End Sub
 
@@ -669,7 +669,7 @@ Partial Public Class purchasematerial
         show_material()
     End Sub
 
-    Private Sub ComboBox1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtid.KeyDown
+    Private Sub txtid_KeyDown_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtid.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtaddr.Focus()
         End If
@@ -694,7 +694,7 @@ Partial Public Class purchasematerial
         End Try
     End Function
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtid.SelectedIndexChanged
+    Private Sub txtid_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtid.SelectedIndexChanged
         lodaddrs()
         lodnmslp()
     End Sub
@@ -706,7 +706,7 @@ Partial Public Class purchasematerial
     End Sub
 
 
-    Private Sub ListView3_MarginChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.MarginChanged
+    Private Sub ListView2_MarginChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.MarginChanged
 
     End Sub
 
