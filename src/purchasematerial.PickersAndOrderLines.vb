@@ -97,11 +97,11 @@ Partial Public Class purchasematerial
         Try
             ' Only contractors of this type are listed. The type is passed as a parameter rather
             ' than joined into the SQL text.
-            Dim v1 As String = "Yarn Supplier"
+            Dim supplierType As String = "Yarn Supplier"
             Dim sql As String
             sql = "select distinct(cid) from contractor where type = @type order by cid"
             Dim ds As MySqlCommand = New MySqlCommand(sql, con)
-            ds.Parameters.AddWithValue("@type", v1)
+            ds.Parameters.AddWithValue("@type", supplierType)
             Dim dr As MySqlDataReader = ds.ExecuteReader
             While dr.Read()
 
@@ -207,14 +207,14 @@ Partial Public Class purchasematerial
             Me.listview1.Items(q).SubItems.Add(cmbosno.Text)
             Me.listview1.Items(q).SubItems.Add(cmbOrdno.Text)
             q = q + 1
-            Dim ItemCount As Integer
-            ' After this loop ItemCount holds the last selected index, so only one row of
+            Dim lastIndex As Integer
+            ' After this loop lastIndex holds the last selected index, so only one row of
             ' ListView2 is removed.
             Dim selected As ListView.SelectedIndexCollection = ListView2.SelectedIndices
-            For Each ItemCount In selected
+            For Each lastIndex In selected
             Next
             Try
-                If selected.Count > 0 Then ListView2.Items.RemoveAt(ItemCount)
+                If selected.Count > 0 Then ListView2.Items.RemoveAt(lastIndex)
             Catch ex As Exception
             End Try
 
