@@ -533,7 +533,7 @@ Partial Public Class OrderStatus
         If txtodrno.Text = "" And byercode.Text = "" Then
             MsgBox("Enetr Order No Or Buyer Code")
         Else
-            ' Same rule as Button2. check() runs only when the order is given and the buyer code
+            ' Same rule as Button2. odrno_balance_report() runs only when the order is given and the buyer code
             ' is empty.
             If (txtodrno.Text = "" And Not byercode.Text = "") Or (Not byercode.Text = "" And Not txtodrno.Text = "") Then
 
@@ -541,7 +541,7 @@ Partial Public Class OrderStatus
 
             Else
 
-                check()
+                odrno_balance_report()
 
             End If
         End If

@@ -4,7 +4,7 @@ Partial Public Class OrderStatus
 
     'Required by the Windows Form Designer
 
-    Public Function check()
+    Public Function odrno_balance_report()
         Dim dr, dr1, dr2 As MySqlDataReader
         Dim cmd, cmd1, cmd2 As MySqlCommand
         Dim connectionstring, connectionstring1, connectionstring2 As String
@@ -19,7 +19,7 @@ Partial Public Class OrderStatus
         Dim excel As New Microsoft.Office.Interop.Excel.Application
         Dim mybook As Microsoft.Office.Interop.Excel.Workbook
         Dim mysheet As Microsoft.Office.Interop.Excel.Worksheet
-        ' If the template cannot be opened, Excel is closed and the exception ends check
+        ' If the template cannot be opened, Excel is closed and the exception ends odrno_balance_report
         ' before anything is written.
         Try
             mybook = excel.Workbooks.Open(Application.StartupPath + "\Common Files\ReportToExcel\Ordbal_reportII.xls")

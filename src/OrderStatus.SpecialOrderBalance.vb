@@ -7,7 +7,7 @@ Partial Public Class OrderStatus
     ''' Builds the special-order balance report in the Excel template, one row per bale from row 5
     ''' down. Three later passes then fill columns 11 to 16 for issued, ready and packed bales.
     ''' </summary>
-    Public Function new1()
+    Public Function special_order_balance()
         Dim xlApp As Excel.Application = New Excel.Application
         Dim xlWorkBook As Excel.Workbook
         Dim xlWorkSheet As Excel.Worksheet
