@@ -473,7 +473,7 @@ Partial Public Class OrderStatus
     ''' <summary>
     ''' The date range controls are hidden when the form loads.
     ''' </summary>
-    Private Sub Form7_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OrderStatus_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Label46.Visible = False
         Label47.Visible = False
