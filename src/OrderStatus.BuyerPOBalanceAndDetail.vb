@@ -430,24 +430,24 @@ Partial Public Class OrderStatus
                 Dim totlqntyarea As Decimal = 0
 
                 totlqntysheet = rdr4.GetValue(5)
-                Dim designe As String = rdr4.GetValue(1)
+                Dim siz As String = rdr4.GetValue(1)
                 tulsno = rdr4.GetValue(8)
 
                 If lenthord = "M" Then
                     'meter
-                    calculateArea(designe, "Meter")
+                    calculateArea(siz, "Meter")
                 ElseIf lenthord = "F" Then
                     'Feet
-                    calculateArea(designe, "Feet")
+                    calculateArea(siz, "Feet")
                 ElseIf lenthord = "Y" Then
                     'Yard
-                    calculateArea(designe, "Yard")
+                    calculateArea(siz, "Yard")
                 ElseIf lenthord = "I" Then
                     'Inch
-                    calculateArea(designe, "Inch")
+                    calculateArea(siz, "Inch")
                 ElseIf lenthord = "P" Then
                     'Piece
-                    calculateArea(designe, "Piece")
+                    calculateArea(siz, "Piece")
                 End If
 
                 totlqntyarea = cAREA * totlqntysheet

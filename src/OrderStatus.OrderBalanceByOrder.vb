@@ -7,7 +7,7 @@ Partial Public Class OrderStatus
     Public Function odrno_balance_report()
         Dim dr, dr1, dr2 As MySqlDataReader
         Dim cmd, cmd1, cmd2 As MySqlCommand
-        Dim connectionstring, connectionstring1, connectionstring2 As String
+        Dim sql, sql1, sql2 As String
         Dim purno As String
         Dim m, n As Integer
         Dim startbale, endbale, baleno, noofloom As Integer
@@ -43,9 +43,9 @@ Partial Public Class OrderStatus
         read = False
 
 
-        connectionstring = "select * from  sheetdetails where osno=@osno"
+        sql = "select * from  sheetdetails where osno=@osno"
         ' con must already be open. This method never opens or closes it.
-        cmd = New MySqlCommand(connectionstring, con)
+        cmd = New MySqlCommand(sql, con)
         cmd.Parameters.AddWithValue("@osno", txtodrno.Text)
         dr = cmd.ExecuteReader
         Try
@@ -60,8 +60,8 @@ Partial Public Class OrderStatus
                 ' con1 and con2 are opened for each bale because dr still holds con open.
                 ' Connector/NET allows only one open reader per connection.
                 con1.Open()
-                connectionstring1 = "select * from  ordersheet where osno=@osno"
-                cmd1 = New MySqlCommand(connectionstring1, con1)
+                sql1 = "select * from  ordersheet where osno=@osno"
+                cmd1 = New MySqlCommand(sql1, con1)
                 cmd1.Parameters.AddWithValue("@osno", txtodrno.Text)
                 dr1 = cmd1.ExecuteReader
                 dr1.Read()
@@ -71,8 +71,8 @@ Partial Public Class OrderStatus
                 mysheet.Cells(m, 4) = dr.GetString(3)
                 purno = ""
                 con2.Open()
-                connectionstring2 = "select distinct(airno) from  orderoptions where osno=@osno and tno=@tno"
-                cmd2 = New MySqlCommand(connectionstring2, con2)
+                sql2 = "select distinct(airno) from  orderoptions where osno=@osno and tno=@tno"
+                cmd2 = New MySqlCommand(sql2, con2)
                 cmd2.Parameters.AddWithValue("@osno", txtodrno.Text)
                 cmd2.Parameters.AddWithValue("@tno", dr.GetString(8))
                 dr2 = cmd2.ExecuteReader()
@@ -129,8 +129,8 @@ Partial Public Class OrderStatus
                 n = 0
                 Try
                     con2.Open()
-                    connectionstring2 = "select distinct(osno),dat,slipno,id,quantity from  issueorder where osno=@osno  and startbale=@startbale"
-                    cmd2 = New MySqlCommand(connectionstring2, con2)
+                    sql2 = "select distinct(osno),dat,slipno,id,quantity from  issueorder where osno=@osno  and startbale=@startbale"
+                    cmd2 = New MySqlCommand(sql2, con2)
                     cmd2.Parameters.AddWithValue("@osno", txtodrno.Text)
                     cmd2.Parameters.AddWithValue("@startbale", CStr(s))
                     dr2 = cmd2.ExecuteReader
@@ -180,8 +180,8 @@ Partial Public Class OrderStatus
                         con2.Open()
                         ' Fields are read by position. endbale receives the quantity column and
                         ' baleno receives the endbale column.
-                        connectionstring2 = "select distinct(startbale),endbale,quantity from  issueorder where osno=@osno  and startbale=@startbale"
-                        cmd2 = New MySqlCommand(connectionstring2, con2)
+                        sql2 = "select distinct(startbale),endbale,quantity from  issueorder where osno=@osno  and startbale=@startbale"
+                        cmd2 = New MySqlCommand(sql2, con2)
                         cmd2.Parameters.AddWithValue("@osno", txtodrno.Text)
                         cmd2.Parameters.AddWithValue("@startbale", CStr(j))
                         dr2 = cmd2.ExecuteReader
@@ -219,8 +219,8 @@ Partial Public Class OrderStatus
                             ' Catch around the whole pass and ends the READY marking for all
                             ' remaining bales.
                             con2.Open()
-                            connectionstring2 = "select distinct(recdate),quantity from  recieved where osno=@osno and baleno=@baleno"
-                            cmd2 = New MySqlCommand(connectionstring2, con2)
+                            sql2 = "select distinct(recdate),quantity from  recieved where osno=@osno and baleno=@baleno"
+                            cmd2 = New MySqlCommand(sql2, con2)
                             cmd2.Parameters.AddWithValue("@osno", txtodrno.Text)
                             cmd2.Parameters.AddWithValue("@baleno", b & "-" & baleno)
                             dr2 = cmd2.ExecuteReader
@@ -278,8 +278,8 @@ Partial Public Class OrderStatus
                     n = 0
                     Try
                         con2.Open()
-                        connectionstring2 = "select distinct(quantity),startbale,endbale from  issueorder where osno=@osno  and startbale=@startbale"
-                        cmd2 = New MySqlCommand(connectionstring2, con2)
+                        sql2 = "select distinct(quantity),startbale,endbale from  issueorder where osno=@osno  and startbale=@startbale"
+                        cmd2 = New MySqlCommand(sql2, con2)
                         cmd2.Parameters.AddWithValue("@osno", txtodrno.Text)
                         cmd2.Parameters.AddWithValue("@startbale", CStr(k))
                         dr2 = cmd2.ExecuteReader
@@ -301,8 +301,8 @@ Partial Public Class OrderStatus
                                 read = False
                                 Try
                                     con3.Open()
-                                    connectionstring2 = "select distinct(PackingListNo) from  packingdetail where OrderNo=@orderno and CarpetNo=@carpetno"
-                                    cmd2 = New MySqlCommand(connectionstring2, con3)
+                                    sql2 = "select distinct(PackingListNo) from  packingdetail where OrderNo=@orderno and CarpetNo=@carpetno"
+                                    cmd2 = New MySqlCommand(sql2, con3)
                                     cmd2.Parameters.AddWithValue("@orderno", txtodrno.Text)
                                     cmd2.Parameters.AddWithValue("@carpetno", x & "-" & baleno)
                                     dr2 = cmd2.ExecuteReader
