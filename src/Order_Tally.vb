@@ -42,7 +42,7 @@ Partial Public Class Order_Tally
 
     Dim wp As Decimal
     Dim cnt As Integer
-    Private Sub Form67_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Order_Tally_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         load_id()
         loaddata()
         Me.DoubleBuffered = True 'to avoid flickering
