@@ -40,16 +40,16 @@ Partial Public Class Order_Tally
         xlWorkSheet.Cells(6, 5) = "From " & Datfrom.Text & " To " & Datto.Text
         xlWorkSheet.Cells(5, 1) = "ID :" & ComboBox1.Text
         Dim quantityA As Decimal = 0
-        Dim designz As String
+        Dim unit As String
         Dim quantityJ As Decimal = 0
         Dim quantityT As Decimal = 0
-        Dim designzB As String = Nothing
+        Dim tno As String = Nothing
         Dim i As Integer = 9
 
-        Dim MaterialL As New List(Of String)
-        Dim AreaU As New List(Of String)
-        Dim DesignL As New List(Of String)
-        Dim qualityL As New List(Of Decimal)
+        Dim recdesign As New List(Of String)
+        Dim recqlty As New List(Of String)
+        Dim reccolor As New List(Of String)
+        Dim recarea As New List(Of Decimal)
         Dim quantityU As Decimal = 0
         Dim quantityV As Decimal = 0
         Dim areaV As Decimal = 0
@@ -74,7 +74,7 @@ Partial Public Class Order_Tally
             ' A row is kept only when both CheckGreaterMonth calls pass, placing column 12
             ' between Datfrom and Datto.
             If (CheckGreaterMonth(Datfrom.Text, cmdReader.GetString(12)) And CheckGreaterMonth(cmdReader.GetString(12), Datto.Text)) Then
-                designz = cmdReader.GetString(13)
+                unit = cmdReader.GetString(13)
                 ' con is busy with cmdReader, so each received row's lookup uses con1. It is
                 ' opened here and closed at the end of this If block.
                 con1.Open()
@@ -92,21 +92,21 @@ Partial Public Class Order_Tally
                     AreaTextA = AreaText
                     Try
 
-                        ' continued counts entries in DesignL, AreaU and MaterialL. The first
+                        ' continued counts entries in reccolor, recqlty and recdesign. The first
                         ' entry is added without searching.
                         If (continued = 0) Then
                             AreaTextA = AreaText
-                            Dim firstDesign As String = cmdReader2.GetString(4)
-                            Dim firstMaterial As String = cmdReader2.GetString(2)
-                            DesignL.Add(firstDesign)
-                            AreaU.Add(AreaText)
-                            MaterialL.Add(firstMaterial)
+                            Dim firstColor As String = cmdReader2.GetString(4)
+                            Dim firstDesign As String = cmdReader2.GetString(2)
+                            reccolor.Add(firstColor)
+                            recqlty.Add(AreaText)
+                            recdesign.Add(firstDesign)
                             continued = continued + 1
                         Else
-                            For A = 0 To AreaU.Count - 1
+                            For A = 0 To recqlty.Count - 1
                                 ' A match sets matchIndex so this row's area is added to that
-                                ' entry of qualityL instead of a new one.
-                                If ((AreaU(A) = AreaText) And (MaterialL(A) = cmdReader2.GetString(2)) And (DesignL(A) = cmdReader2.GetString(4))) Then
+                                ' entry of recarea instead of a new one.
+                                If ((recqlty(A) = AreaText) And (recdesign(A) = cmdReader2.GetString(2)) And (reccolor(A) = cmdReader2.GetString(4))) Then
                                     matchIndex = A
                                     ckDesign = True
                                     Exit For
@@ -114,9 +114,9 @@ Partial Public Class Order_Tally
                             Next
                             If (ckDesign = False) Then
                                 AreaTextA = cmdReader2.GetString(14)
-                                DesignL.Add(cmdReader2.GetString(4))
-                                AreaU.Add(cmdReader2.GetString(14))
-                                MaterialL.Add(cmdReader2.GetString(2))
+                                reccolor.Add(cmdReader2.GetString(4))
+                                recqlty.Add(cmdReader2.GetString(14))
+                                recdesign.Add(cmdReader2.GetString(2))
                                 continued = continued + 1
                             End If
                         End If
@@ -132,15 +132,15 @@ Partial Public Class Order_Tally
                 ' The unit letter selects the unit passed to calculateArea, and the result is
                 ' read from cAREA. Any other letter makes no call, so cAREA keeps the value
                 ' left by an earlier row.
-                If (designz = "M") Then
+                If (unit = "M") Then
                     calculateArea(cmdReader.GetString(11), "Meter")
-                ElseIf (designz = "F") Then
+                ElseIf (unit = "F") Then
                     calculateArea(cmdReader.GetString(11), "Feet")
-                ElseIf (designz = "Y") Then
+                ElseIf (unit = "Y") Then
                     calculateArea(cmdReader.GetString(11), "Yard")
-                ElseIf (designz = "I") Then
+                ElseIf (unit = "I") Then
                     calculateArea(cmdReader.GetString(11), "Inch")
-                ElseIf (designz = "P") Then
+                ElseIf (unit = "P") Then
                     calculateArea(cmdReader.GetString(11), "Piece")
                 End If
                 ' MaterialT and quantityT1 are parallel, with one entry per sheet area text
@@ -167,15 +167,15 @@ Partial Public Class Order_Tally
                     End If
                 End If
 
-                ' qualityL must stay index-aligned with DesignL and MaterialL. The recipe step
-                ' later multiplies qualityL(k) by the recipe found for MaterialL(k) and
-                ' DesignL(k).
+                ' recarea must stay index-aligned with reccolor and recdesign. The recipe step
+                ' later multiplies recarea(k) by the recipe found for recdesign(k) and
+                ' reccolor(k).
                 If ckDesign = False Then
-                    If qualityL.Count < DesignL.Count Then
-                        qualityL.Add(cAREA * cmdReader.GetString(7))
+                    If recarea.Count < reccolor.Count Then
+                        recarea.Add(cAREA * cmdReader.GetString(7))
                     End If
                 Else
-                    qualityL(matchIndex) = qualityL(matchIndex) + (cAREA * cmdReader.GetString(7))
+                    recarea(matchIndex) = recarea(matchIndex) + (cAREA * cmdReader.GetString(7))
                 End If
                 tTotal = tTotal + (cAREA * cmdReader.GetString(7))
 
@@ -281,7 +281,7 @@ Partial Public Class Order_Tally
                 ch = ch + 1
             Next
             ' Required quantities are computed only for the first block. AreaT, MaterialI,
-            ' QuantityV2 and qualityL live outside the loop, so later blocks pick their rows
+            ' QuantityV2 and recarea live outside the loop, so later blocks pick their rows
             ' by matching AreaT against the block's material.
             If A = 0 Then
                 Dim designQ0 As New List(Of String)
@@ -289,10 +289,10 @@ Partial Public Class Order_Tally
                 Dim quantityT13 As New List(Of String)
                 Dim materialQ0 As New List(Of String)
                 Dim aReaz0 As New List(Of Decimal)
-                Dim SubMaterialJ3 As New List(Of String)
-                Dim designJ4t As New List(Of String)
+                Dim mats As New List(Of String)
+                Dim submats As New List(Of String)
                 Dim quantityT143 As New List(Of Decimal)
-                designzB = 0
+                tno = 0
                 Dim desIn1 As String
 
                 ' With RadioButton1 checked, requirements come from issue orders in the range.
@@ -317,13 +317,13 @@ Partial Public Class Order_Tally
                     While (cmdReadery.Read())
                         ' The same range check, on column 8 of the issue order.
                         If (CheckGreaterMonth(Datfrom.Text, cmdReadery.GetString(8)) And CheckGreaterMonth(cmdReadery.GetString(8), Datto.Text)) Then
-                            designzB = cmdReadery.GetString(1)
+                            tno = cmdReadery.GetString(1)
                             designx = cmdReadery.GetString(0)
                             con1.Open()
 
                             cmd = New MySqlCommand("select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno", con1)
                             cmd.Parameters.AddWithValue("@osno", cmdReadery.GetString(0))
-                            cmd.Parameters.AddWithValue("@wf", designzB)
+                            cmd.Parameters.AddWithValue("@wf", tno)
                             cmd.Parameters.AddWithValue("@slipno", cmdReadery.GetString(7))
 
                             cmdReader2 = cmd.ExecuteReader()
@@ -352,8 +352,8 @@ Partial Public Class Order_Tally
                                 cmdReader7 = cmd.ExecuteReader()
 
                                 While (cmdReader7.Read())
-                                    SubMaterialJ3.Add(cmdReader7.GetString(1))
-                                    designJ4t.Add(cmdReader7.GetString(2))
+                                    mats.Add(cmdReader7.GetString(1))
+                                    submats.Add(cmdReader7.GetString(2))
                                 End While
 
                                 cmdReader7.Close()
@@ -429,14 +429,14 @@ Partial Public Class Order_Tally
                     Dim quantityJ21 As New List(Of Decimal)
                     ' This clears everything gathered before, including the materialsetting2
                     ' rows, so only the materialsetting lookups below feed the requirement.
-                    SubMaterialJ3.Clear()
-                    designJ4t.Clear()
+                    mats.Clear()
+                    submats.Clear()
                     quantityT143.Clear()
                     AreaT.Clear()
                     MaterialI.Clear()
                     quantityJ21.Clear()
-                    SubMaterialJ3.Clear()
-                    designJ4t.Clear()
+                    mats.Clear()
+                    submats.Clear()
                     quantityT143.Clear()
 
                     ' Each recipe row gives its quantity times the grouped area. Example:
@@ -450,9 +450,9 @@ Partial Public Class Order_Tally
                         cmd.Parameters.AddWithValue("@color", designD(M))
                         cmdReader8 = cmd.ExecuteReader()
                         While (cmdReader8.Read())
-                            SubMaterialJ3.Add(cmdReader8.GetString(1))
+                            mats.Add(cmdReader8.GetString(1))
 
-                            designJ4t.Add(cmdReader8.GetString(2))
+                            submats.Add(cmdReader8.GetString(2))
                             quantityT143.Add(cmdReader8.GetString(0) * QuantityV2(M))
 
                         End While
@@ -465,24 +465,24 @@ Partial Public Class Order_Tally
                     ' pair, index-aligned with AreaT and MaterialI.
                     QuantityV2.Clear()
                     Dim quantityJK As Decimal = 0
-                    ' The first occurrence of each (SubMaterialJ3, designJ4t) pair adds one
+                    ' The first occurrence of each (mats, submats) pair adds one
                     ' entry with the sum over all rows of that pair. Example: 7.5 and 2.5 for
                     ' the same pair give 10.
-                    For R = 0 To SubMaterialJ3.Count - 1
+                    For R = 0 To mats.Count - 1
 
                         Dim QuantityTx As Decimal = 0
                         QuantityTx = Nothing
                         ckDesignD = False
                         If R = 0 Then
-                            AreaT.Add(SubMaterialJ3(R))
-                            MaterialI.Add(designJ4t(R))
-                            For a1 = 0 To SubMaterialJ3.Count - 1
-                                Dim tAreaJ As String = SubMaterialJ3(a1)
-                                Dim tmaterialJ As String = designJ4t(a1)
-                                Dim desinQ As String = SubMaterialJ3(R)
-                                Dim Submaterials As String = designJ4t(R)
+                            AreaT.Add(mats(R))
+                            MaterialI.Add(submats(R))
+                            For a1 = 0 To mats.Count - 1
+                                Dim tAreaJ As String = mats(a1)
+                                Dim tmaterialJ As String = submats(a1)
+                                Dim desinQ As String = mats(R)
+                                Dim Submaterials As String = submats(R)
                                 quantityJK = quantityT143(a1)
-                                If ((SubMaterialJ3(R) = SubMaterialJ3(a1)) And (designJ4t(R) = designJ4t(a1))) Then
+                                If ((mats(R) = mats(a1)) And (submats(R) = submats(a1))) Then
                                     QuantityTx = QuantityTx + quantityT143(a1)
                                 End If
                             Next
@@ -491,23 +491,23 @@ Partial Public Class Order_Tally
                         Else
                             QuantityTx = Nothing
                             For a1 = 0 To AreaT.Count - 1
-                                If ((AreaT(a1) = SubMaterialJ3(R)) And (MaterialI(a1) = designJ4t(R))) Then
+                                If ((AreaT(a1) = mats(R)) And (MaterialI(a1) = submats(R))) Then
                                     ckDesignD = True
                                 End If
                             Next
                             If ckDesignD = False Then
-                                For a1 = 0 To SubMaterialJ3.Count - 1
-                                    Dim tAreaJ As String = SubMaterialJ3(a1)
-                                    Dim tmaterialJ As String = designJ4t(a1)
-                                    Dim desinQ As String = SubMaterialJ3(R)
-                                    Dim Submaterials As String = designJ4t(R)
+                                For a1 = 0 To mats.Count - 1
+                                    Dim tAreaJ As String = mats(a1)
+                                    Dim tmaterialJ As String = submats(a1)
+                                    Dim desinQ As String = mats(R)
+                                    Dim Submaterials As String = submats(R)
                                     quantityJK = quantityT143(a1)
-                                    If ((SubMaterialJ3(R) = SubMaterialJ3(a1)) And (designJ4t(R) = designJ4t(a1))) Then
+                                    If ((mats(R) = mats(a1)) And (submats(R) = submats(a1))) Then
                                         QuantityTx = QuantityTx + quantityT143(a1)
                                     End If
                                 Next
-                                AreaT.Add(SubMaterialJ3(R))
-                                MaterialI.Add(designJ4t(R))
+                                AreaT.Add(mats(R))
+                                MaterialI.Add(submats(R))
 
                                 QuantityV2.Add(QuantityTx)
                             End If
@@ -520,32 +520,32 @@ Partial Public Class Order_Tally
 
                 Else
                     ' This is the same recipe step, but on the received triples scaled by
-                    ' qualityL(k).
-                    For k = 0 To MaterialL.Count - 1
+                    ' recarea(k).
+                    For k = 0 To recdesign.Count - 1
 
 
                         con3.Open()
                         Dim quantityJ2 As Decimal = 0
                         cmd = New MySqlCommand("select quantity,material,submaterial from materialsetting where design=@design and color=@color ", con3)
-                        cmd.Parameters.AddWithValue("@design", MaterialL(k))
-                        cmd.Parameters.AddWithValue("@color", DesignL(k))
+                        cmd.Parameters.AddWithValue("@design", recdesign(k))
+                        cmd.Parameters.AddWithValue("@color", reccolor(k))
                         cmdReader8 = cmd.ExecuteReader()
                         While (cmdReader8.Read())
-                            SubMaterialJ3.Add(cmdReader8.GetString(1))
-                            designJ4t.Add(cmdReader8.GetString(2))
-                            quantityT143.Add(cmdReader8.GetString(0) * qualityL(k))
+                            mats.Add(cmdReader8.GetString(1))
+                            submats.Add(cmdReader8.GetString(2))
+                            quantityT143.Add(cmdReader8.GetString(0) * recarea(k))
 
                         End While
 
                         cmdReader8.Close()
                         con3.Close()
                     Next
-                    ' qualityL is cleared and reused for per-pair totals aligned with AreaT
+                    ' recarea is cleared and reused for per-pair totals aligned with AreaT
                     ' and MaterialI, so it no longer holds received areas.
-                    qualityL.Clear()
+                    recarea.Clear()
                     Dim quantityJK As Decimal = 0
                     Dim ckmaterialA As Boolean = False
-                    For R = 0 To SubMaterialJ3.Count - 1
+                    For R = 0 To mats.Count - 1
 
 
                         Dim QuantityTx As Decimal = 0
@@ -554,27 +554,27 @@ Partial Public Class Order_Tally
                         ckmaterialA = False
 
                         If R = 0 Then
-                            AreaT.Add(SubMaterialJ3(R))
-                            MaterialI.Add(designJ4t(R))
-                            For a1 = 0 To SubMaterialJ3.Count - 1
-                                Dim tAreaJ As String = SubMaterialJ3(a1)
-                                Dim tmaterialJ As String = designJ4t(a1)
-                                Dim desinQ As String = SubMaterialJ3(R)
-                                Dim Submaterials As String = designJ4t(R)
+                            AreaT.Add(mats(R))
+                            MaterialI.Add(submats(R))
+                            For a1 = 0 To mats.Count - 1
+                                Dim tAreaJ As String = mats(a1)
+                                Dim tmaterialJ As String = submats(a1)
+                                Dim desinQ As String = mats(R)
+                                Dim Submaterials As String = submats(R)
 
                                 quantityJK = quantityT143(a1)
 
-                                If ((SubMaterialJ3(R) = SubMaterialJ3(a1)) And (designJ4t(R) = designJ4t(a1))) Then
+                                If ((mats(R) = mats(a1)) And (submats(R) = submats(a1))) Then
                                     QuantityTx = QuantityTx + quantityT143(a1)
                                 End If
                             Next
-                            qualityL.Add(QuantityTx)
+                            recarea.Add(QuantityTx)
                             QuantityTx = Nothing
                         Else
                             QuantityTx = Nothing
                             For a1 = 0 To AreaT.Count - 1
 
-                                If ((AreaT(a1) = SubMaterialJ3(R)) And (MaterialI(a1) = designJ4t(R))) Then
+                                If ((AreaT(a1) = mats(R)) And (MaterialI(a1) = submats(R))) Then
                                     ckmaterialA = True
                                 End If
 
@@ -583,28 +583,28 @@ Partial Public Class Order_Tally
                             If ckmaterialA = False Then
 
 
-                                For a1 = 0 To SubMaterialJ3.Count - 1
-                                    Dim tAreaJ As String = SubMaterialJ3(a1)
-                                    Dim tmaterialJ As String = designJ4t(a1)
-                                    Dim desinQ As String = SubMaterialJ3(R)
-                                    Dim Submaterials As String = designJ4t(R)
+                                For a1 = 0 To mats.Count - 1
+                                    Dim tAreaJ As String = mats(a1)
+                                    Dim tmaterialJ As String = submats(a1)
+                                    Dim desinQ As String = mats(R)
+                                    Dim Submaterials As String = submats(R)
 
 
                                     quantityJK = quantityT143(a1)
 
 
-                                    If ((SubMaterialJ3(R) = SubMaterialJ3(a1)) And (designJ4t(R) = designJ4t(a1))) Then
+                                    If ((mats(R) = mats(a1)) And (submats(R) = submats(a1))) Then
                                         QuantityTx = QuantityTx + quantityT143(a1)
 
                                     End If
 
                                 Next
 
-                                AreaT.Add(SubMaterialJ3(R))
+                                AreaT.Add(mats(R))
 
 
-                                MaterialI.Add(designJ4t(R))
-                                qualityL.Add(QuantityTx)
+                                MaterialI.Add(submats(R))
+                                recarea.Add(QuantityTx)
 
 
                             End If
@@ -644,11 +644,11 @@ Partial Public Class Order_Tally
                         xlWorkSheet.Cells(i + 1, ch) = Format(QuantityV2(G), "0.00")
                         tA = tA + Format(QuantityV2(G), "0.00")
                     Else
-                        quantityQ.Add(Format(qualityL(G), "0.00"))
-                        xlWorkSheet.Cells(i + 1, ch) = Format(qualityL(G), "0.00")
-                        tA = tA + Format(qualityL(G), "0.00")
+                        quantityQ.Add(Format(recarea(G), "0.00"))
+                        xlWorkSheet.Cells(i + 1, ch) = Format(recarea(G), "0.00")
+                        tA = tA + Format(recarea(G), "0.00")
                         If AreaT(G) = "SOOT" Or AreaT(G) = "Soot" Or AreaT(G) = "THURRY" Or AreaT(G) = "Tharri" Then
-                            tM = Format(qualityL(G), "0.00")
+                            tM = Format(recarea(G), "0.00")
                         End If
                     End If
                     ch = ch + 1

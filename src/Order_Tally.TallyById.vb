@@ -22,8 +22,8 @@ Partial Public Class Order_Tally
         Dim castr1 As String
         Dim rech As Decimal
         Dim reccarpet As Integer
-        Dim issued, issud1, corrtnine As List(Of String)
-        Dim designqlty, issueddate, issuedSlip As List(Of String)
+        Dim issued, recdesign, recqlty As List(Of String)
+        Dim isuph, isuqlty, isuwp As List(Of String)
         Dim qnity2, itemqnty As List(Of Decimal)
         Dim matl1, submatl, consl1, submatrial As List(Of String)
         Dim itmnty3, itemq1 As List(Of Decimal)
@@ -32,10 +32,10 @@ Partial Public Class Order_Tally
         Dim totalpcs As Decimal
         Dim nnn As Integer
         Dim slipno, ordslip, bpo As String
-        Dim matisuiui As Integer
+        Dim matrow As Integer
         Dim matirial As String
         Dim matrial1, submatrial1, matrial2, submatrial2 As String
-        Dim convertkiamntrec, realarme As Decimal
+        Dim tdsamt, secamt As Decimal
         Dim tc As Decimal
 
         ' A new Excel instance is started for each report. releaseObject is called on the
@@ -334,8 +334,8 @@ Partial Public Class Order_Tally
             opos = opos + 1
 
         End If
-        issud1 = New List(Of String)
-        corrtnine = New List(Of String)
+        recdesign = New List(Of String)
+        recqlty = New List(Of String)
         issued = New List(Of String)
         qnity2 = New List(Of Decimal)
 
@@ -358,9 +358,9 @@ Partial Public Class Order_Tally
         Dim wapest As String = ""
         Dim recontio As Boolean = False
         Dim mm As Integer = 0
-        Dim issud2 As New List(Of String)
+        Dim reccolor As New List(Of String)
 
-        Dim Wt, AmountF As Decimal
+        Dim tdsper, secrate As Decimal
 
         castr = "select * from recieved where  id=@id order by recdate"
         cmd = New MySqlCommand(castr, con)
@@ -368,10 +368,10 @@ Partial Public Class Order_Tally
         reader = cmd.ExecuteReader()
         opos = opos + 1
         totalamtqnty = 0
-        AmountF = 0
-        realarme = 0
-        Wt = 0
-        convertkiamntrec = 0
+        secrate = 0
+        secamt = 0
+        tdsper = 0
+        tdsamt = 0
         Do While (reader.Read())
             If CheckGreaterMonth(Datfrom.Text, reader.GetString(12)) = True And CheckGreaterMonth(reader.GetString(12), Datto.Text) = True Then
 
@@ -379,22 +379,22 @@ Partial Public Class Order_Tally
                 ' the area below.
                 Stype = reader.GetString(13)
 
-                ' If either column cannot be read, the row falls back to 1 for Wt and 0 for
-                ' AmountF. An AmountF of 0 is then replaced from txtsec.
+                ' If either column cannot be read, the row falls back to 1 for tdsper and 0 for
+                ' secrate. A secrate of 0 is then replaced from txtsec.
                 Try
 
-                    Wt = reader.GetValue(14)
-                    AmountF = reader.GetValue(15)
+                    tdsper = reader.GetValue(14)
+                    secrate = reader.GetValue(15)
                 Catch ex As Exception
-                    Wt = 1
-                    AmountF = 0
+                    tdsper = 1
+                    secrate = 0
                 End Try
 
-                If AmountF = 0 Then
+                If secrate = 0 Then
 
                     ' A zero amount takes the value typed in txtsec. Text that does not convert to
                     ' Decimal leaves it 0.
-                    Decimal.TryParse(txtsec.Text, AmountF)
+                    Decimal.TryParse(txtsec.Text, secrate)
 
                 End If
 
@@ -421,17 +421,17 @@ Partial Public Class Order_Tally
 
                     Try
 
-                        ' corrtnine, issud1 and issud2 are parallel lists of the distinct quality,
+                        ' recqlty, recdesign and reccolor are parallel lists of the distinct quality,
                         ' design and color keys seen in received rows. The linear search sets mm
                         ' to the matching slot so the area added below lands in the same position.
                         If nnn = 0 Then
-                            corrtnine.Add(wapest)
-                            issud1.Add(reader1.GetString(2))
-                            issud2.Add(reader1.GetString(4))
+                            recqlty.Add(wapest)
+                            recdesign.Add(reader1.GetString(2))
+                            reccolor.Add(reader1.GetString(4))
                             nnn = nnn + 1
                         Else
-                            For imk As Integer = 0 To corrtnine.Count - 1
-                                If corrtnine(imk) = wapest And issud1(imk) = reader1.GetString(2) And issud2(imk) = reader1.GetString(4) Then
+                            For imk As Integer = 0 To recqlty.Count - 1
+                                If recqlty(imk) = wapest And recdesign(imk) = reader1.GetString(2) And reccolor(imk) = reader1.GetString(4) Then
                                     mm = imk
                                     recontio = True
                                     Exit For
@@ -440,9 +440,9 @@ Partial Public Class Order_Tally
 
                             Next
                             If recontio = False Then
-                                corrtnine.Add(reader1.GetString(14))
-                                issud1.Add(reader1.GetString(2))
-                                issud2.Add(reader1.GetString(4))
+                                recqlty.Add(reader1.GetString(14))
+                                recdesign.Add(reader1.GetString(2))
+                                reccolor.Add(reader1.GetString(4))
                                 nnn = nnn + 1
                             End If
                         End If
@@ -613,11 +613,11 @@ Partial Public Class Order_Tally
                 End If
 
 
-                ' qnity2 stays index-aligned with corrtnine, issud1 and issud2. A new
+                ' qnity2 stays index-aligned with recqlty, recdesign and reccolor. A new
                 ' quality/design/color key appends its area here, and a repeated key adds to the
                 ' slot mm found above. Two rows of one key with 12 and 8 units of area give one
                 ' entry of 20.
-                If qnity2.Count < corrtnine.Count Then
+                If qnity2.Count < recqlty.Count Then
                     qnity2.Add(cAREA * reader.GetString(7))
                 ElseIf recontio = True Then
                     qnity2(mm) = qnity2(mm) + (cAREA * reader.GetString(7))
@@ -666,9 +666,9 @@ Partial Public Class Order_Tally
         xlsht1.Cells(opos, 1) = "Materials Issued________________________________________________________________________________________________________"
         opos = opos + 2
 
-        ' matisuiui marks the header row of the issued list. The summary columns share that row
+        ' matrow marks the header row of the issued list. The summary columns share that row
         ' and then advance separately.
-        matisuiui = opos
+        matrow = opos
         xlsht1.Cells(opos, 1) = "Date"
         xlsht1.Cells(opos, 2) = "Challan No"
         xlsht1.Cells(opos, 3) = "Material"
@@ -706,20 +706,20 @@ Partial Public Class Order_Tally
         xlsht1.Cells(opos, 4) = "Total Kg."
         xlsht1.Cells(opos, 5) = Format(qntyssue, "0.00")
         opos = opos + 1
-        xlsht1.Cells(matisuiui, 6) = "Material"
-        xlsht1.Cells(matisuiui, 7) = "Sub Material"
-        xlsht1.Cells(matisuiui, 8) = "Req. Kg."
-        xlsht1.Cells(matisuiui, 9) = "Isu. Kg."
-        xlsht1.Cells(matisuiui, 10) = "Ret. Kg."
-        xlsht1.Cells(matisuiui, 11) = "Balance"
-        xlsht1.Cells(matisuiui, 12) = "Mt.Amnt."
-        matisuiui = matisuiui + 1
+        xlsht1.Cells(matrow, 6) = "Material"
+        xlsht1.Cells(matrow, 7) = "Sub Material"
+        xlsht1.Cells(matrow, 8) = "Req. Kg."
+        xlsht1.Cells(matrow, 9) = "Isu. Kg."
+        xlsht1.Cells(matrow, 10) = "Ret. Kg."
+        xlsht1.Cells(matrow, 11) = "Balance"
+        xlsht1.Cells(matrow, 12) = "Mt.Amnt."
+        matrow = matrow + 1
 
 
         bpo = 0
-        designqlty = New List(Of String)
-        issueddate = New List(Of String)
-        issuedSlip = New List(Of String)
+        isuph = New List(Of String)
+        isuqlty = New List(Of String)
+        isuwp = New List(Of String)
         itemqnty = New List(Of Decimal)
         matl1 = New List(Of String)
         submatl = New List(Of String)
@@ -744,13 +744,13 @@ Partial Public Class Order_Tally
 
                     con1.Open()
 
-                    Dim cmd11212 As New MySqlCommand("select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno", con1)
-                    cmd11212.Parameters.AddWithValue("@osno", reader.GetString(0))
-                    cmd11212.Parameters.AddWithValue("@wf", bpo)
-                    cmd11212.Parameters.AddWithValue("@slipno", reader.GetString(7))
-                    Dim reader11212 As MySqlDataReader
-                    reader11212 = cmd11212.ExecuteReader()
-                    Do While (reader11212.Read())
+                    Dim cmdisu As New MySqlCommand("select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slipno", con1)
+                    cmdisu.Parameters.AddWithValue("@osno", reader.GetString(0))
+                    cmdisu.Parameters.AddWithValue("@wf", bpo)
+                    cmdisu.Parameters.AddWithValue("@slipno", reader.GetString(7))
+                    Dim readerisu As MySqlDataReader
+                    readerisu = cmdisu.ExecuteReader()
+                    Do While (readerisu.Read())
 
                         If reader.GetValue(3) = "M" Then
 
@@ -871,10 +871,10 @@ Partial Public Class Order_Tally
                             End If
                         End If
                         Dim cmmd1 As New MySqlCommand(cmmd, con2)
-                        cmmd1.Parameters.AddWithValue("@quality", reader11212.GetString(0))
-                        cmmd1.Parameters.AddWithValue("@design", reader11212.GetString(1))
+                        cmmd1.Parameters.AddWithValue("@quality", readerisu.GetString(0))
+                        cmmd1.Parameters.AddWithValue("@design", readerisu.GetString(1))
                         If chkcolr.Checked = True Then
-                            cmmd1.Parameters.AddWithValue("@color", reader11212.GetString(2))
+                            cmmd1.Parameters.AddWithValue("@color", readerisu.GetString(2))
                         End If
                         Dim reader11 As MySqlDataReader = cmmd1.ExecuteReader()
                         Do While (reader11.Read())
@@ -886,26 +886,25 @@ Partial Public Class Order_Tally
                         reader11.Close()
                         con2.Close()
 
-                        ' Column 0 of isudetails (quality) goes into issueddate, column 1 (ph)
-                        ' into designqlty and column 2 (wp) into issuedSlip. The grouping and
-                        ' lookup below rely on this placement, not on the list names.
-                        issueddate.Add(reader11212.GetString(0))
-                        designqlty.Add(reader11212.GetString(1))
-                        issuedSlip.Add(reader11212.GetString(2))
+                        ' Column 0 of isudetails (quality) goes into isuqlty, column 1 (ph)
+                        ' into isuph and column 2 (wp) into isuwp.
+                        isuqlty.Add(readerisu.GetString(0))
+                        isuph.Add(readerisu.GetString(1))
+                        isuwp.Add(readerisu.GetString(2))
 
                         ' The required area for one isudetails row is the order quantity times
                         ' cAREA. For example, 4 pieces of 2.50 give 10.
                         itemqnty.Add(reader.GetString(2) * cAREA)
 
                     Loop
-                    reader11212.Close()
+                    readerisu.Close()
                     con1.Close()
                 End If
             Loop
 
             Dim qltylist As New List(Of String)
             reader.Close()
-            Dim designgrp, descqlty1, issueddate1 As New List(Of String)
+            Dim designgrp, descqlty1, wpgrp As New List(Of String)
             Dim qltydouble As Decimal
             Dim matureo As Boolean
 
@@ -914,16 +913,16 @@ Partial Public Class Order_Tally
             ' This builds one entry per distinct triple of ph, wp and quality, summing itemqnty
             ' over every row with that triple. The first index seeds the lists, and a later index
             ' is added only if no existing entry matches it.
-            For y1 As Integer = 0 To designqlty.Count - 1
+            For y1 As Integer = 0 To isuph.Count - 1
 
                 If y1 = 0 Then
 
-                    designgrp.Add(designqlty(y1))
-                    descqlty1.Add(issueddate(y1))
-                    issueddate1.Add(issuedSlip(y1))
+                    designgrp.Add(isuph(y1))
+                    descqlty1.Add(isuqlty(y1))
+                    wpgrp.Add(isuwp(y1))
                     For y3 As Integer = 0 To itemqnty.Count - 1
 
-                        If designqlty(y1) = designqlty(y3) And issuedSlip(y1) = issuedSlip(y3) And issueddate(y1) = issueddate(y3) Then
+                        If isuph(y1) = isuph(y3) And isuwp(y1) = isuwp(y3) And isuqlty(y1) = isuqlty(y3) Then
 
                             qltydouble = qltydouble + itemqnty(y3)
                         End If
@@ -933,7 +932,7 @@ Partial Public Class Order_Tally
 
                     For t4 As Integer = 0 To designgrp.Count - 1
 
-                        If designgrp(t4) = designqlty(y1) And issueddate1(t4) = issuedSlip(y1) And descqlty1(t4) = issueddate(y1) Then
+                        If designgrp(t4) = isuph(y1) And wpgrp(t4) = isuwp(y1) And descqlty1(t4) = isuqlty(y1) Then
                             matureo = True
                         End If
                     Next
@@ -941,16 +940,16 @@ Partial Public Class Order_Tally
 
                         For y3 As Integer = 0 To itemqnty.Count - 1
 
-                            If designqlty(y1) = designqlty(y3) And issuedSlip(y1) = issuedSlip(y3) And issueddate(y1) = issueddate(y3) Then
+                            If isuph(y1) = isuph(y3) And isuwp(y1) = isuwp(y3) And isuqlty(y1) = isuqlty(y3) Then
 
                                 qltydouble = qltydouble + itemqnty(y3)
 
                             End If
 
                         Next
-                        designgrp.Add(designqlty(y1))
-                        descqlty1.Add(issueddate(y1))
-                        issueddate1.Add(issuedSlip(y1))
+                        designgrp.Add(isuph(y1))
+                        descqlty1.Add(isuqlty(y1))
+                        wpgrp.Add(isuwp(y1))
                         itemq1.Add(qltydouble)
 
                     End If
@@ -998,13 +997,13 @@ Partial Public Class Order_Tally
                 End If
 
                 Dim cmmd114 As New MySqlCommand(paki, con3)
-                ' descqlty1 carries the quality values, designgrp the ph values and issueddate1
+                ' descqlty1 carries the quality values, designgrp the ph values and wpgrp
                 ' the wp values, so these bindings match the quality, design and color of the
                 ' setting.
                 cmmd114.Parameters.AddWithValue("@quality", descqlty1(uy))
                 cmmd114.Parameters.AddWithValue("@design", designgrp(uy))
                 If chkcolr.Checked = True Then
-                    cmmd114.Parameters.AddWithValue("@color", issueddate1(uy))
+                    cmmd114.Parameters.AddWithValue("@color", wpgrp(uy))
                 End If
                 Dim reader11p As MySqlDataReader = cmmd114.ExecuteReader()
                 Do While (reader11p.Read())
@@ -1098,7 +1097,7 @@ Partial Public Class Order_Tally
             ' wastage per unit of area is multiplied by the received area at the same index of
             ' qnity2. With quantity 0.5, wastage 0.05 and 20 units of area, 11 kg is added for
             ' that material.
-            For ii As Integer = 0 To issud1.Count - 1
+            For ii As Integer = 0 To recdesign.Count - 1
 
                 Dim matqty As Decimal = 0
                 Dim wastg As Decimal = 0
@@ -1119,10 +1118,10 @@ Partial Public Class Order_Tally
                     End If
                 End If
                 cmd = New MySqlCommand(matirial, con3)
-                cmd.Parameters.AddWithValue("@quality", corrtnine(ii))
-                cmd.Parameters.AddWithValue("@design", issud1(ii))
+                cmd.Parameters.AddWithValue("@quality", recqlty(ii))
+                cmd.Parameters.AddWithValue("@design", recdesign(ii))
                 If chkcolr.Checked = True Then
-                    cmd.Parameters.AddWithValue("@color", issud2(ii))
+                    cmd.Parameters.AddWithValue("@color", reccolor(ii))
                 End If
                 reader = cmd.ExecuteReader()
                 Do While (reader.Read())
@@ -1229,17 +1228,17 @@ Partial Public Class Order_Tally
         Dim rettana, retbana, retpoly, retwool, retsilk As Decimal
         For zz As Integer = 0 To consl1.Count - 1
 
-            xlsht1.Cells(matisuiui, 6) = " " & consl1(zz)
-            xlsht1.Cells(matisuiui, 7) = " " & submatrial(zz)
+            xlsht1.Cells(matrow, 6) = " " & consl1(zz)
+            xlsht1.Cells(matrow, 7) = " " & submatrial(zz)
 
             If RadioButton1.Checked = True Then
-                xlsht1.Cells(matisuiui, 8) = Format(itemq1(zz), "0.000")
+                xlsht1.Cells(matrow, 8) = Format(itemq1(zz), "0.000")
                 ' totalbalance sums the required kg, each value rounded to three decimals, for the
                 ' Req. Kg. total.
                 totalbalance = totalbalance + Format(itemq1(zz), "0.000")
             Else
 
-                xlsht1.Cells(matisuiui, 8) = Format(qnity2(zz), "0.000")
+                xlsht1.Cells(matrow, 8) = Format(qnity2(zz), "0.000")
                 totalbalance = totalbalance + Format(qnity2(zz), "0.000")
                 ' Yarn groups are chosen by exact, case-sensitive material names. A name found in
                 ' no list still counts in the row totals but in no group.
@@ -1364,17 +1363,17 @@ Partial Public Class Order_Tally
 
                 ' Issued and returned kg are summed over all rows of this material, submaterial
                 ' and contractor that pass the date check.
-                xlsht1.Cells(matisuiui, 9) = Format(totaliss1, "0.000")
-                xlsht1.Cells(matisuiui, 10) = Format(credit2, "0.000")
+                xlsht1.Cells(matrow, 9) = Format(totaliss1, "0.000")
+                xlsht1.Cells(matrow, 10) = Format(credit2, "0.000")
 
 
                 If RadioButton1.Checked = True Then
-                    xlsht1.Cells(matisuiui, 11) = Format(itemq1(zz) - totaliss1 + credit2, "0.000")
+                    xlsht1.Cells(matrow, 11) = Format(itemq1(zz) - totaliss1 + credit2, "0.000")
 
                     balancetotal = balancetotal + Format(itemq1(zz) - totaliss1, "0.000")
 
                 Else
-                    xlsht1.Cells(matisuiui, 11) = Format(qnity2(zz) - totaliss1 + credit2, "0.000")
+                    xlsht1.Cells(matrow, 11) = Format(qnity2(zz) - totaliss1 + credit2, "0.000")
                     balancetotal = balancetotal + Format(qnity2(zz) - totaliss1, "0.000")
 
 
@@ -1382,11 +1381,11 @@ Partial Public Class Order_Tally
 
                 openweighttotal = openweighttotal + totaliss1
                 ttl2amtt = ttl2amtt + credit2
-                xlsht1.Cells(matisuiui, 12) = 0
+                xlsht1.Cells(matrow, 12) = 0
             Catch ex As Exception
 
             End Try
-            matisuiui = matisuiui + 1
+            matrow = matrow + 1
         Next
         ' With CheckBox4 ticked, each issued material/submaterial pair of the contractor that has
         ' no entry in consl1 is added with required 0.000, so every issued yarn shows a balance.
@@ -1407,30 +1406,30 @@ Partial Public Class Order_Tally
                 cmd1.Parameters.AddWithValue("@id", ComboBox1.Text)
                 Dim reader1 As MySqlDataReader
                 reader1 = cmd1.ExecuteReader()
-                Dim dsfddf, dfd As String
-                Dim ljjjjj As Boolean
+                Dim submat, mat As String
+                Dim listed As Boolean
                 Dim iok As Decimal = 0
 
                 Try
                     Do While (reader1.Read())
                         iok = 0
-                        ljjjjj = False
-                        dfd = reader.GetString(0)
-                        dsfddf = reader1.GetString(0)
-                        dfd = dfd.Trim()
-                        dsfddf = dsfddf.Trim()
+                        listed = False
+                        mat = reader.GetString(0)
+                        submat = reader1.GetString(0)
+                        mat = mat.Trim()
+                        submat = submat.Trim()
 
 
                         For alo As Integer = 0 To consl1.Count - 1
                             ' Both sides are trimmed before matching, so names that differ only by
                             ' spaces count as already listed.
-                            If consl1(alo).Trim() = dfd And submatrial(alo).Trim() = dsfddf Then
-                                ljjjjj = True
+                            If consl1(alo).Trim() = mat And submatrial(alo).Trim() = submat Then
+                                listed = True
                                 Exit For
                             End If
                         Next
 
-                        If ljjjjj = False Then
+                        If listed = False Then
 
 
 
@@ -1466,10 +1465,10 @@ Partial Public Class Order_Tally
                             End Try
 
 
-                            xlsht1.Cells(matisuiui, 6) = " " & reader.GetString(0)
-                            xlsht1.Cells(matisuiui, 7) = " " & reader1.GetString(0)
-                            xlsht1.Cells(matisuiui, 8) = "0.000"
-                            xlsht1.Cells(matisuiui, 9) = Format(iok, "0.000")
+                            xlsht1.Cells(matrow, 6) = " " & reader.GetString(0)
+                            xlsht1.Cells(matrow, 7) = " " & reader1.GetString(0)
+                            xlsht1.Cells(matrow, 8) = "0.000"
+                            xlsht1.Cells(matrow, 9) = Format(iok, "0.000")
 
                             con2.Open()
                             Dim cred11 As String
@@ -1493,20 +1492,20 @@ Partial Public Class Order_Tally
                                         Catch ex As Exception
 
                                         End Try
-                                        If dfd = "Kati" Or dfd = "N.Z. WOOL" Or dfd = "KATI 60C" Or dfd = "8 C WOOL" Or dfd = "WOOL" Or dfd = "Indian Wool" Or dfd = "WOOL PET" Or dfd = "60 C INDIAN WOOL" Or dfd = "Woollen Yarn" Or dfd = "NATURAL WOOL" Or dfd = "NYLON" Or dfd = "HAND SPAIN" Then
+                                        If mat = "Kati" Or mat = "N.Z. WOOL" Or mat = "KATI 60C" Or mat = "8 C WOOL" Or mat = "WOOL" Or mat = "Indian Wool" Or mat = "WOOL PET" Or mat = "60 C INDIAN WOOL" Or mat = "Woollen Yarn" Or mat = "NATURAL WOOL" Or mat = "NYLON" Or mat = "HAND SPAIN" Then
                                             retwool = retwool + Format(cred4, "0.000")
                                         End If
 
-                                        If dfd = "VISCOSE" Or dfd = "STAPLE" Or dfd = "8 PLY 2/32" Or dfd = "5 PLY 2/16" Or dfd = "SILK" Or dfd = "BAMBOO SILK" Or dfd = "RAYAN SILK" Or dfd = "0 C SILK" Then
+                                        If mat = "VISCOSE" Or mat = "STAPLE" Or mat = "8 PLY 2/32" Or mat = "5 PLY 2/16" Or mat = "SILK" Or mat = "BAMBOO SILK" Or mat = "RAYAN SILK" Or mat = "0 C SILK" Then
                                             retsilk = retsilk + Format(cred4, "0.000")
                                         End If
-                                        If dfd = "POLYESTER" Or dfd = "POLYSTER" Or dfd = "2/10" Or dfd = "Polyester" Or dfd = "Polyster" Then
+                                        If mat = "POLYESTER" Or mat = "POLYSTER" Or mat = "2/10" Or mat = "Polyester" Or mat = "Polyster" Then
                                             retpoly = retpoly + Format(cred4, "0.000")
                                         End If
-                                        If dfd = "Soot" Or dfd = "Bana" Or dfd = "BANA" Or dfd = "CONE" Or dfd = "Tharri" Or dfd = "60 C 2 PLY" Or dfd = "THARRI" Or dfd = "COTTON BANA" Or dfd = "60 C INDIAN W" Or dfd = "COTTON" Then
+                                        If mat = "Soot" Or mat = "Bana" Or mat = "BANA" Or mat = "CONE" Or mat = "Tharri" Or mat = "60 C 2 PLY" Or mat = "THARRI" Or mat = "COTTON BANA" Or mat = "60 C INDIAN W" Or mat = "COTTON" Then
                                             retbana = retbana + Format(cred4, "0.000")
                                         End If
-                                        If dfd = "TANA" Or dfd = "COTTON TANA" Or dfd = "6/6" Or dfd = "TAANA" Or dfd = "8/6" Or dfd = "COAN" Or dfd = "DT 9/6" Or dfd = "10/10" Or dfd = "12/20" Or dfd = "7/6" Or dfd = "4/3" Then
+                                        If mat = "TANA" Or mat = "COTTON TANA" Or mat = "6/6" Or mat = "TAANA" Or mat = "8/6" Or mat = "COAN" Or mat = "DT 9/6" Or mat = "10/10" Or mat = "12/20" Or mat = "7/6" Or mat = "4/3" Then
                                             rettana = rettana + Format(cred4, "0.000")
                                         End If
 
@@ -1521,21 +1520,21 @@ Partial Public Class Order_Tally
 
                             End Try
 
-                            xlsht1.Cells(matisuiui, 10) = Format(cred4, "0.000")
+                            xlsht1.Cells(matrow, 10) = Format(cred4, "0.000")
 
 
                             If RadioButton1.Checked = True Then
-                                xlsht1.Cells(matisuiui, 11) = Format(0 - iok + cred4, "0.000")
+                                xlsht1.Cells(matrow, 11) = Format(0 - iok + cred4, "0.000")
                                 balancetotal = balancetotal + Format(0 - iok, "0.000")
                             Else
-                                xlsht1.Cells(matisuiui, 11) = Format(0 - iok + cred4, "0.000")
+                                xlsht1.Cells(matrow, 11) = Format(0 - iok + cred4, "0.000")
                                 balancetotal = balancetotal + (Format(0 - iok, "0.000"))
                             End If
 
                             openweighttotal = openweighttotal + iok
                             ttl2amtt = ttl2amtt + cred4
-                            xlsht1.Cells(matisuiui, 12) = 0
-                            matisuiui = matisuiui + 1
+                            xlsht1.Cells(matrow, 12) = 0
+                            matrow = matrow + 1
 
                         End If
                     Loop
@@ -1552,18 +1551,18 @@ Partial Public Class Order_Tally
             reader.Close()
 
         End If
-        xlsht1.Cells(matisuiui, 7) = "----------------"
-        xlsht1.Cells(matisuiui, 8) = "----------------"
-        xlsht1.Cells(matisuiui, 9) = "----------------"
-        xlsht1.Cells(matisuiui, 10) = "----------------"
-        xlsht1.Cells(matisuiui, 11) = "----------------"
+        xlsht1.Cells(matrow, 7) = "----------------"
+        xlsht1.Cells(matrow, 8) = "----------------"
+        xlsht1.Cells(matrow, 9) = "----------------"
+        xlsht1.Cells(matrow, 10) = "----------------"
+        xlsht1.Cells(matrow, 11) = "----------------"
 
-        matisuiui = matisuiui + 1
-        xlsht1.Cells(matisuiui, 7) = "Total"
-        xlsht1.Cells(matisuiui, 8) = Format(totalbalance, "0.000")
-        xlsht1.Cells(matisuiui, 9) = Format(openweighttotal, "0.000")
-        xlsht1.Cells(matisuiui, 10) = Format(ttl2amtt, "0.000")
-        matisuiui = matisuiui + 1
+        matrow = matrow + 1
+        xlsht1.Cells(matrow, 7) = "Total"
+        xlsht1.Cells(matrow, 8) = Format(totalbalance, "0.000")
+        xlsht1.Cells(matrow, 9) = Format(openweighttotal, "0.000")
+        xlsht1.Cells(matrow, 10) = Format(ttl2amtt, "0.000")
+        matrow = matrow + 1
         ' With RadioButton1 ticked, the required figures come from the orders issued and the
         ' yarn-group table is not written. The group totals are filled only in the other branch.
         If RadioButton1.Checked = True Then
@@ -1571,58 +1570,58 @@ Partial Public Class Order_Tally
         Else
 
 
-            xlsht1.Cells(matisuiui, 8) = "_________________________________________________________"
+            xlsht1.Cells(matrow, 8) = "_________________________________________________________"
 
-            matisuiui = matisuiui + 1
+            matrow = matrow + 1
 
-            xlsht1.Cells(matisuiui, 6) = "Wastage"
-            xlsht1.Cells(matisuiui, 7) = "TOTAL Wt. "
-            xlsht1.Cells(matisuiui, 8) = "TANA"
-            xlsht1.Cells(matisuiui, 9) = "BANA"
-            xlsht1.Cells(matisuiui, 10) = "POLYST."
-            xlsht1.Cells(matisuiui, 11) = "WOOL"
-            xlsht1.Cells(matisuiui, 12) = "SILK"
-            matisuiui = matisuiui + 1
-            xlsht1.Cells(matisuiui, 6) = Format(Wasta, "0.000")
-            xlsht1.Cells(matisuiui, 7) = Format(totalamtbana, "0.000")
-            xlsht1.Cells(matisuiui, 8) = Format(reqtana, "0.000")
-            xlsht1.Cells(matisuiui, 9) = Format(reqbana, "0.000")
-            xlsht1.Cells(matisuiui, 10) = Format(reqpoly, "0.000")
+            xlsht1.Cells(matrow, 6) = "Wastage"
+            xlsht1.Cells(matrow, 7) = "TOTAL Wt. "
+            xlsht1.Cells(matrow, 8) = "TANA"
+            xlsht1.Cells(matrow, 9) = "BANA"
+            xlsht1.Cells(matrow, 10) = "POLYST."
+            xlsht1.Cells(matrow, 11) = "WOOL"
+            xlsht1.Cells(matrow, 12) = "SILK"
+            matrow = matrow + 1
+            xlsht1.Cells(matrow, 6) = Format(Wasta, "0.000")
+            xlsht1.Cells(matrow, 7) = Format(totalamtbana, "0.000")
+            xlsht1.Cells(matrow, 8) = Format(reqtana, "0.000")
+            xlsht1.Cells(matrow, 9) = Format(reqbana, "0.000")
+            xlsht1.Cells(matrow, 10) = Format(reqpoly, "0.000")
             ' When any silk is required, the silk column gets what is left of total weight plus
             ' wastage after tana, bana, poly and wool. Otherwise the wool column gets what is left
             ' after tana, bana and poly. With weight 100, wastage 5, tana 30, bana 20 and no poly,
             ' wool shows 55.
             If reqsilk > 0 Then
-                xlsht1.Cells(matisuiui, 11) = Format(reqwool, "0.000")
-                xlsht1.Cells(matisuiui, 12) = Format(totalamtbana + Wasta - (reqtana + (reqpoly + reqbana) + reqwool), "0.000")
+                xlsht1.Cells(matrow, 11) = Format(reqwool, "0.000")
+                xlsht1.Cells(matrow, 12) = Format(totalamtbana + Wasta - (reqtana + (reqpoly + reqbana) + reqwool), "0.000")
             Else
-                xlsht1.Cells(matisuiui, 11) = Format(totalamtbana + Wasta - (reqtana + reqpoly + reqbana), "0.000")
-                xlsht1.Cells(matisuiui, 12) = " "
+                xlsht1.Cells(matrow, 11) = Format(totalamtbana + Wasta - (reqtana + reqpoly + reqbana), "0.000")
+                xlsht1.Cells(matrow, 12) = " "
             End If
-            matisuiui = matisuiui + 1
-            xlsht1.Cells(matisuiui, 6) = "Tot.WT-Iss."
+            matrow = matrow + 1
+            xlsht1.Cells(matrow, 6) = "Tot.WT-Iss."
             ' Total weight plus wastage is the figure the group requirements are measured against.
             ' The same sum drives the remainder column above.
-            xlsht1.Cells(matisuiui, 7) = Format(totalamtbana + Wasta, "0.000")
-            xlsht1.Cells(matisuiui, 8) = Format(isstana - rettana, "0.000")
-            xlsht1.Cells(matisuiui, 9) = Format(issbana - retbana, "0.000")
-            xlsht1.Cells(matisuiui, 10) = Format(isspoly - retpoly, "0.000")
-            xlsht1.Cells(matisuiui, 11) = Format(isswool - retwool, "0.000")
-            xlsht1.Cells(matisuiui, 12) = Format(isssilk - retsilk, "0.000")
-            matisuiui = matisuiui + 1
-            xlsht1.Cells(matisuiui, 6) = "Balance"
-            xlsht1.Cells(matisuiui, 7) = ""
+            xlsht1.Cells(matrow, 7) = Format(totalamtbana + Wasta, "0.000")
+            xlsht1.Cells(matrow, 8) = Format(isstana - rettana, "0.000")
+            xlsht1.Cells(matrow, 9) = Format(issbana - retbana, "0.000")
+            xlsht1.Cells(matrow, 10) = Format(isspoly - retpoly, "0.000")
+            xlsht1.Cells(matrow, 11) = Format(isswool - retwool, "0.000")
+            xlsht1.Cells(matrow, 12) = Format(isssilk - retsilk, "0.000")
+            matrow = matrow + 1
+            xlsht1.Cells(matrow, 6) = "Balance"
+            xlsht1.Cells(matrow, 7) = ""
             ' The balance per group is required minus net issued, where net issued is issued less
             ' returned. 30 required, 28 issued and 1 returned leaves 3.
-            xlsht1.Cells(matisuiui, 8) = Format(reqtana - (isstana - rettana), "0.000")
-            xlsht1.Cells(matisuiui, 9) = Format(reqbana - (issbana - retbana), "0.000")
-            xlsht1.Cells(matisuiui, 10) = Format(reqpoly - (isspoly - retpoly), "0.000")
+            xlsht1.Cells(matrow, 8) = Format(reqtana - (isstana - rettana), "0.000")
+            xlsht1.Cells(matrow, 9) = Format(reqbana - (issbana - retbana), "0.000")
+            xlsht1.Cells(matrow, 10) = Format(reqpoly - (isspoly - retpoly), "0.000")
             If reqsilk > 0 Then
-                xlsht1.Cells(matisuiui, 11) = Format(reqwool - (isswool - retwool), "0.000")
-                xlsht1.Cells(matisuiui, 12) = Format(totalamtbana + Wasta - (reqtana + (reqpoly + reqbana) + reqwool) - (isssilk - retsilk), "0.000")
+                xlsht1.Cells(matrow, 11) = Format(reqwool - (isswool - retwool), "0.000")
+                xlsht1.Cells(matrow, 12) = Format(totalamtbana + Wasta - (reqtana + (reqpoly + reqbana) + reqwool) - (isssilk - retsilk), "0.000")
             Else
-                xlsht1.Cells(matisuiui, 11) = Format(totalamtbana + Wasta - (reqtana + reqpoly + reqbana) - (isswool - retwool), "0.000")
-                xlsht1.Cells(matisuiui, 12) = " "
+                xlsht1.Cells(matrow, 11) = Format(totalamtbana + Wasta - (reqtana + reqpoly + reqbana) - (isswool - retwool), "0.000")
+                xlsht1.Cells(matrow, 12) = " "
 
             End If
         End If
@@ -1630,8 +1629,8 @@ Partial Public Class Order_Tally
         ' The material summary sits in columns 6 to 12 beside the issued list in columns 1 to 5,
         ' and both start at the same row. The next section starts below whichever of the two ran
         ' longer.
-        If matisuiui > opos Then
-            opos = matisuiui
+        If matrow > opos Then
+            opos = matrow
         End If
         xlsht1.Cells(opos, 1) = "Materials Returned______________________________________________________________________________________________________"
         opos = opos + 2
@@ -1692,15 +1691,15 @@ Partial Public Class Order_Tally
             Dim matyui As Integer = opos
             Try
 
-                ' Wt acts as a percent of the total amount, and the result is rounded to whole
-                ' rupees: 25000 / 100 × 1 gives 250. Wt and AmountF hold the values of the last
+                ' tdsper is a percent of the total amount, and the result is rounded to whole
+                ' rupees: 25000 / 100 × 1 gives 250. tdsper and secrate hold the values of the last
                 ' received row that passed the date check. If this conversion throws, both results
                 ' stay 0.
-                convertkiamntrec = Format(((totlamnt / 100) * Wt), "0")
+                tdsamt = Format(((totlamnt / 100) * tdsper), "0")
 
-                ' The second deduction is total area times AmountF, rounded to a whole number: 500
+                ' The second deduction is total area times secrate, rounded to a whole number: 500
                 ' × 0.5 gives 250.
-                realarme = Format(totalamtqnty * AmountF, "0")
+                secamt = Format(totalamtqnty * secrate, "0")
             Catch ex As Exception
 
             End Try
@@ -1720,8 +1719,8 @@ Partial Public Class Order_Tally
                 xlsht1.Cells(opos, 3) = Format(totlamnt / totalamtqnty, "0.00")
             End If
             xlsht1.Cells(opos, 4) = totlamnt
-            xlsht1.Cells(opos, 5) = realarme
-            xlsht1.Cells(opos, 9) = convertkiamntrec
+            xlsht1.Cells(opos, 5) = secamt
+            xlsht1.Cells(opos, 9) = tdsamt
             opos = opos + 1
 
             castr = "select * from payments where id=@id  order by slipno"
@@ -1775,7 +1774,7 @@ Partial Public Class Order_Tally
 
             ' The balance due is the amount less penalty, payments and both deductions: 25000 -
             ' (500 + 20000 + 250 + 250) = 4000.
-            xlsht1.Cells(matyui, 8) = totlamnt - (tc + totalpayy + realarme + convertkiamntrec)
+            xlsht1.Cells(matyui, 8) = totlamnt - (tc + totalpayy + secamt + tdsamt)
 
         End If
 

@@ -10,7 +10,7 @@ Partial Public Class Order_Tally
     ''' </summary>
     Public Function ShowReport_byslp() As Boolean
         Dim item As String = "A10"
-        Dim issq, sseta, isut, rset, chn, qlty, isosno As String
+        Dim issq, unit, isut, tno, chn, qlty, isosno As String
         Dim issusm As String
         Dim arsrac, tb, totsub As Decimal
         Dim dtd, dtd2, dtrcv, dtmat, dtord, dtmtl, dtsub, dtcr, dtpay As MySqlDataReader
@@ -21,13 +21,13 @@ Partial Public Class Order_Tally
         Dim isfound, aq, exst As Boolean
         Dim j, acs, suc, isem, ise, ist, suem, suac, umat, usub As List(Of String)
         Dim recarea, forces, reqwt, totm As List(Of Decimal)
-        Dim tpc, qty, jtota, pcst, tds, rte, pnl, rcvwt, pnltot, knot As Decimal
+        Dim tpc, secrate, tdsper, pcst, tds, rte, pnl, rcvwt, pnltot, knot As Decimal
         Dim isuqty, gtotsub, decimal3, totwwastage As Decimal
-        Dim teet, pst, tcotton, twooll, tstil As Decimal
+        Dim reqtana, reqpoly, reqcotton, reqwool, reqsilk As Decimal
         Dim totArea, totictgarea, totwww, ritsqc As Decimal
         Dim isuwool, isusilk, isucotton, isupoly, isutana As Decimal
         Dim retwool, retsilk, retcotton, retpoly, rettana As Decimal
-        Dim tgarea, frcs, rsqy, sqnhmn As Decimal
+        Dim isukg, frcs, rsqy, retkg As Decimal
         Dim Decimal1, decimal2 As Decimal
         Dim mt1, sm1, mt2, sm2 As String
         Dim lamt As Decimal
@@ -60,7 +60,7 @@ Partial Public Class Order_Tally
         arsrac = 0
         totsub = 0
         tb = 0
-        rset = Nothing
+        tno = Nothing
         CheckBox6.Checked = False
         ' jj is the row cursor for the full-width sections.
         jj = 9
@@ -92,22 +92,22 @@ Partial Public Class Order_Tally
                 isut = dtd.GetString(2)
                 issusm = dtd.GetString(5)
                 ordno = dtd.GetString(1)
-                rset = dtd.GetString(4)
+                tno = dtd.GetString(4)
                 arsrac = 1
                 idn = dtd.GetString(0)
                 chn = dtd.GetString(1)
                 Try
-                    ' If column 6 cannot be read, sseta is cleared and the row's area is 0.
-                    sseta = dtd.GetString(6)
+                    ' If column 6 cannot be read, unit is cleared and the row's area is 0.
+                    unit = dtd.GetString(6)
                 Catch ex As Exception
-                    sseta = Nothing
+                    unit = Nothing
                     cAREA = 0
                 End Try
 
                 con1.Open()
                 cmd = New MySqlCommand("select * from sheetdetails where osno=@osno and tno=@tno", con1)
                 cmd.Parameters.AddWithValue("@osno", ordno)
-                cmd.Parameters.AddWithValue("@tno", rset)
+                cmd.Parameters.AddWithValue("@tno", tno)
                 myrd = cmd.ExecuteReader
                 ' The Read result is not checked. If there is no sheetdetails row, the first
                 ' GetString below throws and the outer Catch skips the rest of the row. jj
@@ -125,19 +125,19 @@ Partial Public Class Order_Tally
                     xlWrkSht.Cells(jj, 6) = myrd.GetString(4)
                     xlWrkSht.Cells(jj, 7) = dtd.GetString(10)
                     xlWrkSht.Cells(jj, 8) = dtd.GetString(3)
-                    If sseta = "M" Then
+                    If unit = "M" Then
                         Call calculateArea(dtd.GetString(10), "Meter")
                         issq = "Sq.Mtr"
-                    ElseIf sseta = "F" Then
+                    ElseIf unit = "F" Then
                         Call calculateArea(dtd.GetString(10), "Feet")
                         issq = "Sq.Ft"
-                    ElseIf sseta = "Y" Then
+                    ElseIf unit = "Y" Then
                         Call calculateArea(dtd.GetString(10), "Yard")
                         issq = "Sq.Yrd"
-                    ElseIf sseta = "I" Then
+                    ElseIf unit = "I" Then
                         Call calculateArea(dtd.GetString(10), "Inch")
                         issq = "Sq.Inch"
-                    ElseIf sseta = "P" Then
+                    ElseIf unit = "P" Then
                         Call calculateArea(dtd.GetString(10), "Piece")
                         issq = "Pcs"
                     End If
@@ -280,9 +280,9 @@ Partial Public Class Order_Tally
         isfound = False
         fidx = 0
         suc = New List(Of String)
-        qty = 0
+        secrate = 0
         pcst = 0
-        jtota = 0
+        tdsper = 0
         tds = 0
         ' Received rows are listed by receive date.
         cmd = New MySqlCommand("select * from recieved where id=@id and slipno=@slip order by recdate", con)
@@ -292,19 +292,19 @@ Partial Public Class Order_Tally
         jj = jj + 1
         tpc = 0
         While dtrcv.Read
-            sseta = dtrcv.GetString(13)
+            unit = dtrcv.GetString(13)
             Try
                 ' Columns 14 and 15 feed only the payment summary. Every received row
                 ' overwrites them, so the last row's values are the ones used. When they
-                ' cannot be read, jtota becomes 1 and qty 0.
-                jtota = dtrcv.GetValue(14)
-                qty = dtrcv.GetValue(15)
+                ' cannot be read, tdsper becomes 1 and secrate 0.
+                tdsper = dtrcv.GetValue(14)
+                secrate = dtrcv.GetValue(15)
             Catch ex As Exception
-                jtota = 1
-                qty = 0
+                tdsper = 1
+                secrate = 0
             End Try
-            ' A zero qty falls back to the value typed in txtsec.
-            If qty = 0 Then Decimal.TryParse(txtsec.Text, qty)
+            ' A zero secrate falls back to the value typed in txtsec.
+            If secrate = 0 Then Decimal.TryParse(txtsec.Text, secrate)
             xlWrkSht.Cells(jj, 1) = dtrcv.GetString(12)
             xlWrkSht.Cells(jj, 2) = " " & dtrcv.GetString(6) & "/" & dtrcv.GetString(3)
             con1.Open()
@@ -357,19 +357,19 @@ Partial Public Class Order_Tally
             ' rcvwt totals the received carpet weight, which the wastage summary reuses as
             ' total weight.
             rcvwt = Convert.ToDouble(rcvwt) + dtrcv.GetString(10)
-            If sseta = "M" Then
+            If unit = "M" Then
                 Call calculateArea(dtrcv.GetString(11), "Meter")
                 issq = "Sq.Mtr"
-            ElseIf sseta = "F" Then
+            ElseIf unit = "F" Then
                 Call calculateArea(dtrcv.GetString(11), "Feet")
                 issq = "Sq.Ft"
-            ElseIf sseta = "Y" Then
+            ElseIf unit = "Y" Then
                 Call calculateArea(dtrcv.GetString(11), "Yard")
                 issq = "Sq.Yrd"
-            ElseIf sseta = "I" Then
+            ElseIf unit = "I" Then
                 Call calculateArea(dtrcv.GetString(11), "Inch")
                 issq = "Sq.Inch"
-            ElseIf sseta = "P" Then
+            ElseIf unit = "P" Then
                 Call calculateArea(dtrcv.GetString(11), "Piece")
                 issq = "Pcs."
             End If
@@ -527,7 +527,7 @@ Partial Public Class Order_Tally
         xlWrkSht.Cells(jjc, 11) = "Balance"
         xlWrkSht.Cells(jjc, 12) = "Mt.Amnt."
         jjc = jjc + 1
-        rset = 0
+        tno = 0
         isem = New List(Of String)
         ise = New List(Of String)
         ist = New List(Of String)
@@ -540,11 +540,11 @@ Partial Public Class Order_Tally
         totm = New List(Of Decimal)
         decimal3 = 0
         totwwastage = 0
-        teet = 0
-        pst = 0
-        tcotton = 0
-        twooll = 0
-        tstil = 0
+        reqtana = 0
+        reqpoly = 0
+        reqcotton = 0
+        reqwool = 0
+        reqsilk = 0
 
         ' With RadioButton1, required weight is based on issued orders (quantity × area).
         ' Otherwise it is based on received area with wastage added, and only that mode fills
@@ -564,13 +564,13 @@ Partial Public Class Order_Tally
             ' For each issued order, every isudetails row supplies a quality, ph and wp. ph is
             ' passed to materialsetting2 as the design and wp as the color.
             While dtord.Read
-                rset = dtord.GetString(1)
+                tno = dtord.GetString(1)
                 isosno = dtord.GetString(0)
 
                 con1.Open()
                 cmd3 = New MySqlCommand("select quality, ph, wp from isudetails where osno=@osno and wf=@wf and slipno=@slip", con1)
                 cmd3.Parameters.AddWithValue("@osno", dtord.GetString(0))
-                cmd3.Parameters.AddWithValue("@wf", rset)
+                cmd3.Parameters.AddWithValue("@wf", tno)
                 cmd3.Parameters.AddWithValue("@slip", dtord.GetString(7))
                 myrd2 = cmd3.ExecuteReader
                 While myrd2.Read
@@ -949,26 +949,26 @@ Partial Public Class Order_Tally
                 ' polyester, wool and silk columns of the wastage summary. A name in no list
                 ' counts in the totals only. "60 C INDIAN WOOL" is in the wool list only.
                 If umat(i1) = "Kati" Or umat(i1) = "N.Z. WOOL" Or umat(i1) = "KATI 60C" Or umat(i1) = "SEMI" Or umat(i1) = "8 C WOOL" Or umat(i1) = "WOOL" Or umat(i1) = "Indian Wool" Or umat(i1) = "WOOL PET" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "Woollen Yarn" Or umat(i1) = "NATURAL WOOL" Or umat(i1) = "NYLON" Or umat(i1) = "HAND SPAIN" Then
-                    twooll = twooll + Format(recarea(i1), "0.000")
+                    reqwool = reqwool + Format(recarea(i1), "0.000")
                 End If
                 If umat(i1) = "POLYESTER" Or umat(i1) = "POLYSTER" Or umat(i1) = "2/10" Or umat(i1) = "Polyster" Then
-                    pst = pst + Format(recarea(i1), "0.000")
+                    reqpoly = reqpoly + Format(recarea(i1), "0.000")
                 End If
                 If umat(i1) = "VISCOSE" Or umat(i1) = "STAPLE" Or umat(i1) = "8 PLY 2/32" Or umat(i1) = "5 PLY 2/16" Or umat(i1) = "SILK" Or umat(i1) = "BAMBOO SILK" Or umat(i1) = "RAYAN SILK" Or umat(i1) = "0 C SILK" Then
-                    tstil = tstil + Format(recarea(i1), "0.000")
+                    reqsilk = reqsilk + Format(recarea(i1), "0.000")
                 End If
                 If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "Tharri" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "CONE" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
-                    tcotton = tcotton + Format(recarea(i1), "0.000")
+                    reqcotton = reqcotton + Format(recarea(i1), "0.000")
                 End If
                 If umat(i1) = "TANA" Or umat(i1) = "COTTON TANA" Or umat(i1) = "6/6" Or umat(i1) = "TAANA" Or umat(i1) = "8/6" Or umat(i1) = "COAN" Or umat(i1) = "DT 9/6" Or umat(i1) = "10/10" Or umat(i1) = "12/20" Or umat(i1) = "7/6" Or umat(i1) = "4/3" Then
-                    teet = teet + Format(recarea(i1), "0.000")
+                    reqtana = reqtana + Format(recarea(i1), "0.000")
                 End If
             End If
 
-            tgarea = 0
+            isukg = 0
             frcs = 0
             Try
-                ' tgarea sums the issued kg of this pair for the slip. frcs carries each row's
+                ' isukg sums the issued kg of this pair for the slip. frcs carries each row's
                 ' kg into the issued group totals.
                 cmd7 = New MySqlCommand("select quantity,dat from issuedmaterial where material=@mat and submaterial=@sub and id=@id and slipno=@slip", con)
                 cmd7.Parameters.AddWithValue("@mat", umat(i1))
@@ -981,7 +981,7 @@ Partial Public Class Order_Tally
                         ' The name is trimmed before matching, so trailing spaces do not keep
                         ' it out of its group.
                         umat(i1) = Trim(umat(i1))
-                        tgarea = tgarea + myrd4.GetString(0)
+                        isukg = isukg + myrd4.GetString(0)
                         frcs = myrd4.GetString(0)
 
                         If umat(i1) = "Kati" Or umat(i1) = "N.Z. WOOL" Or umat(i1) = "SEMI" Or umat(i1) = "KATI 60C" Or umat(i1) = "8 C WOOL" Or umat(i1) = "WOOL" Or umat(i1) = "Indian Wool" Or umat(i1) = "WOOL PET" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "Woollen Yarn" Or umat(i1) = "NATURAL WOOL" Or umat(i1) = "NYLON" Or umat(i1) = "HAND SPAIN" Then
@@ -1006,7 +1006,7 @@ Partial Public Class Order_Tally
                 End While
                 myrd4.Close()
                 rsqy = 0
-                sqnhmn = 0
+                retkg = 0
                 Try
                     ' Returned kg is column 5 of creditmaterial. Here the slip is matched
                     ' against the challan column, as in the Materials Returned list.
@@ -1020,21 +1020,21 @@ Partial Public Class Order_Tally
                         Try
                             umat(i1) = Trim(umat(i1))
                             rsqy = rsqy + myrd5.GetString(5)
-                            sqnhmn = myrd5.GetString(5)
+                            retkg = myrd5.GetString(5)
                             If umat(i1) = "Kati" Or umat(i1) = "N.Z. WOOL" Or umat(i1) = "SEMI" Or umat(i1) = "KATI 60C" Or umat(i1) = "8 C WOOL" Or umat(i1) = "WOOL" Or umat(i1) = "Indian Wool" Or umat(i1) = "WOOL PET" Or umat(i1) = "60 C INDIAN WOOL" Or umat(i1) = "Woollen Yarn" Or umat(i1) = "NATURAL WOOL" Or umat(i1) = "NYLON" Or umat(i1) = "HAND SPAIN" Then
-                                retwool = retwool + Format(sqnhmn, "0.000")
+                                retwool = retwool + Format(retkg, "0.000")
                             End If
                             If umat(i1) = "VISCOSE" Or umat(i1) = "STAPLE" Or umat(i1) = "8 PLY 2/32" Or umat(i1) = "5 PLY 2/16" Or umat(i1) = "SILK" Or umat(i1) = "BAMBOO SILK" Or umat(i1) = "RAYAN SILK" Or umat(i1) = "0 C SILK" Then
-                                retsilk = retsilk + Format(sqnhmn, "0.000")
+                                retsilk = retsilk + Format(retkg, "0.000")
                             End If
                             If umat(i1) = "Soot" Or umat(i1) = "Bana" Or umat(i1) = "BANA" Or umat(i1) = "CONE" Or umat(i1) = "Tharri" Or umat(i1) = "60 C 2 PLY" Or umat(i1) = "THARRI" Or umat(i1) = "COTTON BANA" Or umat(i1) = "60 C INDIAN W" Or umat(i1) = "COTTON" Then
-                                retcotton = retcotton + Format(sqnhmn, "0.000")
+                                retcotton = retcotton + Format(retkg, "0.000")
                             End If
                             If umat(i1) = "POLYESTER" Or umat(i1) = "POLYSTER" Or umat(i1) = "2/10" Or umat(i1) = "Polyster" Then
-                                retpoly = retpoly + Format(sqnhmn, "0.000")
+                                retpoly = retpoly + Format(retkg, "0.000")
                             End If
                             If umat(i1) = "TANA" Or umat(i1) = "COTTON TANA" Or umat(i1) = "6/6" Or umat(i1) = "TAANA" Or umat(i1) = "8/6" Or umat(i1) = "COAN" Or umat(i1) = "DT 9/6" Or umat(i1) = "10/10" Or umat(i1) = "12/20" Or umat(i1) = "7/6" Or umat(i1) = "4/3" Then
-                                rettana = rettana + Format(sqnhmn, "0.000")
+                                rettana = rettana + Format(retkg, "0.000")
                             End If
 
                         Catch ex As Exception
@@ -1047,18 +1047,18 @@ Partial Public Class Order_Tally
 
                 End Try
 
-                xlWrkSht.Cells(jjc, 9) = Format(tgarea, "0.000")
+                xlWrkSht.Cells(jjc, 9) = Format(isukg, "0.000")
                 xlWrkSht.Cells(jjc, 10) = Format(rsqy, "0.000")
                 If RadioButton1.Checked = True Then
                     ' Balance = required − issued + returned. For example, 12.8 − 15 + 1.5 =
                     ' −0.700.
-                    xlWrkSht.Cells(jjc, 11) = Format((totm(i1) - tgarea) + rsqy, "0.000")
-                    totwww = totwww + Format((totm(i1) - tgarea), "0.000")
+                    xlWrkSht.Cells(jjc, 11) = Format((totm(i1) - isukg) + rsqy, "0.000")
+                    totwww = totwww + Format((totm(i1) - isukg), "0.000")
                 Else
-                    xlWrkSht.Cells(jjc, 11) = Format((recarea(i1) - tgarea) + rsqy, "0.000")
-                    totwww = totwww + Format((recarea(i1) - tgarea), "0.000")
+                    xlWrkSht.Cells(jjc, 11) = Format((recarea(i1) - isukg) + rsqy, "0.000")
+                    totwww = totwww + Format((recarea(i1) - isukg), "0.000")
                 End If
-                totictgarea = totictgarea + tgarea
+                totictgarea = totictgarea + isukg
                 ritsqc = ritsqc + rsqy
                 ' The material amount column is always written as 0.
                 xlWrkSht.Cells(jjc, 12) = 0
@@ -1198,8 +1198,8 @@ Partial Public Class Order_Tally
         xlWrkSht.Cells(jjc, 10) = Format(ritsqc, "0.000")
         jjc = jjc + 1
 
-        ' The wastage summary appears only in received-area mode, because teet, tcotton, pst,
-        ' twooll and tstil are filled only there.
+        ' The wastage summary appears only in received-area mode, because reqtana, reqcotton, reqpoly,
+        ' reqwool and reqsilk are filled only there.
         If RadioButton1.Checked = True Then
         Else
             xlWrkSht.Cells(jjc, 8) = "_________________________________________________________"
@@ -1214,18 +1214,18 @@ Partial Public Class Order_Tally
             jjc = jjc + 1
             xlWrkSht.Cells(jjc, 6) = Format(totwwastage, "0.000")
             xlWrkSht.Cells(jjc, 7) = Format(rcvwt, "0.000")
-            xlWrkSht.Cells(jjc, 8) = Format(teet, "0.000")
-            xlWrkSht.Cells(jjc, 9) = Format(tcotton, "0.000")
-            xlWrkSht.Cells(jjc, 10) = Format(pst, "0.000")
+            xlWrkSht.Cells(jjc, 8) = Format(reqtana, "0.000")
+            xlWrkSht.Cells(jjc, 9) = Format(reqcotton, "0.000")
+            xlWrkSht.Cells(jjc, 10) = Format(reqpoly, "0.000")
             ' The last group column takes whatever part of total weight plus wastage the other
             ' groups do not explain. When silk is required, wool shows its own figure and silk
             ' gets the remainder. Otherwise wool gets the remainder and silk stays blank, e.g.
             ' (40 + 1.4) − (8 + 6 + 2) = 25.4.
-            If tstil > 0 Then
-                xlWrkSht.Cells(jjc, 11) = Format(twooll, "0.000")
-                xlWrkSht.Cells(jjc, 12) = Format((rcvwt + totwwastage) - (teet + (pst + tcotton) + twooll), "0.000")
+            If reqsilk > 0 Then
+                xlWrkSht.Cells(jjc, 11) = Format(reqwool, "0.000")
+                xlWrkSht.Cells(jjc, 12) = Format((rcvwt + totwwastage) - (reqtana + (reqpoly + reqcotton) + reqwool), "0.000")
             Else
-                xlWrkSht.Cells(jjc, 11) = Format((rcvwt + totwwastage) - (teet + pst + tcotton), "0.000")
+                xlWrkSht.Cells(jjc, 11) = Format((rcvwt + totwwastage) - (reqtana + reqpoly + reqcotton), "0.000")
                 xlWrkSht.Cells(jjc, 12) = " "
             End If
             jjc = jjc + 1
@@ -1242,14 +1242,14 @@ Partial Public Class Order_Tally
             ' weight.
             xlWrkSht.Cells(jjc, 6) = "Balance"
             xlWrkSht.Cells(jjc, 7) = ""
-            xlWrkSht.Cells(jjc, 8) = Format(teet - (isutana - rettana), "0.000")
-            xlWrkSht.Cells(jjc, 9) = Format(tcotton - (isucotton - retcotton), "0.000")
-            xlWrkSht.Cells(jjc, 10) = Format(pst - (isupoly - retpoly), "0.000")
-            If tstil > 0 Then
-                xlWrkSht.Cells(jjc, 11) = Format(twooll - (isuwool - retwool), "0.000")
-                xlWrkSht.Cells(jjc, 12) = Format(((rcvwt + totwwastage) - (teet + (pst + tcotton) + twooll)) - (isusilk - retsilk), "0.000")
+            xlWrkSht.Cells(jjc, 8) = Format(reqtana - (isutana - rettana), "0.000")
+            xlWrkSht.Cells(jjc, 9) = Format(reqcotton - (isucotton - retcotton), "0.000")
+            xlWrkSht.Cells(jjc, 10) = Format(reqpoly - (isupoly - retpoly), "0.000")
+            If reqsilk > 0 Then
+                xlWrkSht.Cells(jjc, 11) = Format(reqwool - (isuwool - retwool), "0.000")
+                xlWrkSht.Cells(jjc, 12) = Format(((rcvwt + totwwastage) - (reqtana + (reqpoly + reqcotton) + reqwool)) - (isusilk - retsilk), "0.000")
             Else
-                xlWrkSht.Cells(jjc, 11) = Format(((rcvwt + totwwastage) - (teet + pst + tcotton)) - (isuwool - retwool), "0.000")
+                xlWrkSht.Cells(jjc, 11) = Format(((rcvwt + totwwastage) - (reqtana + reqpoly + reqcotton)) - (isuwool - retwool), "0.000")
                 xlWrkSht.Cells(jjc, 12) = " "
             End If
         End If
@@ -1309,13 +1309,13 @@ Partial Public Class Order_Tally
             ' once the payments list has fixed the paid total.
             ad = jj
             Try
-                ' TDS is the received amount times the jtota percentage, rounded to a whole
-                ' number: 10000 / 100 × 1 = 100. jtota and qty come from the last received
+                ' TDS is the received amount times the tdsper percentage, rounded to a whole
+                ' number: 10000 / 100 × 1 = 100. tdsper and secrate come from the last received
                 ' row. They stay 0 when no carpet was received, so both figures are then 0.
-                tds = Format(((rte / 100) * jtota), "0")
-                ' Seq.Amt. is the total received area times qty, rounded to a whole number.
+                tds = Format(((rte / 100) * tdsper), "0")
+                ' Seq.Amt. is the total received area times secrate, rounded to a whole number.
                 ' For example, 33.44 × 2 = 66.88 becomes 67.
-                pcst = Format((tpc * qty), "0")
+                pcst = Format((tpc * secrate), "0")
             Catch ex As Exception
 
             End Try

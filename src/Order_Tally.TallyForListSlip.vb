@@ -63,10 +63,10 @@ Partial Public Class Order_Tally
 
         Dim tot_area As Decimal = 0
 
-        Dim unit1 As String = Nothing
+        Dim tno As String = Nothing
         While rd.Read
             ordno = rd.GetString(1)
-            unit1 = rd.GetString(4)
+            tno = rd.GetString(4)
 
             tot_qty_sheet = 1
             ' idn keeps the id of the last issue row read. The received, issued-material and
@@ -88,7 +88,7 @@ Partial Public Class Order_Tally
             strstr = "select * from sheetdetails where osno=@osno and tno=@tno"
             cmd = New MySql.Data.MySqlClient.MySqlCommand(strstr, con1)
             cmd.Parameters.AddWithValue("@osno", ordno)
-            cmd.Parameters.AddWithValue("@tno", unit1)
+            cmd.Parameters.AddWithValue("@tno", tno)
             rd1 = cmd.ExecuteReader
             ' ln2 is read only when a matching sheetdetails row exists; a missing row makes
             ' the row block below fail and be skipped.
@@ -454,7 +454,7 @@ Partial Public Class Order_Tally
 
         isrow = isrow + 1
 
-        unit1 = 0
+        tno = 0
 
         Dim isu_ph As New System.Collections.Generic.List(Of String)
         Dim isu_qual As New System.Collections.Generic.List(Of String)
@@ -485,7 +485,7 @@ Partial Public Class Order_Tally
 
             While rd1.Read
 
-                unit1 = rd1.GetString(1)                                              'taga no
+                tno = rd1.GetString(1)                                              'taga no
 
                 osno = rd1.GetString(0)
                 con1.Open()
@@ -493,7 +493,7 @@ Partial Public Class Order_Tally
                 strstr = "select quality, ph, wp from isudetails where osno=@osno and  wf=@wf and  slipno=@slip"
                 cmd1 = New MySql.Data.MySqlClient.MySqlCommand(strstr, con1)
                 cmd1.Parameters.AddWithValue("@osno", osno)
-                cmd1.Parameters.AddWithValue("@wf", unit1)
+                cmd1.Parameters.AddWithValue("@wf", tno)
                 cmd1.Parameters.AddWithValue("@slip", slip)
                 rd2 = cmd1.ExecuteReader()
 
