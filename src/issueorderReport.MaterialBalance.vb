@@ -16,9 +16,9 @@ Partial Public Class issueorderReport
         ListView2.Items.Clear()
         Dim arsty As New List(Of String)
         arsty.Clear()
-        Dim xqty, purchaseQty As Decimal
+        Dim xqty, balQty As Decimal
         xqty = 0.0
-        purchaseQty = 0.0
+        balQty = 0.0
         Dim xqty1 As Decimal
         xqty1 = 0.0
         Dim found As Boolean = False
@@ -267,19 +267,19 @@ Partial Public Class issueorderReport
                         ' for rd2 and rd3. con1 and con2 must be closed on entry, since Open on an
                         ' open connection throws.
                         con1.Open()
-                        Dim rrrr As String
+                        Dim subSql As String
                         If cmbSlip.Text <> "" And txtId.Text = "" Then
-                            rrrr = ("select distinct(submaterial) from issuedmaterial where material=@material and slipno=@slip")
+                            subSql = ("select distinct(submaterial) from issuedmaterial where material=@material and slipno=@slip")
 
                         ElseIf cmbSlip.Text <> "" And txtId.Text <> "" Then
-                            rrrr = ("select distinct(submaterial) from issuedmaterial where material=@material and id=@id and slipno=@slip")
+                            subSql = ("select distinct(submaterial) from issuedmaterial where material=@material and id=@id and slipno=@slip")
 
                         ElseIf txtId.Text <> "" Then
-                            rrrr = ("select distinct(submaterial) from issuedmaterial where material=@material and id=@id")
+                            subSql = ("select distinct(submaterial) from issuedmaterial where material=@material and id=@id")
 
                         End If
 
-                        Dim cmd As New MySqlCommand(rrrr, con1)
+                        Dim cmd As New MySqlCommand(subSql, con1)
                         cmd.Parameters.AddWithValue("@material", myrd.GetString(0))
                         cmd.Parameters.AddWithValue("@slip", cmbSlip.Text)
                         cmd.Parameters.AddWithValue("@id", txtId.Text)
@@ -307,20 +307,20 @@ Partial Public Class issueorderReport
 
                                 If Not foundinner Then
 
-                                    Dim rrrr1 As String
+                                    Dim isuSql As String
                                     con2.Open()
                                     inner1Qty = 0.0
                                     If cmbSlip.Text <> "" And txtId.Text = "" Then
-                                        rrrr1 = ("select quantity,dat from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slip")
+                                        isuSql = ("select quantity,dat from issuedmaterial where material=@material and submaterial=@submaterial and slipno=@slip")
 
                                     ElseIf cmbSlip.Text <> "" And txtId.Text <> "" Then
-                                        rrrr1 = ("select quantity,dat from issuedmaterial where material=@material and submaterial=@submaterial and id=@id and slipno=@slip")
+                                        isuSql = ("select quantity,dat from issuedmaterial where material=@material and submaterial=@submaterial and id=@id and slipno=@slip")
 
                                     ElseIf txtId.Text <> "" Then
-                                        rrrr1 = ("select quantity,dat from issuedmaterial where material=@material and submaterial=@submaterial and id=@id")
+                                        isuSql = ("select quantity,dat from issuedmaterial where material=@material and submaterial=@submaterial and id=@id")
 
                                     End If
-                                    Dim cmd2 As New MySqlCommand(rrrr1, con2)
+                                    Dim cmd2 As New MySqlCommand(isuSql, con2)
                                     cmd2.Parameters.AddWithValue("@material", myrd.GetString(0))
                                     cmd2.Parameters.AddWithValue("@submaterial", rd1.GetString(0))
                                     cmd2.Parameters.AddWithValue("@slip", cmbSlip.Text)
@@ -355,20 +355,20 @@ Partial Public Class issueorderReport
                                     Dim inner2Qty As Decimal = 0.0
                                     con2.Open()
 
-                                    Dim rrrr2 As String
+                                    Dim crdSql As String
                                     inner2Qty = 0.0
                                     If cmbSlip.Text <> "" And txtId.Text = "" Then
-                                        rrrr2 = ("select * from creditmaterial where material=@material and submaterial=@submaterial and challan=@slip")
+                                        crdSql = ("select * from creditmaterial where material=@material and submaterial=@submaterial and challan=@slip")
 
                                     ElseIf cmbSlip.Text <> "" And txtId.Text <> "" Then
-                                        rrrr2 = ("select * from creditmaterial where material=@material and submaterial=@submaterial and id=@id and challan=@slip")
+                                        crdSql = ("select * from creditmaterial where material=@material and submaterial=@submaterial and id=@id and challan=@slip")
 
                                     ElseIf txtId.Text <> "" Then
-                                        rrrr2 = ("select * from creditmaterial where material=@material and submaterial=@submaterial and id=@id")
+                                        crdSql = ("select * from creditmaterial where material=@material and submaterial=@submaterial and id=@id")
 
                                     End If
 
-                                    Dim cmd1 As New MySqlCommand(rrrr2, con2)
+                                    Dim cmd1 As New MySqlCommand(crdSql, con2)
                                     cmd1.Parameters.AddWithValue("@material", myrd.GetString(0))
                                     cmd1.Parameters.AddWithValue("@submaterial", rd1.GetString(0))
                                     cmd1.Parameters.AddWithValue("@slip", cmbSlip.Text)
@@ -416,7 +416,7 @@ Partial Public Class issueorderReport
                 End If
 
             End If
-            Dim purchaseRtrnQty As Decimal = 0.0
+            Dim purQty As Decimal = 0.0
             Dim slip As New MySqlCommand
             If txtOrder.Text <> "" Then
                 Dim rd6 As MySqlDataReader
@@ -431,7 +431,7 @@ Partial Public Class issueorderReport
                     ' Quantities are assigned, not summed, so only the last distinct value read is
                     ' kept. Without an order number this stays 0.
                     While rd6.Read
-                        purchaseRtrnQty = rd6.GetString(0)
+                        purQty = rd6.GetString(0)
 
                     End While
                     rd6.Close()
@@ -444,7 +444,7 @@ Partial Public Class issueorderReport
 
             ' The balance is required minus issued plus returned. For example, 100 required, 60
             ' issued and 5 returned gives 45.
-            purchaseQty = qty - issueQty + crdQty
+            balQty = qty - issueQty + crdQty
 
             ' ListView4 columns are material, submaterial, required, purchased, issued, returned
             ' and balance.
@@ -452,19 +452,19 @@ Partial Public Class issueorderReport
                 ListView4.Items.Add(qu)
                 ListView4.Items.Item(0).SubItems.Add(tq)
                 ListView4.Items.Item(0).SubItems.Add(Format(qty, "0.00"))
-                ListView4.Items.Item(0).SubItems.Add(Format(purchaseRtrnQty, "0.000"))
+                ListView4.Items.Item(0).SubItems.Add(Format(purQty, "0.000"))
                 ListView4.Items.Item(0).SubItems.Add(Format(issueQty, "0.000"))
                 ListView4.Items.Item(0).SubItems.Add(Format(crdQty, "0.000"))
-                ListView4.Items.Item(0).SubItems.Add(Format(purchaseQty, "0.000"))
+                ListView4.Items.Item(0).SubItems.Add(Format(balQty, "0.000"))
             Else
 
                 ListView4.Items.Add(qu)
                 ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(tq)
                 ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(qty, "0.00"))
-                ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(purchaseRtrnQty, "0.000"))
+                ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(purQty, "0.000"))
                 ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(issueQty, "0.000"))
                 ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(crdQty, "0.000"))
-                ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(purchaseQty, "0.000"))
+                ListView4.Items.Item(ListView4.Items.Count - 1).SubItems.Add(Format(balQty, "0.000"))
 
             End If
             ' xqty1 accumulates across the inner loop, so it must go back to zero before the next
