@@ -277,16 +277,16 @@ Partial Public Class PakingList
 
 
     ''' <summary>
-    ''' Despite its name, this handles txthsn. Enter moves on to txtpc.
+    ''' Enter moves on to txtpc.
     ''' </summary>
-    Private Sub txtremark_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txthsn.KeyDown
+    Private Sub txthsn_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txthsn.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtpc.Focus()
 
         End If
     End Sub
 
-    Private Sub txtremark_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txthsn.TextChanged
+    Private Sub txthsn_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txthsn.TextChanged
 
     End Sub
 

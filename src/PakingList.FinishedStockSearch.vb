@@ -2,13 +2,13 @@ Imports MySql.Data.MySqlClient
 Partial Public Class PakingList
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmbSelectedOrderNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbccno.KeyDown
+    Private Sub cmbccno_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbccno.KeyDown
         If e.KeyCode = Keys.Enter Then
             load_data()
         End If
     End Sub
 
-    Private Sub cmbSelectedOrderNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbccno.SelectedIndexChanged
+    Private Sub cmbccno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbccno.SelectedIndexChanged
         loadbillNo()
     End Sub
     Public Function load_data()

@@ -333,7 +333,7 @@ Partial Public Class PakingList
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles byrcod.SelectedIndexChanged
+    Private Sub byrcod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles byrcod.SelectedIndexChanged
 
     End Sub
 

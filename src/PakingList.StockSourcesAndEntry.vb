@@ -266,7 +266,7 @@ Partial Public Class PakingList
 
     End Sub
 
-    Private Sub txtPackingListno_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtpakno.KeyDown
+    Private Sub txtpakno_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtpakno.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             ' The invoice number joins code, packing number and year with no separator. For
@@ -288,7 +288,7 @@ Partial Public Class PakingList
         ' invoice number.
         txtInvoiceNo.Text = txtcd.Text & txtpakno.Text & txtyer.Text
     End Sub
-    Private Sub txtPackingListno_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtpakno.TextChanged
+    Private Sub txtpakno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtpakno.TextChanged
 
     End Sub
 
@@ -696,13 +696,13 @@ Partial Public Class PakingList
         prod.Focus()
     End Sub
 
-    Private Sub ComboBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbbilno.KeyDown
+    Private Sub cmbbilno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbbilno.KeyDown
         If e.KeyCode = Keys.Enter Then
             load_data1()
         End If
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbbilno.SelectedIndexChanged
+    Private Sub cmbbilno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbbilno.SelectedIndexChanged
         load_data1()
     End Sub
 
