@@ -373,7 +373,7 @@ Partial Public Class Invice
     ''' This runs on both check and uncheck, so CheckBox7 is shown only while radqltdgnsz is
     ''' checked.
     ''' </summary>
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles radqltdgnsz.CheckedChanged
+    Private Sub radqltdgnsz_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles radqltdgnsz.CheckedChanged
         If radqltdgnsz.Checked = True Then
             CheckBox7.Visible = True
         Else
