@@ -9,8 +9,8 @@ Partial Public Class Invice
         Dim t_desc As String
         Dim t_mk As String
         Dim es As String
-        Dim tooo As String
-        Dim mrsss As Decimal = 0
+        Dim shape As String
+        Dim inv_area As Decimal = 0
 
         Dim XlObj As New Excel.Application
         Dim XlBook As Excel.Workbook
@@ -21,7 +21,7 @@ Partial Public Class Invice
         Dim cmd13 As New MySqlCommand
 
 
-        Dim weavtype As String
+        Dim unit As String
         Dim result As MsgBoxResult
 
         ' Yes opens the fixed template, where the words and weights sit at rows 54 to 56. No opens
@@ -54,7 +54,7 @@ Partial Public Class Invice
             XlSheet.Cells(23, 9) = " EURO"
         End Try
         If readerGen.HasRows AndAlso Not readerGen.IsDBNull(5) Then
-            weavtype = readerGen.GetString(5)
+            unit = readerGen.GetString(5)
         End If
         readerGen.Close()
 
@@ -119,7 +119,7 @@ Partial Public Class Invice
         Dim rates As Decimal = 0
         Dim crow As Integer = 0
         Dim rw As Integer = 0
-        Dim i53ndex As Integer = 0
+        Dim idx As Integer = 0
         Dim quality As Decimal = 0
         Dim reader1 As MySqlDataReader
         Dim reader13 As MySqlDataReader
@@ -148,27 +148,27 @@ Partial Public Class Invice
             quality3.Add(reader3.GetString(0))
         End While
         reader3.Close()
-        For i53ndex = 0 To quality3.Count - 1
+        For idx = 0 To quality3.Count - 1
             cmdchk = New MySqlCommand("select distinct(design) from packingdetail where packinglistno=@pno and quality=@quality order by design", con)
             cmdchk.Parameters.AddWithValue("@pno", Pac_No)
-            cmdchk.Parameters.AddWithValue("@quality", quality3(i53ndex))
+            cmdchk.Parameters.AddWithValue("@quality", quality3(idx))
             reader2 = cmdchk.ExecuteReader
             While (reader2.Read)
-                quality4.Add(quality3(i53ndex))
+                quality4.Add(quality3(idx))
                 design3.Add(reader2.GetString(0))
             End While
             reader2.Close()
         Next
         quality3.Clear()
-        For i53ndex = 0 To quality4.Count - 1
+        For idx = 0 To quality4.Count - 1
             cmdchk = New MySqlCommand("select distinct(color) from packingdetail where packinglistno=@pno and quality=@quality and design=@design order by color", con)
             cmdchk.Parameters.AddWithValue("@pno", Pac_No)
-            cmdchk.Parameters.AddWithValue("@quality", quality4(i53ndex))
-            cmdchk.Parameters.AddWithValue("@design", design3(i53ndex))
+            cmdchk.Parameters.AddWithValue("@quality", quality4(idx))
+            cmdchk.Parameters.AddWithValue("@design", design3(idx))
             reader1 = cmdchk.ExecuteReader
             While (reader1.Read)
-                quality3.Add(quality4(i53ndex))
-                design4.Add(design3(i53ndex))
+                quality3.Add(quality4(idx))
+                design4.Add(design3(idx))
                 color54.Add(reader1.GetString(0))
             End While
             reader1.Close()
@@ -177,17 +177,17 @@ Partial Public Class Invice
         design3.Clear()
         color3.Clear()
 
-        For i53ndex = 0 To quality3.Count - 1
+        For idx = 0 To quality3.Count - 1
             cmdchk = New MySqlCommand("select distinct(shape) from packingdetail where packinglistno=@pno and quality=@quality and design=@design and color=@color order by shape", con)
             cmdchk.Parameters.AddWithValue("@pno", Pac_No)
-            cmdchk.Parameters.AddWithValue("@quality", quality3(i53ndex))
-            cmdchk.Parameters.AddWithValue("@design", design4(i53ndex))
-            cmdchk.Parameters.AddWithValue("@color", color54(i53ndex))
+            cmdchk.Parameters.AddWithValue("@quality", quality3(idx))
+            cmdchk.Parameters.AddWithValue("@design", design4(idx))
+            cmdchk.Parameters.AddWithValue("@color", color54(idx))
             reader = cmdchk.ExecuteReader
             While (reader.Read)
-                quality4.Add(quality3(i53ndex))
-                design3.Add(design4(i53ndex))
-                color3.Add(color54(i53ndex))
+                quality4.Add(quality3(idx))
+                design3.Add(design4(idx))
+                color3.Add(color54(idx))
                 shape44.Add(reader.GetString(0))
             End While
             reader.Close()
@@ -197,30 +197,30 @@ Partial Public Class Invice
         color54.Clear()
 
         Dim dim1 As New List(Of String)
-        Dim cnt44 As Integer = 0
+        Dim inv_pcs As Integer = 0
         Dim i4 As Integer = 0
-        Dim area4 As Integer = 0
+        Dim totPcs As Integer = 0
         Dim totArea As Decimal = 0
-        Dim mtrsarea As Decimal = 0
-        Dim t453val As Integer = 0
-        For i53ndex = 0 To quality4.Count - 1
-            Dim t_600 As Decimal = 0
+        Dim totAmount As Decimal = 0
+        Dim heading_done As Integer = 0
+        For idx = 0 To quality4.Count - 1
+            Dim line_area As Decimal = 0
             Dim cnt_t As Int16 = 0
-            Dim unit As String = ""
-            Dim issheet As Boolean = False
+            Dim size_str As String = ""
+            Dim rate_found As Boolean = False
 
             ' This runs once per combination. It checks whether buyerrate has any rate for this
-            ' quality and design, and issheet then picks the rate query for every size.
+            ' quality and design, and rate_found then picks the rate query for every size.
             If RadioButton10.Checked = True Then
                 Try
                     con3.Open()
                     cmd13 = New MySqlCommand("select rate from buyerrate where quality=@quality and design=@design", con3)
-                    cmd13.Parameters.AddWithValue("@quality", quality4(i53ndex))
-                    cmd13.Parameters.AddWithValue("@design", design3(i53ndex))
+                    cmd13.Parameters.AddWithValue("@quality", quality4(idx))
+                    cmd13.Parameters.AddWithValue("@design", design3(idx))
                     reader13 = cmd13.ExecuteReader
 
                     If (reader13.Read) Then
-                        issheet = True
+                        rate_found = True
 
                     End If
                 Catch ex As Exception
@@ -233,10 +233,10 @@ Partial Public Class Invice
             End If
             cmdchk = New MySqlCommand("select distinct(size) from packingdetail where packinglistno=@pno and quality=@quality and design=@design and color=@color and shape=@shape order by size", con)
             cmdchk.Parameters.AddWithValue("@pno", Pac_No)
-            cmdchk.Parameters.AddWithValue("@quality", quality4(i53ndex))
-            cmdchk.Parameters.AddWithValue("@design", design3(i53ndex))
-            cmdchk.Parameters.AddWithValue("@color", color3(i53ndex))
-            cmdchk.Parameters.AddWithValue("@shape", shape44(i53ndex))
+            cmdchk.Parameters.AddWithValue("@quality", quality4(idx))
+            cmdchk.Parameters.AddWithValue("@design", design3(idx))
+            cmdchk.Parameters.AddWithValue("@color", color3(idx))
+            cmdchk.Parameters.AddWithValue("@shape", shape44(idx))
             reader2 = cmdchk.ExecuteReader
 
             While (reader2.Read)
@@ -249,7 +249,7 @@ Partial Public Class Invice
                     ' RadioButton13 takes each distinct packing rate for the size. RadioButton12
                     ' reads the sheet for osno5. Any other case, including RadioButton10 with no
                     ' buyer rate, takes the packing rate of the size's rows.
-                    If RadioButton10.Checked = True And issheet = True Then
+                    If RadioButton10.Checked = True And rate_found = True Then
                         rtquery = "select rate from buyerrate where quality=@quality and design=@design"
                     ElseIf RadioButton13.Checked = True Then
                         rtquery = "select distinct(rate) from packingdetail where packinglistno=@pno and quality=@quality and design=@design and size=@size"
@@ -264,8 +264,8 @@ Partial Public Class Invice
                     ' nested readers each get their own connection: con, con3 and con1.
                     cmd13.Parameters.AddWithValue("@pno", Pac_No)
                     cmd13.Parameters.AddWithValue("@osno", osno5)
-                    cmd13.Parameters.AddWithValue("@quality", quality4(i53ndex))
-                    cmd13.Parameters.AddWithValue("@design", design3(i53ndex))
+                    cmd13.Parameters.AddWithValue("@quality", quality4(idx))
+                    cmd13.Parameters.AddWithValue("@design", design3(idx))
                     ' The buyerrate query has no @size, so that parameter is added only when the
                     ' query text names it.
                     If rtquery.Contains("@size") Then
@@ -296,38 +296,38 @@ Partial Public Class Invice
                             End If
                             cmd5 = New MySqlCommand(allqury, con1)
                             cmd5.Parameters.AddWithValue("@pno", Pac_No)
-                            cmd5.Parameters.AddWithValue("@quality", quality4(i53ndex))
-                            cmd5.Parameters.AddWithValue("@design", design3(i53ndex))
+                            cmd5.Parameters.AddWithValue("@quality", quality4(idx))
+                            cmd5.Parameters.AddWithValue("@design", design3(idx))
                             cmd5.Parameters.AddWithValue("@size", reader2.GetString(0))
                             cmd5.Parameters.AddWithValue("@rate", rate)
-                            cmd5.Parameters.AddWithValue("@color", color3(i53ndex))
-                            cmd5.Parameters.AddWithValue("@shape", shape44(i53ndex))
+                            cmd5.Parameters.AddWithValue("@color", color3(idx))
+                            cmd5.Parameters.AddWithValue("@shape", shape44(idx))
                             reader53 = cmd5.ExecuteReader
 
                             While (reader53.Read)
-                                unit = reader53.GetString(4)
+                                size_str = reader53.GetString(4)
 
                                 es = reader53.GetString(3)
                                 t_desc = reader53.GetString(13)
 
-                                tooo = reader53.GetString(8)
-                                weavtype = reader53.GetString(6)
+                                shape = reader53.GetString(8)
+                                unit = reader53.GetString(6)
                                 ' A column 6 code of "M" means meters; any other value is taken as
-                                ' feet and passed with the unit to calculateArea.
-                                If weavtype = "M" Then
-                                    weavtype = "Meter"
+                                ' feet and passed with size_str to calculateArea.
+                                If unit = "M" Then
+                                    unit = "Meter"
                                 Else
-                                    weavtype = "Feet"
+                                    unit = "Feet"
                                 End If
 
 
-                                ' cnt_t counts the pieces for this size and rate. t_600 adds cAREA
+                                ' cnt_t counts the pieces for this size and rate. line_area adds cAREA
                                 ' after each calculateArea call.
                                 cnt_t = cnt_t + 1
-                                calculateArea(unit, weavtype)
+                                calculateArea(size_str, unit)
 
 
-                                t_600 = t_600 + cAREA
+                                line_area = line_area + cAREA
                                 ' The printed rate is set per piece. RadioButton13 takes the row's
                                 ' own rate. RadioButton11, and RadioButton10 with no buyer rate,
                                 ' force it to zero, so their lines show zero amounts.
@@ -335,7 +335,7 @@ Partial Public Class Invice
                                     rate = reader53.GetString(12)
                                 ElseIf RadioButton11.Checked = True Then
                                     rate = 0
-                                ElseIf RadioButton10.Checked = True And issheet = False Then
+                                ElseIf RadioButton10.Checked = True And rate_found = False Then
                                     rate = 0
                                 End If
 
@@ -349,7 +349,7 @@ Partial Public Class Invice
                             reader53.Close()
                             con1.Close()
                             cnt_t = 0
-                            t_600 = 0
+                            line_area = 0
                             MsgBox(ex.Message)
                         End Try
 
@@ -360,18 +360,18 @@ Partial Public Class Invice
                         ' the previous line. Equal pairs are adjacent, so each pair gets one
                         ' heading. The heading is written and its row counted even when no pieces
                         ' match.
-                        If t453val = 0 Then
-                            XlSheet.Cells(23 + 1 + i4, 2) = quality4(i53ndex) & " " & design3(i53ndex)
-                            t_design = design3(i53ndex)
-                            t_mk = quality4(i53ndex)
+                        If heading_done = 0 Then
+                            XlSheet.Cells(23 + 1 + i4, 2) = quality4(idx) & " " & design3(idx)
+                            t_design = design3(idx)
+                            t_mk = quality4(idx)
                             i4 = i4 + 1
-                            t453val = 1
+                            heading_done = 1
                         Else
-                            If t_mk = quality4(i53ndex) And t_design = design3(i53ndex) Then
+                            If t_mk = quality4(idx) And t_design = design3(idx) Then
                             Else
-                                XlSheet.Cells(23 + 1 + i4, 2) = quality4(i53ndex) & " " & design3(i53ndex)
-                                t_design = design3(i53ndex)
-                                t_mk = quality4(i53ndex)
+                                XlSheet.Cells(23 + 1 + i4, 2) = quality4(idx) & " " & design3(idx)
+                                t_design = design3(idx)
+                                t_mk = quality4(idx)
                                 i4 = i4 + 1
                             End If
                         End If
@@ -384,32 +384,32 @@ Partial Public Class Invice
 
                             XlSheet.Cells(23 + 1 + i4, 3) = t_desc
 
-                            XlSheet.Cells(23 + 1 + i4, 4) = tooo
+                            XlSheet.Cells(23 + 1 + i4, 4) = shape
                             XlSheet.Cells(23 + 1 + i4, 5) = reader2.GetString(0)
                             XlSheet.Cells(23 + 1 + i4, 6) = cnt_t
 
-                            cnt44 = cnt44 + cnt_t
-                            calculateArea(unit, weavtype)
-                            XlSheet.Cells(23 + 1 + i4, 7) = t_600
+                            inv_pcs = inv_pcs + cnt_t
+                            calculateArea(size_str, unit)
+                            XlSheet.Cells(23 + 1 + i4, 7) = line_area
                             XlSheet.Cells(23 + 1 + i4, 8) = Format(rate, "0.00")
                             ' The amount is the rate times the summed area. For example, 3 pieces
                             ' totalling 12.50 at 8.00 give 100.00.
-                            XlSheet.Cells(23 + 1 + i4, 9) = Format(rate * t_600, "0.00")
-                            t_rate = t_rate + (t_600 * rate)
+                            XlSheet.Cells(23 + 1 + i4, 9) = Format(rate * line_area, "0.00")
+                            t_rate = t_rate + (line_area * rate)
                             If result = MsgBoxResult.No Then
-                                area4 = area4 + cnt_t
-                                totArea = totArea + t_600
+                                totPcs = totPcs + cnt_t
+                                totArea = totArea + line_area
                             End If
                             ' Each line's amount is rounded to two places before it is added,
                             ' so this total equals the sum of the printed lines. t_rate keeps
                             ' the unrounded sum.
-                            mtrsarea = mtrsarea + Format(rate * t_600, "0.00")
-                            mrsss = mrsss + t_600
+                            totAmount = totAmount + Format(rate * line_area, "0.00")
+                            inv_area = inv_area + line_area
 
 
-                            dim1.Add(t_600)
+                            dim1.Add(line_area)
                             i4 = i4 + 1
-                            t_600 = 0
+                            line_area = 0
                             If RadioButton13.Checked = False Then
                                 Exit While
                             End If
@@ -476,11 +476,11 @@ Partial Public Class Invice
                     Dim aquery As String = "insert into invoice values(@invno,@pcs,@bales,@area,@amount,@buyer,@order,@gross,@net,@text2,@text3,@text1,'-',@consignee) "
                     cmd5 = New MySqlCommand(aquery, con1)
                     cmd5.Parameters.AddWithValue("@invno", Inv_No)
-                    ' Counts and decimals are passed as text. CStr writes mrsss and t_rate with
+                    ' Counts and decimals are passed as text. CStr writes inv_area and t_rate with
                     ' the current culture's decimal separator.
-                    cmd5.Parameters.AddWithValue("@pcs", CStr(cnt44))
+                    cmd5.Parameters.AddWithValue("@pcs", CStr(inv_pcs))
                     cmd5.Parameters.AddWithValue("@bales", CStr(bales))
-                    cmd5.Parameters.AddWithValue("@area", CStr(mrsss))
+                    cmd5.Parameters.AddWithValue("@area", CStr(inv_area))
                     cmd5.Parameters.AddWithValue("@amount", CStr(t_rate))
                     cmd5.Parameters.AddWithValue("@buyer", buyer_code)
                     cmd5.Parameters.AddWithValue("@order", odrno_dat)
@@ -499,7 +499,7 @@ Partial Public Class Invice
             con1.Close()
             MsgBox(ex.Message)
         End Try
-        t_amnt = Format(mtrsarea, "0.00")
+        t_amnt = Format(totAmount, "0.00")
         ' After " Point", each fraction digit is spelled on its own. For 1234.05 the words are
         ' those for 1234, then " Point", " Zero " and the words for 5.
         Dim TT() As String = Split(t_amnt, ".")
@@ -542,11 +542,11 @@ Partial Public Class Invice
             i4 = i4 + 3
 
             XlSheet.Cells(i4, 5) = "TOTAL"
-            XlSheet.Cells(i4, 6) = area4
+            XlSheet.Cells(i4, 6) = totPcs
 
             XlSheet.Cells(i4, 7) = Format(totArea, "0.00")
 
-            XlSheet.Cells(i4, 9) = Format(mtrsarea, "0.00")
+            XlSheet.Cells(i4, 9) = Format(totAmount, "0.00")
 
             i4 = i4 + 1
             XlSheet.Cells(i4, 2) = "Gross Wt."
