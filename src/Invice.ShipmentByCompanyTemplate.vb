@@ -16,7 +16,7 @@ Partial Public Class Invice
         Dim scode As String
         Dim cmd5 As New MySqlCommand
         Dim str2 As String
-        Dim r_r As Decimal
+        Dim area_total As Decimal
         cmd = New MySqlCommand("select * from packinggeneral where packingListNo=@pac", con)
         cmd.Parameters.AddWithValue("@pac", If(Pac_No, ""))
         Dim dr_pack As MySqlDataReader
@@ -24,7 +24,7 @@ Partial Public Class Invice
         Dim str1 As String = ""
         Dim vehi_nmber As String = ""
         Dim name2 As String = ""
-        Dim folder As String
+        Dim unit As String
         ' Only the first packinggeneral row is used. Columns are read by position: 1 is the
         ' invoice number, 2 the vehicle, 4 the order date, 5 the unit and 8 the name that selects
         ' the template.
@@ -34,7 +34,7 @@ Partial Public Class Invice
         str1 = dr_pack.GetString(3)
         Inv_No = dr_pack.GetString(1)
         odrno_dat = dr_pack.GetString(4)
-        folder = dr_pack.GetString(5)
+        unit = dr_pack.GetString(5)
         dr_pack.Close()
         Dim oExcel As New Microsoft.Office.Interop.Excel.Application
         Dim oBook As Microsoft.Office.Interop.Excel.Workbook
@@ -115,7 +115,7 @@ Partial Public Class Invice
         Next
         TextBox10.Text = If(dr.HasRows AndAlso Not dr.IsDBNull(16), dr.GetString(16), "")
         dr.Close()
-        Dim Lr_id As String
+        Dim size_str As String
         Dim str_r(2000) As String
         Dim str_box(2000) As String
         Dim hsnArray(2000) As String
@@ -123,23 +123,23 @@ Partial Public Class Invice
         Dim RATE As Decimal = 0
         Dim ln As String
         Dim k8 As Integer = 0
-        Dim time As Integer = 0
+        Dim total_pcs As Integer = 0
         Dim u_w As Integer = 0
         Dim gst As Decimal = 0
         Dim badhu_tl As Decimal
-        Dim qal3 As String
+        Dim shape As String
 
         ' Short codes are normalised to "Meter" or "Feet" before being passed to calculateArea.
         ' Any other value is passed unchanged and the unit headers in row 22 are left as the
         ' template has them.
-        Select Case folder
+        Select Case unit
             Case "M", "Meter"
-                folder = "Meter"
+                unit = "Meter"
                 oSheet1.Cells(22, 9) = "in mtr"
                 oSheet1.Cells(22, 11) = "sq.mtr"
                 oSheet1.Cells(22, 12) = "sq.mtr"
             Case "F", "Feet"
-                folder = "Feet"
+                unit = "Feet"
                 oSheet1.Cells(22, 9) = "in ft"
                 oSheet1.Cells(22, 11) = "sq.ft"
                 oSheet1.Cells(22, 12) = "sq.ft"
@@ -151,64 +151,64 @@ Partial Public Class Invice
         cmd.Parameters.AddWithValue("@pac", If(Pac_No, ""))
         dr8 = cmd.ExecuteReader
         Dim qu_arry As New List(Of String)
-        Dim design_arry As New List(Of String)
-        Dim abc As New List(Of String)
-        Dim squr As Integer = 0
+        Dim quality_list As New List(Of String)
+        Dim design_list As New List(Of String)
+        Dim idx As Integer = 0
         Dim compareBox As New List(Of String)
-        Dim asdArray As New List(Of String)
+        Dim pcs_list As New List(Of String)
         Dim samount As String
 
         Dim box As Integer = 0
         Dim drd As MySqlDataReader
-        Dim rol As String
-        ' rol feeds the @osno parameter, which only the sheetdetails rate query uses.
-        rol = list_osno
+        Dim os_no As String
+        ' os_no feeds the @osno parameter, which only the sheetdetails rate query uses.
+        os_no = list_osno
         While (dr8.Read)
             qu_arry.Add(dr8.GetString(0))
         End While
         dr8.Close()
-        ' design_arry and abc are parallel lists. Index i holds the quality and the design of the
+        ' quality_list and design_list are parallel lists. Index i holds the quality and the design of the
         ' same pair, so they must always be added and read together.
-        For squr = 0 To qu_arry.Count - 1
+        For idx = 0 To qu_arry.Count - 1
 
             cmd = New MySqlCommand("select distinct(design) from packingdetail where packinglistno=@pac and quality=@quality", con)
             cmd.Parameters.AddWithValue("@pac", If(Pac_No, ""))
-            cmd.Parameters.AddWithValue("@quality", qu_arry(squr))
+            cmd.Parameters.AddWithValue("@quality", qu_arry(idx))
             dr8 = cmd.ExecuteReader
             While (dr8.Read)
-                design_arry.Add(qu_arry(squr))
-                abc.Add(dr8.GetString(0))
+                quality_list.Add(qu_arry(idx))
+                design_list.Add(dr8.GetString(0))
             End While
             dr8.Close()
         Next
 
-        Dim tt As New List(Of String)
+        Dim area_list As New List(Of String)
         Dim p2 As Integer = 0
         Dim k1 As Integer = 0
         Dim ttl_amt As Decimal
         Dim dr_size_rate As MySqlDataReader
-        For squr = 0 To design_arry.Count - 1
+        For idx = 0 To quality_list.Count - 1
             Dim diffamount As Decimal = 0
-            Dim points As Int16 = 0
+            Dim pcs As Int16 = 0
             Dim cmd_str9 As String
             Dim cmd_str10 As String
             Dim IsBuyerRateChange As String = ""
-            Dim bamount As Decimal = 0
-            Dim ishsnisavilabel As Boolean = False
+            Dim area As Decimal = 0
+            Dim rate_found As Boolean = False
             If RadioButton10.Checked = True Then
                 Try
                     ' con3 is opened separately because the size reader on con stays open while
-                    ' rates are read. con1 does the same for packingdetail rows while dr11z is
+                    ' rates are read. con1 does the same for packingdetail rows while dr_rate is
                     ' open on con3.
                     con3.Open()
 
                     cmd_str9 = "select rate from buyerrate where quality=@quality and design=@design"
                     cmd2 = New MySqlCommand(cmd_str9, con3)
-                    cmd2.Parameters.AddWithValue("@quality", design_arry(squr))
-                    cmd2.Parameters.AddWithValue("@design", abc(squr))
+                    cmd2.Parameters.AddWithValue("@quality", quality_list(idx))
+                    cmd2.Parameters.AddWithValue("@design", design_list(idx))
                     dr_size_rate = cmd2.ExecuteReader
                     While dr_size_rate.Read
-                        ishsnisavilabel = True
+                        rate_found = True
                         Exit While
                     End While
 
@@ -222,16 +222,16 @@ Partial Public Class Invice
             End If
             cmd = New MySqlCommand("select distinct(size)from packingdetail where packinglistno=@pac and quality=@quality and design=@design", con)
             cmd.Parameters.AddWithValue("@pac", If(Pac_No, ""))
-            cmd.Parameters.AddWithValue("@quality", design_arry(squr))
-            cmd.Parameters.AddWithValue("@design", abc(squr))
+            cmd.Parameters.AddWithValue("@quality", quality_list(idx))
+            cmd.Parameters.AddWithValue("@design", design_list(idx))
             dr8 = cmd.ExecuteReader
-            Dim r_pw As Decimal = 0
-            Dim dr11z As MySqlDataReader
+            Dim line_rate As Decimal = 0
+            Dim dr_rate As MySqlDataReader
             While (dr8.Read)
                 Try
                     con3.Open()
 
-                    If RadioButton10.Checked = True And ishsnisavilabel = True Then
+                    If RadioButton10.Checked = True And rate_found = True Then
 
 
                         cmd_str9 = "select rate from buyerrate where quality=@quality and design=@design"
@@ -252,24 +252,24 @@ Partial Public Class Invice
                     ' Every rate query is given the same parameter set. Each query uses only the
                     ' names it contains.
                     cmd2.Parameters.AddWithValue("@pac", If(Pac_No, ""))
-                    cmd2.Parameters.AddWithValue("@osno", If(rol, ""))
-                    cmd2.Parameters.AddWithValue("@quality", design_arry(squr))
-                    cmd2.Parameters.AddWithValue("@design", abc(squr))
+                    cmd2.Parameters.AddWithValue("@osno", If(os_no, ""))
+                    cmd2.Parameters.AddWithValue("@quality", quality_list(idx))
+                    cmd2.Parameters.AddWithValue("@design", design_list(idx))
                     cmd2.Parameters.AddWithValue("@size", dr8.GetString(0))
-                    dr11z = cmd2.ExecuteReader
-                    While dr11z.Read
-                        r_pw = 0
-                        points = 0
+                    dr_rate = cmd2.ExecuteReader
+                    While dr_rate.Read
+                        line_rate = 0
+                        pcs = 0
                         Dim drz As MySqlDataReader
                         Try
                             con1.Open()
-                            r_pw = 0
-                            ' r_pw is taken from the rate query only in buyer-rate and sheet
+                            line_rate = 0
+                            ' line_rate is taken from the rate query only in buyer-rate and sheet
                             ' modes. Inside the row loop RadioButton13 replaces it with each row's
                             ' column 12, so the last row wins. RadioButton11, and RadioButton10
                             ' without a buyer rate, leave it at zero.
                             If RadioButton10.Checked = True Or RadioButton12.Checked = True Then
-                                r_pw = CDec(dr11z.GetString(0))
+                                line_rate = CDec(dr_rate.GetString(0))
                             End If
 
                             If RadioButton10.Checked = True Or RadioButton12.Checked = True Or RadioButton11.Checked = True Then
@@ -282,34 +282,34 @@ Partial Public Class Invice
 
                             End If
 
-                            Lr_id = ""
-                            Dim total_bo As Decimal = 0.0
+                            size_str = ""
+                            Dim row_area As Decimal = 0.0
                             cmd2 = New MySqlCommand(cmd_str10, con1)
                             cmd2.Parameters.AddWithValue("@pac", If(Pac_No, ""))
-                            cmd2.Parameters.AddWithValue("@quality", design_arry(squr))
-                            cmd2.Parameters.AddWithValue("@design", abc(squr))
+                            cmd2.Parameters.AddWithValue("@quality", quality_list(idx))
+                            cmd2.Parameters.AddWithValue("@design", design_list(idx))
                             cmd2.Parameters.AddWithValue("@size", dr8.GetString(0))
                             drz = cmd2.ExecuteReader
                             ' Per packing row, column 7 is the piece count. calculateArea sets
-                            ' cAREA for Lr_id in the folder unit, and the row area is cAREA times
+                            ' cAREA for size_str in unit, and the row area is cAREA times
                             ' pieces rounded to two decimals. For example, cAREA 2.25 with 4
-                            ' pieces adds 9.00 to bamount.
+                            ' pieces adds 9.00 to area.
                             While drz.Read
-                                Lr_id = drz.GetString(4)
+                                size_str = drz.GetString(4)
                                 scode = drz.GetString(3)
                                 compareBox.Add(drz.GetString(13)) 'group value
-                                qal3 = drz.GetString(8)
-                                points += CDbl(drz.GetString(7))
+                                shape = drz.GetString(8)
+                                pcs += CDbl(drz.GetString(7))
                                 hsn = drz.GetString(19) 'hsn
-                                TORVAVIK.components.calculateArea(Lr_id, folder)
-                                total_bo = cAREA * CDbl(drz.GetString(7))
-                                bamount += Format(total_bo, "0.00")
+                                TORVAVIK.components.calculateArea(size_str, unit)
+                                row_area = cAREA * CDbl(drz.GetString(7))
+                                area += Format(row_area, "0.00")
                                 If RadioButton13.Checked = True Then
-                                    r_pw = CDec(drz.GetString(12))
+                                    line_rate = CDec(drz.GetString(12))
                                 ElseIf RadioButton11.Checked = True Then
-                                    r_pw = 0
-                                ElseIf RadioButton10.Checked = True AndAlso ishsnisavilabel = False Then
-                                    r_pw = 0
+                                    line_rate = 0
+                                ElseIf RadioButton10.Checked = True AndAlso rate_found = False Then
+                                    line_rate = 0
                                 End If
                             End While
                             drz.Close()
@@ -320,33 +320,32 @@ Partial Public Class Invice
                             Throw
                         End Try
                         diffamount = 0
-                        asdArray.Add(points)
+                        pcs_list.Add(pcs)
 
 
                         oSheet1.Cells(23 + k8, 2) = hsn
-                        oSheet1.Cells(23 + k8, 3) = design_arry(squr)
-                        oSheet1.Cells(23 + k8, 5) = abc(squr)
+                        oSheet1.Cells(23 + k8, 3) = quality_list(idx)
+                        oSheet1.Cells(23 + k8, 5) = design_list(idx)
                         oSheet1.Cells(23 + k8, 7) = scode
                         oSheet1.Cells(23 + k8, 9) = dr8.GetString(0)
 
-                        oSheet1.Cells(23 + k8, 10) = points
-                        time = time + points
+                        oSheet1.Cells(23 + k8, 10) = pcs
+                        total_pcs = total_pcs + pcs
                         'total mtr/feet
-                        TORVAVIK.components.calculateArea(Lr_id, folder)
-                        oSheet1.Cells(23 + k8, 11) = bamount
-                        oSheet1.Cells(23 + k8, 12) = Format(r_pw, "0.00")
-                        ' Line amount is rate times area, e.g. 12.50 x 9.00 = 112.50. ttl_amt, r_r
-                        ' and time carry the invoice totals for amount, area and pieces.
-                        oSheet1.Cells(23 + k8, 13) = Format(r_pw * bamount, "0.00")
-                        ttl_amt = ttl_amt + (bamount * r_pw)
+                        TORVAVIK.components.calculateArea(size_str, unit)
+                        oSheet1.Cells(23 + k8, 11) = area
+                        oSheet1.Cells(23 + k8, 12) = Format(line_rate, "0.00")
+                        ' Line amount is rate times area, e.g. 12.50 x 9.00 = 112.50.
+                        oSheet1.Cells(23 + k8, 13) = Format(line_rate * area, "0.00")
+                        ttl_amt = ttl_amt + (area * line_rate)
 
-                        r_r = r_r + bamount
-                        tt.Add(bamount)
+                        area_total = area_total + area
+                        area_list.Add(area)
                         k8 = k8 + 1
-                        bamount = 0
+                        area = 0
 
                     End While
-                    dr11z.Close()
+                    dr_rate.Close()
 
                 Catch ex As Exception
                     dr8.Close()
@@ -366,7 +365,7 @@ Partial Public Class Invice
             ' The invoice is inserted only when no row with this invoice number exists yet. An
             ' existing invoice is never overwritten.
             If CheckBox5.Checked = True Then
-                Dim l345 As Integer = 0
+                Dim bale_count As Integer = 0
                 Dim chk_area As Boolean = False
                 Try
                     cmd = New MySqlCommand("select distinct(area) from invoice where invoiceno=@inv ", con)
@@ -389,7 +388,7 @@ Partial Public Class Invice
                         cmd.Parameters.AddWithValue("@pac", If(Pac_No, ""))
                         dr2 = cmd.ExecuteReader
                         While dr2.Read
-                            l345 += 1
+                            bale_count += 1
                         End While
                         dr2.Close()
                     Catch ex As Exception
@@ -402,9 +401,9 @@ Partial Public Class Invice
                     ' CStr.
                     cmd2 = New MySqlCommand("insert into invoice values(@inv,@box,@bales,@area,@amount,@buyer,@orderdate,@text7,@text8,@text2,@text3,@text1,'-',@remark) ", con1)
                     cmd2.Parameters.AddWithValue("@inv", If(Inv_No, ""))
-                    cmd2.Parameters.AddWithValue("@box", CStr(time))
-                    cmd2.Parameters.AddWithValue("@bales", CStr(l345))
-                    cmd2.Parameters.AddWithValue("@area", CStr(r_r))
+                    cmd2.Parameters.AddWithValue("@box", CStr(total_pcs))
+                    cmd2.Parameters.AddWithValue("@bales", CStr(bale_count))
+                    cmd2.Parameters.AddWithValue("@area", CStr(area_total))
                     cmd2.Parameters.AddWithValue("@amount", CStr(ttl_amt))
                     cmd2.Parameters.AddWithValue("@buyer", If(buyer_code, ""))
                     cmd2.Parameters.AddWithValue("@orderdate", If(odrno_dat, ""))
