@@ -22,7 +22,7 @@ Partial Public Class Invice
         Dim query As String
         Dim quantity As Integer
         Dim y As Integer
-        Dim total_area As Decimal
+        Dim total_amount As Decimal
         Dim tot_sqr As Decimal = 0
         Dim ar As Decimal
         Dim m As String
@@ -35,9 +35,9 @@ Partial Public Class Invice
         Dim code As String
 
         Dim w_m As String
-        Dim com_rate As Decimal
+        Dim line_area As Decimal
         Dim rate_new As Decimal
-        Dim s_area As String
+        Dim size_str As String
         Dim order As String
 
         Dim arrquality As New List(Of String)
@@ -52,7 +52,7 @@ Partial Public Class Invice
         Dim colll As MySqlDataReader
         Dim l As Integer
         Dim k As Integer
-        Dim tun As String
+        Dim unit As String
 
         Dim app As New Microsoft.Office.Interop.Excel.Application
         ' The template is only opened, and the result is saved under a new name further down, so
@@ -81,7 +81,7 @@ Partial Public Class Invice
         End Try
         ' This is the length unit code, read outside the Try, so a failure here is not covered by
         ' the defaults above.
-        tun = coll.GetString(5)
+        unit = coll.GetString(5)
         coll.Close()
 
         query = "select * from packinginfo where packingListNo=@pac"
@@ -146,10 +146,10 @@ Partial Public Class Invice
         k = 0
         ' Only M and F are turned into the words passed to calculateArea; any other code is passed
         ' through as stored.
-        If tun = "M" Then
-            tun = "Meter"
-        ElseIf tun = "F" Then
-            tun = "Feet"
+        If unit = "M" Then
+            unit = "Meter"
+        ElseIf unit = "F" Then
+            unit = "Feet"
         End If
 
 
@@ -230,7 +230,7 @@ Partial Public Class Invice
         arrquality.Clear()
         arrdes.Clear()
         arrdec.Clear()
-        Dim arrcom_rat As New List(Of String)
+        Dim line_areas As New List(Of String)
         Dim tq As Short = 0
         Dim tq1 As Integer = 0
 
@@ -239,13 +239,13 @@ Partial Public Class Invice
         ' size and each row of the chosen rate query becomes one invoice line.
         For k = 0 To arrqu.Count - 1
 
-            com_rate = 0
+            line_area = 0
             tq = 0
-            s_area = ""
-            com_rate = 0
+            size_str = ""
+            line_area = 0
             tq = 0
-            Dim ra As Boolean = False
-            ' In buyer-rate mode, ra records whether buyerrate has any row for this quality and
+            Dim rate_found As Boolean = False
+            ' In buyer-rate mode, rate_found records whether buyerrate has any row for this quality and
             ' design. When it has none, the rate query is not run, and in that mode the line rate
             ' is 0.
             If RadioButton10.Checked = True Then
@@ -259,7 +259,7 @@ Partial Public Class Invice
                     co = cmd3.ExecuteReader
 
                     While co.Read
-                        ra = True
+                        rate_found = True
                         Exit While
                     End While
                 Catch ex As Exception
@@ -285,7 +285,7 @@ Partial Public Class Invice
 
                 Try
                     con3.Open()
-                    If RadioButton10.Checked = True And ra = True Then
+                    If RadioButton10.Checked = True And rate_found = True Then
                         query = "select rate from buyerrate where quality=@quality and design=@design"
                         cmd3 = New MySqlCommand(query, con3)
                         cmd3.Parameters.AddWithValue("@quality", arrqu(k))
@@ -326,7 +326,7 @@ Partial Public Class Invice
 
                     While co.Read
 
-                        ' The piece count and rate start again for each line. com_rate is reset at
+                        ' The piece count and rate start again for each line. line_area is reset at
                         ' the end of the line.
                         rate_new = 0
                         tq = 0
@@ -364,21 +364,21 @@ Partial Public Class Invice
                                 ' After the loop, size text, width field and code hold the values
                                 ' of the last matching piece, and those are the values written to
                                 ' the sheet.
-                                s_area = coll1.GetString(4)
+                                size_str = coll1.GetString(4)
                                 w_m = coll1.GetString(3)
                                 area = coll1.GetString(13)
                                 code = coll1.GetString(8)
                                 tq = tq + 1
-                                calculateArea(s_area, tun)
-                                ' Despite its name, com_rate sums the area of the line's pieces.
+                                calculateArea(size_str, unit)
+                                ' line_area sums the area of the line's pieces.
                                 ' Three pieces of 2.5 each give 7.5.
-                                com_rate = com_rate + cAREA
+                                line_area = line_area + cAREA
                                 If RadioButton13.Checked = True Then
                                     rate_new = coll1.GetString(12)
                                 ElseIf RadioButton11.Checked = True Then
                                     rate_new = 0
 
-                                ElseIf RadioButton10.Checked = True And ra = False Then
+                                ElseIf RadioButton10.Checked = True And rate_found = False Then
                                     rate_new = 0
 
                                 End If
@@ -389,7 +389,7 @@ Partial Public Class Invice
                         Catch ex As Exception
                             coll1.Close()
                             con1.Close()
-                            com_rate = 0
+                            line_area = 0
                             MsgBox(ex.Message)
                             Throw
                         End Try
@@ -427,21 +427,19 @@ Partial Public Class Invice
                         End Try
                         ws.Cells(24 + row_i, 8) = tq
                         quantity = quantity + tq
-                        calculateArea(s_area, tun)
-                        ws.Cells(24 + row_i, 9) = com_rate
+                        calculateArea(size_str, unit)
+                        ws.Cells(24 + row_i, 9) = line_area
                         ws.Cells(24 + row_i, 10) = Format(rate_new, "0.00")
-                        ' The amount is rate times area: 7.5 at 12.00 gives 90.00. total_area adds
-                        ' up these amounts, so it is the money total, and tot_sqr adds up the
-                        ' area.
-                        ws.Cells(24 + row_i, 11) = Format((rate_new * com_rate), "0.00")
+                        ' The amount is rate times area: 7.5 at 12.00 gives 90.00.
+                        ws.Cells(24 + row_i, 11) = Format((rate_new * line_area), "0.00")
 
-                        total_area = total_area + (com_rate * rate_new)
+                        total_amount = total_amount + (line_area * rate_new)
 
-                        tot_sqr = tot_sqr + com_rate
-                        arrcom_rat.Add(com_rate)
+                        tot_sqr = tot_sqr + line_area
+                        line_areas.Add(line_area)
                         row_i = row_i + 1
-                        com_rate = 0
-                        If RadioButton11.Checked = True Or (RadioButton10.Checked = True And ra = False) Then
+                        line_area = 0
+                        If RadioButton11.Checked = True Or (RadioButton10.Checked = True And rate_found = False) Then
                             Exit While
                         End If
                     End While
@@ -459,7 +457,7 @@ Partial Public Class Invice
 
 
         Next
-        m = total_area
+        m = total_amount
         Try
 
             con1.Open()
@@ -514,7 +512,7 @@ Partial Public Class Invice
                     cmd2.Parameters.AddWithValue("@qty", CStr(quantity))
                     cmd2.Parameters.AddWithValue("@bales", CStr(bale_no))
                     cmd2.Parameters.AddWithValue("@sqr", CStr(tot_sqr))
-                    cmd2.Parameters.AddWithValue("@total", CStr(total_area))
+                    cmd2.Parameters.AddWithValue("@total", CStr(total_amount))
                     cmd2.Parameters.AddWithValue("@buyer", buyer_code)
                     cmd2.Parameters.AddWithValue("@odr", odrno_dat)
                     cmd2.Parameters.AddWithValue("@text7", TextBox7.Text)
@@ -535,7 +533,7 @@ Partial Public Class Invice
             con1.Close()
         End Try
 
-        m = total_area
+        m = total_amount
 
         Dim n As String
 
