@@ -23,8 +23,8 @@ Partial Public Class Invice
         Dim rdbuy As MySqlDataReader
         Dim r As MySqlDataReader
         Dim str As String
-        Dim size As String
-        Dim str_excise As String
+        Dim color As String
+        Dim rate_query As String
 
         Dim totalpcs As Integer
         Dim rate As Decimal
@@ -56,7 +56,7 @@ Partial Public Class Invice
         Dim size1() As String
         Dim xlWorkSheet1 As Microsoft.Office.Interop.Excel.Worksheet
         Dim colr As Integer
-        Dim Gs As String
+        Dim unit As String
         Dim tt As List(Of String)
         Dim totalpcss As Integer
         Dim total_ft_mtr As Decimal
@@ -71,10 +71,10 @@ Partial Public Class Invice
         Dim Txt_box As String
         Dim Qualitys As List(Of String)
         Dim Designs As List(Of String)
-        Dim listAmt As List(Of String)
-        Dim qty As String
-        Dim tSize As String
-        Dim DesignFooterStr As String
+        Dim pcs_list As List(Of String)
+        Dim hsn_code As String
+        Dim order_no As String
+        Dim shape As String
         Dim UpperStr As String
         Dim script As String
         Try
@@ -105,7 +105,7 @@ Partial Public Class Invice
         ' code mapped below.
         r113.Read()
         v = r113.GetString(4)
-        Gs = r113.GetString(5)
+        unit = r113.GetString(5)
         r113.Close()
 
 
@@ -148,17 +148,17 @@ Partial Public Class Invice
         q = 0
         ' Any unit code other than M, F, Y or I, including an empty one, is treated as "Piece".
         ' The result is passed to calculateArea.
-        If Gs = "M" Then
-            Gs = "Meter"
-        ElseIf Gs = "F" Then
-            Gs = "Feet"
-        ElseIf Gs = "Y" Then
-            Gs = "Yard"
+        If unit = "M" Then
+            unit = "Meter"
+        ElseIf unit = "F" Then
+            unit = "Feet"
+        ElseIf unit = "Y" Then
+            unit = "Yard"
 
-        ElseIf Gs = "I" Then
-            Gs = "Inch"
+        ElseIf unit = "I" Then
+            unit = "Inch"
         Else
-            Gs = "Piece"
+            unit = "Piece"
         End If
 
         ratecal = 0
@@ -170,7 +170,7 @@ Partial Public Class Invice
         Qualitys = New List(Of String)
         Designs = New List(Of String)
         tt = New List(Of String)
-        listAmt = New List(Of String)
+        pcs_list = New List(Of String)
 
         While r22.Read
             QualityList.Add(r22.GetString(0))
@@ -199,7 +199,7 @@ Partial Public Class Invice
         Next
 
 
-        Dim fg As New List(Of String)
+        Dim line_areas As New List(Of String)
 
 
 
@@ -211,7 +211,7 @@ Partial Public Class Invice
 
             Dim area_pcs As Decimal = 0
             pcs_Inpack = 0
-            Dim Cetfs As String = ""
+            Dim size_str As String = ""
 
             area_pcs = 0
             pcs_Inpack = 0
@@ -221,8 +221,8 @@ Partial Public Class Invice
             If RadioButton10.Checked = True Then
                 Try
                     con3.Open()
-                    str_excise = "select rate from buyerrate where quality=@quality and design=@design"
-                    cmdbuyrate = New MySqlCommand(str_excise, con3)
+                    rate_query = "select rate from buyerrate where quality=@quality and design=@design"
+                    cmdbuyrate = New MySqlCommand(rate_query, con3)
                     cmdbuyrate.Parameters.AddWithValue("@quality", Qualitys(q))
                     cmdbuyrate.Parameters.AddWithValue("@design", Designs(q))
                     rdbuy = cmdbuyrate.ExecuteReader
@@ -255,22 +255,22 @@ Partial Public Class Invice
                     ' RadioButton12 reads sheetdetails for list_osno. Any other choice reads the
                     ' packingdetail rate.
                     If RadioButton10.Checked = True And flag = True Then
-                        str_excise = "select rate from buyerrate where quality=@quality and design=@design"
+                        rate_query = "select rate from buyerrate where quality=@quality and design=@design"
                     ElseIf RadioButton13.Checked = True Then
-                        str_excise = "select distinct(rate) from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
+                        rate_query = "select distinct(rate) from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
                     ElseIf RadioButton12.Checked = True Then
-                        str_excise = "select rate from sheetdetails where osno=@osno and  quality=@quality and design=@design and siz=@size"
+                        rate_query = "select rate from sheetdetails where osno=@osno and  quality=@quality and design=@design and siz=@size"
                     Else
-                        str_excise = "select rate from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
+                        rate_query = "select rate from packingdetail where packinglistno=@pac and quality=@quality and design=@design and size=@size"
                     End If
-                    cmdbuyrate = New MySqlCommand(str_excise, con3)
+                    cmdbuyrate = New MySqlCommand(rate_query, con3)
                     cmdbuyrate.Parameters.AddWithValue("@pac", Pac_No)
                     cmdbuyrate.Parameters.AddWithValue("@osno", osnostr)
                     cmdbuyrate.Parameters.AddWithValue("@quality", Qualitys(q))
                     cmdbuyrate.Parameters.AddWithValue("@design", Designs(q))
                     ' @pac and @osno are always added. @size is added only when the chosen query
                     ' uses it.
-                    If str_excise.Contains("@size") Then
+                    If rate_query.Contains("@size") Then
                         cmdbuyrate.Parameters.AddWithValue("@size", r22.GetString(0))
                     End If
                     rdbuy = cmdbuyrate.ExecuteReader
@@ -308,26 +308,26 @@ Partial Public Class Invice
                                 cmdget.Parameters.AddWithValue("@rate", rdbuy.GetString(0))
                             End If
                             r2 = cmdget.ExecuteReader
-                            ' area_pcs adds cAREA over every matching detail row. qty, Cetfs and
+                            ' area_pcs adds cAREA over every matching detail row. hsn_code, size_str and
                             ' pcs_Inpack keep the values of the last row. For example, two rows of
                             ' area 2.5 with a last pcs of 4 and a rate of 10 give 5 in column 10,
                             ' 20 in column 11 and 200.00 in column 13.
                             While r2.Read
 
 
-                                Cetfs = r2.GetString(4)
-                                size = r2.GetString(3)
+                                size_str = r2.GetString(4)
+                                color = r2.GetString(3)
 
 
-                                tSize = r2.GetString(13)
+                                order_no = r2.GetString(13)
 
-                                DesignFooterStr = r2.GetString(8)
+                                shape = r2.GetString(8)
 
-                                qty = r2.GetString(19)
+                                hsn_code = r2.GetString(19)
                                 pcs_Inpack = CShort(r2.GetString(7))
 
 
-                                calculateArea(Cetfs, Gs)
+                                calculateArea(size_str, unit)
                                 area_pcs = area_pcs + cAREA
 
 
@@ -348,13 +348,13 @@ Partial Public Class Invice
                             con1.Close()
                             Throw
                         End Try
-                        listAmt.Add(pcs_Inpack)
+                        pcs_list.Add(pcs_Inpack)
                         xlWorkSheet1.Cells(12 + inin, 1) = " " & Qualitys(q)
-                        xlWorkSheet1.Cells(12 + inin, 4) = " " & qty
+                        xlWorkSheet1.Cells(12 + inin, 4) = " " & hsn_code
 
                         xlWorkSheet1.Cells(12 + inin, 5) = " " & Designs(q)
 
-                        sizes = Cetfs
+                        sizes = size_str
                         newstr1 = ""
                         newstr4 = ""
 
@@ -379,7 +379,7 @@ Partial Public Class Invice
                         xlWorkSheet1.Cells(12 + inin, 8) = newstr2
                         xlWorkSheet1.Cells(12 + inin, 9) = pcs_Inpack
                         totalpcs = totalpcs + pcs_Inpack
-                        calculateArea(Cetfs, Gs)
+                        calculateArea(size_str, unit)
                         xlWorkSheet1.Cells(12 + inin, 10) = area_pcs
                         xlWorkSheet1.Cells(12 + inin, 11) = area_pcs * pcs_Inpack
                         xlWorkSheet1.Cells(12 + inin, 12) = Format(rate, "0.00")
@@ -390,7 +390,7 @@ Partial Public Class Invice
                         ' line areas. They feed the database record and the amount in words.
                         outerTotal = outerTotal + ((area_pcs * pcs_Inpack) * rate)
                         totalArea = totalArea + (area_pcs * pcs_Inpack)
-                        fg.Add((area_pcs * pcs_Inpack))
+                        line_areas.Add((area_pcs * pcs_Inpack))
 
 
                         ' Each written line moves one sheet row down from row 12.
@@ -422,7 +422,7 @@ Partial Public Class Invice
             ' The summary is inserted only when no invoice row exists for Inv_No, so rerunning for
             ' the same number adds nothing.
             If CheckBox5.Checked = True Then
-                Dim total_area As Integer = 0
+                Dim bale_count As Integer = 0
                 Dim flag As Boolean = False
                 Try
                     qua_entry = "select distinct(area) from invoice where invoiceno=@inv "
@@ -439,14 +439,12 @@ Partial Public Class Invice
                 End Try
                 If flag = False Then
                     Try
-                        ' total_area actually holds the count of distinct bale numbers and is
-                        ' stored as @bales.
                         qua_entry = "select distinct(baleno) from packingdetail where packinglistno=@pac "
                         cmd = New MySqlCommand(qua_entry, con)
                         cmd.Parameters.AddWithValue("@pac", Pac_No)
                         r22 = cmd.ExecuteReader
                         While r22.Read
-                            total_area = total_area + 1
+                            bale_count = bale_count + 1
                         End While
                         r22.Close()
                     Catch ex As Exception
@@ -459,7 +457,7 @@ Partial Public Class Invice
                     cmdget = New MySqlCommand(str, con1)
                     cmdget.Parameters.AddWithValue("@inv", Inv_No)
                     cmdget.Parameters.AddWithValue("@pcs", CStr(totalpcs))
-                    cmdget.Parameters.AddWithValue("@bales", CStr(total_area))
+                    cmdget.Parameters.AddWithValue("@bales", CStr(bale_count))
                     cmdget.Parameters.AddWithValue("@area", CStr(totalArea))
                     cmdget.Parameters.AddWithValue("@amount", CStr(outerTotal))
                     cmdget.Parameters.AddWithValue("@buyer", buyer_code)
