@@ -17,14 +17,14 @@ Partial Public Class Invice
         Dim cmdsearch8 As New MySqlCommand
         Dim query As String
         Dim ME_STDSIZ As List(Of String)
-        Dim Area1 As String
+        Dim unit As String
         Dim No_of_pce As Integer
         Dim Cost As Decimal
         Dim AreaTotal As Decimal
         Dim Total As Decimal
         Dim sdrtop4 As MySqlDataReader
         Dim carpetno As List(Of String)
-        Dim AreaCost As Decimal
+        Dim piece_area As Decimal
         Dim Amt1 As Decimal
         Dim sdrtop8 As MySqlDataReader
         Dim query5 As String
@@ -36,7 +36,7 @@ Partial Public Class Invice
         Dim Area As Decimal
         Dim tmpArea1 As String
         Dim s As String
-        Dim allsize As List(Of String)
+        Dim qualities As List(Of String)
         Dim quality As List(Of String)
         Dim noOfpk As Integer
         Dim pq As Decimal
@@ -48,11 +48,11 @@ Partial Public Class Invice
         Dim TotalAmt As Decimal
         Dim tAmt As Decimal
         Dim Totalnew As Decimal
-        Dim ARTcod As Decimal
+        Dim row_amount As Decimal
         Dim query8 As String
         Dim Gamt As Decimal
         Dim Garea As Decimal
-        Dim Gstdsiz As Integer
+        Dim grand_pcs As Integer
         Dim CA As String
         Dim Totalgrinv As String
         Dim c4 As Integer
@@ -69,10 +69,10 @@ Partial Public Class Invice
         Area = 0
         totalArea = 0
         Total = 0
-        ARTcod = 0
+        row_amount = 0
         AreaTotal = 0
-        AreaCost = 0
-        Area1 = ""
+        piece_area = 0
+        unit = ""
         quality1 = ""
         desgin = ""
         Cost = 0
@@ -258,7 +258,7 @@ Partial Public Class Invice
         Dim x As Integer = 0
         quality = New List(Of String)
         ME_STDSIZ = New List(Of String)
-        allsize = New List(Of String)
+        qualities = New List(Of String)
         carpetno = New List(Of String)
 
         ' Data rows start at row 10, just below the header row 9.
@@ -276,13 +276,13 @@ Partial Public Class Invice
         xlWorkSheet.Cells(9, 6) = "Amount"
 
 
-        allsize.Clear()
+        qualities.Clear()
         query8 = "select distinct (quality) from stdsiz2 order by quality "
         cmdsearch8 = New MySqlCommand(query8, TORVAVIK.components.con)
         sdrtop8 = cmdsearch8.ExecuteReader
         Try
             While sdrtop8.Read
-                allsize.Add(sdrtop8.GetString(0))
+                qualities.Add(sdrtop8.GetString(0))
             End While
 
             sdrtop8.Close()
@@ -291,12 +291,12 @@ Partial Public Class Invice
         End Try
 
         ' Rows are grouped in this order: quality, then design, then standard size.
-        For x = 0 To allsize.Count - 1
+        For x = 0 To qualities.Count - 1
 
 
             query8 = "select distinct (design) from stdsiz2 where quality =@quality order by design "
             cmdsearch8 = New MySqlCommand(query8, TORVAVIK.components.con)
-            cmdsearch8.Parameters.AddWithValue("@quality", allsize(x))
+            cmdsearch8.Parameters.AddWithValue("@quality", qualities(x))
             sdrtop8 = cmdsearch8.ExecuteReader
 
 
@@ -308,7 +308,7 @@ Partial Public Class Invice
 
                     query5 = "select distinct (stdsiz) from stdsiz2 where quality =@quality and design =@design order by stdsiz "
                     cmdsearch = New MySqlCommand(query5, TORVAVIK.components.con2)
-                    cmdsearch.Parameters.AddWithValue("@quality", allsize(x))
+                    cmdsearch.Parameters.AddWithValue("@quality", qualities(x))
                     cmdsearch.Parameters.AddWithValue("@design", sdrtop8.GetString(0))
                     sdrtop19 = cmdsearch.ExecuteReader
                     Try
@@ -317,11 +317,11 @@ Partial Public Class Invice
                             TORVAVIK.components.con3.Open()
                             query5 = "select * from stdsiz2 where quality =@quality and design =@design and stdsiz =@stdsiz"
                             cmdsearch5 = New MySqlCommand(query5, TORVAVIK.components.con3)
-                            cmdsearch5.Parameters.AddWithValue("@quality", allsize(x))
+                            cmdsearch5.Parameters.AddWithValue("@quality", qualities(x))
                             cmdsearch5.Parameters.AddWithValue("@design", sdrtop8.GetString(0))
                             cmdsearch5.Parameters.AddWithValue("@stdsiz", sdrtop19.GetString(0))
                             sdrtop4 = cmdsearch5.ExecuteReader()
-                            ' These counters restart for every size row. Gamt, Garea and Gstdsiz
+                            ' These counters restart for every size row. Gamt, Garea and grand_pcs
                             ' run across the whole invoice.
                             No_of_pce = 0
                             Area = 0
@@ -329,7 +329,7 @@ Partial Public Class Invice
                             AreaTotal = 0
                             tmpArea1 = ""
                             quality1 = ""
-                            ARTcod = 0
+                            row_amount = 0
 
                             Try
                                 While sdrtop4.Read
@@ -341,41 +341,41 @@ Partial Public Class Invice
                                     sdrtop18 = cmdsearch11.ExecuteReader()
                                     While sdrtop18.Read
 
-                                        Area1 = sdrtop18.GetString(1)
+                                        unit = sdrtop18.GetString(1)
 
-                                        Area1 = Area1.Trim
+                                        unit = unit.Trim
 
                                         Status = True
 
-                                        If Area1 = "M" Then
-                                            Area1 = "Meter"
-                                        ElseIf Area1 = "F" Then
-                                            Area1 = "Feet"
-                                        ElseIf Area1 = "I" Then
-                                            Area1 = "Inch"
-                                        ElseIf Area1 = "Y" Then
-                                            Area1 = "Yard"
-                                        ElseIf Area1 = "P" Then
-                                            Area1 = "Peice"
+                                        If unit = "M" Then
+                                            unit = "Meter"
+                                        ElseIf unit = "F" Then
+                                            unit = "Feet"
+                                        ElseIf unit = "I" Then
+                                            unit = "Inch"
+                                        ElseIf unit = "Y" Then
+                                            unit = "Yard"
+                                        ElseIf unit = "P" Then
+                                            unit = "Peice"
                                         End If
                                         No_of_pce = No_of_pce + 1
                                         quality1 = sdrtop18.GetString(3)
                                         desgin = sdrtop18.GetString(4)
                                         ' This piece's area is read from cAREA just after this
                                         ' call, so the call must come first.
-                                        TORVAVIK.components.calculateArea(sdrtop18.GetString(0), Area1)
+                                        TORVAVIK.components.calculateArea(sdrtop18.GetString(0), unit)
 
                                         totalStdsiz = sdrtop4.GetString(2)
                                         ' The Rate written for the row is the rate of the last
                                         ' piece read, not an average.
                                         Cost = sdrtop18.GetValue(2)
                                         AreaTotal = AreaTotal + TORVAVIK.components.cAREA
-                                        AreaCost = TORVAVIK.components.cAREA
+                                        piece_area = TORVAVIK.components.cAREA
                                         Try
                                             ' Amount per piece is rate times area. For example,
                                             ' 12.5 at 6.00 gives 75.00.
-                                            Total = Total + ((Cost) * (AreaCost))
-                                            ARTcod = ARTcod + ((Cost) * (AreaCost))
+                                            Total = Total + ((Cost) * (piece_area))
+                                            row_amount = row_amount + ((Cost) * (piece_area))
 
                                         Catch ex As Exception
 
@@ -408,15 +408,15 @@ Partial Public Class Invice
                             Area = AreaTotal
                             tmpArea1 = quality1 & "  " & desgin & "  " & totalStdsiz
                             Totalnew = totalArea
-                            tAmt = ARTcod
+                            tAmt = row_amount
                             Gamt = Gamt + tAmt
-                            Gstdsiz = Gstdsiz + No_of_pce
+                            grand_pcs = grand_pcs + No_of_pce
                             Garea = Garea + AreaTotal
                             Grandtotalpcs = Grandtotalpcs + No_of_pce
                             ' Grandtotalpcs is Integer. Grandtotalarea and Grandtotalmon are
                             ' Decimal, so design subtotals keep decimals, as Garea and Gamt do.
                             Grandtotalarea = Grandtotalarea + AreaTotal
-                            Grandtotalmon = Grandtotalmon + ARTcod
+                            Grandtotalmon = Grandtotalmon + row_amount
                             xlWorkSheet.Cells(Range, 2) = tmpArea1
                             xlWorkSheet.Cells(Range, 3) = No_of_pce
                             xlWorkSheet.Cells(Range, 4) = Area
@@ -427,11 +427,11 @@ Partial Public Class Invice
                             No_of_pce = 0
                             totalArea = 0
                             AreaTotal = 0
-                            Area1 = ""
+                            unit = ""
                             Cost = 0
                             TotalAmt = 0
                             Total = 0
-                            ARTcod = 0
+                            row_amount = 0
 
                         End While
                         sdrtop19.Close()
@@ -468,7 +468,7 @@ Partial Public Class Invice
         ' Leaves one blank row before the grand total.
         Range = Range + 1
         xlWorkSheet.Cells(Range, 2) = "Grand Total"
-        xlWorkSheet.Cells(Range, 3) = Gstdsiz
+        xlWorkSheet.Cells(Range, 3) = grand_pcs
         xlWorkSheet.Cells(Range, 4) = Garea
         ' The average rate is total amount over total area. Garea of 0, when no pieces were
         ' staged, leaves the cell empty.

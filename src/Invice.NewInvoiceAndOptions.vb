@@ -181,7 +181,7 @@ Partial Public Class Invice
         Dim SRL2 As Integer
         Dim TotalArea As Decimal = 0
         Dim SubArea As Decimal = 0
-        Dim Design, Quality, size As String
+        Dim size_str, Quality, size As String
         Dim ToSquareunit As String
         Dim Qty, k, g As Integer
 
@@ -230,7 +230,7 @@ Partial Public Class Invice
         For k = 0 To UQI.Count - 1
             SubArea = 0
             MP1 = 0
-            Design = ""
+            size_str = ""
             sql = "select * from packingdetail where packinglistno=@PackingListNo and quality=@Quality and design=@Design"
             cmmd = New MySqlCommand(sql, con)
             cmmd.Parameters.AddWithValue("@PackingListNo", Pac_No)
@@ -249,10 +249,10 @@ Partial Public Class Invice
                     ToSquareunit = "Feet"
                 End If
 
-                Design = rDR.GetString(4)
+                size_str = rDR.GetString(4)
                 ' The area of this piece is read from cAREA right after calculateArea runs, so the
                 ' two lines must stay together.
-                calculateArea(Design, ToSquareunit)
+                calculateArea(size_str, ToSquareunit)
                 SubArea = SubArea + cAREA
 
                 LOPQty = LOPQty + 1

@@ -33,7 +33,7 @@ Partial Public Class Invice
 
         Dim ap As MySqlDataReader
         Dim ar As MySqlDataReader
-        Dim apoaro As MySqlDataReader = Nothing
+        Dim dr_detail As MySqlDataReader = Nothing
         Dim excelapp As New Excel.Application
         Dim excelbook As Excel.Workbook
         Dim excelsheet As Excel.Worksheet
@@ -52,14 +52,14 @@ Partial Public Class Invice
         command.Parameters.AddWithValue("@packingListNo", Pac_No)
         l = command.ExecuteReader
 
-        Dim currency As String = ""
+        Dim order_date As String = ""
         l.Read()
-        ' If any of these columns cannot be read, the defaults are written and currency stays
+        ' If any of these columns cannot be read, the defaults are written and order_date stays
         ' empty. Column 5 is read after the Try, so the defaults do not cover it.
         Try
             excelsheet.Cells(24, 5) = l.GetString(6)
             excelsheet.Cells(25, 5) = l.GetString(7)
-            currency = l.GetString(4)
+            order_date = l.GetString(4)
         Catch ex As Exception
             excelsheet.Cells(24, 5) = "FOB"
             excelsheet.Cells(25, 5) = "EURO"
@@ -96,7 +96,7 @@ Partial Public Class Invice
         Next
 
 
-        excelsheet.Cells(3, 6) = m.GetString(5) & " -  " & currency
+        excelsheet.Cells(3, 6) = m.GetString(5) & " -  " & order_date
 
         excelsheet.Cells(5, 4) = odrno_dat
 
@@ -191,7 +191,7 @@ Partial Public Class Invice
             Dim temp_area As Decimal = CDec(0)
             ' Int16 limits one pair to 32767 pieces, and more than that throws.
             Dim itotpcs As Int16 = 0
-            Dim cod_o_prnt As String = ""
+            Dim size_str As String = ""
             temp_area = CDec(0)
             itotpcs = 0
             sql = "select distinct(size) from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design"
@@ -213,23 +213,23 @@ Partial Public Class Invice
                     command1.Parameters.AddWithValue("@quality", cnt_t(j))
                     command1.Parameters.AddWithValue("@design", cnt_d(j))
                     command1.Parameters.AddWithValue("@size", m.GetString(0))
-                    apoaro = command1.ExecuteReader
+                    dr_detail = command1.ExecuteReader
 
-                    Do While apoaro.Read
-                        cod_o_prnt = apoaro.GetString(4)
+                    Do While dr_detail.Read
+                        size_str = dr_detail.GetString(4)
                         ' Each packingdetail row counts as one piece, and its area is added from
                         ' cAREA after calculateArea.
                         itotpcs += 1
 
-                        calculateArea(cod_o_prnt, units)
+                        calculateArea(size_str, units)
                         temp_area += cAREA
 
                     Loop
-                    apoaro.Close()
+                    dr_detail.Close()
 
                     con1.Close()
                 Catch ex As Exception
-                    If apoaro IsNot Nothing Then apoaro.Close()
+                    If dr_detail IsNot Nothing Then dr_detail.Close()
                     con1.Close()
                 End Try
             Loop
@@ -243,7 +243,7 @@ Partial Public Class Invice
             excelsheet.Cells(29 + j, 3) = itotpcs
             totpcs = totpcs + itotpcs
 
-            calculateArea(cod_o_prnt, units)
+            calculateArea(size_str, units)
             excelsheet.Cells(29 + j, 4) = temp_area
 
             tot_mtr_net = tot_mtr_net + temp_area

@@ -29,9 +29,9 @@ Partial Public Class Invice
         Dim A2 As String
         Dim k As Integer
         Dim tarea As Decimal
-        Dim txarea As Decimal
-        Dim name As Decimal
-        Dim xtarea As Decimal
+        Dim group_amount As Decimal
+        Dim first_dim As Decimal
+        Dim second_dim As Decimal
         Dim s As String
         Dim numchar As String
         Dim txtamt As String
@@ -77,7 +77,7 @@ Partial Public Class Invice
         bt = False
         A1 = ""
         A2 = ""
-        txarea = 0
+        group_amount = 0
         xarea = 0
         metarialType = ""
         _listPayReport = New List(Of classPayReport)
@@ -112,8 +112,8 @@ Partial Public Class Invice
                 Try
                     tstring = Nothing
                     tstringx = Nothing
-                    name = 0
-                    xtarea = 0
+                    first_dim = 0
+                    second_dim = 0
                     size1 = s
                     ' The split happens at the last "x" or "X". A2 gets the part before it and
                     ' tstringx the part after it. With no "x", tstringx stays Nothing, the next
@@ -133,26 +133,26 @@ Partial Public Class Invice
                     ' "8.50" gives 8.0.
                     For i = 1 To tstringx.Length
                         If Mid(tstringx, i, 1) = "." Then
-                            xtarea = CDec(Mid(tstringx, 1, i - 1))
+                            second_dim = CDec(Mid(tstringx, 1, i - 1))
                             j = Mid(tstringx, i + 1, tstringx.Length)
                             If j = 0 Then
                                 ' Appending ".0" and converting back leaves the value unchanged.
-                                xtarea = xtarea & ".0"
+                                second_dim = second_dim & ".0"
 
                             Else
                                 If j >= 0 And j <= 3 Then
-                                    xtarea = xtarea & ".0"
+                                    second_dim = second_dim & ".0"
 
                                 Else
 
                                     If j > 3 And j <= 7 Then
-                                        xtarea = xtarea + 0.6
+                                        second_dim = second_dim + 0.6
 
 
                                     Else
                                         If j > 7 And j < 12 Then
 
-                                            xtarea = xtarea + 1.0
+                                            second_dim = second_dim + 1.0
                                         End If
                                     End If
 
@@ -161,15 +161,15 @@ Partial Public Class Invice
                             End If
                         End If
                     Next
-                    ' name is still 0 here, so this runs only when the second part had no dot or
+                    ' first_dim is still 0 here, so this runs only when the second part had no dot or
                     ' rounded to 0. Both parts are then taken as plain numbers, so "5x8" gives
-                    ' name 5 and xtarea 8.
-                    If name = 0 And xtarea = 0 Then
-                        name = CDec(A2)
-                        xtarea = CDec(tstringx)
+                    ' first_dim 5 and second_dim 8.
+                    If first_dim = 0 And second_dim = 0 Then
+                        first_dim = CDec(A2)
+                        second_dim = CDec(tstringx)
                     End If
-                    If name = 0 Then
-                        name = CDec(A2)
+                    If first_dim = 0 Then
+                        first_dim = CDec(A2)
                     End If
 
                     ' The first dimension rounds differently. 0–6 keep the whole part, 7–11 add 1,
@@ -177,19 +177,19 @@ Partial Public Class Invice
                     ' 6.0".
                     For i = 1 To A2.Length
                         If Mid(A2, i, 1) = "." Then
-                            name = CDec(Mid(A2, 1, i - 1))
+                            first_dim = CDec(Mid(A2, 1, i - 1))
                             j = Mid(A2, i + 1, A2.Length)
                             If j = 0 Then
-                                name = name & ".0"
+                                first_dim = first_dim & ".0"
 
                             Else
                                 If j >= 0 And j <= 6 Then
-                                    name = name & ".0"
+                                    first_dim = first_dim & ".0"
 
                                 Else
 
                                     If j > 6 And j <= 11 Then
-                                        name = name + 1.0
+                                        first_dim = first_dim + 1.0
 
 
                                     End If
@@ -199,10 +199,10 @@ Partial Public Class Invice
                         End If
                     Next
 
-                    xtarea = Format(xtarea, "0.0")
-                    name = Format(name, "0.0")
+                    second_dim = Format(second_dim, "0.0")
+                    first_dim = Format(first_dim, "0.0")
                     ' The standard size puts the second dimension first.
-                    tstring = xtarea & " X " & name
+                    tstring = second_dim & " X " & first_dim
 
                 Catch ex As Exception
 
@@ -315,7 +315,7 @@ Partial Public Class Invice
                 ml = 0
                 tarea = 0
                 tot_area = 0
-                txarea = 0
+                group_amount = 0
                 txtamt = ""
                 metarialType = ""
                 xtrate = 0
@@ -374,7 +374,7 @@ Partial Public Class Invice
                         ' but adds nothing to the amount.
                         Try
                             value = value + (xtrate * xarea)
-                            txarea = txarea + (xtrate * xarea)
+                            group_amount = group_amount + (xtrate * xarea)
                         Catch ex As Exception
 
                         End Try
@@ -393,13 +393,13 @@ Partial Public Class Invice
                 tot_area = tarea
                 txtamt = metarialType & "  " & txphrase
                 avgamt = avg
-                amt = txarea
+                amt = group_amount
                 amt_GTotal = amt_GTotal + amt
                 pcsstring_GTotal = pcsstring_GTotal + ml
                 tarea_gtotal = tarea_gtotal + tarea
                 pcsstring_ttl = pcsstring_ttl + ml
                 tarea_ttl = tarea_ttl + tarea
-                amt_ttl = amt_ttl + txarea
+                amt_ttl = amt_ttl + group_amount
                 xlWorkSheet.Cells(r, 2) = txtamt
                 xlWorkSheet.Cells(r, 3) = ml
                 xlWorkSheet.Cells(r, 4) = tot_area
@@ -457,7 +457,7 @@ Partial Public Class Invice
         A2 = ""
         xtrate = 0
         at = 0
-        txarea = 0
+        group_amount = 0
 
     End Function
     Dim txtExporter As String

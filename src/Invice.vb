@@ -97,7 +97,7 @@ Partial Public Class Invice
         Dim TOTALQTY As Integer
         Dim TOTALAMOUNT As Decimal
         Dim TOTALMTR As Decimal
-        Dim currency As String
+        Dim unit As String
         Dim TOTALFEET As Decimal
 
 
@@ -113,7 +113,7 @@ Partial Public Class Invice
         dr.Read()
 
         ' If these fields cannot be read, F24 and F25 fall back to FOB and EURO, and E3 stays
-        ' empty. The currency read below sits outside this guard.
+        ' empty. The unit read below sits outside this guard.
         Try
 
             xlWorkSheet.Cells(24, 6) = dr.GetString(6)
@@ -130,7 +130,7 @@ Partial Public Class Invice
         ' "M" and "F" are mapped to unit names further down. Any other code is passed to
         ' calculateArea unchanged.
         Try
-            currency = dr.GetString(5)
+            unit = dr.GetString(5)
         Finally
             dr.Close()
         End Try
@@ -239,11 +239,11 @@ Partial Public Class Invice
         hhh = 0
 
 
-        If currency = "M" Then
-            currency = "Meter"
+        If unit = "M" Then
+            unit = "Meter"
 
-        ElseIf currency = "F" Then
-            currency = "Feet"
+        ElseIf unit = "F" Then
+            unit = "Feet"
         End If
 
         Dim subqty As String
@@ -281,13 +281,13 @@ Partial Public Class Invice
         total_area_m = 0
 
         ' For each quality, the roll count is the number of packingdetail rows. The area is the
-        ' sum of cAREA after each calculateArea call, in the unit named by currency.
+        ' sum of cAREA after each calculateArea call, in unit.
         For m = 0 To quality_list.Count - 1
 
             roll = 0
 
-            Dim m_no As String = ""
-            Dim len As Decimal = 0.0
+            Dim size_str As String = ""
+            Dim area As Decimal = 0.0
 
             query1 = "select * from packingdetail where packinglistno=@packinglistno and quality=@quality"
             cmd = New MySqlCommand(query1, con)
@@ -300,10 +300,10 @@ Partial Public Class Invice
             While dr.Read
 
 
-                m_no = dr.GetString(4)
+                size_str = dr.GetString(4)
 
-                calculateArea(m_no, currency)
-                len = len + cAREA
+                calculateArea(size_str, unit)
+                area = area + cAREA
                 roll = roll + 1
 
             End While
@@ -320,21 +320,21 @@ Partial Public Class Invice
             xlWorkSheet.Cells(29 + m, 3) = roll
 
             tot_roll = tot_roll + roll
-            xlWorkSheet.Cells(29 + m, 4) = len
+            xlWorkSheet.Cells(29 + m, 4) = area
 
             ' Column E converts square feet to square metres. For example, 107.64 / 10.764 =
             ' 10.00. An area already in square metres is kept as it is.
-            If currency = "Meter" Then
-                barray = Format(CDbl(len), "0.00")
+            If unit = "Meter" Then
+                barray = Format(CDbl(area), "0.00")
             Else
-                barray = Format(CDbl(len) / 10.764, "0.00")
+                barray = Format(CDbl(area) / 10.764, "0.00")
             End If
 
             xlWorkSheet.Cells(29 + m, 5) = barray
 
-            total_area_m = total_area_m + len
+            total_area_m = total_area_m + area
 
-            qty_list.Add(len)
+            qty_list.Add(area)
 
         Next
 
@@ -451,7 +451,7 @@ Partial Public Class Invice
             con1.Open()
 
             If CheckBox5.Checked Then
-                Dim roll2 As Integer = 0
+                Dim bale_count As Integer = 0
                 Dim frmt_copy As Boolean = False
 
                 ' An existing invoice row for Inv_No blocks the insert, so each invoice is
@@ -483,7 +483,7 @@ Partial Public Class Invice
                         dr = cmd.ExecuteReader
                         While dr.Read
 
-                            roll2 = roll2 + 1
+                            bale_count = bale_count + 1
                         End While
                         dr.Close()
 
@@ -498,7 +498,7 @@ Partial Public Class Invice
                     cmd1 = New MySqlCommand(query1, con1)
                     cmd1.Parameters.AddWithValue("@inv", If(Inv_No, ""))
                     cmd1.Parameters.AddWithValue("@rolls", CStr(tot_roll))
-                    cmd1.Parameters.AddWithValue("@bales", CStr(roll2))
+                    cmd1.Parameters.AddWithValue("@bales", CStr(bale_count))
                     cmd1.Parameters.AddWithValue("@area", CStr(total_area_m))
                     cmd1.Parameters.AddWithValue("@amount", CStr(tot_rate))
                     cmd1.Parameters.AddWithValue("@buyer", If(buyer_code, ""))
