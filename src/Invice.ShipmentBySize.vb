@@ -24,7 +24,7 @@ Partial Public Class Invice
         Dim rd_rate As MySqlDataReader
         Dim tar_total_rate As Decimal
         Dim rd2 As MySqlDataReader
-        Dim Tar_amt, today_dat As String
+        Dim Tar_amt, amount_str As String
         Dim cmd, cmd1, cmd3 As New MySqlCommand
         Dim sno As Integer
         Dim customer_ord_no As String
@@ -37,14 +37,14 @@ Partial Public Class Invice
         Dim Meter_feet As String
         Dim t_rate As Decimal
         Dim export_piece As Integer
-        Dim valid_t, all_delv As String
+        Dim valid_t, os_no As String
         Dim rd1, rd3 As MySqlDataReader
         Dim list_quality, list_qua As List(Of String)
         Dim sales_ord_arr() As String
-        Dim selected_rate As List(Of String)
+        Dim pcs_list As List(Of String)
         Dim objRange As Excel.Range
         Dim rd, rdr_artz As MySqlDataReader
-        Dim order_no As String
+        Dim shape As String
         Dim objRange1 As Excel.Range
         Dim temp_tot_rate As Decimal
         Dim arr_size() As String
@@ -54,7 +54,7 @@ Partial Public Class Invice
         Dim country_rate As Decimal
         Dim remark As String
         Dim item As Integer
-        Dim customer_ord_list As List(Of String)
+        Dim area_list As List(Of String)
         Dim txt_box As TextBox
         Dim Exobj As New Excel.Application
         Dim ExBook As Excel.Workbook
@@ -192,7 +192,7 @@ Partial Public Class Invice
         list_qua = New List(Of String)
         list_design = New List(Of String)
         sales_ord_list = New List(Of String)
-        selected_rate = New List(Of String)
+        pcs_list = New List(Of String)
         While rdr_artz.Read = True
             list_quality.Add(rdr_artz.GetString(0))
         End While
@@ -211,10 +211,10 @@ Partial Public Class Invice
             rd_design.Close()
         Next
 
-        customer_ord_list = New List(Of String)
+        area_list = New List(Of String)
         item = 0
         sno = 0
-        all_delv = list_osno
+        os_no = list_osno
 
         For k = 0 To list_qua.Count - 1
             Dim total_design_area As Decimal = 0
@@ -276,7 +276,7 @@ Partial Public Class Invice
                     cmd3 = New MySqlCommand(rate_query, con3)
                     ' All five parameters are bound whichever of the four rate queries was chosen.
                     cmd3.Parameters.AddWithValue("@pac", Pac_No)
-                    cmd3.Parameters.AddWithValue("@osno", all_delv)
+                    cmd3.Parameters.AddWithValue("@osno", os_no)
                     cmd3.Parameters.AddWithValue("@quality", list_qua(k))
                     cmd3.Parameters.AddWithValue("@design", list_design(k))
                     cmd3.Parameters.AddWithValue("@size", rdr_artz.GetString(0))
@@ -311,7 +311,7 @@ Partial Public Class Invice
                                 size_code = rd2.GetString(4)
                                 description_data = rd2.GetString(3)
                                 valid_t = rd2.GetString(13)
-                                order_no = rd2.GetString(8)
+                                shape = rd2.GetString(8)
                                 ' total_pcs is a Short. A total above 32767, or any failed detail
                                 ' read, jumps to the Catch below. The line is still written with
                                 ' whatever was totalled up to that point.
@@ -343,7 +343,7 @@ Partial Public Class Invice
                             con1.Close()
                         End Try
 
-                        selected_rate.Add(total_pcs)
+                        pcs_list.Add(total_pcs)
                         'Add design in to excel file here
 
                         ExSheet.Cells(25 + sno, 2) = hsn
@@ -370,7 +370,7 @@ Partial Public Class Invice
 
                         tar_total_rate = tar_total_rate + total_design_area * ct_rate
                         total_area = total_area + total_design_area
-                        customer_ord_list.Add(total_design_area)
+                        area_list.Add(total_design_area)
                         sno = sno + 1
 
                         total_design_area = 0
@@ -388,7 +388,7 @@ Partial Public Class Invice
 
         Next
 
-        today_dat = tar_total_rate
+        amount_str = tar_total_rate
 
         Try
             con1.Open()
@@ -456,8 +456,8 @@ Partial Public Class Invice
         End Try
 
         ' Convert amount to text
-        today_dat = tar_total_rate
-        Tar_amt = TextNumber(today_dat)
+        amount_str = tar_total_rate
+        Tar_amt = TextNumber(amount_str)
 
         ExSheet.Cells(53, 3) = Tar_amt        'amount in word
         ExSheet.Cells(52, 3) = TextBox7.Text
