@@ -174,19 +174,19 @@ Partial Public Class PakingList
         oXL.Application.Visible = True
 
         If CheckBox1.Checked = True Then
-            Dim cat, size, col, shp As String
-            Dim cat1, size1, un_yd As String
-            cat = ""
-            col = ""
-            size = ""
-            shp = ""
+            Dim byr_code, pak_no, os_no, inv_no As String
+            Dim shape, color_str, order_no As String
+            byr_code = ""
+            os_no = ""
+            pak_no = ""
+            inv_no = ""
             Dim sr_no1 As String
-            ' From here on, size holds the packing list number from txtpakno, which need not equal
+            ' From here on, pak_no holds the packing list number from txtpakno, which need not equal
             ' the packingno used for sheet2.
-            cat = byrcod.Text
-            size = txtpakno.Text
-            shp = txtInvoiceNo.Text
-            col = cmbOrderSheetNo.Text
+            byr_code = byrcod.Text
+            pak_no = txtpakno.Text
+            inv_no = txtInvoiceNo.Text
+            os_no = cmbOrderSheetNo.Text
             Dim ord_no As String
             Dim cmdExcel1 As MySqlCommand = New MySqlCommand
             Dim cmdExcel2 As MySqlCommand = New MySqlCommand
@@ -196,7 +196,7 @@ Partial Public Class PakingList
 
             strExcel = "select * from packinggeneral where packingListNo=@packingListNo"
             cmdExcel = New MySqlCommand(strExcel, con)
-            cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+            cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
             drExcel = cmdExcel.ExecuteReader
             Dim pack_date As String
             pack_date = ""
@@ -219,10 +219,10 @@ Partial Public Class PakingList
 
             strExcel = "select * from packinginfo where packingListNo=@packingListNo"
             cmdExcel = New MySqlCommand(strExcel, con)
-            cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+            cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
             drExcel = cmdExcel.ExecuteReader
-            oSheet.Cells(3, 6) = shp & "  Dt: " & pack_date
-            oSheet.Cells(5, 6) = col
+            oSheet.Cells(3, 6) = inv_no & "  Dt: " & pack_date
+            oSheet.Cells(5, 6) = os_no
 
             ' With no info row either, the buyer and shipping cells are left as in the template.
             If drExcel.Read() Then
@@ -315,7 +315,7 @@ Partial Public Class PakingList
             ' entries.
             strExcel = "select distinct(quality) from packingdetail where packingListNo=@packingListNo order by quality"
             cmdExcel = New MySqlCommand(strExcel, con)
-            cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+            cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
             Dim drtabl1 As MySqlDataReader = cmdExcel.ExecuteReader
             Dim drtabl2 As MySqlDataReader
             While drtabl1.Read
@@ -325,7 +325,7 @@ Partial Public Class PakingList
             For i As Integer = 0 To artquality.Count - 1
                 strExcel = "select distinct(design) from packingdetail where packinglistno=@packingListNo and quality=@quality order by design"
                 cmdExcel = New MySqlCommand(strExcel, con)
-                cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+                cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
                 cmdExcel.Parameters.AddWithValue("@quality", artquality(i))
                 drtabl2 = cmdExcel.ExecuteReader
                 While drtabl2.Read
@@ -340,7 +340,7 @@ Partial Public Class PakingList
             For i As Integer = 0 To artqualitywdes.Count - 1
                 strExcel = "select distinct(color) from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design order by color"
                 cmdExcel = New MySqlCommand(strExcel, con)
-                cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+                cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
                 cmdExcel.Parameters.AddWithValue("@quality", artqualitywdes(i))
                 cmdExcel.Parameters.AddWithValue("@design", artdesign(i))
                 drtabl1 = cmdExcel.ExecuteReader
@@ -357,7 +357,7 @@ Partial Public Class PakingList
             For i As Integer = 0 To artquality.Count - 1
                 strExcel = "select distinct(shape) from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design and color=@color order by shape"
                 cmdExcel = New MySqlCommand(strExcel, con)
-                cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+                cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
                 cmdExcel.Parameters.AddWithValue("@quality", artquality(i))
                 cmdExcel.Parameters.AddWithValue("@design", artdesignwqlty(i))
                 cmdExcel.Parameters.AddWithValue("@color", artcolor(i))
@@ -378,22 +378,22 @@ Partial Public Class PakingList
             Dim arrratamt As New List(Of String)()
             Dim totnn_pcs As Integer = 0
             Dim hght_chk As Integer = 0
-            Dim cttl_area As Integer = 0
-            Dim cttl_pcs As Decimal = 0.0
+            Dim pcs_total As Integer = 0
+            Dim area_total As Decimal = 0.0
             Dim ntvalttl As Decimal = 0.0
-            Dim cnt_rw As Integer = 0
+            Dim heading_done As Integer = 0
             ' One pass per quality, design, colour and shape combination, so invoice rows follow
             ' that sorted order and then size order within each combination.
             For i As Integer = 0 To artqualitywdes.Count - 1
                 Dim areaypc As Decimal = 0.0
-                Dim area_yd As Short = 0
-                Dim unit As String = ""
+                Dim pcs As Short = 0
+                Dim size_str As String = ""
                 areaypc = 0.0
-                area_yd = 0
+                pcs = 0
                 Dim allrigtn As Boolean = False
                 strExcel = "select distinct(size) from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design and color=@color and shape=@shape order by size"
                 cmdExcel = New MySqlCommand(strExcel, con)
-                cmdExcel.Parameters.AddWithValue("@packingListNo", size)
+                cmdExcel.Parameters.AddWithValue("@packingListNo", pak_no)
                 cmdExcel.Parameters.AddWithValue("@quality", artqualitywdes(i))
                 cmdExcel.Parameters.AddWithValue("@design", artdesign(i))
                 cmdExcel.Parameters.AddWithValue("@color", artcolorwdes(i))
@@ -408,18 +408,18 @@ Partial Public Class PakingList
                         ' without notice. The Finally always closes con3.
                         con3.Open()
                         ' Rates are looked up without colour or shape, so some rates belong to
-                        ' other combinations. The piece query below then finds no rows, area_yd
+                        ' other combinations. The piece query below then finds no rows, pcs
                         ' stays 0, and the guard further down skips the row.
                         strExcel = "select distinct(rate) from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design and size=@size"
                         cmdExcel1 = New MySqlCommand(strExcel, con3)
-                        cmdExcel1.Parameters.AddWithValue("@packingListNo", size)
+                        cmdExcel1.Parameters.AddWithValue("@packingListNo", pak_no)
                         cmdExcel1.Parameters.AddWithValue("@quality", artqualitywdes(i))
                         cmdExcel1.Parameters.AddWithValue("@design", artdesign(i))
                         cmdExcel1.Parameters.AddWithValue("@size", drExcel1.GetString(0))
                         Dim drExcel2 As MySqlDataReader = cmdExcel1.ExecuteReader
                         While drExcel2.Read
                             Dim rate_rf As Decimal = 0.0
-                            area_yd = 0
+                            pcs = 0
                             Try
                                 con1.Open()
 
@@ -427,7 +427,7 @@ Partial Public Class PakingList
                                 rate_rf = drExcel2.GetString(0)
                                 strExcel = "select * from packingdetail where packinglistno=@packingListNo and quality=@quality and design=@design and size=@size and rate=@rate and color=@color and shape=@shape"
                                 cmdExcel2 = New MySqlCommand(strExcel, con1)
-                                cmdExcel2.Parameters.AddWithValue("@packingListNo", size)
+                                cmdExcel2.Parameters.AddWithValue("@packingListNo", pak_no)
                                 cmdExcel2.Parameters.AddWithValue("@quality", artqualitywdes(i))
                                 cmdExcel2.Parameters.AddWithValue("@design", artdesign(i))
                                 cmdExcel2.Parameters.AddWithValue("@size", drExcel1.GetString(0))
@@ -437,10 +437,10 @@ Partial Public Class PakingList
                                 drExcel3 = cmdExcel2.ExecuteReader
 
                                 While drExcel3.Read
-                                    unit = drExcel3.GetString(4)
-                                    size1 = drExcel3.GetString(3)
-                                    un_yd = drExcel3.GetString(13)
-                                    cat1 = drExcel3.GetString(8)
+                                    size_str = drExcel3.GetString(4)
+                                    color_str = drExcel3.GetString(3)
+                                    order_no = drExcel3.GetString(13)
+                                    shape = drExcel3.GetString(8)
                                     con_typ = drExcel3.GetString(6)
                                     ' Any unit code other than M or Y is measured in feet
                                     ' here, unlike the packing list sheet, which only handles
@@ -452,8 +452,8 @@ Partial Public Class PakingList
                                     Else
                                         con_typ = "Feet"
                                     End If
-                                    area_yd = area_yd + 1
-                                    calculateArea(unit, con_typ)
+                                    pcs = pcs + 1
+                                    calculateArea(size_str, con_typ)
                                     areaypc = areaypc + cAREA
 
                                 End While
@@ -463,15 +463,14 @@ Partial Public Class PakingList
                                 If drExcel3 IsNot Nothing Then drExcel3.Close()
                                 con1.Close()
                             End Try
-                            artpcs.Add(area_yd)
-                            ' cnt_rw marks that the first heading has been written. Later headings
-                            ' appear only when quality or design changes.
-                            If cnt_rw = 0 Then
+                            artpcs.Add(pcs)
+                            ' After the first heading, later headings appear only when quality or design changes.
+                            If heading_done = 0 Then
                                 oSheet.Cells(24 + hght_chk, 2) = artqualitywdes(i) & " " & artdesign(i)
                                 CatDesc = artdesign(i)
                                 CatName = artqualitywdes(i)
                                 hght_chk = hght_chk + 1
-                                cnt_rw = 1
+                                heading_done = 1
                             ElseIf CatName = artqualitywdes(i) And CatDesc = artdesign(i) Then
                             Else
                                 oSheet.Cells(24 + hght_chk, 2) = artqualitywdes(i) & " " & artdesign(i)
@@ -480,25 +479,23 @@ Partial Public Class PakingList
                                 hght_chk = hght_chk + 1
                             End If
 
-                            ' area_yd counts matching pieces, and only combinations with at least
-                            ' one piece produce an invoice row. cttl_area totals pieces and
-                            ' cttl_pcs totals area.
-                            If area_yd > 0 Then
-                                oSheet.Cells(24 + hght_chk, 2) = size1
-                                oSheet.Cells(24 + hght_chk, 3) = un_yd
-                                oSheet.Cells(24 + hght_chk, 4) = cat1
+                            ' Only combinations with at least one piece produce an invoice row.
+                            If pcs > 0 Then
+                                oSheet.Cells(24 + hght_chk, 2) = color_str
+                                oSheet.Cells(24 + hght_chk, 3) = order_no
+                                oSheet.Cells(24 + hght_chk, 4) = shape
                                 oSheet.Cells(24 + hght_chk, 5) = drExcel1.GetString(0)
-                                oSheet.Cells(24 + hght_chk, 6) = area_yd
-                                totnn_pcs = totnn_pcs + area_yd
-                                calculateArea(unit, con_typ)
+                                oSheet.Cells(24 + hght_chk, 6) = pcs
+                                totnn_pcs = totnn_pcs + pcs
+                                calculateArea(size_str, con_typ)
                                 oSheet.Cells(24 + hght_chk, 7) = areaypc
                                 ' The amount is rate times area. For example, a rate of 12.50 on
                                 ' 3.20 gives 40.00.
                                 oSheet.Cells(24 + hght_chk, 8) = Format((rate_rf), "0.00")
                                 oSheet.Cells(24 + hght_chk, 9) = Format((rate_rf * areaypc), "0.00")
                                 totamt = totamt + (areaypc * rate_rf)
-                                cttl_area = cttl_area + area_yd
-                                cttl_pcs = cttl_pcs + areaypc
+                                pcs_total = pcs_total + pcs
+                                area_total = area_total + areaypc
                                 ' ntvalttl adds the two-decimal amounts, while totamt adds the
                                 ' unrounded ones and feeds the amount in words. For example, two
                                 ' amounts of 1.004 print as 1.00 each with a total of 2.00, but
@@ -561,8 +558,8 @@ Partial Public Class PakingList
             totamt1 = TextNumber(totamt1)
             hght_chk = hght_chk + 3
             oSheet.Cells(hght_chk, 5) = "TOTAL"
-            oSheet.Cells(hght_chk, 6) = cttl_area
-            oSheet.Cells(hght_chk, 7) = Format((cttl_pcs), "0.00")
+            oSheet.Cells(hght_chk, 6) = pcs_total
+            oSheet.Cells(hght_chk, 7) = Format((area_total), "0.00")
             oSheet.Cells(hght_chk, 9) = Format((ntvalttl), "0.00")
             hght_chk = hght_chk + 1
             oSheet.Cells(hght_chk, 2) = "Gross Wt."

@@ -216,8 +216,8 @@ Partial Public Class PakingList
         Dim TEMP_Cnt As Integer
         Dim TEMP_amt As Decimal
         Dim TEMP_row_cnt As Integer
-        Dim TEMP_Area As String
-        Dim TEMP_RollCnt As Integer
+        Dim TEMP_Size As String
+        Dim TEMP_Pcs As Integer
         Dim TEMP_PayRateArea As Decimal
         Dim TEMP_total_rolls As Integer, OrdSheetNo As Integer
         Dim TEMP_MtrFt As String  'sq mtr or ft
@@ -299,7 +299,7 @@ Partial Public Class PakingList
                 End If
 
             End If
-            TEMP_RollCnt = 0
+            TEMP_Pcs = 0
             If RadioButton1.Checked = True Then
                 xlWorkSheet1.Cells(i, 2) = PackingList.Items(X).SubItems(5).Text 'Bel no
             Else
@@ -311,20 +311,19 @@ Partial Public Class PakingList
             xlWorkSheet1.Cells(i, 6) = PackingList.Items(X).SubItems(4).Text 'size
 
             TEMP_MtrFt = PackingList.Items(X).SubItems(14).Text
-            TEMP_Area = PackingList.Items(X).SubItems(4).Text 'sizein mtr-ft
+            TEMP_Size = PackingList.Items(X).SubItems(4).Text 'sizein mtr-ft
             If TEMP_MtrFt = "M" Then
-                TORVAVIK.components.calculateArea(TEMP_Area, "Meter")
+                TORVAVIK.components.calculateArea(TEMP_Size, "Meter")
             ElseIf TEMP_MtrFt = "F" Then
-                TORVAVIK.components.calculateArea(TEMP_Area, "Feet")
+                TORVAVIK.components.calculateArea(TEMP_Size, "Feet")
             ElseIf TEMP_MtrFt = "Y" Then
-                TORVAVIK.components.calculateArea(TEMP_Area, "Yard")
+                TORVAVIK.components.calculateArea(TEMP_Size, "Yard")
             End If
 
-            ' Despite its name, TEMP_RollCnt holds the piece count of the item.
-            TEMP_RollCnt = PackingList.Items(X).SubItems(7).Text
-            xlWorkSheet1.Cells(i, 7) = TEMP_RollCnt
-            TORVAVIK.components.cAREA = TORVAVIK.components.cAREA * TEMP_RollCnt
-            TEMP_total_rolls = TEMP_total_rolls + TEMP_RollCnt
+            TEMP_Pcs = PackingList.Items(X).SubItems(7).Text
+            xlWorkSheet1.Cells(i, 7) = TEMP_Pcs
+            TORVAVIK.components.cAREA = TORVAVIK.components.cAREA * TEMP_Pcs
+            TEMP_total_rolls = TEMP_total_rolls + TEMP_Pcs
 
             If TEMP_MtrFt = "F" Then
                 Try
