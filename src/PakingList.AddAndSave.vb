@@ -47,7 +47,7 @@ Partial Public Class PakingList
             count_fill = 0
             ' Loads the first stock row into the fields, so the empty-field and duplicate checks
             ' below see the first carpet that will be packed.
-            fill_qlty(count_fill)
+            fill_from_stock(count_fill)
         End If
         Dim pak_len_type As String = ""
         If txtBaleNo.Text = Nothing Or txtcarpetno.Text = Nothing Or txtquality.Text = Nothing Or txtdesign.Text = Nothing Or txtcolor.Text = Nothing Or txtsize.Text = Nothing Or txtOrderNo.Text = Nothing Then
@@ -98,7 +98,7 @@ Partial Public Class PakingList
             ' Each pass reads stock row 0 (temp2 is never set), adds it, then removes it, so the
             ' next row moves to the top. With 5 in stock and a quantity of 3, 2 rows remain.
             For row = 0 To TextBox1.Text - 1
-                fill_qlty(temp2)
+                fill_from_stock(temp2)
                 LoadInPackingList()
                 labTotalNoOfCartons.Text = totalCartons
                 labTotalPcs.Text = totalpcs
@@ -140,7 +140,7 @@ Partial Public Class PakingList
     ''' Stock columns: 0 carpet no, 1 quality, 2 design, 3 color, 4 size, 6 order no, 7 length type,
     ''' 8 shape, 9 tno. The index must be an existing row.
     ''' </summary>
-    Function fill_qlty(ByVal indexForStockList As Integer)
+    Function fill_from_stock(ByVal indexForStockList As Integer)
         txtcarpetno.Text = stocks.Items(indexForStockList).SubItems(0).Text
         txtquality.Text = stocks.Items(indexForStockList).SubItems(1).Text
         txtdesign.Text = stocks.Items(indexForStockList).SubItems(2).Text

@@ -9,7 +9,7 @@ Partial Public Class PakingList
     End Sub
 
     Private Sub cmbccno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbccno.SelectedIndexChanged
-        loadbillNo()
+        loadBaleBillNo()
     End Sub
     Public Function load_data()
         Dim ssql As String

@@ -325,7 +325,7 @@ Partial Public Class PakingList
     ''' bale, the last one read wins. With none, str12 stays Nothing and the combo text becomes
     ''' empty.
     ''' </summary>
-    Public Function loadbillNo()
+    Public Function loadBaleBillNo()
 
 
         Dim commandstring = "select distinct(challan) from purchase where baleno = @baleno"

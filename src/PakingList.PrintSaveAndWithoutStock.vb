@@ -232,7 +232,7 @@ Partial Public Class PakingList
         End Try
         k = j
     End Function
-    Public Function MaxChallan() As Boolean
+    Public Function SetNextChallan() As Boolean
         Try
             Dim maxi, i, cno As Integer
             Dim dr As MySqlDataReader
@@ -275,7 +275,7 @@ Partial Public Class PakingList
             If chkd = False Then
                 auto_crptno()
                 aoto_nam()
-                Call MaxChallan()
+                Call SetNextChallan()
                 chkd = True
             End If
         Else

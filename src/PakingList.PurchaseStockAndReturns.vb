@@ -13,7 +13,7 @@ Partial Public Class PakingList
     ''' Lists carpets from purchase that have no row in packingdetail yet. Only the first non-empty
     ''' filter applies, in this order: challan, quality with design, design, quality, colour, size.
     ''' The stocks column order set here (carpet no, quality, design, colour, size, quantity, order
-    ''' no, length, shape, remark) is what sho reads back by index.
+    ''' no, length, shape, remark) is what fill_from_selected_stock reads back by index.
     ''' </summary>
     Public Function load_data1()
         Dim str As String
@@ -239,13 +239,13 @@ Partial Public Class PakingList
         Next
     End Sub
     Private Sub stocks_DoubleClick(sender As Object, e As EventArgs) Handles stocks.DoubleClick
-        sho()
+        fill_from_selected_stock()
     End Sub
     ''' <summary>
     ''' Fills the entry fields from the selected stock row. It depends on the column order written
     ''' by load_data1.
     ''' </summary>
-    Public Function sho()
+    Public Function fill_from_selected_stock()
         indexes = stocks.SelectedIndices
         For Each indexForStockList In indexes
             If stocks.Items(indexForStockList).Selected = True Then
@@ -274,7 +274,7 @@ Partial Public Class PakingList
     End Function
 
     Private Sub stocks_MouseClick(sender As Object, e As MouseEventArgs) Handles stocks.MouseClick
-        sho()
+        fill_from_selected_stock()
     End Sub
 
     Private Sub stocks_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles stocks.MouseDoubleClick

@@ -561,7 +561,7 @@ Partial Public Class PakingList
             End If
             ' Fills the entry fields from the first stock row, so the empty-field check below sees
             ' its values.
-            fill_qlty(0)
+            fill_from_stock(0)
         End If
         Dim l As String = ""
         If txtBaleNo.Text = Nothing Or txtcarpetno.Text = Nothing Or txtquality.Text = Nothing Or txtdesign.Text = Nothing Or txtcolor.Text = Nothing Or txtsize.Text = Nothing Or txtOrderNo.Text = Nothing Then
@@ -601,7 +601,7 @@ Partial Public Class PakingList
                 ' firstRow is always 0. Each pass fills from the top row and then removes it, so
                 ' the next pass takes the next carpet. A quantity of 3 adds the first three rows.
                 For k As Integer = 0 To TextBox1.Text - 1
-                    fill_qlty(firstRow)
+                    fill_from_stock(firstRow)
 
 
                     LoadInPackingList()
