@@ -94,7 +94,7 @@ Partial Public Class Purchasecarpet
         Panelprinttype.Visible = False
         ' The challan number is proposed first so the field is filled even if a later loader
         ' fails.
-        MaxChallan()
+        SetNextChallan()
         lbacarpetno.Text = CarpetName
         lodosno()
         aoto_nam()
@@ -219,7 +219,7 @@ Partial Public Class Purchasecarpet
     ''' challans 3, 7 and 5 give 8, and an empty table gives 1. A challan that is not a number is
     ''' skipped.
     ''' </summary>
-    Public Function MaxChallan() As Boolean
+    Public Function SetNextChallan() As Boolean
         Try
             Dim dtr As MySqlDataReader
             Dim i As Integer

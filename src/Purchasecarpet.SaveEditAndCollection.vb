@@ -119,7 +119,7 @@ Partial Public Class Purchasecarpet
             i = 0
             Panelprinttype.Visible = False
             btnsavedata.Enabled = False
-            MaxChallan()
+            SetNextChallan()
             auto_crptno()
         Catch ex As Exception
             MsgBox("Error while saving data", MsgBoxStyle.Critical, "Error")
