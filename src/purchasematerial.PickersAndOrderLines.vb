@@ -13,7 +13,7 @@ Partial Public Class purchasematerial
         Call show_address()
         Call show_lotno()
         Call show_dyrname()
-        Call maxchallan()
+        Call set_next_challan()
         Panel4.Visible = False
     End Sub
     ''' <summary>

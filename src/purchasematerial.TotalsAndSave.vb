@@ -298,11 +298,11 @@ Partial Public Class purchasematerial
     End Function
 
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
-        ' After a save, maxchallan proposes the next challan number.
+        ' After a save, set_next_challan proposes the next challan number.
         If (check()) Then Exit Sub
         save_Data()
 
-        maxchallan()
+        set_next_challan()
     End Sub
     Public Function check() As Boolean
 
@@ -389,25 +389,25 @@ Partial Public Class purchasematerial
         ep.Focus()
     End Sub
     ''' <summary>
-    ''' maxid keeps the chno of the last row read, and the query has no ORDER BY. Example: if the
+    ''' lastChno keeps the chno of the last row read, and the query has no ORDER BY. Example: if the
     ''' last value read is 41, the box shows 42. An empty table gives 1, and a non-numeric chno
     ''' blanks the box.
     ''' </summary>
-    Public Function maxchallan()
+    Public Function set_next_challan()
         Dim cmd As MySqlCommand
         Dim rdr As MySqlDataReader = Nothing
         Dim qrystr = "select chno from purchasematerial"
         cmd = New MySqlCommand(qrystr, con)
-        Dim maxid As Integer = 0
+        Dim lastChno As Integer = 0
 
         Try
             rdr = cmd.ExecuteReader()
             While rdr.Read()
-                maxid = rdr.GetValue(0)
+                lastChno = rdr.GetValue(0)
                 txtchallan.AutoCompleteCustomSource.Add(0)
             End While
             rdr.Close()
-            txtchallan.Text = maxid + 1
+            txtchallan.Text = lastChno + 1
         Catch ex As Exception
             txtchallan.Text = ""
         Finally
