@@ -30,7 +30,7 @@ Partial Public Class material_ordr_agnst_req
         show_orderno()
         show_Sub_material()
         Panel3.Visible = False
-        maxchallan()
+        set_next_challan()
         load_qlty_size()
         lod_catgry()
         show_colr()

@@ -161,7 +161,7 @@ Partial Public Class material_ordr_agnst_req
         Else
             save_Data()
             ' Runs after save_Data so the next slip number counts the rows just inserted.
-            maxchallan()
+            set_next_challan()
 
             txtrefno.Text = ""
 
@@ -249,25 +249,25 @@ Partial Public Class material_ordr_agnst_req
         m.ShowDialog()
         m.Focus()
     End Sub
-    Public Function maxchallan()
+    Public Function set_next_challan()
         txtchallan.Text = ""
         Dim rdr As MySqlDataReader
         Dim sql As String
         Dim cmd As MySqlCommand
         ' Only the first row is read, which is the highest slip number; with highest 41 the next
-        ' slip is 42. An empty table gives no row, so cnt stays 0 and the slip becomes 1.
+        ' slip is 42. An empty table gives no row, so maxSlip stays 0 and the slip becomes 1.
         sql = "select slipno from placematorder order by slipno desc"
         cmd = New MySqlCommand(sql, con)
-        Dim cnt As Integer = 0
+        Dim maxSlip As Integer = 0
         Try
             rdr = cmd.ExecuteReader
             While rdr.Read
-                cnt = rdr.GetValue(0)
+                maxSlip = rdr.GetValue(0)
                 txtchallan.AutoCompleteCustomSource.Add(0)
                 Exit While
             End While
             rdr.Close()
-            txtchallan.Text = cnt + 1
+            txtchallan.Text = maxSlip + 1
         Catch ex As Exception
             ' Any failure of the lookup also restarts numbering at 1.
             txtchallan.Text = 1
