@@ -110,7 +110,7 @@ Partial Class Ind_Orderdetail
 
     End Sub
 
-    Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdesgnno.KeyDown
+    Private Sub txtdesgnno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdesgnno.KeyDown
         ' Only the Enter key on an empty design shows a message. A selection from the list loads
         ' without that check.
         If e.KeyCode = Keys.Enter Then
@@ -124,7 +124,7 @@ Partial Class Ind_Orderdetail
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdesgnno.SelectedIndexChanged
+    Private Sub txtdesgnno_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdesgnno.SelectedIndexChanged
         load_data()
 
     End Sub

@@ -105,7 +105,7 @@ Partial Public Class Ind_Orderdetail
     ''' The amount is recomputed only when the rate box changes. Enter the quantity first, because
     ''' editing it later leaves the amount as it was.
     ''' </summary>
-    Private Sub TextBox13_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmaprat.TextChanged
+    Private Sub txtmaprat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmaprat.TextChanged
         Try
             TextBox1.Text = calculate_amount(txtmapqnty.Text, txtmaprat.Text)
         Catch ex As Exception
@@ -121,7 +121,7 @@ Partial Public Class Ind_Orderdetail
     ''' The same pattern repeats for each material and process row: quantity times rate goes into
     ''' the paired amount box, and the amount falls back to 0 on failure.
     ''' </summary>
-    Private Sub TextBox16_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtwoolrat.TextChanged
+    Private Sub txtwoolrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtwoolrat.TextChanged
         Try
             TextBox2.Text = calculate_amount(txtwoolqnty.Text, txtwoolrat.Text)
         Catch ex As Exception
@@ -130,7 +130,7 @@ Partial Public Class Ind_Orderdetail
 
     End Sub
 
-    Private Sub TextBox19_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txttarrat.TextChanged
+    Private Sub txttarrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txttarrat.TextChanged
         Try
             TextBox3.Text = calculate_amount(txttarqnty.Text, txttarrat.Text)
         Catch ex As Exception
@@ -138,7 +138,7 @@ Partial Public Class Ind_Orderdetail
         End Try
     End Sub
 
-    Private Sub TextBox22_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsutrat.TextChanged
+    Private Sub txtsutrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsutrat.TextChanged
         Try
             TextBox4.Text = calculate_amount(txtsutqnty.Text, txtsutrat.Text)
         Catch ex As Exception
@@ -146,7 +146,7 @@ Partial Public Class Ind_Orderdetail
         End Try
     End Sub
 
-    Private Sub TextBox25_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txttharryrat.TextChanged
+    Private Sub txttharryrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txttharryrat.TextChanged
         Try
             TextBox5.Text = calculate_amount(txttharryqnt.Text, txttharryrat.Text)
         Catch ex As Exception
@@ -154,7 +154,7 @@ Partial Public Class Ind_Orderdetail
         End Try
     End Sub
 
-    Private Sub TextBox28_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsilkrat.TextChanged
+    Private Sub txtsilkrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsilkrat.TextChanged
         Try
             ' The silk, other-material, dyeing, weaving and clipping amounts go to TextBox82
             ' through TextBox86, not to boxes named after the material or process.
@@ -166,7 +166,7 @@ Partial Public Class Ind_Orderdetail
     End Sub
 
 
-    Private Sub TextBox31_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtothermatrat.TextChanged
+    Private Sub txtothermatrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtothermatrat.TextChanged
         Try
             TextBox83.Text = calculate_amount(txtothermatqnty.Text, txtothermatrat.Text)
         Catch ex As Exception
@@ -176,7 +176,7 @@ Partial Public Class Ind_Orderdetail
     End Sub
 
 
-    Private Sub TextBox34_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdyngrat.TextChanged
+    Private Sub txtdyngrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdyngrat.TextChanged
         Try
             TextBox84.Text = calculate_amount(txtdyngqnty.Text, txtdyngrat.Text)
         Catch ex As Exception
@@ -184,7 +184,7 @@ Partial Public Class Ind_Orderdetail
         End Try
     End Sub
 
-    Private Sub TextBox37_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtweavrat.TextChanged
+    Private Sub txtweavrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtweavrat.TextChanged
         Try
             TextBox85.Text = calculate_amount(txtweavqnty.Text, txtweavrat.Text)
         Catch ex As Exception
@@ -192,7 +192,7 @@ Partial Public Class Ind_Orderdetail
         End Try
     End Sub
 
-    Private Sub TextBox40_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtclipngrat.TextChanged
+    Private Sub txtclipngrat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtclipngrat.TextChanged
         Try
             TextBox86.Text = calculate_amount(txtclipngqnty.Text, txtclipngrat.Text)
         Catch ex As Exception
