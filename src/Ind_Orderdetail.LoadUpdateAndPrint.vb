@@ -106,7 +106,7 @@ Partial Class Ind_Orderdetail
     End Sub
 
     Private Sub Ind_Orderdetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        load_pono()
+        load_designs()
 
     End Sub
 
@@ -142,7 +142,7 @@ Partial Class Ind_Orderdetail
     ''' <summary>
     ''' Fills the design pick lists (txtdesgnno and the print panel's cmbdesgn) with the saved costings.
     ''' </summary>
-    Function load_pono() As Boolean
+    Function load_designs() As Boolean
         Dim cmd As New MySqlCommand("select distinct(design) from ccosting order by design", con)
         Dim dr As MySqlDataReader = cmd.ExecuteReader
         While dr.Read
