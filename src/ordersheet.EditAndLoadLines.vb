@@ -51,12 +51,12 @@ Partial Public Class ordersheet
         End Try
     End Sub
 
-    Private Sub txtCollectionNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txthsn.KeyPress
+    Private Sub txthsn_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txthsn.KeyPress
 
 
     End Sub
 
-    Private Sub txtCollectionNo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txthsn.SelectedIndexChanged
+    Private Sub txthsn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txthsn.SelectedIndexChanged
         ' The pick list offers the collection rows of the chosen HSN / collection number.
         ListView1.Items.Clear()
         Dim cmd As New MySqlCommand("select quality,design,siz,color,shape,noofply from collection where collectionno=@collectionno", con)

@@ -147,7 +147,7 @@ Partial Public Class ordersheet
 
     End Sub
 
-    Private Sub TextBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdays.KeyDown
+    Private Sub txtdays_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdays.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtdays.Text = "" Then
                 MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
@@ -178,7 +178,7 @@ Partial Public Class ordersheet
 
     End Sub
 
-    Private Sub TextBox5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdays.TextChanged
+    Private Sub txtdays_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdays.TextChanged
 
     End Sub
 
@@ -346,7 +346,7 @@ Partial Public Class ordersheet
 
     End Sub
 
-    Private Sub ComboBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtordersheet.KeyDown
+    Private Sub txtordersheet_KeyDown_1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtordersheet.KeyDown
 
         If e.KeyCode = Keys.Enter Then
 
@@ -386,7 +386,7 @@ Partial Public Class ordersheet
 
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtordersheet.SelectedIndexChanged
+    Private Sub txtordersheet_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtordersheet.SelectedIndexChanged
         Try
             If txtordersheet.Text = Nothing Then
                 OSNO_Bool = False

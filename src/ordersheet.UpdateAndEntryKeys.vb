@@ -54,9 +54,9 @@ Partial Public Class ordersheet
     End Sub
 
     ''' <summary>
-    ''' Handles txthsn: Enter moves to the quantity box.
+    ''' Enter moves to the quantity box.
     ''' </summary>
-    Private Sub txtCollectionNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txthsn.KeyDown
+    Private Sub txthsn_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txthsn.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtquantity.Focus()
         End If
