@@ -91,9 +91,9 @@ Partial Public Class ordersheet
     ''' issued. The line's quantity is taken off the order totals before the line row is removed.
     ''' </summary>
     Function del()
-        Dim khb As DialogResult
-        khb = MsgBox("Are you sure to Delete data?", vbYesNo, "Conformation")
-        If (khb = Windows.Forms.DialogResult.Yes) Then
+        Dim answer As DialogResult
+        answer = MsgBox("Are you sure to Delete data?", vbYesNo, "Conformation")
+        If (answer = Windows.Forms.DialogResult.Yes) Then
             Dim a As Integer
 
             Dim selectedIndices As ListView.SelectedIndexCollection = list.SelectedIndices
@@ -114,14 +114,14 @@ Partial Public Class ordersheet
             Dim dr6 As MySqlDataReader = cmd6.ExecuteReader
             dr6.Read()
 
-            Dim seiz As Integer
-            Dim sehst As Integer
+            Dim issuedqnty As Integer
+            Dim lineqnty As Integer
 
-            ' If reading the line fails, seiz stays 0, and the line is treated as not issued.
+            ' If reading the line fails, issuedqnty stays 0, and the line is treated as not issued.
             Try
 
-                seiz = dr6.GetString(0)
-                sehst = dr6.GetString(1)
+                issuedqnty = dr6.GetString(0)
+                lineqnty = dr6.GetString(1)
             Catch ex As Exception
                 dr6.Close()
 
@@ -135,13 +135,13 @@ Partial Public Class ordersheet
             dr8.Read()
 
             Dim ttot As Integer
-            Dim emt As Double
+            Dim endbale As Double
 
             ' If no ordersheet row matches osno and pono, or a value is missing, the reader is
             ' closed and nothing is changed.
             Try
                 ttot = dr8.GetString(0)
-                emt = dr8.GetString(1)
+                endbale = dr8.GetString(1)
             Catch ex As Exception
                 dr8.Close()
                 MsgBox("Order totals could not be read")
@@ -149,19 +149,19 @@ Partial Public Class ordersheet
             End Try
             dr8.Close()
             ' A line that has any issued quantity is never deleted here.
-            If seiz = 0 Then
+            If issuedqnty = 0 Then
                 Try
 
 
-                    Dim siz As Integer
+                    Dim newtot As Integer
 
                     ' For example, a totqnty of 500 with a line quantity of 120 is stored as 380,
                     ' and endbale is lowered by the same 120.
-                    siz = ttot - sehst
+                    newtot = ttot - lineqnty
                     Dim str3 As String = "update ordersheet set  totqnty=@totqnty,endbale=@endbale where osno=@osno and pono=@pono "
                     Dim cmd2 As New MySqlCommand(str3, con)
-                    cmd2.Parameters.AddWithValue("@totqnty", siz)
-                    cmd2.Parameters.AddWithValue("@endbale", emt - sehst)
+                    cmd2.Parameters.AddWithValue("@totqnty", newtot)
+                    cmd2.Parameters.AddWithValue("@endbale", endbale - lineqnty)
                     cmd2.Parameters.AddWithValue("@osno", txtordersheet.Text)
                     cmd2.Parameters.AddWithValue("@pono", txtpono.Text)
                     cmd2.ExecuteNonQuery()
@@ -201,9 +201,9 @@ ky:
     ''' records are removed too. If it is not issued, only the four order tables are cleared.
     ''' </summary>
     Function delet_all()
-        Dim khb As DialogResult
-        khb = MsgBox("Are you sure to Delete All data of This Order No ?", vbYesNo, "Conformation")
-        If (khb = Windows.Forms.DialogResult.Yes) Then
+        Dim answer As DialogResult
+        answer = MsgBox("Are you sure to Delete All data of This Order No ?", vbYesNo, "Conformation")
+        If (answer = Windows.Forms.DialogResult.Yes) Then
             Dim a As Integer
 
             Dim selectedIndices As ListView.SelectedIndexCollection = list.SelectedIndices
@@ -595,9 +595,9 @@ jo:
     ''' </summary>
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
 
-        Dim khb As DialogResult
-        khb = MsgBox("Are you sure to Go?", vbYesNo, "Conformation")
-        If (khb = Windows.Forms.DialogResult.Yes) Then
+        Dim answer As DialogResult
+        answer = MsgBox("Are you sure to Go?", vbYesNo, "Conformation")
+        If (answer = Windows.Forms.DialogResult.Yes) Then
 
             Dim rpt As New ReportMode
             rpt.ShowDialog()

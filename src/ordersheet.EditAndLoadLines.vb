@@ -235,7 +235,7 @@ Partial Public Class ordersheet
         Dim splitAlter() As String 'temp var 
         Dim altChars() As Char
         Dim addnew As Integer 'temp var  identity add 
-        Dim allocentket As Object
+        Dim extraqnty As Object
         If chkonlqnt.Checked = False Then
             Dim ic As Integer = 0
             Try
@@ -335,8 +335,8 @@ Partial Public Class ordersheet
             ' The split row holds only the extra quantity: the entered quantity minus the quantity
             ' read on double-click. For example, 10 originally and 14 entered gives a new row of
             ' 4.
-            allocentket = txtPqnty.Text - gloQnty
-            list.Items.Item(addnew).SubItems.Add(allocentket)
+            extraqnty = txtPqnty.Text - gloQnty
+            list.Items.Item(addnew).SubItems.Add(extraqnty)
             list.Items.Item(addnew).SubItems.Add(txtPremarks.Text)
             splitAlter = cmbPbale.Text.Split(",")
             ' Only the text after the first comma becomes the new row's bale.

@@ -149,15 +149,15 @@ Partial Public Class ordersheet
     Function update_Data() As Boolean
         Dim dit, endbale As Integer
         Dim datat As String
-        Dim odrb As New List(Of Integer)
+        Dim storedqnty As New List(Of Integer)
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
         Dim cmdr As MySql.Data.MySqlClient.MySqlDataReader
         Dim ot, oqi As Integer
         Dim start As Integer
         Dim endb, tbl, mbn As Integer
         Dim q As String
-        ' odrb(i) holds the stored quantity of list row i. List rows must stay in the order they
-        ' were loaded in, because the second loop indexes both by the same i.
+        ' List rows must stay in the order they were loaded in, because the second loop indexes them
+        ' and storedqnty by the same i.
         For i As Integer = 0 To (listRow - counter)
 
             q = "select quantity from sheetdetails where osno=@osno and tno=@tno"
@@ -169,7 +169,7 @@ Partial Public Class ordersheet
             ' throws, so the save ends before any update runs.
             Try
                 cmdr.Read()
-                odrb.Add(cmdr.GetValue(0))
+                storedqnty.Add(cmdr.GetValue(0))
             Finally
                 cmdr.Close()
             End Try
@@ -185,7 +185,7 @@ Partial Public Class ordersheet
         For i As Integer = 0 To (listRow - counter)
             ' Only rows whose quantity is unchanged or reduced are written in this loop; other
             ' rows match neither branch.
-            If list.Items(i).SubItems(5).Text = odrb(i) Then
+            If list.Items(i).SubItems(5).Text = storedqnty(i) Then
                 ' ot makes the ordersheet header update run once per save, on the first row that
                 ' reaches either branch.
                 If ot = 0 Then
@@ -291,7 +291,7 @@ Partial Public Class ordersheet
                 cmd1.Parameters.AddWithValue("@osno", txtordersheet.Text)
                 cmd1.Parameters.AddWithValue("@tno", list.Items(i).SubItems(11).Text)
                 cmd1.ExecuteNonQuery()
-            ElseIf (list.Items(i).SubItems(5).Text < odrb(i)) Then
+            ElseIf (list.Items(i).SubItems(5).Text < storedqnty(i)) Then
                 If ot = 0 Then
                     Dim q31, q32 As String
                     Dim cmd31, cmd32 As MySql.Data.MySqlClient.MySqlCommand
@@ -398,9 +398,9 @@ Partial Public Class ordersheet
                 End While
                 DR3.Close()
                 start = start + 1
-                Dim rrttrtr As Decimal
+                Dim avgweight As Decimal
                 ' A non-numeric average weight throws here, before the row is inserted.
-                rrttrtr = list.Items(i).SubItems(8).Text
+                avgweight = list.Items(i).SubItems(8).Text
                 ' This insert is positional. The values must follow the column order of
                 ' sheetdetails, with the two literal 0 values landing in fixed columns.
                 q = "insert into sheetdetails values(@osno,@siz,@design,@shape,@color,@quantity,@remarks,0,@tno,@startbale,@endbale,@maxissuebale,@avgwt,0,@quality,@rate)"
@@ -416,7 +416,7 @@ Partial Public Class ordersheet
                 cmd.Parameters.AddWithValue("@startbale", SeperateBales(list.Items(i).SubItems(7).Text, 1))
                 cmd.Parameters.AddWithValue("@endbale", SeperateBales(list.Items(i).SubItems(7).Text, 2))
                 cmd.Parameters.AddWithValue("@maxissuebale", list.Items(i).SubItems(17).Text)
-                cmd.Parameters.AddWithValue("@avgwt", rrttrtr)
+                cmd.Parameters.AddWithValue("@avgwt", avgweight)
                 cmd.Parameters.AddWithValue("@quality", list.Items(i).Text)
                 cmd.Parameters.AddWithValue("@rate", list.Items(i).SubItems(10).Text)
                 cmd.ExecuteNonQuery()
