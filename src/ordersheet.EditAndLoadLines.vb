@@ -457,7 +457,7 @@ Partial Public Class ordersheet
 
     End Sub
     ''deal alternate bath
-    Function nam() As Boolean
+    Function set_bale_range() As Boolean
         Try
             Dim ss(1) As String
             ss = cmbPbale.Text.Split("-")
@@ -611,7 +611,7 @@ Partial Public Class ordersheet
 
         If e.KeyCode = Keys.Enter Then
             ' Enter in the quantity box extends the bale range by that quantity.
-            nam()
+            set_bale_range()
         End If
     End Sub
 
