@@ -180,7 +180,7 @@ Partial Public Class ordersheet
         Dim cmdr1, cmdr2 As MySql.Data.MySqlClient.MySqlDataReader
         Dim tot As Object
         Dim totq As Double
-        Dim bsp As Double
+        Dim storedtot As Double
         Dim bsp1, bt, ptn As Integer
         For i As Integer = 0 To (listRow - counter)
             ' Only rows whose quantity is unchanged or reduced are written in this loop; other
@@ -224,14 +224,14 @@ Partial Public Class ordersheet
                     cmdr31 = cmd31.ExecuteReader
                     Try
                         cmdr31.Read()
-                        bsp = cmdr31.GetString(0)
+                        storedtot = cmdr31.GetString(0)
                     Finally
                         cmdr31.Close()
                     End Try
 
                     ' The header's total quantity is the stored total plus totqnty, e.g. 500 + 30
                     ' = 530.
-                    totq = bsp + totqnty
+                    totq = storedtot + totqnty
 
                     ' When Byrcodchng is checked, the header also takes its new pono, buyer code
                     ' and osno from TextBox1, TextBox3 and TextBox2. The WHERE clause still
@@ -318,11 +318,11 @@ Partial Public Class ordersheet
                     cmdr31 = cmd31.ExecuteReader
                     Try
                         cmdr31.Read()
-                        bsp = cmdr31.GetString(0)
+                        storedtot = cmdr31.GetString(0)
                     Finally
                         cmdr31.Close()
                     End Try
-                    totq = bsp + totqnty
+                    totq = storedtot + totqnty
 
                     Dim q2 As String = "update ordersheet set totqnty=@totqnty,endbale=@endbale where osno=@osno and pono=@pono"
                     If Byrcodchng.Checked = True Then
@@ -591,8 +591,8 @@ Partial Public Class ordersheet
         ' cleared.
         insxx = ListView1.SelectedIndices
 
-        For Each vvvv As Integer In insxx
-            indxx = vvvv
+        For Each idx As Integer In insxx
+            indxx = idx
         Next
 
 
@@ -648,8 +648,8 @@ Partial Public Class ordersheet
         End While
         dr.Close()
 
-        Dim pnn, previous As Integer
-        pnn = 0
+        Dim pono, previous As Integer
+        pono = 0
         previous = 0
         Dim q1 As String = "select distinct(pono) from ordersheet"
         Dim cmd1 As New MySqlCommand(q1, con)
@@ -661,10 +661,10 @@ Partial Public Class ordersheet
                 ' Integer assignment throw; the catch closes the reader, so no further
                 ' purchase-order numbers are added.
                 If dr1.GetString(0) <> "" Then
-                    pnn = dr1.GetString(0)
+                    pono = dr1.GetString(0)
                     txtpono.AutoCompleteCustomSource.Add(dr1.GetString(0))
-                    If pnn > previous Then
-                        previous = pnn
+                    If pono > previous Then
+                        previous = pono
                     End If
                 End If
 
@@ -674,7 +674,7 @@ Partial Public Class ordersheet
             dr1.Close()
         Catch ex As Exception
             dr1.Close()
-            pnn = 0
+            pono = 0
             previous = 0
         End Try
 
