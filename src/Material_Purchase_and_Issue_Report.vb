@@ -102,7 +102,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
         loadname()
     End Sub
 
-    Private Sub cmbref_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbsubitem.SelectedIndexChanged
+    Private Sub cmbsubitem_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbsubitem.SelectedIndexChanged
     End Sub
 
     ''' <summary>
