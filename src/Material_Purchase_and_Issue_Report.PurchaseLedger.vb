@@ -879,7 +879,7 @@ next9:
             End Try
 
         Next
-        Dim depp As Decimal = 0
+        Dim closbal As Decimal = 0
 
         ListView1.Items.Add(Datto.Text)
         ListView1.Items(sno).SubItems.Add("Total")
@@ -900,16 +900,16 @@ next9:
 
         ListView1.Items(sno).SubItems.Add(totstk)
         ListView1.Items(sno).SubItems.Add("--")
-        ' depp is totstk minus stk. For example, 100 purchased + 5 returned + 2 credited = 107,
+        ' closbal is totstk minus stk. For example, 100 purchased + 5 returned + 2 credited = 107,
         ' less 40 + 10 issued = 50, gives 57.000. Format returns text that is converted back into
-        ' the Decimal using the current culture, so depp is rounded to three places: 57.12345
+        ' the Decimal using the current culture, so closbal is rounded to three places: 57.12345
         ' becomes 57.123.
-        depp = Format(totstk - stk, "0.000")
-        ListView1.Items(sno).SubItems.Add(depp)
+        closbal = Format(totstk - stk, "0.000")
+        ListView1.Items(sno).SubItems.Add(closbal)
         ListView1.Items(sno).BackColor = Color.LightGreen
 
         ' With CheckBox3 checked, the stock of the stored row for this material and submaterial
-        ' is set to depp. In loop mode this happens for every name.
+        ' is set to closbal. In loop mode this happens for every name.
         If CheckBox3.Checked = True Then
 
 
@@ -921,7 +921,7 @@ next9:
 
             cmd3 = New MySqlCommand(qry, con)
             AddReportParameters(cmd3, "", "")
-            cmd3.Parameters.AddWithValue("@qty", CStr(depp))
+            cmd3.Parameters.AddWithValue("@qty", CStr(closbal))
             cmd3.Parameters.AddWithValue("@unit", bal)
 
             cmd3.ExecuteNonQuery()
@@ -945,7 +945,7 @@ next9:
                 qry2 = "insert into materials2 values(@item,@subitem,'0',@qty,'0','0','0')"
                 cmd4 = New MySqlCommand(qry2, con)
                 AddReportParameters(cmd4, "", "")
-                cmd4.Parameters.AddWithValue("@qty", CStr(depp))
+                cmd4.Parameters.AddWithValue("@qty", CStr(closbal))
 
                 cmd4.ExecuteNonQuery()
             Catch ex As Exception

@@ -147,16 +147,16 @@ Partial Public Class Material_Purchase_and_Issue_Report
 
         Try
             Dim str As String
-            Dim tttt As String
+            Dim contype As String
             ' The purchase view lists yarn suppliers; both dyeing views list dyers.
             If RadioButton1.Checked = True Then
-                tttt = "Yarn Supplier"
+                contype = "Yarn Supplier"
             Else
-                tttt = "Dyer"
+                contype = "Dyer"
             End If
-            ' tttt only ever holds one of the two literals above, so no typed text reaches this
+            ' contype only ever holds one of the two literals above, so no typed text reaches this
             ' query.
-            str = "select distinct(cid) from contractor where type = '" & tttt & "' order by cid"
+            str = "select distinct(cid) from contractor where type = '" & contype & "' order by cid"
             cmd = New MySqlCommand(str, con)
             dr = cmd.ExecuteReader()
             Do While dr.Read
