@@ -23,12 +23,12 @@ Partial Public Class pur_report
         Dim amt As Decimal = 0
         Dim g_amt As Decimal = 0
         Dim area As Decimal = 0
-        Dim a_rate As Decimal = 0
+        Dim piecearea As Decimal = 0
         Dim unit As String = ""
         Dim number As Decimal
         Dim rate As Decimal
         Dim number1 As Decimal
-        Dim remark As Decimal
+        Dim penaltytot As Decimal
         Dim hh As Integer
         Dim rate2 As String = ""
 
@@ -157,7 +157,7 @@ Partial Public Class pur_report
                             Call calculateArea(dr1.GetString(4), unit)
 
                             area += cAREA
-                            a_rate = cAREA
+                            piecearea = cAREA
 
                             Dim rateSql As String
                             con3.Open()
@@ -187,13 +187,13 @@ Partial Public Class pur_report
                                 MsgBox(ex.Message)
                             End Try
 
-                            remark += number1
+                            penaltytot += number1
                             Try
                                 ' Gross is rate times area, and net is gross minus the remarks
                                 ' value. For example, rate 120 and area 6.5 give gross 780, and
                                 ' remarks 30 give net 750.
-                                g_amt += number * a_rate
-                                amt += ((number * a_rate) - number1)
+                                g_amt += number * piecearea
+                                amt += ((number * piecearea) - number1)
 
                             Catch ex As Exception
 
@@ -229,8 +229,8 @@ Partial Public Class pur_report
                         .Pcs = pcs
                         .Area = area
                         .GrossAmount = gg_rate
-                        .Penalty = remark
-                        gg_rate = gg_rate - remark
+                        .Penalty = penaltytot
+                        gg_rate = gg_rate - penaltytot
                         .NetAmount = amt
                         ' gg_rate is reused, and its last value is the average rate.
                         gg_rate = number
@@ -246,7 +246,7 @@ Partial Public Class pur_report
                 area = 0
                 unit = ""
                 number = 0
-                remark = 0
+                penaltytot = 0
                 amt = 0
                 g_amt = 0
             Loop

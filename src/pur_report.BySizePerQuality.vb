@@ -13,13 +13,13 @@ Partial Public Class pur_report
         Dim cmd, cmd1, cmd2 As New MySql.Data.MySqlClient.MySqlCommand
         Dim cmd3, cmd4 As New MySql.Data.MySqlClient.MySqlCommand
         Dim ck1 As Boolean
-        Dim glAREA, glAREA1, glAREA2 As Decimal
+        Dim glAREA, glAREA1, penaltytot As Decimal
         Dim m, j, q, b, A As Integer
         Dim Compname, CName, strpur, CC, PName, al As String
         Dim c As Decimal
         Dim FsizeInch, Ak, dec_pcs As Integer
         Dim titem As String
-        Dim Pweight As Decimal
+        Dim amount As Decimal
         Dim Stdsiz, StdAttr, StdAttr1 As List(Of String)
         Dim x As String
         Dim Precord As MySql.Data.MySqlClient.MySqlDataReader
@@ -36,7 +36,7 @@ Partial Public Class pur_report
         ck1 = False
         titem = ""
         pclssr = New List(Of classPayReport)
-        Dim nqty, nstock, np, qty, pcsamt As Decimal
+        Dim grosstot, nettot, np, rate, penalty As Decimal
 
         ' With no quality chosen, every quality in finishedstock is reported. Otherwise Stdsiz
         ' holds only the chosen one.
@@ -570,19 +570,19 @@ Partial Public Class pur_report
                                 Try
                                     ' Rate and penalty start at zero. A piece with no purchase row
                                     ' adds area and a piece count but no value.
-                                    qty = 0
+                                    rate = 0
                                     ' Zeroed only after its value has been copied into glAREA and
                                     ' glAREA1.
                                     cAREA = 0
-                                    pcsamt = 0
+                                    penalty = 0
 
                                     ' If several purchase rows match, the last one read wins.
                                     While Precordp.Read
                                         ' Both columns are read as strings and converted to
                                         ' Decimal. A non-numeric value is caught below, and values
                                         ' assigned before the failure stay.
-                                        qty = Precordp.GetString(0)
-                                        pcsamt = Precordp.GetString(1)
+                                        rate = Precordp.GetString(0)
+                                        penalty = Precordp.GetString(1)
                                         aremarks = True
                                     End While
                                     Precordp.Close()
@@ -593,14 +593,14 @@ Partial Public Class pur_report
                                 End Try
                                 ' The penalty total uses remarks as the penalty amount for each
                                 ' piece.
-                                glAREA2 = glAREA2 + pcsamt
+                                penaltytot = penaltytot + penalty
                                 ' Gross adds rate × area. Net adds rate × area − penalty. For
                                 ' example, area 6, rate 100 and penalty 50 give gross 600 and net
                                 ' 550. An exception here is swallowed, so the piece still counts
                                 ' in pieces, area and penalty.
                                 Try
-                                    nqty = nqty + (qty * glAREA1)
-                                    nstock = nstock + ((qty * glAREA1) - pcsamt)
+                                    grosstot = grosstot + (rate * glAREA1)
+                                    nettot = nettot + ((rate * glAREA1) - penalty)
                                 Catch ex As Exception
 
                                 End Try
@@ -620,12 +620,12 @@ Partial Public Class pur_report
                 If ck1 = True Then
                     ' Average rate is net value per unit area. For example, net 550 over area 6 ≈
                     ' 91.67. glAREA must be non-zero here, since Decimal division by zero throws.
-                    np = nstock / glAREA
-                    Pweight = nqty
+                    np = nettot / glAREA
+                    amount = grosstot
 
                     ' Round-tripping through Format rounds gross to two places. For example,
                     ' 600.456 becomes 600.46.
-                    Pweight = Format(Pweight, "0.00")
+                    amount = Format(amount, "0.00")
                     Dim cls As New classPayReport
 
                     ' The label combines finishedstock column 2, the standard size, and the design
@@ -637,25 +637,25 @@ Partial Public Class pur_report
                     cls.companyad = CompanyAddress1
                     cls.Pcs = dec_pcs
                     cls.Area = glAREA
-                    cls.GrossAmount = Pweight
-                    cls.Penalty = glAREA2
-                    Pweight = Pweight - glAREA2
-                    cls.NetAmount = nstock
-                    Pweight = np
-                    cls.AvgRate = Pweight
+                    cls.GrossAmount = amount
+                    cls.Penalty = penaltytot
+                    amount = amount - penaltytot
+                    cls.NetAmount = nettot
+                    amount = np
+                    cls.AvgRate = amount
                     pclssr.Add(cls)
                 End If
                 ' The totals are reset after every pair, whether or not a row was emitted, so
                 ' nothing carries into the next pair.
                 ck1 = False
                 dec_pcs = 0
-                Pweight = 0
+                amount = 0
                 glAREA = 0
                 CC = ""
                 np = 0
-                glAREA2 = 0
-                nqty = 0
-                nstock = 0
+                penaltytot = 0
+                grosstot = 0
+                nettot = 0
             Next
         Next
 

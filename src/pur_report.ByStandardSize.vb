@@ -19,7 +19,7 @@ Partial Public Class pur_report
         Dim Rtype, sqlt, lMsr As String
         Dim SrNo, area As Integer
         Dim pieceArea As Decimal
-        Dim Weight, TotalWeight As Decimal
+        Dim penaltytot, penalty As Decimal
         Dim SizeFrom, sizeTo, size, scale, HeadQlt, mixqlt, remarks As String
 
         Dim rdr, DataReader, rdr1, rdr3 As MySqlDataReader
@@ -40,8 +40,8 @@ Partial Public Class pur_report
         HeadQlt = ""
         mixqlt = ""
         rate = 0
-        Weight = 0
-        TotalWeight = 0
+        penaltytot = 0
+        penalty = 0
         qlt = ""
         book = False
         scale = ""
@@ -454,7 +454,7 @@ Partial Public Class pur_report
                             totalArea = totalArea + cAREA
                             pieceArea = cAREA
                             rate = 0
-                            TotalWeight = 0
+                            penalty = 0
                             con3.Open()
                             ' This runs on con3 because rdr and rdr1 already hold con and con1
                             ' open.
@@ -469,7 +469,7 @@ Partial Public Class pur_report
                                     ' and the Catch closes the reader and connection. When a bale
                                     ' has several purchase rows, the last one read wins.
                                     rate = CDec(rdr3.GetString(0))
-                                    TotalWeight = CDec(rdr3.GetString(1))
+                                    penalty = CDec(rdr3.GetString(1))
                                 Loop
                                 rdr3.Close()
                                 con3.Close()
@@ -477,13 +477,13 @@ Partial Public Class pur_report
                                 rdr3.Close()
                                 con3.Close()
                             End Try
-                            Weight = Weight + TotalWeight
+                            penaltytot = penaltytot + penalty
                             Try
                                 ' Gross adds rate times area for each piece. Net also subtracts
                                 ' that piece's penalty. For two pieces of area 6 and 8 at rate
                                 ' 100, each with penalty 50, gross is 1400 and net is 1300.
                                 totalMsr = totalMsr + (rate * pieceArea)
-                                totalMsr2 = totalMsr2 + ((rate * pieceArea) - TotalWeight)
+                                totalMsr2 = totalMsr2 + ((rate * pieceArea) - penalty)
                             Catch ex As Exception
 
                             End Try
@@ -511,8 +511,8 @@ Partial Public Class pur_report
                 msr = Format(msr, "0.00")
                 ' HeadQlt and mixqlt hold the values from the last piece read in the group.
                 ' cmbcolor.Text is the filter text, not a per-piece colour.
-                pmsr.Add(New classPayReport With {.Quality = HeadQlt & "  - " & mixqlt & "  - " & scale & "   " & cmbcolor.Text, .dtfrom = Datfrom.Text, .dtto = Datto.Text, .company = CompanyNam, .companyad = CompanyAddress1, .Pcs = pcs, .Area = totalArea, .GrossAmount = msr, .Penalty = Weight, .NetAmount = totalMsr2, .AvgRate = rate})
-                msr = msr - Weight
+                pmsr.Add(New classPayReport With {.Quality = HeadQlt & "  - " & mixqlt & "  - " & scale & "   " & cmbcolor.Text, .dtfrom = Datfrom.Text, .dtto = Datto.Text, .company = CompanyNam, .companyad = CompanyAddress1, .Pcs = pcs, .Area = totalArea, .GrossAmount = msr, .Penalty = penaltytot, .NetAmount = totalMsr2, .AvgRate = rate})
+                msr = msr - penaltytot
                 msr = rate
             End If
             ' The per-group totals are reset here so each standard size starts from zero.
@@ -522,7 +522,7 @@ Partial Public Class pur_report
             totalArea = 0
             Rtype = ""
             rate = 0
-            Weight = 0
+            penaltytot = 0
             totalMsr = 0
             totalMsr2 = 0
         Next
