@@ -18,7 +18,7 @@ Partial Public Class pur_report
         Dim TotP As Integer = 0
         Dim TotA As Decimal = 0
         Dim TotAmt As Decimal = 0
-        Dim NetAmount As Decimal = 0
+        Dim amount As Decimal = 0
         Dim Area As Decimal = 0
         Dim A As Decimal = 0
         Dim unit As String = ""
@@ -234,9 +234,9 @@ Partial Public Class pur_report
                     ' 4.00 = 11.25. A total area of 0 gives 0.
                     If TotA <> 0 Then a1 = a5 / TotA Else a1 = 0
 
-                    NetAmount = a4
+                    amount = a4
                     ' Format followed by CDec rounds the gross to two decimals.
-                    NetAmount = CDec(Format(NetAmount, "0.00"))
+                    amount = CDec(Format(amount, "0.00"))
 
                     Dim mybox As New classPayReport
 
@@ -247,12 +247,12 @@ Partial Public Class pur_report
                     mybox.companyad = CompanyAddress1
                     mybox.Pcs = TotP
                     mybox.Area = TotA
-                    mybox.GrossAmount = NetAmount
+                    mybox.GrossAmount = amount
                     mybox.Penalty = a2
-                    NetAmount = NetAmount - a2
+                    amount = amount - a2
                     mybox.NetAmount = a5
-                    NetAmount = a1
-                    mybox.AvgRate = NetAmount
+                    amount = a1
+                    mybox.AvgRate = amount
 
                     Pbox.Add(mybox)
 
@@ -262,7 +262,7 @@ Partial Public Class pur_report
                 ' its own colour.
                 check = False
                 TotP = 0
-                NetAmount = 0
+                amount = 0
                 TotA = 0
                 unit = ""
                 a1 = 0
