@@ -221,7 +221,7 @@ Partial Public Class Map_Details2
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbstat.SelectedIndexChanged
+    Private Sub cmbstat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbstat.SelectedIndexChanged
 
     End Sub
 
