@@ -13,7 +13,7 @@ Partial Public Class Map_Details2
     ''' </summary>
     Public Function hsncod()
 
-        Dim find3 As String = ""
+        Dim code As String = ""
         Try
             con3.Open()
    
@@ -23,21 +23,21 @@ Partial Public Class Map_Details2
             Else
                 qry = "select hsn from materials where material =@quality"
             End If
-            Dim str9 As New MySqlCommand(qry, con3)
-            str9.Parameters.AddWithValue("@quality", cmbqlt2.Text)
+            Dim cmd9 As New MySqlCommand(qry, con3)
+            cmd9.Parameters.AddWithValue("@quality", cmbqlt2.Text)
             Dim red9 As MySqlDataReader
-            red9 = str9.ExecuteReader
+            red9 = cmd9.ExecuteReader
             ' Exit While stops after one row, so duplicate matches never overwrite the first
             ' value.
             While (red9.Read())
-                find3 = red9.GetString(0)
+                code = red9.GetString(0)
 
                 Exit While
             End While
             red9.Close()
             con3.Close()
 
-            cmbcno.Text = find3
+            cmbcno.Text = code
         Catch ex As Exception
             cmbcno.Text = ""
             con3.Close()
@@ -162,15 +162,15 @@ Partial Public Class Map_Details2
             End If
             ' con is not opened here, so it must already be open or ExecuteReader throws and the
             ' list stays empty.
-            Dim str As New MySqlCommand(qry1, con)
+            Dim cmd1 As New MySqlCommand(qry1, con)
             ' All four parameters are added whichever query was chosen; queries that lack a
             ' placeholder just ignore the extra ones.
-            str.Parameters.AddWithValue("@quality", cmbqlt2.Text)
-            str.Parameters.AddWithValue("@design", cmbdsgn.Text)
-            str.Parameters.AddWithValue("@color", cmbcolor.Text)
-            str.Parameters.AddWithValue("@osno", cmbodno.Text)
+            cmd1.Parameters.AddWithValue("@quality", cmbqlt2.Text)
+            cmd1.Parameters.AddWithValue("@design", cmbdsgn.Text)
+            cmd1.Parameters.AddWithValue("@color", cmbcolor.Text)
+            cmd1.Parameters.AddWithValue("@osno", cmbodno.Text)
             Dim red As MySqlDataReader
-            red = str.ExecuteReader
+            red = cmd1.ExecuteReader
             Try
                 While red.Read()
                     cmbsize.Items.Add(red.GetString(0))
