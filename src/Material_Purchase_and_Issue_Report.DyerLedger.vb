@@ -30,7 +30,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
         Dim b As Integer = 0
         Dim y, yy, yt As Decimal
         Dim item1, y2 As Decimal
-        timer()
+        move_progress()
         Dim recod As MySqlDataReader
         Dim total1 As Decimal
         Dim conss, prv_month As String
@@ -59,7 +59,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                     codelist2.Add(recod.GetString(0))
                 End While
                 recod.Close()
-                timer()
+                move_progress()
             Else
                 val = True
             End If
@@ -178,7 +178,7 @@ labeln:
                 conss = "select distinct(dat) from dyngrec where item=@item and color =@color order by dat"
             End If
         End If
-        timer()
+        move_progress()
         cmd1 = New MySqlCommand(conss, con)
         cmd1.Parameters.AddWithValue("@item", cmbitem.Text)
         cmd1.Parameters.AddWithValue("@color", cmbsubitem.Text)
@@ -274,7 +274,7 @@ labelo:
                         ' A second connection is needed because recob still has an open reader on
                         ' con. A connection cannot run another command while its reader is open.
                         con1.Open()
-                        timer()
+                        move_progress()
 
                         If cmbsubitem.Text = "" Then
                             If ComboBox1.Text = "" Then
@@ -394,7 +394,7 @@ labelo:
                 While recob.Read
                     yy = 0
 
-                    timer()
+                    move_progress()
 
 
                     Try

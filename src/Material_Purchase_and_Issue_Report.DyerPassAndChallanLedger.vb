@@ -27,7 +27,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
         Dim issue As Decimal = Nothing
         Dim grec As Decimal = Nothing
         Dim opngbalance As Decimal
-        timer()
+        move_progress()
         Dim balance As Decimal = Nothing
         Dim mdat As String = ""
         Dim mgpno As String = ""
@@ -54,7 +54,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                     r1.Add(rdr.GetString(0))
                 Loop
                 rdr.Close()
-                timer()
+                move_progress()
             Else
                 flag5 = True
             End If
@@ -173,7 +173,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
             Else
                 k2 = "select distinct(dat) from dyngrec where item=@item and color =@color order by dat"
             End If
-            timer()
+            move_progress()
             cmd = New MySqlCommand(k2, con)
             cmd.Parameters.AddWithValue("@item", cmbitem.Text)
             cmd.Parameters.AddWithValue("@color", cmbsubitem.Text)
@@ -260,7 +260,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                             ' one open reader. The detail rows are therefore read on con1, which
                             ' is opened and closed once per pass.
                             con1.Open()
-                            timer()
+                            move_progress()
                             If cmbsubitem.Text = "" Then
                                 If ComboBox1.Text = "" Then
                                     k2 = "select * from dyngissu where item=@item  and dat=@dat and gpno=@gpno"
@@ -378,7 +378,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                     rdr1 = cmd.ExecuteReader
                     Do While rdr1.Read
                         opngbalance = 0
-                        timer()
+                        move_progress()
                         Try
                             con1.Open()
                             If cmbsubitem.Text = "" Then

@@ -143,7 +143,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
     ''' 10, 20, 30, 40; the step to 50 sets found and moves back to 40 in the same call, then 30
     ''' down to 0, where found is cleared.
     ''' </summary>
-    Function timer()
+    Function move_progress()
         If found = True Then
             found = True
         Else

@@ -37,7 +37,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
         Dim gpno As String = ""
         Dim rate As String = ""
         Dim c As Decimal
-        timer()
+        move_progress()
         Dim d As Decimal = 0.0
         Dim dt As String = ""
         Dim issdt As String = ""
@@ -66,7 +66,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
                     grtlist.Add(dr.GetString(0))
                 End While
                 dr.Close()
-                timer()
+                move_progress()
 
 
             Else
@@ -166,7 +166,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
             ' still have to pass through the running balance so that the first shown row opens on
             ' the right stock.
             If CheckGreaterMonth("01/04/2010", dt) = True And CheckGreaterMonth(dt, Datto.Text) = True Then
-                timer()
+                move_progress()
             Else
                 GoTo next2
             End If
@@ -230,7 +230,7 @@ next3:
                 q1 = "select distinct(dat) from dyngrec where item=@item and loss =@subitem order by dat"
             End If
         End If
-        timer()
+        move_progress()
         cmd = New MySqlCommand(q1, con)
         AddReportParameters(cmd, "", "")
         dr = cmd.ExecuteReader
@@ -532,7 +532,7 @@ next9:
                     dumi = 0.0
                     Try
                         con1.Open()
-                        timer()
+                        move_progress()
                         If cmbsubitem.Text = "" Then
                             If ComboBox1.Text = "" Then
                                 q1 = "select * from dyngissu where item=@item  and dat=@dat and gpno=@number"
@@ -717,7 +717,7 @@ next9:
 
                 While idr.Read
                     dumi = 0.0
-                    timer()
+                    move_progress()
                     Try
                         con1.Open()
 

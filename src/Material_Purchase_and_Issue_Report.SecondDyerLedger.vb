@@ -30,7 +30,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
         ic = 0
         ipqty = 0
         topr = 0
-        timer()
+        move_progress()
         ispqty = 0
         Dim enq_date, item_no, uo, cond As String
         enq_date = ""
@@ -63,7 +63,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
 
                 a4.Close()
 
-                timer()
+                move_progress()
 
             Else
                 cont = True
@@ -203,7 +203,7 @@ iib:
                 End If
 
             End If
-            timer()
+            move_progress()
             c1 = New MySqlCommand(c3, con)
             c1.Parameters.AddWithValue("@item", cmbitem.Text)
             c1.Parameters.AddWithValue("@color", cmbsubitem.Text)
@@ -298,7 +298,7 @@ iib2:
                             ' open on con. MySQL Connector/NET allows only one open reader per
                             ' connection.
                             con1.Open()
-                            timer()
+                            move_progress()
 
                             If (cmbsubitem.Text = "") Then
                                 If (ComboBox1.Text = "") Then
@@ -436,7 +436,7 @@ iib2:
                     a5 = c1.ExecuteReader
                     While a5.Read
                         tipqty = 0
-                        timer()
+                        move_progress()
                         Try
                             con1.Open()
                             If (cmbsubitem.Text = "") Then

@@ -255,7 +255,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
         ListView1.Items.Clear()
         If RadioButton1.Checked = True Then
             Label3.Visible = True
-            timer()
+            move_progress()
             pur_date()
         ElseIf RadioButton2.Checked = True Then
             ' found is reset to False before each dyeing run.
