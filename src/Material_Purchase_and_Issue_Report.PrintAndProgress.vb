@@ -139,27 +139,27 @@ Partial Public Class Material_Purchase_and_Issue_Report
     End Sub
 
     ''' <summary>
-    ''' Label3 moves back and forth using found as the direction flag. Starting from Left 0 it goes
-    ''' 10, 20, 30, 40; the step to 50 sets found and moves back to 40 in the same call, then 30
-    ''' down to 0, where found is cleared.
+    ''' Label3 moves back and forth using movingback as the direction flag. Starting from Left 0 it goes
+    ''' 10, 20, 30, 40; the step to 50 sets movingback and moves back to 40 in the same call, then 30
+    ''' down to 0, where movingback is cleared.
     ''' </summary>
     Function move_progress()
-        If found = True Then
-            found = True
+        If movingback = True Then
+            movingback = True
         Else
             Label3.Left = Label3.Left + 10
             Label3.BackColor = Color.PaleVioletRed
             If Label3.Left > 40 Then
-                found = True
+                movingback = True
             End If
         End If
-        If found = True Then
+        If movingback = True Then
             If Label3.Left < 10 Then
-                found = False
+                movingback = False
             Else
                 Label3.Left = Label3.Left - 10
                 Label3.BackColor = Color.Aqua
-                found = True
+                movingback = True
             End If
         End If
     End Function

@@ -30,7 +30,7 @@ Partial Public Class Material_Purchase_and_Issue_Report
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
 
-    Private found As Boolean
+    Private movingback As Boolean
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True Then
             ListView1.Items.Clear()
@@ -258,11 +258,11 @@ Partial Public Class Material_Purchase_and_Issue_Report
             move_progress()
             pur_date()
         ElseIf RadioButton2.Checked = True Then
-            ' found is reset to False before each dyeing run.
-            found = False
+            ' movingback is reset to False before each dyeing run.
+            movingback = False
             pur_date2_subitm()
         ElseIf RadioButton3.Checked = True Then
-            found = False
+            movingback = False
             pur_date22()
         End If
     End Sub
