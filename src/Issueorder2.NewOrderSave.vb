@@ -108,7 +108,7 @@ Partial Public Class Issueorder2
         enbal = endbal.Text
         Dim weight As Decimal = CDec(txtweight.Text)
         Dim odd As Double
-        ' oiss is a String, so this stores "False". CBool at 129 turns the text back into a
+        ' oiss is a String, so this stores "False". The CBool below turns the text back into a
         ' Boolean.
         oiss = False
         ' Finds whether this order sheet already exists and reads its current total quantity.
@@ -118,7 +118,7 @@ Partial Public Class Issueorder2
         Dim dr As MySqlDataReader = cmdd.ExecuteReader
         Try
             While (dr.Read())
-                ' Keeps the last value read. A found row also sets oiss, which decides at 129
+                ' Keeps the last value read. A found row also sets oiss, which decides below
                 ' whether a new order sheet is inserted.
                 odd = CDbl(dr.GetString(0))
                 oiss = True
@@ -208,7 +208,7 @@ Partial Public Class Issueorder2
         Dim en As Integer = CInt(endbal.Text)
         Try
             ' The three issue inserts take effect one by one. If a later one fails, the earlier
-            ' rows stay and the message at 288 is shown.
+            ' rows stay and the Catch's error message is shown.
             Dim issueQuery As String = "insert into issueorder values(@id,@osno,@isudate,@qnty,@tno,@slipno,@unit,@strtbale,@endbale,@ddate,@size,@size,@typ,0,0)"
             Dim cmdst As MySqlCommand = New MySqlCommand(issueQuery, con)
             cmdst.Parameters.AddWithValue("@id", txtId.Text)
@@ -261,7 +261,7 @@ Partial Public Class Issueorder2
                 Dim tnom As Integer = drd.GetValue(4)
                 ' Running issued total for this order line. For example, 4 already issued plus 6
                 ' now gives 10. With no row, Read returns False, GetValue throws into the empty
-                ' Catch, eldl stays 0, and the update at 256 matches nothing.
+                ' Catch, eldl stays 0, and the update below matches nothing.
                 eldl = eldl * 1 + isu
                 Dim strsd As String = drd.GetString(2)
                 drd.Close()
@@ -290,7 +290,7 @@ Partial Public Class Issueorder2
                 dtd.Read()
                 eld = dtd.GetValue(0)
                 ' Same accumulation at order-sheet level. With no matching row, eld stays 0 and
-                ' the update at 280 changes nothing.
+                ' the update below changes nothing.
                 eld = eld + isu
                 dtd.Close()
 

@@ -49,7 +49,7 @@ Partial Public Class StockReport
                 cmd.Parameters.AddWithValue("@osno", ComboBox4.Text)
                 reader = cmd.ExecuteReader
                 While reader.Read
-                    ' con1 is opened for each color and closed at 108 after reader1 is closed.
+                    ' con1 is opened for each color and closed further down, after reader1 is closed.
                     ' Close the reader before its connection.
                     con1.Open()
                     Dim theQuery As String

@@ -60,7 +60,7 @@ Partial Public Class StockSummery
             design_list.Clear()
             While dr1.Read
                 ' grade_list holds the distinct siz values, one per report row, sorted by siz.
-                ' The same value becomes Qlty at 1033.
+                ' The same value becomes ds.Qlty further down.
                 grade_list.Add(dr1.GetString(0))
             End While
             dr1.Close()
@@ -135,7 +135,7 @@ Partial Public Class StockSummery
                     penlty = 0
                     price = 0
 
-                    ' con1 is opened once per size and must be closed (at 269) before the
+                    ' con1 is opened once per size and must be closed before the
                     ' packing-date lookup reopens it. Calling Open on a connection that is
                     ' already open throws.
                     con1.Open()
@@ -720,7 +720,7 @@ JUMPBRANCH:
                                             reqd = p_rate
                                             ' Convert.ToInt32 rounds the decimal product half to
                                             ' even, so 37.5 becomes 38 and 36.5 becomes 36. The
-                                            ' branch-transfer value at 869 is not rounded this
+                                            ' branch-transfer value further down is not rounded this
                                             ' way.
                                             retat = Convert.ToInt32(cAREA * reqd)
                                             ' The remarks column is read as the penalty and
@@ -1146,7 +1146,7 @@ JUMPBRANCH:
                     csal_st_py = tr_val
                     ds = New StockSummeryClass()
 
-                    ' The values set here are replaced at 1041 to 1055. Only those later
+                    ' The values set here are replaced further down. Only those later
                     ' strings reach the report.
                     ds.Companynm = CompanyNam
                     ds.Companyad = CompanyAddress1
