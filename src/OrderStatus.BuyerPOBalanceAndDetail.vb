@@ -417,7 +417,7 @@ Partial Public Class OrderStatus
             rdr4.Close()
             Dim osno_qnty As Integer = 0
             Dim tulsno As String
-            ' Fields are read by position (1 design, 5 quantity, 8 tno), so a change in
+            ' Fields are read by position (1 size, 5 quantity, 8 tno), so a change in
             ' sheetdetails column order shifts them.
             str = "select * from  sheetdetails where osno=@osno and quality=@quality and design=@design"
             cmd4 = New MySqlCommand(str, con)
