@@ -428,7 +428,7 @@ Public Class BarcodePrinter
         Me.Close()
     End Sub
 
-    Private Sub Form73_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BarcodePrinter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.BackColor = Color.MintCream
         RadioButton6.Text = "Print Lable"

@@ -44,7 +44,7 @@ Public Class CarpetReceiptPrint
         Me.Text = "Carpet Receipt Print"
     End Sub
 
-    Private Sub Form101_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CarpetReceiptPrint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmd As New MySqlCommand("select distinct(challan) from recieved order by challan", con)
         Dim rd As MySqlDataReader = cmd.ExecuteReader
         While rd.Read

@@ -37,7 +37,7 @@ Public Class DesignImage
         Return False
     End Function
 
-    Private Sub Form47_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DesignImage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         load_image()
     End Sub
 

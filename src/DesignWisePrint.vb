@@ -20,7 +20,7 @@ Public Class DesignWisePrint
         Me.Text = "Design Wise"
     End Sub
 
-    Private Sub Form50_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DesignWisePrint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmd As MySqlCommand
         If prntdgn = 1 Then
             cmd = New MySqlCommand("select d.ph as Design, d.quality as Quality, d.wp as Colour, o.paymode as Size, sum(o.quantity) as Pcs from issueorder o, isudetails d where o.slipno=@slipno and d.id=o.id and d.osno=o.osno and d.slipno=o.slipno and d.wf=o.tno group by d.ph, d.quality, d.wp, o.paymode order by d.ph", con)

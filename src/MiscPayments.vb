@@ -54,7 +54,7 @@ Public Class MiscPayments
     ''' <summary>
     ''' The party list and the eleven columns must exist before any invoice is picked.
     ''' </summary>
-    Private Sub Form76_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MiscPayments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         loadPartyname()
         CreateHeader()
     End Sub
