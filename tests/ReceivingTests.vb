@@ -260,7 +260,7 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
-    Public Sub Form7ReportsBaleStatusOfAnOrder()
+    Public Sub OrderStatusReportsBaleStatusOfAnOrder()
         Ordered()
         Dim f As New OrderStatus
         f.Show()
@@ -273,7 +273,7 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
-    Public Sub Form7ReportsOpenPOBalanceOfABuyer()
+    Public Sub OrderStatusReportsOpenPOBalanceOfABuyer()
         Ordered()
         Dim f As New OrderStatus
         f.Show()
@@ -284,7 +284,7 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
-    Public Sub Form7OrderBalanceOfABuyerMarksEveryIssuedBale()
+    Public Sub OrderStatusOrderBalanceOfABuyerMarksEveryIssuedBale()
         Ordered()
         Sql("update issueorder set quantity = 2, endbale = '2' where slipno = 'T8/1'")
         Sql("insert into issueorder values ('T8W', 'T8OS', '02/04/2026', 3, '1', 'T8/2', 'F', '3', '5', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
@@ -300,7 +300,7 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
-    Public Sub Form7OpenPOBalanceBySizeCountsTheOrdersAge()
+    Public Sub OrderStatusOpenPOBalanceBySizeCountsTheOrdersAge()
         Ordered()
         Dim f As New OrderStatus
         f.Show()
