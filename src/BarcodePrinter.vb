@@ -531,7 +531,7 @@ Public Class BarcodePrinter
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbbil.SelectedIndexChanged
+    Private Sub cmbbil_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbbil.SelectedIndexChanged
 
         If RadioButton2.Checked = True Or RadioButton4.Checked = True Then
             Dim str2 As String = Nothing

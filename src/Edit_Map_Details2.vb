@@ -168,7 +168,7 @@ Public Class Edit_Map_Details2
     ''' screen works on one table. Any other value leaves RadioButton1 checked but hidden, and
     ''' maporder is used.
     ''' </summary>
-    Private Sub Edit_Map_Details_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Edit_Map_Details2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If rbutn = 5 Then
             RadioButton1.Visible = True
             RadioButton1.Checked = True

@@ -4,7 +4,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class Issuematerial2
     Inherits System.Windows.Forms.Form
 
-    Private Sub Issuematerial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Issuematerial2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         panelorderno.Visible = False
         panelslip.Visible = False
         panelid.Visible = False

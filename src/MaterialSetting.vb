@@ -501,7 +501,7 @@ Public Class MaterialSetting
         save_Data()
     End Sub
 
-    Private Sub cmbcolor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbitem.KeyDown
+    Private Sub cmbitem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbitem.KeyDown
         If e.KeyCode = Keys.Enter Then
             cmbsubmat.Focus()
         End If
@@ -511,7 +511,7 @@ Public Class MaterialSetting
     ''' Narrows the sub material list to the chosen material and clears the quantity so an old value
     ''' is not reused.
     ''' </summary>
-    Private Sub cmbcolor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbitem.SelectedIndexChanged
+    Private Sub cmbitem_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbitem.SelectedIndexChanged
         txtwoolqnty.Text = ""
         Try
             Dim sql As String = "select distinct(submaterial) from materials where material=@material"
@@ -1113,7 +1113,7 @@ Public Class MaterialSetting
     ''' <summary>
     ''' An order number limits the quality list to that order's qualities in sheetdetails.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbodno.SelectedIndexChanged
+    Private Sub cmbodno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbodno.SelectedIndexChanged
         load_qlty()
     End Sub
 
@@ -1169,7 +1169,7 @@ Public Class MaterialSetting
 
     End Sub
 
-    Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtpersnt.KeyDown
+    Private Sub txtpersnt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtpersnt.KeyDown
         If e.KeyCode = Keys.Enter Then
             calclt_percntj()
         End If
@@ -1218,11 +1218,11 @@ Public Class MaterialSetting
     End Sub
 
 
-    Private Sub TextBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtpersnt.LostFocus
+    Private Sub txtpersnt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtpersnt.LostFocus
         calclt_percntj()
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtpersnt.TextChanged
+    Private Sub txtpersnt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtpersnt.TextChanged
 
     End Sub
 

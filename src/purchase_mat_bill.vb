@@ -1212,7 +1212,7 @@ Public Class purchase_mat_bill
         End If
     End Function
 
-    Private Sub ComboBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbbil.KeyDown
+    Private Sub cmbbil_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbbil.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             ' Pressing Enter always runs the material report path, even with Weaving selected. The
@@ -1234,7 +1234,7 @@ Public Class purchase_mat_bill
     ''' them. Weaving output goes to ReportViewer3 and everything else to ReportViewer4. Both fill
     ''' the same area and share BindingSource, so only one is shown at a time.
     ''' </summary>
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
+    Private Sub CheckBox1_CheckedChanged_1(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked = True Then
             load_name()
             load_matchno()
