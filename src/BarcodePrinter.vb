@@ -40,13 +40,13 @@ Public Class BarcodePrinter
                     Dim Code As String = Nothing
                     Dim Item As String = Nothing
                     Dim Desc As String
-                    Dim dsgn As String = Nothing
+                    Dim shape As String = Nothing
 
-                    dsgn = r.GetValue(4).ToString()
+                    shape = r.GetValue(4).ToString()
                     ' An empty shape prints as Rectangle. The leading space separates it from the
                     ' caption.
-                    If dsgn = "" Then
-                        dsgn = " Rectangle"
+                    If shape = "" Then
+                        shape = " Rectangle"
                     Else
 
                     End If
@@ -87,7 +87,7 @@ Public Class BarcodePrinter
                         osheet.Cells(row + 6, column) = "Size : "
                     End Try
                     Try
-                        osheet.Cells(row + 7, column) = "Shape  " + dsgn
+                        osheet.Cells(row + 7, column) = "Shape  " + shape
                     Catch ex As Exception
                         osheet.Cells(row + 7, column) = "Shape  "
                     End Try
@@ -116,7 +116,7 @@ Public Class BarcodePrinter
             Dim po As String = ""
             dspitm = 0
             Dim x As Long
-            Dim dsgn As String
+            Dim siz As String
             Dim mquantity As Integer
             Dim fromQty As Long
             Dim toQty As Integer
@@ -156,7 +156,7 @@ Public Class BarcodePrinter
                     Dim Item As String = Nothing
                     Dim Desc As String
 
-                    dsgn = r.GetValue(3)
+                    siz = r.GetValue(3)
                     Dim shape As String = Nothing
                     shape = r.GetValue(6).ToString()
                     If shape = "" Then
@@ -201,7 +201,7 @@ Public Class BarcodePrinter
                         osheet.Cells(row + 7, column) = "Shape  "
                     End Try
 
-                    dsgn = dsgn
+                    siz = siz
                     ' This uses the same layout as the small-label branch: four labels per band
                     ' and bands 8 rows apart.
                     If column >= 9 Then
