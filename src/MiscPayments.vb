@@ -157,8 +157,8 @@ Public Class MiscPayments
         Dim str2 As String
         Dim rd, rd1, rd2 As MySqlDataReader
 
-        Dim discount As Decimal
-        Dim price, amount, amt As Decimal
+        Dim quantity As Decimal
+        Dim price, discount, amt As Decimal
         paymentamount = 0
         balanceamount = 0
         ' Column positions used below: 1 date, 4 material, 5 unit, 6 quantity, 7 price, 8
@@ -174,20 +174,19 @@ Public Class MiscPayments
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(6)) 'qty
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(5)) 'unit
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(7)) 'price
-            ' Column 6 (quantity) is held in discount and multiplied by column 7.
-            discount = rd.GetString(6)
+            quantity = rd.GetString(6)
             price = rd.GetString(7)
             ' A discount that cannot be read is treated as 0 for the line total.
             Try
-                amount = rd.GetString(8)
+                discount = rd.GetString(8)
             Catch ex As Exception
-                amount = "0"
+                discount = "0"
             End Try
             ' Line total is column 6 times column 7 minus column 8. For example, 10 x 25.50 - 5 =
             ' 250.00.
-            amt = discount * price - amount
+            amt = quantity * price - discount
             purchaseamount = purchaseamount + amt
-            list.Items(list.Items.Count - 1).SubItems.Add(discount * price)
+            list.Items(list.Items.Count - 1).SubItems.Add(quantity * price)
             list.Items(list.Items.Count - 1).SubItems.Add(rd.GetString(8)) 'discount
             list.Items(list.Items.Count - 1).SubItems.Add(amt)
             list.Items(list.Items.Count - 1).SubItems.Add("")
@@ -256,8 +255,8 @@ Public Class MiscPayments
 
         list.Items(list.Items.Count - 1).SubItems.Add("")
         list.Items(list.Items.Count - 1).BackColor = Color.Chartreuse
-        Dim allradio As Integer
-        allradio = 0
+        Dim lastpayment As Integer
+        lastpayment = 0
         ' The same payment rows are read a second time to list them under the header added above.
         str2 = "Select * from miscpayment where name=@name and inno=@inno"
         cmd2 = New MySqlCommand(str2, con)
@@ -265,9 +264,8 @@ Public Class MiscPayments
         cmd2.Parameters.AddWithValue("@inno", chno.Text)
         rd2 = cmd2.ExecuteReader
         While rd2.Read
-            ' allradio keeps the amount of the last payment read. It stays 0 when the invoice has
-            ' no payments, which adds the dashed row below.
-            allradio = rd2.GetString(2)
+            ' lastpayment stays 0 when the invoice has no payments, which adds the dashed row below.
+            lastpayment = rd2.GetString(2)
             list.Items.Add(rd2.GetString(0))
             ' A payment saved with an empty bank name is shown as Cash.
             If rd2.GetString(3) <> "" Then
@@ -287,7 +285,7 @@ Public Class MiscPayments
 
         ' Example: purchases of 350 and payments of 200 give a balance of 150 in the Total row.
         balanceamount = purchaseamount - paidamount
-        If allradio = 0 Then
+        If lastpayment = 0 Then
             list.Items.Add("-----")
             list.Items(list.Items.Count - 1).SubItems.Add("-----")
             list.Items(list.Items.Count - 1).SubItems.Add("-----")
@@ -337,22 +335,22 @@ Public Class MiscPayments
         Dim cmd, cmd1a As MySqlCommand
         Dim str, str1a As String
         Dim rd, rd1a As MySqlDataReader
-        Dim discount As Decimal
-        Dim price, amount, amt As Decimal
+        Dim quantity As Decimal
+        Dim price, discount, amt As Decimal
         str = "Select * from miscpur where party=@party and invoice=@invoice"
         cmd = New MySqlCommand(str, con)
         cmd.Parameters.AddWithValue("@party", partname.Text)
         cmd.Parameters.AddWithValue("@invoice", chno.Text)
         rd = cmd.ExecuteReader
         While rd.Read
-            discount = rd.GetString(6)
+            quantity = rd.GetString(6)
             price = rd.GetString(7)
             Try
-                amount = rd.GetString(8)
+                discount = rd.GetString(8)
             Catch ex As Exception
-                amount = "0"
+                discount = "0"
             End Try
-            amt = discount * price - amount
+            amt = quantity * price - discount
             totalbalance = totalbalance + amt
         End While
         rd.Close()
