@@ -127,7 +127,7 @@ Public Class EDIT_DYG_REC
                 If MsgBox("Are you sure to update record", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Function
 
                 ' when a record is updated, its item quantity is updated in the database too
-                Dim recweight As Decimal = 0
+                Dim actualweight As Decimal = 0
                 Dim keepweight As Decimal = 0
                 Dim chk As String = "select quantity from materials where material=@material and submaterial=@submaterial"
                 Dim obj As MySqlCommand = New MySqlCommand(chk, con)
@@ -167,8 +167,8 @@ Public Class EDIT_DYG_REC
                     cmd.ExecuteNonQuery()
 
                     ' updating item value
-                    recweight = listview1.Items(i).SubItems(4).Text
-                    keepweight = ((keepweight * 1) - recweight) + TextBox3.Text
+                    actualweight = listview1.Items(i).SubItems(4).Text
+                    keepweight = ((keepweight * 1) - actualweight) + TextBox3.Text
                     Dim chkup As String = "update materials set quantity=@quantity where material=@material and submaterial=@submaterial"
                     Dim objup As MySqlCommand = New MySqlCommand(chkup, con)
                     objup.Parameters.AddWithValue("@quantity", CStr(keepweight))
@@ -250,7 +250,7 @@ Public Class EDIT_DYG_REC
 
                 Try
 
-                    Dim recweight As Decimal = 0
+                    Dim actualweight As Decimal = 0
                     Dim keepweight As Decimal = 0
                     Try
                         Dim query As String
@@ -267,10 +267,10 @@ Public Class EDIT_DYG_REC
                         obj.Parameters.AddWithValue("@loss", listview1.Items(i).SubItems(5).Text)
                         obj.Parameters.AddWithValue("@dat", listview1.Items(i).SubItems(2).Text)
                         obj.ExecuteNonQuery()
-                        recweight = listview1.Items(i).SubItems(4).Text
+                        actualweight = listview1.Items(i).SubItems(4).Text
                         ' The receipt added its actual weight to stock; take it back.
                         Dim back As New MySqlCommand("update materials set quantity=quantity-@quantity where material=@material and submaterial=@submaterial", con)
-                        back.Parameters.AddWithValue("@quantity", recweight)
+                        back.Parameters.AddWithValue("@quantity", actualweight)
                         back.Parameters.AddWithValue("@material", listview1.Items(i).Text)
                         back.Parameters.AddWithValue("@submaterial", listview1.Items(i).SubItems(5).Text)
                         back.ExecuteNonQuery()
