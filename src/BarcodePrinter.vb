@@ -573,7 +573,7 @@ Public Class BarcodePrinter
 
             Dim str2 = "select sno from purchasematerial where chno=@chno"
 
-            Dim com As New MySql.Data.MySqlClient.MySqlCommand(CStr(str2), TORVAVIK.components.con)
+            Dim com As New MySql.Data.MySqlClient.MySqlCommand(str2, TORVAVIK.components.con)
             com.Parameters.AddWithValue("@chno", cmbbil.Text)
             Dim r As MySql.Data.MySqlClient.MySqlDataReader
             r = com.ExecuteReader()
@@ -697,7 +697,7 @@ Public Class BarcodePrinter
         Else
             str1 = "select distinct(material)from purchasematerial where orderno= @sz order by material"
         End If
-        Dim com1 As New MySql.Data.MySqlClient.MySqlCommand(CStr(str1), TORVAVIK.components.con)
+        Dim com1 As New MySql.Data.MySqlClient.MySqlCommand(str1, TORVAVIK.components.con)
         com1.Parameters.AddWithValue("@sz", cmbsz.Text)
         Dim r1 As MySql.Data.MySqlClient.MySqlDataReader
         r1 = com1.ExecuteReader()
@@ -723,7 +723,7 @@ Public Class BarcodePrinter
         Else
             str1 = "select distinct(submaterial)from purchasematerial where orderno= @sz and material = @constr order by submaterial"
         End If
-        Dim com1 As New MySql.Data.MySqlClient.MySqlCommand(CStr(str1), TORVAVIK.components.con)
+        Dim com1 As New MySql.Data.MySqlClient.MySqlCommand(str1, TORVAVIK.components.con)
         com1.Parameters.AddWithValue("@sz", cmbsz.Text)
         com1.Parameters.AddWithValue("@constr", cmbconstr.Text)
         Dim r1 As MySql.Data.MySqlClient.MySqlDataReader
@@ -865,7 +865,7 @@ Public Class BarcodePrinter
         ElseIf RadioButton3.Checked = True Or RadioButton7.Checked = True Then
             Dim str4 = "select sno from purchasematerial where orderno= @sz and material = @constr and submaterial = @qlt"
 
-            Dim com4 As New MySql.Data.MySqlClient.MySqlCommand(CStr(str4), TORVAVIK.components.con)
+            Dim com4 As New MySql.Data.MySqlClient.MySqlCommand(str4, TORVAVIK.components.con)
             com4.Parameters.AddWithValue("@sz", cmbsz.Text)
             com4.Parameters.AddWithValue("@constr", cmbconstr.Text)
             com4.Parameters.AddWithValue("@qlt", cmbqlt.Text)
