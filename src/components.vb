@@ -432,16 +432,16 @@ Module components
     Public Function ValidateSize(ByVal strSize As String) As String
         Dim n As Integer
         Dim w, h As String
-        Dim boolrus As Boolean = False
+        Dim boolRes As Boolean = False
         For n = 1 To strSize.Length
             If Mid(strSize, n, 1) = "x" Or Mid(strSize, n, 1) = "X" Then
                 w = Trim(Mid(strSize, 1, n - 1))
                 h = Trim(Mid(strSize, n + 1))
-                boolrus = True
+                boolRes = True
                 Exit For
             End If
         Next n
-        If boolrus = True Then
+        If boolRes = True Then
             Return w & "X" & h
         Else
             Return strSize
@@ -517,11 +517,11 @@ Module components
         Dim strLength, strBreadth As String
         Dim strLengthFeet, strLengthInch As String
         Dim strBreadthFeet, strBreadthInch As String
-        Dim njone As Integer
+        Dim firstDigit As Integer
         Try
             ' Converting the first character to Integer throws for a non-digit or an empty value.
             ' The function then returns False.
-            njone = Mid(value, 1, 1) ' ' Check Whether The Value Is Numeric
+            firstDigit = Mid(value, 1, 1) ' ' Check Whether The Value Is Numeric
         Catch ex As Exception
             calculateArea = False
             Exit Function
@@ -556,8 +556,8 @@ Module components
         strBreadthFeet = ""
         strBreadthInch = ""
         Dim strDetect As String = value
-        Dim difi As Integer = 0  ' ' Set All the deafult values
-        Dim ly As Integer = 0
+        Dim inBreadth As Integer = 0  ' ' Set All the deafult values
+        Dim inInch As Integer = 0
         Dim skip As Integer = 0
         Dim tot As Integer = strDetect.Length
         For m = 1 To tot
@@ -570,30 +570,30 @@ Module components
             ' The separator switches to the breadth part and resets the dot flag, so the breadth
             ' gets its own feet/inch split.
             If Mid(strDetect, m, 1) = "x" Or Mid(strDetect, m, 1) = "X" Or Mid(strDetect, m, 1) = "*" Then
-                difi = 1
-                ly = 0
+                inBreadth = 1
+                inInch = 0
             Else
-                If difi = 0 Then  ' ' Extract Feeet And inch From eBreadth Values
+                If inBreadth = 0 Then  ' ' Extract Feeet And inch From eBreadth Values
                     If Mid(strDetect, m, 1) = "." Then
-                        ly = 1
+                        inInch = 1
                         ' Jumps past the append so the dot itself is kept out of both parts.
                         GoTo rnl
                     End If
-                    If ly = 0 Then
+                    If inInch = 0 Then
                         strLengthFeet = strLengthFeet + Mid(strDetect, m, 1)
                     End If
-                    If ly = 1 Then
+                    If inInch = 1 Then
                         strLengthInch = strLengthInch + Mid(strDetect, m, 1)
                     End If
                 End If
-                If difi = 1 Then ' ' Extract feet And Inch From length Values
+                If inBreadth = 1 Then ' ' Extract feet And Inch From length Values
                     If Mid(strDetect, m, 1) = "." Then
-                        ly = 1
+                        inInch = 1
                     Else
-                        If ly = 0 Then
+                        If inInch = 0 Then
                             strBreadthFeet = strBreadthFeet + Mid(strDetect, m, 1)
                         End If
-                        If ly = 1 Then
+                        If inInch = 1 Then
                             strBreadthInch = strBreadthInch + Mid(strDetect, m, 1)
                         End If
                     End If
@@ -783,7 +783,7 @@ lp:
                 cAREA = Format((cLENGTH * cBREADTH) / 1296, "0.00")
                 rAREA = cAREA
                 Dim a1 As String = Format(cAREA, "0.00")
-                Dim kljhg As Integer = Len(a1)
+                Dim areaLen As Integer = Len(a1)
                 Dim fgh As Boolean = False
                 Dim p1, p2 As String
                 p1 = ""
@@ -811,20 +811,20 @@ lp:
                 cAREA = Format((cLENGTH * cBREADTH) / 1296, "0.00")
                 rAREA = cAREA
                 Dim dF As String = Format(cAREA, "0.00")
-                Dim klh As Integer = Len(dF)
-                Dim va As Boolean = False
+                Dim areaLen As Integer = Len(dF)
+                Dim boolDot As Boolean = False
                 Dim p1, p2 As String
                 p1 = ""
                 p2 = ""
-                For p = 1 To klh
+                For p = 1 To areaLen
                     If Mid(dF, p, 1) = "." Then
-                        va = True
+                        boolDot = True
                         GoTo rp
                     End If
-                    If va = True Then
+                    If boolDot = True Then
                         p1 = p1 + Mid(dF, p, 1)
                     End If
-                    If va = False Then
+                    If boolDot = False Then
                         p2 = p2 + Mid(dF, p, 1)
                     End If
 rp:
