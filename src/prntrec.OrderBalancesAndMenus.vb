@@ -10,7 +10,7 @@ Partial Public Class prntrec
         Dim cmd As MySqlCommand
         Dim dr As MySqlDataReader
         Dim qry As String
-        Dim nwl As Double
+        Dim pending As Double
 
         ListView1.Items.Clear()
 
@@ -18,7 +18,7 @@ Partial Public Class prntrec
         ord = 0
         isuqnty = 0
         tqnty = 0
-        nwl = 0
+        pending = 0
 
 
         If ComboBox1.Text = "" Then
@@ -38,8 +38,8 @@ Partial Public Class prntrec
                 ' Field 3 is the ordered quantity and field 4 is the issued quantity. A record
                 ' with 120 ordered and 120 issued gives 0 and is skipped. A record with 120
                 ' ordered and 45 issued is listed with 75 pending.
-                nwl = dr.GetValue(3) - dr.GetValue(4)
-                If nwl = 0 Then
+                pending = dr.GetValue(3) - dr.GetValue(4)
+                If pending = 0 Then
                     Continue While
                 End If
                 ' The first column shows the row's buyer code (field 2).
@@ -110,9 +110,9 @@ Partial Public Class prntrec
         Dim dr As MySqlDataReader
         Dim qry As String
         ListView2.Items.Clear()
-        Dim tqnty, isuqnty, nwl As Double
+        Dim tqnty, ordqnty, nwl As Double
         tqnty = 0
-        isuqnty = 0
+        ordqnty = 0
         nwl = 0
         Dim dt As Date = CDate("01/07/2018")
         Dim q As Integer = 5
@@ -201,7 +201,7 @@ Partial Public Class prntrec
             ListView2.Items(i).SubItems.Add("")
             ListView2.Items(i).SubItems.Add(dd)
 
-            isuqnty = isuqnty + itqty2
+            ordqnty = ordqnty + itqty2
             tqnty = tqnty + itqty
             q = q + 1
 
@@ -216,9 +216,9 @@ Partial Public Class prntrec
         Dim dr As MySqlDataReader
         Dim qry As String
         ListView3.Items.Clear()
-        Dim tqnty, isuqnty, nwl As Double
+        Dim tqnty, ordqnty, nwl As Double
         tqnty = 0
-        isuqnty = 0
+        ordqnty = 0
         nwl = 0
         Dim dt As Date = CDate("01/07/2018")
         Dim q As Integer = 5
@@ -277,7 +277,7 @@ Partial Public Class prntrec
             ListView3.Items(i).SubItems.Add(dte)
             ListView3.Items(i).SubItems.Add(itqty2)
 
-            isuqnty = isuqnty + itqty2
+            ordqnty = ordqnty + itqty2
             qty = 0
 
             ' Rows with any other instock value are excluded. With 50 ordered and 20 matching rows
