@@ -256,7 +256,7 @@ Public Class CISProductionStatusReport
 		Dim osno As New List(Of String)
 		Dim mlen As New List(Of String)
 		Dim mtno As New List(Of Integer)
-		Dim tno As Integer
+		Dim n As Integer
 		' One entry per order line (osno, tno): the join below already gives a row per receipt.
 		Dim pairs As New List(Of String)
 
@@ -289,12 +289,12 @@ Public Class CISProductionStatusReport
 		End Try
 
 		Try
-			For tno = 0 To osno.Count - 1
+			For n = 0 To osno.Count - 1
 				sql = "select rc.weight,os.len,cr.nam,os.osno,io.slipno,io.dat,rc.recdate,rc.baleno,rc.recdate,sd.color,io.mapsiz,io.quantity,0,io.len,sd.avgwt,os.buyercode,sd.design,io.osno,io.tno,io.paymode,cr.street,cr.country,cr.aliasname from IssueOrder as io left join sheetdetails as sd on io.osno=sd.osno and io.tno=sd.tno left join contractor as cr on io.id=cr.cid left join ordersheet as os on sd.osno=os.osno left join recieved as rc on sd.osno=rc.osno and sd.tno=rc.tno where os.osno=@osno and sd.tno=@tno " & whereClause & ""
 
 				cmd = New MySqlCommand(sql, con)
-				cmd.Parameters.AddWithValue("@osno", osno(tno))
-				cmd.Parameters.AddWithValue("@tno", mtno(tno))
+				cmd.Parameters.AddWithValue("@osno", osno(n))
+				cmd.Parameters.AddWithValue("@tno", mtno(n))
 				dr = cmd.ExecuteReader()
 				Do While dr.Read()
 					_Department.Add(dr.GetValue(10))
@@ -347,13 +347,13 @@ Public Class CISProductionStatusReport
 
 		Try
 
-			For tno = 0 To _Quality.Count - 1
+			For n = 0 To _Quality.Count - 1
 				sql = "select wastage from materialsetting where Quality=@quality and Design=@design and Color=@color"
 
 				cmd = New MySqlCommand(sql, con)
-				cmd.Parameters.AddWithValue("@quality", _Quality(tno))
-				cmd.Parameters.AddWithValue("@design", _Design(tno))
-				cmd.Parameters.AddWithValue("@color", _Color(tno))
+				cmd.Parameters.AddWithValue("@quality", _Quality(n))
+				cmd.Parameters.AddWithValue("@design", _Design(n))
+				cmd.Parameters.AddWithValue("@color", _Color(n))
 				dr = cmd.ExecuteReader()
 
 				If dr.HasRows() Then
@@ -372,21 +372,21 @@ Public Class CISProductionStatusReport
 				sql = "select sum(Quantity) from recieved where slipno=@slipno and tno=@tno  and osno=@osno"
 
 				cmd = New MySqlCommand(sql, con)
-				cmd.Parameters.AddWithValue("@slipno", _JobOrderNo(tno))
-				cmd.Parameters.AddWithValue("@tno", _TNo(tno))
-				cmd.Parameters.AddWithValue("@osno", _OrderSheetNo(tno))
+				cmd.Parameters.AddWithValue("@slipno", _JobOrderNo(n))
+				cmd.Parameters.AddWithValue("@tno", _TNo(n))
+				cmd.Parameters.AddWithValue("@osno", _OrderSheetNo(n))
 				dr = cmd.ExecuteReader()
 
 				If dr.HasRows() Then
 					Do While dr.Read()
 						If IsDBNull(dr.GetValue(0)) Then
-							_ReceiveQuantity(tno) = 0
+							_ReceiveQuantity(n) = 0
 						Else
-							_ReceiveQuantity(tno) = dr.GetValue(0)
+							_ReceiveQuantity(n) = dr.GetValue(0)
 						End If
 					Loop
 				Else
-					_ReceiveQuantity(tno) = 0
+					_ReceiveQuantity(n) = 0
 				End If
 				dr.Close()
 			Next
