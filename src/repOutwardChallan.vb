@@ -7,10 +7,10 @@ Public Class repOutwardChallan
     Private _Address As String
     Private _dispatchTo As String
     Private _partyChallanNo As String
-    Private _challanDate As String
+    Private _outwardDate As String
     Private _remarks As String
     Private _outwardChallanNo As String
-    Private _date As String
+    Private _challanDate As String
     Private _ipoJobOrderNo As String
     Private _itemNo As String
     Private _process As String
@@ -81,16 +81,12 @@ Public Class repOutwardChallan
             _partyChallanNo = value
         End Set
     End Property
-    ''' <summary>
-    ''' OutwardDate reads and writes _challanDate. Go by the field, not the property name, when
-    ''' tracing which date prints where.
-    ''' </summary>
     Property OutwardDate() As String
         Get
-            Return _challanDate
+            Return _outwardDate
         End Get
         Set(ByVal value As String)
-            _challanDate = value
+            _outwardDate = value
         End Set
     End Property
     Property Remarks() As String
@@ -110,15 +106,14 @@ Public Class repOutwardChallan
         End Set
     End Property
     ''' <summary>
-    ''' ChallanDate reads and writes _date. It is independent of OutwardDate, so setting one leaves
-    ''' the other unchanged.
+    ''' ChallanDate is independent of OutwardDate, so setting one leaves the other unchanged.
     ''' </summary>
     Property ChallanDate() As String
         Get
-            Return _date
+            Return _challanDate
         End Get
         Set(ByVal value As String)
-            _date = value
+            _challanDate = value
         End Set
     End Property
 
