@@ -573,7 +573,7 @@ Module components
                 inBreadth = 1
                 inInch = 0
             Else
-                If inBreadth = 0 Then  ' ' Extract Feeet And inch From eBreadth Values
+                If inBreadth = 0 Then  ' ' Extract Feeet And inch From Length Values
                     If Mid(strDetect, m, 1) = "." Then
                         inInch = 1
                         ' Jumps past the append so the dot itself is kept out of both parts.
@@ -586,7 +586,7 @@ Module components
                         strLengthInch = strLengthInch + Mid(strDetect, m, 1)
                     End If
                 End If
-                If inBreadth = 1 Then ' ' Extract feet And Inch From length Values
+                If inBreadth = 1 Then ' ' Extract feet And Inch From Breadth Values
                     If Mid(strDetect, m, 1) = "." Then
                         inInch = 1
                     Else
@@ -838,7 +838,7 @@ rp:
                 Dim pstrm As String
                 pstrm = p2 & "." & p11
                 Dim strm1 As String
-                strm1 = Format(p11 * 625, "0000").ToString
+                strm1 = Format(p11 * 625, "0000")
                 Dim kjh As String = ""
                 rAREA = p2 + "." + strm1
                 cAREA = Format(rAREA, "0.00")
