@@ -21,7 +21,7 @@ Public Class MaterialSetting
         loadtime_qlty()
         txtqlty.Focus()
         load_colorshade()
-        load_Cmbcolor()
+        load_Cmbitem()
         load_Cmbsubmat()
         CheckBox1.Checked = True
     End Sub
@@ -157,7 +157,7 @@ Public Class MaterialSetting
     ''' Fills cmbitem with distinct materials. Errors are ignored and leave the combo empty. The
     ''' autocomplete source is not cleared, so each reload adds the names again.
     ''' </summary>
-    Function load_Cmbcolor() As Boolean
+    Function load_Cmbitem() As Boolean
         cmbitem.Items.Clear()
         Try
             cmbitem.Text = ""
@@ -485,7 +485,7 @@ Public Class MaterialSetting
                 Else
                     listcollist.Items.Clear()
                     gcount = 0
-                    load_Cmbcolor()
+                    load_Cmbitem()
                     load_Cmbsubmat()
                     btnsave.Enabled = False
                 End If
@@ -542,7 +542,7 @@ Public Class MaterialSetting
         re.Focus()
         Try
             load_colorshade()
-            load_Cmbcolor()
+            load_Cmbitem()
             load_Cmbsubmat()
 
         Catch ex As Exception
