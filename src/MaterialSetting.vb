@@ -1262,16 +1262,16 @@ Public Class MaterialSetting
         Dim xlsheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim xlrng As Microsoft.Office.Interop.Excel.Range
         Dim comm As New MySqlCommand
-        Dim fastcommand2 As New MySqlCommand
-        Dim fast As MySqlDataReader
-        Dim fast1, fast2, d1 As MySqlDataReader
-        Dim fastcommand, fastcommand1 As New MySqlCommand
+        Dim colorCmd As New MySqlCommand
+        Dim qualityRdr As MySqlDataReader
+        Dim designRdr, colorRdr, rowRdr As MySqlDataReader
+        Dim qualityCmd, designCmd As New MySqlCommand
         ' Data starts at row 5. Rows 1 to 3 hold the company name, address and title.
         Dim i As Integer = 5
         Dim xlReader1, xlrng1, r1, r2, c1, c2, c3, c4, c5, c6 As Object
-        Dim SampConn, tım As String
-        Dim listTime, y5 As String
-        Dim timez, y6, y7, y8, sql2, tables As String
+        Dim SampConn, designSql As String
+        Dim qualitySql, rowSql As String
+        Dim colorSql, y6, y7, y8, sql2, tables As String
         Dim qnty, totqnty As Decimal
         totqnty = 0.0
         If RadioButton1.Checked = True Then
@@ -1292,91 +1292,91 @@ Public Class MaterialSetting
         ' such as quality with colour but no design, falls to the last branch, which also matches
         ' design against the empty text.
         If txtqlty.Text <> "" And txtdsgn.Text = "" And txtcolor.Text = "" Then
-            listTime = "select distinct(quality) from " & tables & " where quality=@quality"
+            qualitySql = "select distinct(quality) from " & tables & " where quality=@quality"
 
         ElseIf txtqlty.Text = "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
-            listTime = "select distinct(quality) from " & tables & " where design=@design"
+            qualitySql = "select distinct(quality) from " & tables & " where design=@design"
         ElseIf txtqlty.Text = "" And txtdsgn.Text = "" And txtcolor.Text = "" Then
-            listTime = "select distinct(quality) from " & tables & ""
+            qualitySql = "select distinct(quality) from " & tables & ""
         ElseIf txtqlty.Text = "" And txtdsgn.Text = "" And txtcolor.Text <> "" Then
-            listTime = "select distinct(quality) from " & tables & " where color=@color"
+            qualitySql = "select distinct(quality) from " & tables & " where color=@color"
         ElseIf txtqlty.Text <> "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
-            listTime = "select distinct(quality) from " & tables & " where quality=@quality and design=@design"
+            qualitySql = "select distinct(quality) from " & tables & " where quality=@quality and design=@design"
         ElseIf txtqlty.Text = "" And txtdsgn.Text <> "" And txtcolor.Text <> "" Then
-            listTime = "select distinct(quality) from " & tables & " where design=@design and color=@color"
+            qualitySql = "select distinct(quality) from " & tables & " where design=@design and color=@color"
         Else
-            listTime = "select distinct(quality) from " & tables & " where quality=@quality  and design=@design and color=@color"
+            qualitySql = "select distinct(quality) from " & tables & " where quality=@quality  and design=@design and color=@color"
         End If
 
-        fastcommand = New MySqlCommand(listTime, con)
-        fastcommand.Parameters.AddWithValue("@quality", Me.txtqlty.Text)
-        fastcommand.Parameters.AddWithValue("@design", Me.txtdsgn.Text)
-        fastcommand.Parameters.AddWithValue("@color", Me.txtcolor.Text)
-        fast = fastcommand.ExecuteReader()
+        qualityCmd = New MySqlCommand(qualitySql, con)
+        qualityCmd.Parameters.AddWithValue("@quality", Me.txtqlty.Text)
+        qualityCmd.Parameters.AddWithValue("@design", Me.txtdsgn.Text)
+        qualityCmd.Parameters.AddWithValue("@color", Me.txtcolor.Text)
+        qualityRdr = qualityCmd.ExecuteReader()
         Try
-            While fast.Read()
+            While qualityRdr.Read()
                 Try
 
                     con1.Open()
                     If txtqlty.Text <> "" And txtdsgn.Text = "" And txtcolor.Text = "" Then
-                        tım = "select distinct(design) from " & tables & " where quality=@rowquality"
+                        designSql = "select distinct(design) from " & tables & " where quality=@rowquality"
                     ElseIf txtqlty.Text = "" And txtdsgn.Text = "" And txtcolor.Text = "" Then
-                        tım = "select distinct(design) from " & tables & " where quality=@rowquality"
+                        designSql = "select distinct(design) from " & tables & " where quality=@rowquality"
                     ElseIf txtqlty.Text = "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
-                        tım = "select distinct(design) from " & tables & " where design=@design and quality=@rowquality"
+                        designSql = "select distinct(design) from " & tables & " where design=@design and quality=@rowquality"
                     ElseIf txtqlty.Text = "" And txtdsgn.Text = "" And txtcolor.Text <> "" Then
-                        tım = "select distinct(design) from " & tables & " where color=@color and quality=@rowquality"
+                        designSql = "select distinct(design) from " & tables & " where color=@color and quality=@rowquality"
                     ElseIf txtqlty.Text <> "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
-                        tım = "select distinct(design) from " & tables & " where quality=@rowquality and design=@design"
+                        designSql = "select distinct(design) from " & tables & " where quality=@rowquality and design=@design"
                     Else
-                        tım = "select distinct(design) from " & tables & " where quality=@rowquality  and design=@design and color=@color"
+                        designSql = "select distinct(design) from " & tables & " where quality=@rowquality  and design=@design and color=@color"
                     End If
-                    fastcommand1 = New MySqlCommand(tım, con1)
-                    fastcommand1.Parameters.AddWithValue("@rowquality", fast.GetString(0))
-                    fastcommand1.Parameters.AddWithValue("@design", Me.txtdsgn.Text)
-                    fastcommand1.Parameters.AddWithValue("@color", Me.txtcolor.Text)
-                    fast1 = fastcommand1.ExecuteReader()
+                    designCmd = New MySqlCommand(designSql, con1)
+                    designCmd.Parameters.AddWithValue("@rowquality", qualityRdr.GetString(0))
+                    designCmd.Parameters.AddWithValue("@design", Me.txtdsgn.Text)
+                    designCmd.Parameters.AddWithValue("@color", Me.txtcolor.Text)
+                    designRdr = designCmd.ExecuteReader()
                     'DESIGN
 
-                    While fast1.Read()
+                    While designRdr.Read()
                         Try
                             con2.Open()
                             If txtqlty.Text <> "" And txtdsgn.Text = "" And txtcolor.Text = "" Then
-                                timez = "select distinct(color) from " & tables & " where quality=@rowquality and design=@rowdesign"
+                                colorSql = "select distinct(color) from " & tables & " where quality=@rowquality and design=@rowdesign"
                             ElseIf txtqlty.Text = "" And txtdsgn.Text = "" And txtcolor.Text = "" Then
-                                timez = "select distinct(color) from " & tables & " where  quality=@rowquality and design=@rowdesign"
+                                colorSql = "select distinct(color) from " & tables & " where  quality=@rowquality and design=@rowdesign"
                             ElseIf txtqlty.Text = "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
-                                timez = "select distinct(color) from " & tables & " where  quality=@rowquality and design=@rowdesign"
+                                colorSql = "select distinct(color) from " & tables & " where  quality=@rowquality and design=@rowdesign"
                             ElseIf txtqlty.Text = "" And txtdsgn.Text = "" And txtcolor.Text <> "" Then
-                                timez = "select distinct(color) from " & tables & " where color=@color and quality=@rowquality and design=@rowdesign"
+                                colorSql = "select distinct(color) from " & tables & " where color=@color and quality=@rowquality and design=@rowdesign"
                             ElseIf txtqlty.Text <> "" And txtdsgn.Text <> "" And txtcolor.Text = "" Then
-                                timez = "select distinct(color) from " & tables & " where quality=@rowquality and design=@rowdesign"
+                                colorSql = "select distinct(color) from " & tables & " where quality=@rowquality and design=@rowdesign"
                             Else
-                                timez = "select distinct(color) from " & tables & " where quality=@rowquality  and design=@rowdesign and color=@color"
+                                colorSql = "select distinct(color) from " & tables & " where quality=@rowquality  and design=@rowdesign and color=@color"
                             End If
-                            fastcommand2 = New MySqlCommand(timez, con2)
-                            fastcommand2.Parameters.AddWithValue("@rowquality", fast.GetString(0))
-                            fastcommand2.Parameters.AddWithValue("@rowdesign", fast1.GetString(0))
-                            fastcommand2.Parameters.AddWithValue("@color", Me.txtcolor.Text)
-                            fast2 = fastcommand2.ExecuteReader()
-                            While fast2.Read()
+                            colorCmd = New MySqlCommand(colorSql, con2)
+                            colorCmd.Parameters.AddWithValue("@rowquality", qualityRdr.GetString(0))
+                            colorCmd.Parameters.AddWithValue("@rowdesign", designRdr.GetString(0))
+                            colorCmd.Parameters.AddWithValue("@color", Me.txtcolor.Text)
+                            colorRdr = colorCmd.ExecuteReader()
+                            While colorRdr.Read()
                                 totqnty = 0.0
                                 Try
                                     con3.Open()
                                     ' Each colour block is a heading row with design and colour,
                                     ' then a column-title row before the first record, then one
                                     ' row per material, then Total.
-                                    xlsheet.Cells(i, 1) = "Design :" & fast1.GetString(0)
-                                    xlsheet.Cells(i, 3) = "Color :" & fast2.GetString(0)
+                                    xlsheet.Cells(i, 1) = "Design :" & designRdr.GetString(0)
+                                    xlsheet.Cells(i, 3) = "Color :" & colorRdr.GetString(0)
                                     i = i + 1
                                     Dim j = 1
-                                    y5 = "select * from " & tables & " where quality=@rowquality  and design=@rowdesign and color=@rowcolor"
-                                    Dim dr As New MySqlCommand(y5, con3)
-                                    dr.Parameters.AddWithValue("@rowquality", fast.GetString(0))
-                                    dr.Parameters.AddWithValue("@rowdesign", fast1.GetString(0))
-                                    dr.Parameters.AddWithValue("@rowcolor", fast2.GetString(0))
-                                    d1 = dr.ExecuteReader()
-                                    While d1.Read()
+                                    rowSql = "select * from " & tables & " where quality=@rowquality  and design=@rowdesign and color=@rowcolor"
+                                    Dim rowCmd As New MySqlCommand(rowSql, con3)
+                                    rowCmd.Parameters.AddWithValue("@rowquality", qualityRdr.GetString(0))
+                                    rowCmd.Parameters.AddWithValue("@rowdesign", designRdr.GetString(0))
+                                    rowCmd.Parameters.AddWithValue("@rowcolor", colorRdr.GetString(0))
+                                    rowRdr = rowCmd.ExecuteReader()
+                                    While rowRdr.Read()
                                         If j = 1 Then
                                             xlsheet.Cells(i, 2) = "Shade No"
                                             xlsheet.Cells(i, 3) = "item"
@@ -1388,17 +1388,17 @@ Public Class MaterialSetting
                                         End If
                                         ' The leading apostrophe makes Excel keep the shade as
                                         ' text, so a shade such as 007 keeps its leading zeros.
-                                        xlsheet.Cells(i, 2) = "'" & d1.GetString(7)
-                                        xlsheet.Cells(i, 3) = d1.GetString(2)
-                                        xlsheet.Cells(i, 4) = d1.GetString(3)
-                                        xlsheet.Cells(i, 5) = d1.GetString(4)
+                                        xlsheet.Cells(i, 2) = "'" & rowRdr.GetString(7)
+                                        xlsheet.Cells(i, 3) = rowRdr.GetString(2)
+                                        xlsheet.Cells(i, 4) = rowRdr.GetString(3)
+                                        xlsheet.Cells(i, 5) = rowRdr.GetString(4)
                                         Try
-                                            xlsheet.Cells(i, 6) = d1.GetString(9)
+                                            xlsheet.Cells(i, 6) = rowRdr.GetString(9)
                                         Catch ex As Exception
                                             xlsheet.Cells(i, 6) = ""
                                         End Try
                                         Try
-                                            xlsheet.Cells(i, 7) = d1.GetString(10)
+                                            xlsheet.Cells(i, 7) = rowRdr.GetString(10)
                                         Catch ex As Exception
                                             xlsheet.Cells(i, 7) = ""
                                         End Try
@@ -1406,13 +1406,13 @@ Public Class MaterialSetting
                                         ' Adds the text quantity by VB string-to-number
                                         ' conversion. A value that is not a number throws, and the
                                         ' block's Catch ends the block early.
-                                        totqnty = totqnty + d1.GetString(4)
+                                        totqnty = totqnty + rowRdr.GetString(4)
                                         i = i + 1
                                         j = j + 1
                                     End While
                                 Catch ex As Exception
                                 Finally
-                                    d1.Close()
+                                    rowRdr.Close()
                                     con3.Close()
                                 End Try
                                 ' Written after the Finally, so a block that failed part way still
@@ -1424,7 +1424,7 @@ Public Class MaterialSetting
 
                         Catch ex As Exception
                         Finally
-                            fast2.Close()
+                            colorRdr.Close()
                             con2.Close()
                         End Try
                     End While
@@ -1433,13 +1433,13 @@ Public Class MaterialSetting
 
 
                 Finally
-                    fast1.Close()
+                    designRdr.Close()
                     con1.Close()
                 End Try
             End While
         Catch ex As Exception
         Finally
-            fast.Close()
+            qualityRdr.Close()
         End Try
 
         ' Excel is shown before saving and stays open for the user after the COM references are
