@@ -1229,7 +1229,7 @@ Public Class purchase_mat_bill
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles CheckBox1, the Weaving option. The lists are reloaded only
+    ''' This handles CheckBox1, the Weaving option. The lists are reloaded only
     ''' when it becomes checked; when it is cleared, the newly checked option's own handler reloads
     ''' them. Weaving output goes to ReportViewer3 and everything else to ReportViewer4. Both fill
     ''' the same area and share BindingSource, so only one is shown at a time.
