@@ -112,7 +112,7 @@ Public Class purchase_mat_bill
     Public Function load_matdata()
         Dim bills As List(Of purchaseBill_class) = New List(Of purchaseBill_class)
         Dim billnos As New List(Of String)
-        Dim slipstr, chstr, compname, ordstr As String
+        Dim slipstr, chstr, compname, inWords As String
         Dim roundvalue As String
         Dim chcmd As MySqlCommand
         Dim chrdr As MySqlDataReader
@@ -169,28 +169,28 @@ Public Class purchase_mat_bill
             End If
         End While
         chrdr.Close()
-        Dim nosheet, bint, rat As Integer
-        Dim qty, sz As Decimal
-        nosheet = 0
+        Dim grandTotal, billItems, itemCount As Integer
+        Dim qty, billAmount As Decimal
+        grandTotal = 0
         qty = 0
-        Dim adw, amtperwt, amount As Decimal
-        rat = 0
+        Dim taxTotal, lineTax, billTax As Decimal
+        itemCount = 0
         Dim tqty As Decimal
-        adw = 0
-        amtperwt = 0
-        amount = 0
+        taxTotal = 0
+        lineTax = 0
+        billTax = 0
         If RadioButton1.Checked = True Then
             For m = 0 To billnos.Count - 1
                 tqty = 0
-                sz = 0
-                bint = 0
-                Dim ret As Boolean
-                ret = False
-                ' Every bill after the first gets a heading row before its first line item. ret is
-                ' set back to False once that row is added, so the heading appears only once per
-                ' bill.
+                billAmount = 0
+                billItems = 0
+                Dim headingDue As Boolean
+                headingDue = False
+                ' Every bill after the first gets a heading row before its first line item.
+                ' headingDue is set back to False once that row is added, so the heading appears
+                ' only once per bill.
                 If m <> 0 Then
-                    ret = True
+                    headingDue = True
                 End If
                 Try
                     slipstr = "select * from purchasematerial where chno=@chno"
@@ -231,7 +231,7 @@ Public Class purchase_mat_bill
                             con2.Close()
                         End Try
 
-                        If m <> 0 And ret = True Then
+                        If m <> 0 And headingDue = True Then
                             Dim billd As New purchaseBill_class
 
                             billd.Cno = " " + sliprdr.GetString(2)
@@ -261,7 +261,7 @@ Public Class purchase_mat_bill
                                 con2.Close()
                             End Try
                             bills.Add(billd)
-                            ret = False
+                            headingDue = False
                         End If
 
                         ' Company details are joined with " ; " for the report header.
@@ -272,38 +272,38 @@ Public Class purchase_mat_bill
                         billob.BillNo = "Ord No:" + sliprdr.GetString(1)
                         billob.dat = "Date:" + sliprdr.GetString(0)
                         billob.Cno = sliprdr.GetString(4) + "    " + sliprdr.GetString(5) + "    ( GST% " + sliprdr.GetString(11) + " )"
-                        Dim rate1 As Decimal = 0
-                        Dim siz1, tamt As Decimal
-                        siz1 = 0
+                        Dim lineQnty As Decimal = 0
+                        Dim lineRate, tamt As Decimal
+                        lineRate = 0
 
 
-                        rate1 = sliprdr.GetString(6)
+                        lineQnty = sliprdr.GetString(6)
 
-                        rate1 = Format(rate1, "0.00")
-                        billob.Qlty = Format(rate1, "0.000")
+                        lineQnty = Format(lineQnty, "0.00")
+                        billob.Qlty = Format(lineQnty, "0.000")
 
-                        siz1 = sliprdr.GetString(7)
-                        siz1 = Format(siz1, "0.00")
-                        billob.Design = siz1
+                        lineRate = sliprdr.GetString(7)
+                        lineRate = Format(lineRate, "0.00")
+                        billob.Design = lineRate
                         tamt = sliprdr.GetString(6) * sliprdr.GetString(7)
-                        amtperwt = 0
+                        lineTax = 0
                         ' The line amount is column 6 times column 7, and tax is column 11 applied
                         ' as a percentage. For example, 10 × 25.50 = 255.00; at 12% the tax is
                         ' 30.60, giving a line total of 285.60.
-                        amtperwt = tamt * sliprdr.GetString(11) / 100
-                        adw = adw + amtperwt
-                        amount = amount + amtperwt
-                        billob.Siz = Format(tamt + amtperwt, "0.00")
-                        bint = bint + 1
-                        sz = sz + (tamt + amtperwt)
-                        ' nosheet is an Integer, so each line's pre-tax amount is rounded as it is
-                        ' added. The sum runs across every bill in the list. CInt rounds halves to
-                        ' even, so 255.50 becomes 256 and 254.50 becomes 254.
-                        nosheet = CInt(nosheet + Format(tamt, "0.00"))
-                        qty = qty + rate1
+                        lineTax = tamt * sliprdr.GetString(11) / 100
+                        taxTotal = taxTotal + lineTax
+                        billTax = billTax + lineTax
+                        billob.Siz = Format(tamt + lineTax, "0.00")
+                        billItems = billItems + 1
+                        billAmount = billAmount + (tamt + lineTax)
+                        ' grandTotal is an Integer, so each line's pre-tax amount is rounded as it
+                        ' is added. The sum runs across every bill in the list. CInt rounds halves
+                        ' to even, so 255.50 becomes 256 and 254.50 becomes 254.
+                        grandTotal = CInt(grandTotal + Format(tamt, "0.00"))
+                        qty = qty + lineQnty
                         tqty = tqty + sliprdr.GetString(6)
-                        billob.rate = Format((amtperwt), "0.00")
-                        rat = rat + 1
+                        billob.rate = Format((lineTax), "0.00")
+                        itemCount = itemCount + 1
                         bills.Add(billob)
 
                     End While
@@ -313,56 +313,56 @@ Public Class purchase_mat_bill
                 End Try
                 If cmbbil.Text = "" Then
                     Dim billob As New purchaseBill_class
-                    billob.Cno = "Total:        Items:" & bint
+                    billob.Cno = "Total:        Items:" & billItems
                     billob.Qlty = "Qnt.:" + Format(tqty, "0.000")
-                    billob.Siz = "Amt.:" + Format(sz, "0.00")
-                    amount = Format(amount, "0.00")
-                    ' amount holds only this bill's tax and is reset just after, so nosheet gains
-                    ' each bill's tax once. adw keeps growing across bills and becomes the tax
-                    ' figure on the last summary row.
-                    nosheet = Convert.ToInt32(nosheet + amount)
-                    amount = 0
+                    billob.Siz = "Amt.:" + Format(billAmount, "0.00")
+                    billTax = Format(billTax, "0.00")
+                    ' billTax is reset just after, so grandTotal gains each bill's tax once.
+                    ' taxTotal keeps growing across bills and becomes the tax figure on the last
+                    ' summary row.
+                    grandTotal = Convert.ToInt32(grandTotal + billTax)
+                    billTax = 0
                     If billnos.Count = 1 Then
-                        roundvalue = nosheet
+                        roundvalue = grandTotal
                         ' roundvalue is a String holding an integer, so this comparison converts
                         ' it to a number. A total of 0 or less prints "Zero" instead of going
                         ' through TextNumber.
                         If roundvalue >= 0.5 Then
-                            ordstr = CheckForLakhs(TextNumber(roundvalue))
-                            billob.dat = ordstr
+                            inWords = CheckForLakhs(TextNumber(roundvalue))
+                            billob.dat = inWords
 
                         Else
                             billob.dat = "Zero"
                         End If
-                        billob.id = "Item: " & rat
+                        billob.id = "Item: " & itemCount
                         billob.area = qty
-                        billob.amount = Format(nosheet, "0.00")
-                        billob.rate = Format((adw), "0.00")
+                        billob.amount = Format(grandTotal, "0.00")
+                        billob.rate = Format((taxTotal), "0.00")
                         ' The grand total minus the accumulated tax gives the taxable value, for
                         ' example 286 − 30.60 = 255.40.
-                        billob.Companynm = Format(nosheet - adw, "0.00")
-                        billob.Companyad = Format(adw, "0.00")
+                        billob.Companynm = Format(grandTotal - taxTotal, "0.00")
+                        billob.Companyad = Format(taxTotal, "0.00")
                     Else
 
                         ' With several bills, only the last total row carries the grand figures
                         ' and the amount in words. Earlier total rows show just their own bill's
                         ' item count, quantity and amount.
                         If m = billnos.Count - 1 Then
-                            roundvalue = nosheet
+                            roundvalue = grandTotal
                             If roundvalue >= 0.5 Then
-                                ordstr = CheckForLakhs(TextNumber(roundvalue))
-                                billob.dat = ordstr
+                                inWords = CheckForLakhs(TextNumber(roundvalue))
+                                billob.dat = inWords
 
                             Else
                                 billob.dat = "Zero"
                             End If
-                            billob.id = "Items: " & rat
+                            billob.id = "Items: " & itemCount
                             billob.area = qty
-                            billob.amount = Format(nosheet, "0.00")
-                            billob.rate = Format((adw), "0.00")
+                            billob.amount = Format(grandTotal, "0.00")
+                            billob.rate = Format((taxTotal), "0.00")
 
-                            billob.Companynm = Format(nosheet - adw, "0.00")
-                            billob.Companyad = Format(adw, "0.00")
+                            billob.Companynm = Format(grandTotal - taxTotal, "0.00")
+                            billob.Companyad = Format(taxTotal, "0.00")
                         End If
                     End If
                     Try
@@ -385,24 +385,24 @@ Public Class purchase_mat_bill
                     billob.chno = " Purchase Bill   " + Datfrom.Text + " To " + Datto.Text
                     bills.Add(billob)
                 Else
-                    ' With a bill number entered, the tax is added to nosheet here, once, instead
-                    ' of through the per-bill amount step.
-                    nosheet = Convert.ToInt32(nosheet + adw)
+                    ' With a bill number entered, the tax is added to grandTotal here, once,
+                    ' instead of through the per-bill billTax step.
+                    grandTotal = Convert.ToInt32(grandTotal + taxTotal)
                     Dim billob As New purchaseBill_class
-                    roundvalue = nosheet
+                    roundvalue = grandTotal
                     If roundvalue >= 0.5 Then
-                        ordstr = CheckForLakhs(TextNumber(roundvalue))
-                        billob.dat = ordstr
+                        inWords = CheckForLakhs(TextNumber(roundvalue))
+                        billob.dat = inWords
 
                     Else
                         billob.dat = "Zero"
                     End If
-                    billob.id = "Items: " & rat
+                    billob.id = "Items: " & itemCount
                     billob.area = Format((qty), "0.000")
-                    billob.amount = Format(nosheet, "0.00")
-                    billob.rate = Format((adw), "0.00")
-                    billob.Companynm = Format(nosheet - adw, "0.00")
-                    billob.Companyad = Format(adw, "0.00")
+                    billob.amount = Format(grandTotal, "0.00")
+                    billob.rate = Format((taxTotal), "0.00")
+                    billob.Companynm = Format(grandTotal - taxTotal, "0.00")
+                    billob.Companyad = Format(taxTotal, "0.00")
                     Try
                         slipstr = "select street,aliasname from contractor where cid=@cid"
                         Dim cmd As MySqlCommand
@@ -434,13 +434,13 @@ Public Class purchase_mat_bill
 
             For m = 0 To billnos.Count - 1
                 tqty = 0
-                sz = 0
-                bint = 0
-                Dim ret As Boolean
+                billAmount = 0
+                billItems = 0
+                Dim headingDue As Boolean
                 Dim add As String
-                ret = False
+                headingDue = False
                 If m <> 0 Then
-                    ret = True
+                    headingDue = True
                 End If
                 Try
                     slipstr = "select * from placematorder where slipno=@slipno"
@@ -483,7 +483,7 @@ Public Class purchase_mat_bill
                             con2.Close()
                         End Try
 
-                        If m <> 0 And ret = True Then
+                        If m <> 0 And headingDue = True Then
                             Dim billd As New purchaseBill_class
 
                             billd.Cno = " " + sliprdr.GetString(2)
@@ -511,7 +511,7 @@ Public Class purchase_mat_bill
                                 con2.Close()
                             End Try
                             bills.Add(billd)
-                            ret = False
+                            headingDue = False
                         End If
 
                         billob.Companynm = CompanyNam + " ; " + compgst + " ; " + compmail + " ; " + compmob
@@ -521,34 +521,34 @@ Public Class purchase_mat_bill
                         billob.BillNo = "Order No:" + sliprdr.GetString(1)
                         billob.dat = sliprdr.GetString(0) + " ; " + sliprdr.GetString(8) + " ; " + add
                         billob.Cno = sliprdr.GetString(4) + "    " + sliprdr.GetString(5) + "  " + sliprdr.GetString(6)
-                        Dim rate1 As Decimal = 0
-                        Dim siz1, tamt As Decimal
-                        siz1 = 0
+                        Dim lineQnty As Decimal = 0
+                        Dim lineRate, tamt As Decimal
+                        lineRate = 0
 
-                        rate1 = sliprdr.GetString(7)
+                        lineQnty = sliprdr.GetString(7)
 
-                        rate1 = Format(rate1, "0.000")
-                        billob.Qlty = Format(rate1, "0.000")
+                        lineQnty = Format(lineQnty, "0.000")
+                        billob.Qlty = Format(lineQnty, "0.000")
 
-                        siz1 = sliprdr.GetString(13)
-                        siz1 = Format(siz1, "0.00")
-                        billob.Design = siz1
+                        lineRate = sliprdr.GetString(13)
+                        lineRate = Format(lineRate, "0.00")
+                        billob.Design = lineRate
                         ' The order line amount is column 7 (quantity) times column 13 (rate), and
                         ' column 7 is also summed as quantity.
                         tamt = sliprdr.GetString(7) * sliprdr.GetString(13)
-                        ' Purchase orders carry no tax. amtperwt stays zero, so adw is zero and
-                        ' the totals below show nosheet with no tax deduction.
-                        amtperwt = 0
-                        adw = adw + amtperwt
-                        amount = amount + amtperwt
+                        ' Purchase orders carry no tax. lineTax stays zero, so taxTotal is zero and
+                        ' the totals below show grandTotal with no tax deduction.
+                        lineTax = 0
+                        taxTotal = taxTotal + lineTax
+                        billTax = billTax + lineTax
                         billob.Siz = Format(tamt, "0.00")
-                        bint = bint + 1
-                        sz = sz + (tamt + amtperwt)
-                        nosheet = CInt(nosheet + Format(tamt + amtperwt, "0.00"))
-                        qty = qty + rate1
+                        billItems = billItems + 1
+                        billAmount = billAmount + (tamt + lineTax)
+                        grandTotal = CInt(grandTotal + Format(tamt + lineTax, "0.00"))
+                        qty = qty + lineQnty
                         tqty = tqty + sliprdr.GetString(7)
-                        billob.rate = Format((amtperwt), "0.00")
-                        rat = rat + 1
+                        billob.rate = Format((lineTax), "0.00")
+                        itemCount = itemCount + 1
                         bills.Add(billob)
 
                     End While
@@ -558,44 +558,44 @@ Public Class purchase_mat_bill
                 End Try
                 If cmbbil.Text = "" Then
                     Dim billob As New purchaseBill_class
-                    billob.Cno = "Total:        Items:" & bint
+                    billob.Cno = "Total:        Items:" & billItems
                     billob.Qlty = "Qnt.:" + Format(tqty, "0.000")
-                    billob.Siz = "Amt.:" + Format(sz, "0.00")
-                    amount = Format(amount, "0.00")
-                    amount = 0
+                    billob.Siz = "Amt.:" + Format(billAmount, "0.00")
+                    billTax = Format(billTax, "0.00")
+                    billTax = 0
                     If billnos.Count = 1 Then
-                        roundvalue = nosheet
+                        roundvalue = grandTotal
                         If roundvalue >= 0.5 Then
-                            ordstr = CheckForLakhs(TextNumber(roundvalue))
-                            billob.dat = ordstr
+                            inWords = CheckForLakhs(TextNumber(roundvalue))
+                            billob.dat = inWords
 
                         Else
                             billob.dat = "Zero"
                         End If
-                        billob.id = "Item: " & rat
+                        billob.id = "Item: " & itemCount
                         billob.area = qty
-                        billob.amount = Format(nosheet, "0.00")
-                        billob.rate = Format((adw), "0.00")
-                        billob.Companynm = Format(nosheet, "0.00")
-                        billob.Companyad = Format(adw, "0.00")
+                        billob.amount = Format(grandTotal, "0.00")
+                        billob.rate = Format((taxTotal), "0.00")
+                        billob.Companynm = Format(grandTotal, "0.00")
+                        billob.Companyad = Format(taxTotal, "0.00")
                     Else
 
                         If m = billnos.Count - 1 Then
-                            roundvalue = nosheet
+                            roundvalue = grandTotal
                             If roundvalue >= 0.5 Then
-                                ordstr = CheckForLakhs(TextNumber(roundvalue))
-                                billob.dat = ordstr
+                                inWords = CheckForLakhs(TextNumber(roundvalue))
+                                billob.dat = inWords
 
                             Else
                                 billob.dat = "Zero"
                             End If
-                            billob.id = "Items: " & rat
+                            billob.id = "Items: " & itemCount
                             billob.area = qty
-                            billob.amount = Format(nosheet, "0.00")
-                            billob.rate = Format((adw), "0.00")
+                            billob.amount = Format(grandTotal, "0.00")
+                            billob.rate = Format((taxTotal), "0.00")
 
-                            billob.Companynm = Format(nosheet, "0.00")
-                            billob.Companyad = Format(adw, "0.00")
+                            billob.Companynm = Format(grandTotal, "0.00")
+                            billob.Companyad = Format(taxTotal, "0.00")
                         End If
                     End If
                     Try
@@ -619,20 +619,20 @@ Public Class purchase_mat_bill
                     bills.Add(billob)
                 Else
                     Dim billob As New purchaseBill_class
-                    roundvalue = nosheet
+                    roundvalue = grandTotal
                     If roundvalue >= 0.5 Then
-                        ordstr = CheckForLakhs(TextNumber(roundvalue))
-                        billob.dat = ordstr
+                        inWords = CheckForLakhs(TextNumber(roundvalue))
+                        billob.dat = inWords
 
                     Else
                         billob.dat = "Zero"
                     End If
-                    billob.id = "Items: " & rat
+                    billob.id = "Items: " & itemCount
                     billob.area = Format((qty), "0.000")
-                    billob.amount = Format(nosheet, "0.00")
-                    billob.rate = Format((adw), "0.00")
-                    billob.Companynm = Format(nosheet, "0.00")
-                    billob.Companyad = Format(adw, "0.00")
+                    billob.amount = Format(grandTotal, "0.00")
+                    billob.rate = Format((taxTotal), "0.00")
+                    billob.Companynm = Format(grandTotal, "0.00")
+                    billob.Companyad = Format(taxTotal, "0.00")
                     Try
                         slipstr = "select street, aliasname, pin, country from contractor where cid=@cid"
                         Dim cmd As MySqlCommand
@@ -664,16 +664,16 @@ Public Class purchase_mat_bill
 
             For m = 0 To billnos.Count - 1
                 tqty = 0
-                sz = 0
-                bint = 0
-                Dim ret As Boolean
-                ret = False
+                billAmount = 0
+                billItems = 0
+                Dim headingDue As Boolean
+                headingDue = False
                 If m <> 0 Then
-                    ret = True
+                    headingDue = True
                 End If
-                ' Unlike the purchase and order paths, adw restarts for every sale bill, so each
-                ' bill's own tax is added to nosheet exactly once in the total step.
-                adw = 0
+                ' Unlike the purchase and order paths, taxTotal restarts for every sale bill, so
+                ' each bill's own tax is added to grandTotal exactly once in the total step.
+                taxTotal = 0
                 Try
                     slipstr = "select * from issuedmaterial where challan=@challan"
                     Dim slipcmd As MySqlCommand
@@ -683,7 +683,7 @@ Public Class purchase_mat_bill
                     sliprdr = slipcmd.ExecuteReader()
                     While sliprdr.Read
                         compname = sliprdr.GetString(0)
-                        If m <> 0 And ret = True Then
+                        If m <> 0 And headingDue = True Then
                             Dim billx As New purchaseBill_class
 
                             billx.Cno = "Name:" + sliprdr.GetString(0)
@@ -694,9 +694,9 @@ Public Class purchase_mat_bill
                             ' This Open sits outside the inner Try. If it fails, the outer Catch
                             ' ends this bill's rows with no message.
                             con2.Open()
-                            Dim aryString As Object
-                            aryString = "select nam,street from contractor where cid=@cid"
-                            Dim cmd4 As MySqlCommand = New MySqlCommand(aryString, con2)
+                            Dim contractorSql As Object
+                            contractorSql = "select nam,street from contractor where cid=@cid"
+                            Dim cmd4 As MySqlCommand = New MySqlCommand(contractorSql, con2)
                             cmd4.Parameters.AddWithValue("@cid", compname)
                             Dim rdr4 As MySqlDataReader = cmd4.ExecuteReader()
 
@@ -716,7 +716,7 @@ Public Class purchase_mat_bill
                             End Try
                             bills.Add(billx)
 
-                            ret = False
+                            headingDue = False
                         End If
                         Dim billd As New purchaseBill_class
 
@@ -750,27 +750,27 @@ Public Class purchase_mat_bill
                         billd.chno = "INVOICE No: " + billnos(m)
                         billd.dat = "Date:" + sliprdr.GetString(4)
                         billd.Cno = sliprdr.GetString(5) + "        " + sliprdr.GetString(6) + "    " + sliprdr.GetString(8)
-                        Dim rate1 As Decimal = 0
-                        Dim siz1, tamt As Decimal
-                        siz1 = 0
-                        rate1 = sliprdr.GetString(7)
-                        rate1 = Format(rate1, "0.000")
-                        billd.Qlty = Format(rate1, "0.000")
-                        siz1 = sliprdr.GetString(9)
-                        siz1 = Format(siz1, "0.00")
-                        billd.Design = siz1
+                        Dim lineQnty As Decimal = 0
+                        Dim lineRate, tamt As Decimal
+                        lineRate = 0
+                        lineQnty = sliprdr.GetString(7)
+                        lineQnty = Format(lineQnty, "0.000")
+                        billd.Qlty = Format(lineQnty, "0.000")
+                        lineRate = sliprdr.GetString(9)
+                        lineRate = Format(lineRate, "0.00")
+                        billd.Design = lineRate
                         tamt = sliprdr.GetString(9) * sliprdr.GetString(7)
                         ' issuedmaterial keeps no GST rate, so an issue line carries no tax.
-                        amtperwt = 0
-                        adw = adw + amtperwt
-                        billd.Siz = Format(tamt + amtperwt, "0.00")
-                        bint = bint + 1
-                        sz = sz + (tamt + amtperwt)
-                        nosheet = CInt(nosheet + Format(tamt, "0.00"))
-                        qty = qty + rate1
+                        lineTax = 0
+                        taxTotal = taxTotal + lineTax
+                        billd.Siz = Format(tamt + lineTax, "0.00")
+                        billItems = billItems + 1
+                        billAmount = billAmount + (tamt + lineTax)
+                        grandTotal = CInt(grandTotal + Format(tamt, "0.00"))
+                        qty = qty + lineQnty
                         tqty = tqty + sliprdr.GetString(7)
-                        billd.rate = Format((amtperwt), "0.00")
-                        rat = rat + 1
+                        billd.rate = Format((lineTax), "0.00")
+                        itemCount = itemCount + 1
                         bills.Add(billd)
                     End While
                     sliprdr.Close()
@@ -780,47 +780,47 @@ Public Class purchase_mat_bill
                 End Try
                 If cmbbil.Text = "" Then
                     Dim billd As New purchaseBill_class
-                    billd.Cno = "Total:        Items:" & bint
+                    billd.Cno = "Total:        Items:" & billItems
                     billd.Qlty = "Qnt.:" + Format(tqty, "0.000")
-                    billd.Siz = "Amt.:" + Format(sz, "0.00")
+                    billd.Siz = "Amt.:" + Format(billAmount, "0.00")
 
-                    ' nosheet already holds rounded pre-tax amounts. Adding this bill's tax and
+                    ' grandTotal already holds rounded pre-tax amounts. Adding this bill's tax and
                     ' converting with CInt keeps the running total a whole number.
-                    nosheet = CInt(nosheet + adw)
+                    grandTotal = CInt(grandTotal + taxTotal)
 
 
                     If billnos.Count = 1 Then
-                        roundvalue = nosheet
+                        roundvalue = grandTotal
                         If roundvalue >= 0.5 Then
-                            ordstr = CheckForLakhs(TextNumber(roundvalue))
-                            billd.dat = ordstr
+                            inWords = CheckForLakhs(TextNumber(roundvalue))
+                            billd.dat = inWords
 
                         Else
                             billd.dat = "Zero"
                         End If
-                        billd.id = "Item: " & rat
+                        billd.id = "Item: " & itemCount
                         billd.area = qty
-                        billd.amount = Format(nosheet, "0.00")
-                        billd.rate = Format((adw), "0.00")
-                        billd.Companynm = Format(nosheet - adw, "0.00")
-                        billd.Companyad = Format(adw, "0.00")
+                        billd.amount = Format(grandTotal, "0.00")
+                        billd.rate = Format((taxTotal), "0.00")
+                        billd.Companynm = Format(grandTotal - taxTotal, "0.00")
+                        billd.Companyad = Format(taxTotal, "0.00")
                     Else
 
                         If m = billnos.Count - 1 Then
-                            roundvalue = nosheet
+                            roundvalue = grandTotal
                             If roundvalue >= 0.5 Then
-                                ordstr = CheckForLakhs(TextNumber(roundvalue))
-                                billd.dat = ordstr
+                                inWords = CheckForLakhs(TextNumber(roundvalue))
+                                billd.dat = inWords
 
                             Else
                                 billd.dat = "Zero"
                             End If
-                            billd.id = "Items: " & rat
+                            billd.id = "Items: " & itemCount
                             billd.area = qty
-                            billd.amount = Format(nosheet, "0.00")
-                            billd.rate = Format((adw), "0.00")
-                            billd.Companynm = Format(nosheet - adw, "0.00")
-                            billd.Companyad = Format(adw, "0.00")
+                            billd.amount = Format(grandTotal, "0.00")
+                            billd.rate = Format((taxTotal), "0.00")
+                            billd.Companynm = Format(grandTotal - taxTotal, "0.00")
+                            billd.Companyad = Format(taxTotal, "0.00")
                         End If
                     End If
                     Try
@@ -844,22 +844,22 @@ Public Class purchase_mat_bill
                     bills.Add(billd)
                 Else
 
-                    nosheet = CInt(nosheet + adw)
+                    grandTotal = CInt(grandTotal + taxTotal)
                     Dim billd As New purchaseBill_class
-                    roundvalue = nosheet
+                    roundvalue = grandTotal
                     If roundvalue >= 0.5 Then
-                        ordstr = CheckForLakhs(TextNumber(roundvalue))
-                        billd.dat = ordstr
+                        inWords = CheckForLakhs(TextNumber(roundvalue))
+                        billd.dat = inWords
 
                     Else
                         billd.dat = "Zero"
                     End If
-                    billd.id = "Items: " & rat
+                    billd.id = "Items: " & itemCount
                     billd.area = Format((qty), "0.000")
-                    billd.amount = Format(nosheet, "0.00")
-                    ' On this path rate receives adw unformatted and Companyad is not filled.
-                    billd.rate = adw
-                    billd.Companynm = Format(nosheet - adw, "0.00")
+                    billd.amount = Format(grandTotal, "0.00")
+                    ' On this path rate receives taxTotal unformatted and Companyad is not filled.
+                    billd.rate = taxTotal
+                    billd.Companynm = Format(grandTotal - taxTotal, "0.00")
                     Try
                         slipstr = "select street,aliasname from contractor where cid=@cid"
                         Dim cmd2 As MySqlCommand
