@@ -911,19 +911,19 @@ Public Class purchase_mat_bill
 
         Dim bills As List(Of purchaseBill_class) = New List(Of purchaseBill_class)
         Dim billnos As New List(Of String)
-        Dim nosheet, bint As Integer
-        Dim qty, sz As Decimal
-        nosheet = 0
-        qty = 0
-        bint = 0
-        Dim adw, amtperwt, amount, ppadw As Decimal
-        Dim comp, ordstr, count, chstr, slipstr, chs As String
+        Dim grandTotal, billItems As Integer
+        Dim totalWeight, rowAmount As Decimal
+        grandTotal = 0
+        totalWeight = 0
+        billItems = 0
+        Dim adw, totalArea, amount, penaltyTotal As Decimal
+        Dim comp, inWords, netAmount, chstr, slipstr, chs As String
 
         Dim area As Decimal
-        Dim idx As String
-        amtperwt = 0
+        Dim unit As String
+        totalArea = 0
         area = 0
-        ppadw = 0
+        penaltyTotal = 0
 
         If cmbbil.Text = "" And cmbnm.Text = "" Then
             ' CheckBox3 is hidden. When it is checked, every query in this routine reads
@@ -973,11 +973,11 @@ Public Class purchase_mat_bill
         For m = 0 To billnos.Count - 1
             adw = 0
             amount = 0
-            bint = 0
-            Dim ret As Boolean
-            ret = False
+            billItems = 0
+            Dim headingDue As Boolean
+            headingDue = False
             If m <> 0 Then
-                ret = True
+                headingDue = True
             End If
 
             Try
@@ -995,7 +995,7 @@ Public Class purchase_mat_bill
                 While sliprdr1.Read
 
 
-                    If m <> 0 And ret = True Then
+                    If m <> 0 And headingDue = True Then
                         Dim billc As New purchaseBill_class
 
                         billc.Cno = "Suppliers:" + sliprdr1.GetString(0)
@@ -1004,7 +1004,7 @@ Public Class purchase_mat_bill
                         billc.Siz = "Date:" + sliprdr1.GetString(12)
 
                         bills.Add(billc)
-                        ret = False
+                        headingDue = False
                     End If
                     Dim bill1 As New purchaseBill_class
 
@@ -1051,14 +1051,14 @@ Public Class purchase_mat_bill
                     End Try
 
                     bill1.Siz = sliprdr1.GetString(11)
-                    idx = sliprdr1.GetString(13)
-                    If idx = "M" Then
+                    unit = sliprdr1.GetString(13)
+                    If unit = "M" Then
                         calculateArea(bill1.Siz, "Meter")
-                    ElseIf idx = "F" Then
+                    ElseIf unit = "F" Then
                         calculateArea(bill1.Siz, "Feet")
-                    ElseIf idx = "Y" Then
+                    ElseIf unit = "Y" Then
                         calculateArea(bill1.Siz, "Yard")
-                    ElseIf idx = "P" Then
+                    ElseIf unit = "P" Then
                         calculateArea(bill1.Siz, "Peice")
                     Else
                         calculateArea(bill1.Siz, "Inch")
@@ -1080,8 +1080,8 @@ Public Class purchase_mat_bill
                     rate = Format(rate, "0.00")
                     bill1.rate = rate
                     ' The row amount is area times rate, for example 10 × 12.00 = 120.00. It is
-                    ' rounded to whole units when it joins nosheet.
-                    sz = bill1.area * bill1.rate
+                    ' rounded to whole units when it joins grandTotal.
+                    rowAmount = bill1.area * bill1.rate
 
                     ' CheckBox2 is hidden on the form. When it is checked, the amount column shows
                     ' weight per area instead of money, and the summary row switches the same way.
@@ -1091,25 +1091,25 @@ Public Class purchase_mat_bill
                         bill1.amount = Format(wt1 / area, "0.00")
                         bill1.Companyad = CompanyAddress1 + ";Wt.Qlty"
                     Else
-                        bill1.amount = sz
+                        bill1.amount = rowAmount
                         bill1.Companyad = CompanyAddress1 + ";Amount"
                     End If
 
                     ' The penalty in column 8 is optional. A null leaves the row without a penalty
-                    ' and adds nothing to ppadw.
+                    ' and adds nothing to penaltyTotal.
                     Try
                         bill1.penalty = sliprdr1.GetString(8)
-                        ppadw = ppadw + sliprdr1.GetString(8)
+                        penaltyTotal = penaltyTotal + sliprdr1.GetString(8)
                     Catch ex As Exception
                     End Try
 
-                    bint = bint + 1
+                    billItems = billItems + 1
 
-                    amount = amount + sz
-                    nosheet = CInt(nosheet + Format(sz, "0.00"))
+                    amount = amount + rowAmount
+                    grandTotal = CInt(grandTotal + Format(rowAmount, "0.00"))
 
-                    qty = qty + wt1
-                    amtperwt = amtperwt + area
+                    totalWeight = totalWeight + wt1
+                    totalArea = totalArea + area
                     bills.Add(bill1)
 
                 End While
@@ -1123,24 +1123,24 @@ Public Class purchase_mat_bill
         ' Weaving receipts get a single summary row for all selected bills, whereas the material
         ' reports add a total row per bill.
         Dim billob As New purchaseBill_class
-        count = nosheet
-        billob.id = amtperwt & "Area"
+        netAmount = grandTotal
+        billob.id = totalArea & "Area"
         If CheckBox2.Checked = False Then
-            billob.Companynm = Format(nosheet, "0.00")
-            billob.Companyad = Format(ppadw, "0.00")
+            billob.Companynm = Format(grandTotal, "0.00")
+            billob.Companyad = Format(penaltyTotal, "0.00")
         Else
-            billob.Companynm = Format(qty / amtperwt, "0.00")
-            billob.Companyad = Format(ppadw, "0.00")
+            billob.Companynm = Format(totalWeight / totalArea, "0.00")
+            billob.Companyad = Format(penaltyTotal, "0.00")
         End If
 
         ' Net payable is the rounded gross minus penalties, for example 1200 − 150 = 1050.00. This
         ' net value, not the gross, is written in words.
-        count = Format(nosheet - ppadw, "0.00")
+        netAmount = Format(grandTotal - penaltyTotal, "0.00")
         If CheckBox2.Checked = False Then
-            billob.ad = count
-            If count >= 0.5 Then
-                ordstr = CheckForLakhs(TextNumber(count))
-                billob.dat = ordstr
+            billob.ad = netAmount
+            If netAmount >= 0.5 Then
+                inWords = CheckForLakhs(TextNumber(netAmount))
+                billob.dat = inWords
             Else
                 billob.dat = "Zero"
             End If
@@ -1184,10 +1184,10 @@ Public Class purchase_mat_bill
                 con5.Open()
 
                 ' If several rows match, only the first rate is used.
-                Dim chno As String = "select distinct(weavingrate) from isumasterrate where id=@id and osno=@osno and qlty=@qlty and design=@design"
+                Dim sql As String = "select distinct(weavingrate) from isumasterrate where id=@id and osno=@osno and qlty=@qlty and design=@design"
 
 
-                Dim pidcmd As New MySqlCommand(chno, con5)
+                Dim pidcmd As New MySqlCommand(sql, con5)
                 pidcmd.Parameters.AddWithValue("@id", id)
                 pidcmd.Parameters.AddWithValue("@osno", osno)
                 pidcmd.Parameters.AddWithValue("@qlty", quality)
