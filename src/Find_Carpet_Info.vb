@@ -581,7 +581,7 @@ Public Class Find_Carpet_Info
         Dim cmd As New MySqlCommand
         Dim cmd1 As New MySqlCommand
 
-        Dim offset, stockflag As Boolean
+        Dim carpetfound, stockflag As Boolean
         Dim query1 As String
         Dim startbale, endbale, bale As String
         Dim dr As MySqlDataReader
@@ -601,7 +601,7 @@ Public Class Find_Carpet_Info
             endbale = ""
 
             Dim query As String
-            offset = False
+            carpetfound = False
             Try
                 If RadioButton1.Checked = True Then
                     query = "select * from  issueorder where startbale=@carpetno"
@@ -619,7 +619,7 @@ Public Class Find_Carpet_Info
                 ' on con1, since dr keeps con busy until this loop ends. startbale and endbale
                 ' come from columns 7 and 8 of the current row.
                 While dr.Read
-                    offset = True
+                    carpetfound = True
                     startbale = dr.GetString(7)
                     endbale = dr.GetString(8)
                     stockflag = False
@@ -650,9 +650,9 @@ Public Class Find_Carpet_Info
                             list.Items(i).SubItems.Add(dr2.GetString(1))
                             stockflag = False
                         Else
-                            ' A missing sheetdetails row clears offset, so the purchase and
+                            ' A missing sheetdetails row clears carpetfound, so the purchase and
                             ' finished stock fallbacks below also run for this number.
-                            offset = False
+                            carpetfound = False
                         End If
                         dr2.Close()
                         con1.Close()
@@ -746,7 +746,7 @@ Public Class Find_Carpet_Info
             ' This fallback runs when no issueorder match produced a row. The entered number is
             ' looked up as a bale in purchase, then in finishedstock. Purchase rows put "-" in the
             ' issue date and slip columns.
-            If offset = False Then
+            If carpetfound = False Then
                 stockflag = False
                 startbale = ""
                 endbale = ""
@@ -776,7 +776,7 @@ Public Class Find_Carpet_Info
                         ' startbale stays empty. With SPL.ORDER checked, the later lookups then
                         ' search for a hyphen followed by the entered number, such as "-C345".
                         endbale = txtcrpno.Text
-                        offset = True
+                        carpetfound = True
                     End If
                     dr2.Close()
                     con1.Close()
@@ -790,7 +790,7 @@ Public Class Find_Carpet_Info
 
 
             End If
-            If offset = False Then
+            If carpetfound = False Then
                 stockflag = False
 
                 startbale = ""
@@ -822,7 +822,7 @@ Public Class Find_Carpet_Info
                         list.Items(i).SubItems.Add(dr2.GetString(11))
                         stockflag = False
                         endbale = txtcrpno.Text
-                        offset = True
+                        carpetfound = True
                     End If
                     dr2.Close()
                     con1.Close()
@@ -1153,10 +1153,10 @@ Public Class Find_Carpet_Info
                 con1.Close()
             End Try
             i = i + 1
-            ' offset is still False only when no issueorder with sheetdetails, no purchase and no
+            ' carpetfound is still False only when no issueorder with sheetdetails, no purchase and no
             ' finishedstock row matched. The message appears after all later lookups have already
             ' run.
-            If offset = False Then
+            If carpetfound = False Then
                 MsgBox("Carpet No Not Found.")
             End If
         End If      '------ 1 -----
