@@ -40,9 +40,8 @@ Public Class Order_and_Material_Report
         oSheet.Cells(5, 16) = ""
         oSheet.Cells(5, 17) = ""
 
-        ' Data rows start at row 6, below the five header rows. slip is always the next sheet row
-        ' to fill.
-        Dim slip As Integer = 6
+        ' Data rows start at row 6, below the five header rows.
+        Dim row As Integer = 6
         Dim com, comct, comid As New MySql.Data.MySqlClient.MySqlCommand
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim drg As MySql.Data.MySqlClient.MySqlDataReader
@@ -86,8 +85,8 @@ Public Class Order_and_Material_Report
                 tn = dr.GetString(3)
 
                 ' Each issueorder row becomes tn sheet rows, one per piece. A tn of zero or less
-                ' writes nothing for that row. With tn = 3 the pieces land on rows slip, slip+1
-                ' and slip+2, with setn 1, 2 and 3.
+                ' writes nothing for that row. With tn = 3 the pieces land on rows row, row+1
+                ' and row+2, with setn 1, 2 and 3.
                 For i As Integer = 0 To tn - 1
 
                     Try
@@ -105,7 +104,7 @@ Public Class Order_and_Material_Report
                         ' Only the first contractor row is used. If none is found, column 1 stays
                         ' empty for this row.
                         While drgct.Read
-                            oSheet.Cells(slip, 1) = drgct.GetString(1)
+                            oSheet.Cells(row, 1) = drgct.GetString(1)
                             Exit While
                         End While
 
@@ -117,9 +116,9 @@ Public Class Order_and_Material_Report
                         con1.Close()
                     End Try
 
-                    oSheet.Cells(slip, 2) = dr.GetString(5)
+                    oSheet.Cells(row, 2) = dr.GetString(5)
 
-                    oSheet.Cells(slip, 3) = dr.GetString(2)
+                    oSheet.Cells(row, 3) = dr.GetString(2)
 
                     ' Cleared for each piece (a Dim in a loop keeps the earlier pass's values), so a
                     ' detail lookup that finds no row leaves them empty.
@@ -155,10 +154,10 @@ Public Class Order_and_Material_Report
                             con1.Close()
                         End Try
 
-                        oSheet.Cells(slip, 4) = " " & q
-                        oSheet.Cells(slip, 5) = " " & t
-                        oSheet.Cells(slip, 6) = d
-                        oSheet.Cells(slip, 7) = h
+                        oSheet.Cells(row, 4) = " " & q
+                        oSheet.Cells(row, 5) = " " & t
+                        oSheet.Cells(row, 6) = d
+                        oSheet.Cells(row, 7) = h
                     ElseIf RadioButton3.Checked = True Then
 
                         Try
@@ -213,15 +212,15 @@ Public Class Order_and_Material_Report
                             con1.Close()
                         End Try
 
-                        oSheet.Cells(slip, 4) = " " & q
-                        oSheet.Cells(slip, 5) = " " & t
-                        oSheet.Cells(slip, 6) = d
-                        oSheet.Cells(slip, 7) = h
+                        oSheet.Cells(row, 4) = " " & q
+                        oSheet.Cells(row, 5) = " " & t
+                        oSheet.Cells(row, 6) = d
+                        oSheet.Cells(row, 7) = h
                     End If
 
                         ' Every sheet row stands for one piece, so the quantity written here is
                         ' always 1.
-                        oSheet.Cells(slip, 8) = "1"
+                        oSheet.Cells(row, 8) = "1"
                         Dim uint As String
                         uint = dr.GetString(6)
                         uint = Trim(uint)
@@ -241,8 +240,8 @@ Public Class Order_and_Material_Report
                         ' cAREA is read straight after calculateArea, so the call must stay before
                         ' this line. The value is written with two decimals, so 3.5 becomes
                         ' "3.50".
-                        oSheet.Cells(slip, 9) = Format(cAREA, "0.00")
-                        oSheet.Cells(slip, 10) = dr.GetString(1)
+                        oSheet.Cells(row, 9) = Format(cAREA, "0.00")
+                        oSheet.Cells(row, 10) = dr.GetString(1)
 
 
                         '********************************* mat qty *************************
@@ -328,7 +327,7 @@ Public Class Order_and_Material_Report
                                 contno = drgct.GetString(3)
                             End While
                             If istitle = True Then
-                                oSheet.Cells(slip, 12) = contno
+                                oSheet.Cells(row, 12) = contno
                             End If
 
                             istitle = False
@@ -353,7 +352,7 @@ Public Class Order_and_Material_Report
                                 contno = drgct.GetString(0)
                             End While
                             If istitle = True Then
-                                oSheet.Cells(slip, 11) = contno
+                                oSheet.Cells(row, 11) = contno
                             End If
 
                             istitle = False
@@ -365,7 +364,7 @@ Public Class Order_and_Material_Report
                         End Try
 
 
-                        slip = slip + 1
+                        row = row + 1
                         setn = setn + 1
                 Next
                 setn = 1
@@ -425,7 +424,7 @@ Public Class Order_and_Material_Report
         oSheet.Cells(5, 16) = ""
         oSheet.Cells(5, 17) = ""
 
-        Dim slip As Integer = 6
+        Dim row As Integer = 6
         Dim com, comct, comid As New MySql.Data.MySqlClient.MySqlCommand
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim drg As MySql.Data.MySqlClient.MySqlDataReader
@@ -631,27 +630,27 @@ Public Class Order_and_Material_Report
                                 istitile = True
 
                             End While
-                            ' Only pieces with no matching mapno row are written, and slip moves
+                            ' Only pieces with no matching mapno row are written, and row moves
                             ' on only then, so the written rows stay contiguous.
                             If istitile = True Then
                             Else
-                                oSheet.Cells(slip, 1) = ctstr
-                                oSheet.Cells(slip, 2) = oss_no
-                                oSheet.Cells(slip, 3) = fab_q
-                                oSheet.Cells(slip, 4) = " " & q
-                                oSheet.Cells(slip, 5) = " " & t
-                                oSheet.Cells(slip, 6) = d
-                                oSheet.Cells(slip, 7) = h
+                                oSheet.Cells(row, 1) = ctstr
+                                oSheet.Cells(row, 2) = oss_no
+                                oSheet.Cells(row, 3) = fab_q
+                                oSheet.Cells(row, 4) = " " & q
+                                oSheet.Cells(row, 5) = " " & t
+                                oSheet.Cells(row, 6) = d
+                                oSheet.Cells(row, 7) = h
 
 
-                                oSheet.Cells(slip, 8) = "1"
+                                oSheet.Cells(row, 8) = "1"
                                 ' Here the area comes from h, the size found by the detail lookup,
                                 ' not from issueorder column 10 as in print.
                                 calculateArea(h, uint)
-                                oSheet.Cells(slip, 9) = Format(cAREA, "0.00")
-                                oSheet.Cells(slip, 10) = oss
-                                oSheet.Cells(slip, 11) = contno
-                                slip = slip + 1
+                                oSheet.Cells(row, 9) = Format(cAREA, "0.00")
+                                oSheet.Cells(row, 10) = oss
+                                oSheet.Cells(row, 11) = contno
+                                row = row + 1
 
 
                                 istitile = False
@@ -719,7 +718,7 @@ Public Class Order_and_Material_Report
         Else
             oSheet.Cells(4, 1) = "Order and Material Returne Report Date From  " & Me.datfrom.Text & " To " & Me.datto.Text
         End If
-        Dim slip As Integer = 6
+        Dim row As Integer = 6
         Dim com, comct, comid As New MySql.Data.MySqlClient.MySqlCommand
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim drg As MySql.Data.MySqlClient.MySqlDataReader
@@ -760,7 +759,7 @@ Public Class Order_and_Material_Report
                     drcon = comct.ExecuteReader
 
                     While drcon.Read
-                        oSheet.Cells(slip, 1) = drcon.GetString(1)
+                        oSheet.Cells(row, 1) = drcon.GetString(1)
                         Exit While
                     End While
 
@@ -772,8 +771,8 @@ Public Class Order_and_Material_Report
                     con1.Close()
                 End Try
                 ' The slip reference is column 2 and column 11 joined with " / ".
-                oSheet.Cells(slip, 2) = dr.GetString(2) & " / " & dr.GetString(11)
-                oSheet.Cells(slip, 3) = dr.GetString(10)
+                oSheet.Cells(row, 2) = dr.GetString(2) & " / " & dr.GetString(11)
+                oSheet.Cells(row, 3) = dr.GetString(10)
 
                 If RadioButton6.Checked = True Then
                     Try
@@ -786,10 +785,10 @@ Public Class Order_and_Material_Report
                         drid = comid.ExecuteReader
 
                         While drid.Read
-                            oSheet.Cells(slip, 4) = " " & drid.GetString(14)
-                            oSheet.Cells(slip, 5) = " " & drid.GetString(2)
-                            oSheet.Cells(slip, 6) = drid.GetString(4)
-                            oSheet.Cells(slip, 7) = drid.GetString(1)
+                            oSheet.Cells(row, 4) = " " & drid.GetString(14)
+                            oSheet.Cells(row, 5) = " " & drid.GetString(2)
+                            oSheet.Cells(row, 6) = drid.GetString(4)
+                            oSheet.Cells(row, 7) = drid.GetString(1)
                             Exit While
                         End While
 
@@ -815,9 +814,9 @@ Public Class Order_and_Material_Report
                                 drid = comid.ExecuteReader
 
                                 While drid.Read
-                                    oSheet.Cells(slip, 4) = " " & drid.GetString(3)
-                                    oSheet.Cells(slip, 5) = " " & drid.GetString(4)
-                                    oSheet.Cells(slip, 6) = drid.GetString(5)
+                                    oSheet.Cells(row, 4) = " " & drid.GetString(3)
+                                    oSheet.Cells(row, 5) = " " & drid.GetString(4)
+                                    oSheet.Cells(row, 6) = drid.GetString(5)
                                     Exit While
                                 End While
 
@@ -829,10 +828,10 @@ Public Class Order_and_Material_Report
                                 con1.Close()
                             End Try
 
-                        oSheet.Cells(slip, 7) = dr.GetString(8)
+                        oSheet.Cells(row, 7) = dr.GetString(8)
                     End If
 
-                    oSheet.Cells(slip, 8) = dr.GetString(3)
+                    oSheet.Cells(row, 8) = dr.GetString(3)
                 Dim uint1 As String
                 uint1 = dr.GetString(7)
                 uint1 = Trim(uint1)
@@ -850,12 +849,12 @@ Public Class Order_and_Material_Report
                 calculateArea(dr.GetString(8), uint1)
                 ' A returned row carries its piece count in column 3, so the area is multiplied by
                 ' it. For example, 2.5 per piece times 4 pieces gives "10.00".
-                oSheet.Cells(slip, 9) = Format(cAREA * dr.GetString(3), "0.00")
+                oSheet.Cells(row, 9) = Format(cAREA * dr.GetString(3), "0.00")
 
                 ' Columns 10 and 11 both get isucancel column 5. In this report the buyer code
                 ' goes to column 12, not 11.
-                oSheet.Cells(slip, 10) = dr.GetString(5)
-                oSheet.Cells(slip, 11) = dr.GetString(5)
+                oSheet.Cells(row, 10) = dr.GetString(5)
+                oSheet.Cells(row, 11) = dr.GetString(5)
                 Dim ttqty As Decimal
                 Dim rmat As String
                 Dim rmatd As String
@@ -905,15 +904,15 @@ Public Class Order_and_Material_Report
                             ' any other material is not written. Row 5 is not rewritten in this
                             ' report, so these columns keep the template's headings.
                             If rmat = "HS KATI 60C" Then
-                                oSheet.Cells(slip, 13) = ttqty
+                                oSheet.Cells(row, 13) = ttqty
                             ElseIf rmat = "VISCOS" Then
-                                oSheet.Cells(slip, 14) = ttqty
+                                oSheet.Cells(row, 14) = ttqty
                             ElseIf rmat = "THURRY" Then
-                                oSheet.Cells(slip, 15) = ttqty
+                                oSheet.Cells(row, 15) = ttqty
                             ElseIf rmat = "LACHCHHI" Then
-                                oSheet.Cells(slip, 16) = ttqty
+                                oSheet.Cells(row, 16) = ttqty
                             ElseIf rmat = "TANA" Then
-                                oSheet.Cells(slip, 17) = ttqty
+                                oSheet.Cells(row, 17) = ttqty
                             End If
                         Catch ex As Exception
 
@@ -950,7 +949,7 @@ Public Class Order_and_Material_Report
                     If istitle = True Then
                         ' Column 18 gets " - " when the returned slip already has at least one
                         ' mapno row for its contractor and slip.
-                        oSheet.Cells(slip, 18) = " - "
+                        oSheet.Cells(row, 18) = " - "
                     End If
 
                     istitle = False
@@ -973,7 +972,7 @@ Public Class Order_and_Material_Report
                         contno = drcon.GetString(0)
                     End While
                     If istitle = True Then
-                        oSheet.Cells(slip, 12) = contno
+                        oSheet.Cells(row, 12) = contno
                     End If
 
                     istitle = False
@@ -985,7 +984,7 @@ Public Class Order_and_Material_Report
                 End Try
 
 
-                slip = slip + 1
+                row = row + 1
             End If
         End While
 
