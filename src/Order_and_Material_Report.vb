@@ -301,8 +301,8 @@ Public Class Order_and_Material_Report
                         End Try
                         ' ********************************************************************************
                         Dim contno As String
-                        Dim istitle As Boolean
-                        istitle = False
+                        Dim rowfound As Boolean
+                        rowfound = False
                         Try
                             con1.Open()
                             ' A mapno row must match slip, contractor, piece serial and all four
@@ -323,14 +323,14 @@ Public Class Order_and_Material_Report
                             drgct = com.ExecuteReader
 
                             While drgct.Read
-                                istitle = True
+                                rowfound = True
                                 contno = drgct.GetString(3)
                             End While
-                            If istitle = True Then
+                            If rowfound = True Then
                                 oSheet.Cells(row, 12) = contno
                             End If
 
-                            istitle = False
+                            rowfound = False
                             drgct.Close()
                             con1.Close()
                         Catch ex As Exception
@@ -340,7 +340,7 @@ Public Class Order_and_Material_Report
 
                         Try
                             con1.Open()
-                            istitle = False
+                            rowfound = False
                             ' The buyer code is looked up in ordersheet by the order number saved
                             ' in oss for this issueorder row.
                             com = New MySql.Data.MySqlClient.MySqlCommand("select buyercode from ordersheet where osno=@osno", con1)
@@ -348,14 +348,14 @@ Public Class Order_and_Material_Report
                             drgct = com.ExecuteReader
 
                             While drgct.Read
-                                istitle = True
+                                rowfound = True
                                 contno = drgct.GetString(0)
                             End While
-                            If istitle = True Then
+                            If rowfound = True Then
                                 oSheet.Cells(row, 11) = contno
                             End If
 
-                            istitle = False
+                            rowfound = False
                             drgct.Close()
                             con1.Close()
                         Catch ex As Exception
@@ -609,11 +609,11 @@ Public Class Order_and_Material_Report
                             con1.Close()
                         End Try
 
-                        Dim istitile As Boolean
+                        Dim rowfound As Boolean
                         Try
 
                             con1.Open()
-                            istitile = False
+                            rowfound = False
 
                             com = New MySql.Data.MySqlClient.MySqlCommand("select * from mapno where slipno=@slipno and id =@id and sno = @sno And quality = @quality And design = @design And colour =@colour And siz = @siz", con1)
                             com.Parameters.AddWithValue("@slipno", dr.GetString(5))
@@ -627,12 +627,12 @@ Public Class Order_and_Material_Report
 
                             While drid.Read
 
-                                istitile = True
+                                rowfound = True
 
                             End While
                             ' Only pieces with no matching mapno row are written, and row moves
                             ' on only then, so the written rows stay contiguous.
-                            If istitile = True Then
+                            If rowfound = True Then
                             Else
                                 oSheet.Cells(row, 1) = ctstr
                                 oSheet.Cells(row, 2) = oss_no
@@ -653,9 +653,9 @@ Public Class Order_and_Material_Report
                                 row = row + 1
 
 
-                                istitile = False
+                                rowfound = False
                             End If
-                            istitile = False
+                            rowfound = False
                             drid.Close()
                             con1.Close()
                         Catch ex As Exception
@@ -930,10 +930,10 @@ Public Class Order_and_Material_Report
                 End Try
 
                 Dim contno As String
-                Dim istitle As Boolean
+                Dim rowfound As Boolean
                 Try
                     con1.Open()
-                    istitle = False
+                    rowfound = False
                     ' This check uses only the contractor id and slip taken from isucancel columns
                     ' 0 and 5.
                     com = New MySql.Data.MySqlClient.MySqlCommand("select * from mapno where id=@id and slipno=@slipno", con1)
@@ -942,17 +942,17 @@ Public Class Order_and_Material_Report
                     drcon = com.ExecuteReader
 
                     While drcon.Read
-                        istitle = True
+                        rowfound = True
 
 
                     End While
-                    If istitle = True Then
+                    If rowfound = True Then
                         ' Column 18 gets " - " when the returned slip already has at least one
                         ' mapno row for its contractor and slip.
                         oSheet.Cells(row, 18) = " - "
                     End If
 
-                    istitle = False
+                    rowfound = False
                     drcon.Close()
                     con1.Close()
                 Catch ex As Exception
@@ -962,20 +962,20 @@ Public Class Order_and_Material_Report
 
                 Try
                     con1.Open()
-                    istitle = False
+                    rowfound = False
                     com = New MySql.Data.MySqlClient.MySqlCommand("select buyercode from ordersheet where osno=@osno", con1)
                     com.Parameters.AddWithValue("@osno", oss_no)
                     drcon = com.ExecuteReader
 
                     While drcon.Read
-                        istitle = True
+                        rowfound = True
                         contno = drcon.GetString(0)
                     End While
-                    If istitle = True Then
+                    If rowfound = True Then
                         oSheet.Cells(row, 12) = contno
                     End If
 
-                    istitle = False
+                    rowfound = False
                     drcon.Close()
                     con1.Close()
                 Catch ex As Exception
