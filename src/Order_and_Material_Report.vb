@@ -462,10 +462,10 @@ Public Class Order_and_Material_Report
 
                 For i As Integer = 0 To tn - 1
 
-                    ' The contractor name, slip and fabric are kept in locals because the row is
+                    ' The contractor name, slip and issue date are kept in locals because the row is
                     ' written only after the mapno check shows the piece has no map.
                     Dim ctstr As String
-                    Dim oss_no, fab_q As String
+                    Dim slipno, dat As String
                     Try
                         con1.Open()
                         comsht = "select * from contractor where cid=@cid"
@@ -486,8 +486,8 @@ Public Class Order_and_Material_Report
                         drgct.Close()
                         con1.Close()
                     End Try
-                    oss_no = dr.GetString(5)
-                    fab_q = dr.GetString(2)
+                    slipno = dr.GetString(5)
+                    dat = dr.GetString(2)
 
                     Dim q, t, d, h As String
                     q = Nothing : t = Nothing : d = Nothing : h = Nothing
@@ -590,7 +590,7 @@ Public Class Order_and_Material_Report
                         End If
 
 
-                        Dim contno As String
+                        Dim buyercode As String
                         Try
                             con1.Open()
                             com = New MySql.Data.MySqlClient.MySqlCommand("select buyercode from ordersheet where osno=@osno", con1)
@@ -598,7 +598,7 @@ Public Class Order_and_Material_Report
                             drgct = com.ExecuteReader
 
                             While drgct.Read
-                                contno = drgct.GetString(0)
+                                buyercode = drgct.GetString(0)
                             End While
 
 
@@ -635,8 +635,8 @@ Public Class Order_and_Material_Report
                             If rowfound = True Then
                             Else
                                 oSheet.Cells(row, 1) = ctstr
-                                oSheet.Cells(row, 2) = oss_no
-                                oSheet.Cells(row, 3) = fab_q
+                                oSheet.Cells(row, 2) = slipno
+                                oSheet.Cells(row, 3) = dat
                                 oSheet.Cells(row, 4) = " " & q
                                 oSheet.Cells(row, 5) = " " & t
                                 oSheet.Cells(row, 6) = d
@@ -649,7 +649,7 @@ Public Class Order_and_Material_Report
                                 calculateArea(h, uint)
                                 oSheet.Cells(row, 9) = Format(cAREA, "0.00")
                                 oSheet.Cells(row, 10) = oss
-                                oSheet.Cells(row, 11) = contno
+                                oSheet.Cells(row, 11) = buyercode
                                 row = row + 1
 
 
@@ -929,7 +929,7 @@ Public Class Order_and_Material_Report
                     con1.Close()
                 End Try
 
-                Dim contno As String
+                Dim buyercode As String
                 Dim rowfound As Boolean
                 Try
                     con1.Open()
@@ -969,10 +969,10 @@ Public Class Order_and_Material_Report
 
                     While drcon.Read
                         rowfound = True
-                        contno = drcon.GetString(0)
+                        buyercode = drcon.GetString(0)
                     End While
                     If rowfound = True Then
-                        oSheet.Cells(row, 12) = contno
+                        oSheet.Cells(row, 12) = buyercode
                     End If
 
                     rowfound = False
