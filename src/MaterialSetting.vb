@@ -3,7 +3,8 @@ Imports MySql.Data.MySqlClient
 Public Class MaterialSetting
     ''' <summary>
     ''' i_coun is the row index while filling the list. z is addData_list's loop variable. gcount
-    ''' holds the number of saved rows read_set loaded, which save_Data skips.
+    ''' holds the number of saved rows read_set, add_listdata1 or add_listdata2 loaded, which
+    ''' save_Data skips.
     ''' </summary>
     Dim gcount, i_coun, z As Integer
     ''' <summary>
@@ -414,8 +415,8 @@ Public Class MaterialSetting
             Exit Function
         End If
         Dim L As Integer = 0
-        ' Rows before gcount are the saved setting that read_set loaded; only the rows added
-        ' after them are inserted.
+        ' Rows before gcount are the saved settings the list was loaded with; only the rows
+        ' added after them are inserted.
         If listcollist.Items.Count = 0 Then
             MsgBox("There are No data for save!", MsgBoxStyle.Exclamation, "Blank fields")
             btnsave.Enabled = False
@@ -773,6 +774,7 @@ Public Class MaterialSetting
         Catch ex As Exception
             dr.Close()
         End Try
+        gcount = listcollist.Items.Count
 
     End Function
     Private Sub txtqlty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtqlty.KeyDown
@@ -925,6 +927,7 @@ Public Class MaterialSetting
         Catch ex As Exception
             dr.Close()
         End Try
+        gcount = listcollist.Items.Count
 
     End Function
 

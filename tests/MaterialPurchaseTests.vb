@@ -81,6 +81,25 @@ Public Class MaterialPurchaseTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub MaterialSettingSavesNoSavedRowOfTheNextDesign()
+        Material()
+        Masters()
+        Sql("insert into design values ('T9D2')")
+        Sql("delete from materialsetting2 where quality='T9Q'")
+        Sql("insert into materialsetting2 (quality,design,color,material,submaterial,quantity) values ('T9Q','T9D2','T9C2','T9CAT','T9WOOL',0.7)")
+        Dim f As New MaterialSetting
+        f.Show()
+        ' the colour stays when the next design is picked; the list then shows that design's saved rows
+        f.txtqlty.SelectedItem = "T9Q" : f.txtdsgn.SelectedItem = "T9D" : f.txtcolor.SelectedItem = "T9C"
+        f.txtdsgn.SelectedItem = "T9D2"
+        f.cmbitem.Text = "T9CAT" : f.cmbsubmat.Text = "T9SILK" : f.txtwoolqnty.Text = "0.3"
+        Fire(f.btnadd, "Click")
+        Run(Sub() Fire(f.btnsave, "Click"), DialogResult.Yes)
+        f.Close()
+        Assert.Equal("T9C T9SILK 0.3|T9C2 T9WOOL 0.7", Lines("select color, submaterial, quantity from materialsetting2 where quality='T9Q' order by color"))
+    End Sub
+
     ' IPO T9IPO: 4 pieces of T9Q/T9D/T9C 200x300 (6 sq.m each), set (as MaterialSetting saves it)
     ' to use 0.5 a sq.m of T9CAT / T9WOOL; supplier T9SUP; no orders or purchases.
     Private Sub OrderSheet()
