@@ -63,6 +63,8 @@ Public Class Buyer
             ListView1.Items.Clear()
             i = 0
             s = 0
+            ' A row picked before the save must not take the next buyer's typed rates.
+            TORVAVIK.components.Buyer_update = False
             clear()
             btnattechimages.Focus()
 

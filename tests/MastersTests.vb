@@ -85,6 +85,29 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub NextBuyerAfterAPickedRateKeepsEachOfItsRates()
+        Sql("delete from buyer where bcode in ('TM-B6','TM-B7')")
+        Sql("delete from buyerrate where bcode in ('TM-B6','TM-B7')")
+        FromMenu(Function(m) m.CreateBuyerToolStripMenuItem,
+                 Sub(d)
+                     Dim b = DirectCast(d, Buyer)
+                     b.txtbcode.Text = "TM-B6" : b.txtname.Text = "Sixth Buyer" : b.txtstreet.Text = "6 High St"
+                     b.txtquality.Text = "Q1" : b.txtdesign.Text = "D1" : b.txtrate.Text = "5" : b.txtlen.Text = "5x8"
+                     Fire(b.btnAddToList, "Click")
+                     Pick(b.ListView1, "Q1")
+                     Fire(b.btnsave, "Click")
+                     b.txtbcode.Text = "TM-B7" : b.txtname.Text = "Seventh Buyer" : b.txtstreet.Text = "7 High St"
+                     For Each r In {"Q3 D4 8 5x8", "Q3 D5 9 4x6"}
+                         Dim v = r.Split(" "c)
+                         b.txtquality.Text = v(0) : b.txtdesign.Text = v(1) : b.txtrate.Text = v(2) : b.txtlen.Text = v(3)
+                         Fire(b.btnAddToList, "Click")
+                     Next
+                     Fire(b.btnsave, "Click")
+                 End Sub)
+        Assert.Equal({"Q3|D4|8.00|5x8", "Q3|D5|9.00|4x6"}, Col("select quality,design,rate,length from buyerrate where bcode='TM-B7' order by design"))
+    End Sub
+
+    <Fact>
     Public Sub BuyerListEditsRenamesAndDeletesABuyer()
         Sql("delete from buyer where bcode in ('TM-B2','TM-B3')")
         Sql("delete from buyerrate where bcode in ('TM-B2','TM-B3')")
