@@ -18,6 +18,7 @@ Partial Public Class Payment_summery
     Dim catyp, ar As String
     Dim amt As Decimal
     Dim n As Integer
+    Dim pen As Double
     Dim q1, ii As Integer
     Dim Tpcs As Decimal
 
@@ -169,6 +170,7 @@ Partial Public Class Payment_summery
 
 
         n = 0
+        pen = 0
         str = "select * from " & fintub & " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
 
         cmd = New MySqlCommand(str, con)
@@ -178,9 +180,11 @@ Partial Public Class Payment_summery
         cmd.Parameters.AddWithValue("@rdat", datar(q1))
         dr = cmd.ExecuteReader
         ' n counts the matching records, which is the piece count for this worker and triple.
+        ' pen adds up their penalties.
         Do While dr.Read
           ifinfo = True
           n = n + 1
+          pen = pen + CDbl(dr.GetString(15))
         Loop
         catyp = ""
 
@@ -293,16 +297,16 @@ Partial Public Class Payment_summery
           ListView1.Items(p).SubItems.Add("0")
 
           If cmbIfintyp.Text = "BINDING" Then
-            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - CDbl(dr.GetString(15)))
+            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - pen)
           ElseIf cmbIfintyp.Text = "KHATTI" Then
-            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - CDbl(dr.GetString(15)))
+            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - pen)
           ElseIf cmbIfintyp.Text = "THOKAI" Then
-            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - CDbl(dr.GetString(15)))
+            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - pen)
           ElseIf cmbIfintyp.Text = "REPAIR" Then
-            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - CDbl(dr.GetString(15)))
+            ListView1.Items(p).SubItems.Add(CDbl(dr.GetString(11)) * CDbl(dr.GetString(12)) * n - pen)
           Else
 
-            ListView1.Items(p).SubItems.Add(cAREA * CDbl(dr.GetString(12)) * n - CDbl(dr.GetString(15)))
+            ListView1.Items(p).SubItems.Add(cAREA * CDbl(dr.GetString(12)) * n - pen)
 
           End If
 

@@ -234,6 +234,25 @@ Public Class PaymentTests
         Sql("delete from finishingtype where finishingname='T17WASH'")
     End Sub
     <Fact>
+    Public Sub FinishingLineTakesThePenaltyOfEveryPiece()
+        Sql("delete from finishingtype where finishingname='T41WASH'")
+        Sql("delete from finishing10 where id='T41F'")
+        Sql("insert into finishingtype values ('T41WASH','10')")
+        For Each b In {"'T41B1','20'", "'T41B2','10'"}
+            Sql("insert into finishing10 values ('T41OS','T41F'," & b.Split(","c)(0) & ",1,'F','','05/08/2026',4141,'','','5x8','','2','','06/08/2026'," & b.Split(","c)(1) & ",'')")
+        Next
+        Dim f = Opened()
+        f.rdofinishing.Checked = True
+        f.ChkalMtr.Checked = False
+        f.cmbIfintyp.SelectedItem = "T41WASH"
+        f.cmbnam.Text = "T41F"
+        Fire(f.Button2, "Click")
+        Assert.Equal("06/08/2026|T41F 5x8 2 Pcs|4141|160|0|0|130", Rows(f.ListView1)(0))
+        f.Close()
+        Sql("delete from finishingtype where finishingname='T41WASH'")
+    End Sub
+
+    <Fact>
     Public Sub BillWithRowsOnTwoDatesIsListedOnceInTheSummaries()
         Carpets()
         Sql("insert into purchase values ('OS17','04/08/2026','171','T17B','T17SUP','Q17','D17','5x8','RED',10,'F',0,'RECT','','0','26','1')")
