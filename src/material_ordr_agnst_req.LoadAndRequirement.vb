@@ -381,10 +381,10 @@ Partial Public Class material_ordr_agnst_req
                 ' 0.25 × 48 = 12.000.
                 ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
 
-                ' Column 11 (categery, named after the visible columns) of each setting row is
-                ' collected in read order, and each total row later takes its category from this
-                ' list by position.
-                m_list1.Add(myreader.GetValue(11))
+                ' Column 11 (categery, named after the visible columns) is collected from the
+                ' first setting row of each new material pair, so m_list1 runs parallel to m_list
+                ' and each total row later takes its category from this list by position.
+                If Not m_list.Contains(myreader.GetString(2) & "#" & myreader.GetString(3)) Then m_list1.Add(myreader.GetValue(11))
                 flag = False
                 ' index is 0 only before the first key is stored. After that, a key is added
                 ' only if a linear search of m_list does not find it.
@@ -424,7 +424,7 @@ Partial Public Class material_ordr_agnst_req
                     ListView3.Items.Add(myreader.GetValue(2))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(myreader.GetValue(3))
                     ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(myreader.GetValue(4) * ListView4.Items(i).SubItems(4).Text, "0.000"))
-                    m_list1.Add(myreader.GetValue(11))
+                    If Not m_list.Contains(myreader.GetString(2) & "#" & myreader.GetString(3)) Then m_list1.Add(myreader.GetValue(11))
 
                     flag = False
                     If index = 0 Then

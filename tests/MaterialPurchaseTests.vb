@@ -163,6 +163,19 @@ Public Class MaterialPurchaseTests
         g.Close()
     End Sub
     <Fact>
+    Public Sub RequirementRowsKeepTheirOwnCategory()
+        OrderSheet()
+        Sql("update materialsetting2 set categery='T9CW' where quality='T9Q'")
+        Sql("insert into sheetdetails (osno,tno,quality,design,color,siz,maxissuebale,quantity) values ('T9IPO',2,'T9Q','T9D','T9C2','200x300','M',1)")
+        Sql("insert into materialsetting2 (quality,design,color,material,submaterial,quantity,categery) values ('T9Q','T9D','T9C2','T9CAT','T9WOOL',0.5,'T9CW'), ('T9Q','T9D','T9C2','T9CAT','T9JUTE',0.5,'T9CJ')")
+        Dim f As New material_ordr_agnst_req
+        f.Show()
+        f.cmbodno.Text = "T9IPO"
+        Fire(f.cmbodno, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal("15.000 T9CAT T9WOOL 0 T9CW|3.000 T9CAT T9JUTE 0 T9CJ", Row(f.ListView2, 0) & "|" & Row(f.ListView2, 1))
+        f.Close()
+    End Sub
+    <Fact>
     Public Sub OrderLinesKeepTheirOwnUnitAndRefNo()
         OrderSheet()
         Dim f As New material_ordr_agnst_req
