@@ -308,7 +308,7 @@ Public Class Editissuematerials
                     cmmd.Parameters.AddWithValue("@id", cmbid.Text)
                     cmmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
 

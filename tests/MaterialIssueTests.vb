@@ -287,6 +287,30 @@ Public Class MaterialIssueTests
     End Sub
 
     <Fact>
+    Public Sub FailedLineUpdateIsNotShownAsDone()
+        Slip()
+        Issued()
+        Sql("insert into issuedmaterial values ('T10W','T10-OS','T10S','9101','02/04/2026','T10CAT','T10GOLD',1,'','5',0), ('T10W','T10-OS','T10S2','9103','03/04/2026','T10CAT','T10WOOL',4,'','5',0)")
+        Sql("delete from users where username='T10ADMIN'")
+        Sql("insert into users values ('T10ADMIN','t10pw','ADMIN')")
+        Dim f As New Editissuematerials
+        f.Show()
+        Fire(f.Button1, "Click")
+        f.txtusername.Text = "T10ADMIN"
+        f.txtpassword.Text = "t10pw"
+        Fire(f.Button17, "Click")
+        f.cmbslip.Text = "T10S"
+        Fire(f.cmbslip, "KeyDown", New KeyEventArgs(Keys.Enter))
+        f.ListView1save.Items(1).Selected = True
+        f.cmbslip.Text = "T10S2"
+        Fire(f.cmbslip, "KeyDown", New KeyEventArgs(Keys.Enter))
+        f.txtqnty.Text = "3"
+        Run(Sub() Fire(f.btnissue, "Click"), DialogResult.Yes)
+        Assert.Contains("Error while updating data", Said.Last())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub StockStatementTotalsPurchasesIssuesAndReturns()
         Slip()
         Issued()
