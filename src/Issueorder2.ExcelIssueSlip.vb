@@ -233,7 +233,7 @@ Partial Public Class Issueorder2
                 newlist2.Add(lineReader.GetString(0))
                 newlist4.Add(lineReader.GetString(1))
                 If Me.RadioButton6.Checked = True Then
-                    newlist5.Add(lineReader.GetString(3))
+                    newlist5.Add(lineReader.GetString(2))
                 Else
                     newlist5.Add(lineReader.GetString(2))
                 End If

@@ -397,6 +397,25 @@ Public Class VendorOrderTests
         f.Close()
     End Sub
 
+    ' Lines read from the order sheet (RadioButton6): the yarn is looked up by the line's colour.
+    <Fact>
+    Public Sub ExcelJobSlipFromTheOrderSheetListsTheYarnRequired()
+        MakeOrder("T7-Y")
+        Sql("delete from issueorder where slipno='7727'")
+        MakeSlip("T7-Y", "7727")
+        Sql("delete from materialsetting2 where quality='Q7'")
+        Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity, lentype, color, make_color, wastage) values ('Q7', 'D7', 'Wool', 'Wool 7s', 2, 'Sq.Yrd', 'Red', 'Red', 0.1)")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7727"
+        f.RadioButton6.Checked = True
+        Dim before = Date.Now.AddSeconds(-1)
+        f.printfinIssueOrder()
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Dim file = New DirectoryInfo(dir).GetFiles(" Issuorder_report-_*").Where(Function(x) x.LastWriteTime >= before).Single()
+        Assert.Contains(" Wool" & vbTab & " Wool 7s", IO.File.ReadAllText(file.FullName))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub ShowsTheContractorsWithTheMostProduction()
         MakeOrder("T7-M")
