@@ -265,8 +265,9 @@ Partial Public Class Issueorder2
                 Exit Sub
             End If
             ' The KeyPress filter blocks only letters, so signs and punctuation can still reach
-            ' CInt. CInt rounds a half to even: "2.5" becomes 2 and "3.5" becomes 4.
-            Dim days As Integer = CInt(txtdays.Text)
+            ' here; Val reads them as 0 days, as the TextChanged handler does. CInt rounds a half
+            ' to even: "2.5" becomes 2 and "3.5" becomes 4.
+            Dim days As Integer = CInt(Val(txtdays.Text))
             ' The due date is the issue date plus the day count. An issue date of 10th plus 15
             ' days gives the 25th of the same month.
             ddat.Value = DateAdd(DateInterval.Day, days, dt.Value)
@@ -500,7 +501,7 @@ Partial Public Class Issueorder2
             MsgBox("Please Enter No. Of Days", MsgBoxStyle.Information, "Days Required")
             Exit Sub
         End If
-        Dim days As Integer = CInt(txtdays.Text)
+        Dim days As Integer = CInt(Val(txtdays.Text))
         ddat.Value = DateAdd(DateInterval.Day, days, dt.Value)
 
         btnadd.Focus()

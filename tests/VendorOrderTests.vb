@@ -227,6 +227,20 @@ Public Class VendorOrderTests
     End Sub
 
     <Fact>
+    Public Sub DaysOfOnlyASignKeepTheDueDateOnTheIssueDate()
+        Start()
+        Dim f = OpenIssue()
+        f.dt.Value = New Date(2026, 6, 1)
+        f.txtdays.Text = "-"
+        Run(Sub()
+                Enter(f.txtdays)
+                Fire(f.txtdays, "LostFocus")
+            End Sub)
+        Assert.Equal(New Date(2026, 6, 1), f.ddat.Value.Date)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub UpdateWritesBackTheEditedLinesOfALoadedSlip()
         MakeOrder("T7-V")
         Sql("delete from issueorder where slipno='7716'")
