@@ -441,10 +441,10 @@ Partial Public Class issueorderReport
 
                 Next
 
-                ' Skips cat further rows of the outer reader. cat counts the issueorder rows
-                ' already summed for this osno and slip, so those rows are not listed again as new
-                ' outer rows.
-                For b2 As Integer = 0 To cat - 1 'j loop here
+                ' Skips the rest of this osno's rows in the outer reader. cat counts the issueorder
+                ' rows already summed for this osno and slip, the current row among them, so those
+                ' rows are not listed again as new outer rows.
+                For b2 As Integer = 0 To cat - 2 'j loop here
 
 
                     dr1.Read()

@@ -517,4 +517,21 @@ Public Class VendorOrderTests
         Assert.Contains("T7-E" & vbTab & "D7" & vbTab & "Red" & vbTab & "5x8" & vbTab & "Q7", IO.File.ReadAllText(file.FullName))
         f.Dispose()
     End Sub
+
+    ' Slip 7726 holds one line of order T7-J and then one of order T7-K.
+    <Fact>
+    Public Sub SlipBalanceListsEveryOrderOnTheSlip()
+        MakeOrder("T7-J")
+        MakeOrder("T7-K")
+        Sql("delete from issueorder where slipno='7726'")
+        MakeSlip("T7-J", "7726")
+        MakeSlip("T7-K", "7726")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W7"
+        f.cmbSlip.Text = "7726"
+        Fire(f.Button3, "Click")
+        Assert.Equal({"T7-J", "T7-K", "", ""}, f.list.Items.Cast(Of ListViewItem).Select(Function(r) r.Text).ToArray())
+        f.Dispose()
+    End Sub
 End Class
