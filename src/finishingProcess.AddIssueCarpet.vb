@@ -410,7 +410,9 @@ Partial Public Class finishingProcess
                     fr.Parameters.AddWithValue("@fid", cmbFinId.Text)
                     fr.Parameters.AddWithValue("@fintype", If(fi_type, ""))
                     f1 = fr.ExecuteReader()
-                    While f1.Read()
+                    ' A carpet already recorded for the finisher keeps the zero rate
+                    ' lookupSizeAndRate gave it.
+                    While already = False AndAlso f1.Read()
                         rt = f1.GetString(If(FinsrRat.Checked, 3, 4))
                     End While
                     f1.Close()

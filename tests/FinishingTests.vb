@@ -379,6 +379,19 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
+    Public Sub IssueGivesACarpetBackFromTempStockToTheSameFinisherWithNoRate()
+        Issued("T12-C3", instock:=0)
+        Sql("insert into tempstock values ('T12-O', 'T12-C3', 'T12Q', 'T12D', '5x8', 'RED', 'R', 1, 'F', '', 'rem', '05/03/2026', '1')")
+        Dim f = Open()
+        Pick(f.listIssue, "T12 WASH")
+        f.cmbFinId.Text = "T12F"
+        Enter(f.ComboBox1, "T12-C3")
+        f.Close()
+        Assert.Equal("tempstock", f.ListView1.Items(0).SubItems(11).Text)
+        Assert.Equal(0, Val(f.ListView1.Items(0).SubItems(8).Text))
+    End Sub
+
+    <Fact>
     Public Sub ReceiveSkipsACarpetWithNoStockRowAndListsTheNextWithItsArea()
         Issued("T12-C3") : Issued("T12-C4")
         Sql("delete from rawstock where baleno='T12-C3'")
