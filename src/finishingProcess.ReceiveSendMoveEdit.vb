@@ -66,13 +66,21 @@ Partial Public Class finishingProcess
                 While dr79.Read
 
                 End While
+                ' A bale the receive list found only in finishedstock is copied from that row.
+                If Not dr79.HasRows Then
+                    dr79.Close()
+                    cm5.CommandText = "select * from finishedstock where baleno=@baleno "
+                    dr79 = cm5.ExecuteReader
+                    While dr79.Read
+                    End While
+                End If
                 ' Any error in the insert or update is swallowed here, and the source row below is
                 ' still marked out of stock.
                 Try
                     If instockcheckfin = 0 Then
 
                         ' Column 7 is always set to 1 and column 11 to the receive date. The other
-                        ' eleven values are copied by position from the rawstock row, so both
+                        ' eleven values are copied by position from the stock row, so both
                         ' tables must keep the same 13-column order.
                         Dim iq As String = "insert into " & tn & " values(@v0, @v1, @v2, @v3, @v4, @v5, @v6, 1 ,@v8,@v9,@v10,@rdat,@v12 )"
                         Dim cmd As New MySqlCommand(iq, con)

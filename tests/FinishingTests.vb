@@ -392,6 +392,20 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
+    Public Sub SendToTempStockCopiesACarpetFoundOnlyInFinishedStock()
+        Issued("T12-C4")
+        Sql("delete from rawstock where baleno='T12-C4'")
+        Sql("insert into finishedstock values ('T12-O', 'T12-C4', 'T12Q', 'T12D', '5x8', 'BLUE', 'R', 0, 'F', '', 'rem', '01/01/2026', '1')")
+        Dim f = OpenReceive()
+        Enter(f.ComboBox2, "T12-C4")
+        Fire(f.Button4, "Click")
+        f.rbTempRec.Checked = True
+        Run(Sub() Fire(f.Button10, "Click"))
+        f.Close()
+        Assert.Equal("BLUE|1", String.Join("|", Sql("select color, instock from tempstock where baleno='T12-C4'").Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
     Public Sub ReceiveSkipsACarpetWithNoStockRowAndListsTheNextWithItsArea()
         Issued("T12-C3") : Issued("T12-C4")
         Sql("delete from rawstock where baleno='T12-C3'")
