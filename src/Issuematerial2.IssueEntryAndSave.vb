@@ -125,14 +125,17 @@ Partial Public Class Issuematerial2
             MsgBox("There are no data for Save Material in List", MsgBoxStyle.Information, "No data")
             Exit Function
         End If
+        Dim tr As MySqlTransaction = Nothing
         Try
-            ' Each item is inserted and then its stock is updated, with no transaction. An
-            ' exception stops the loop at the failing item and the list is not cleared.
+            ' Each item is inserted and then its stock is updated, all in one transaction. An
+            ' exception stops the loop at the failing item, rolls back the earlier items and
+            ' leaves the list filled.
+            tr = con.BeginTransaction()
             For i As Integer = 0 To ListView1save.Items.Count - 1
                 ' The value order must match the issuedmaterial column order. The trailing 0 fills
                 ' the last column.
                 Dim qry As String = "insert into issuedmaterial values(@issueto,@ordno,@slipno,@invoice,@dat,@material,@submaterial,@qnty,@color,@rate,0)"
-                Dim com As New MySqlCommand(qry, con)
+                Dim com As New MySqlCommand(qry, con, tr)
                 com.Parameters.AddWithValue("@issueto", txtissueto.Text)
                 com.Parameters.AddWithValue("@ordno", txtordno.Text)
                 com.Parameters.AddWithValue("@slipno", txtslipno.Text)
@@ -152,7 +155,7 @@ Partial Public Class Issuematerial2
                 Else
                     qry1 = "select quantity from materials where material=@material and submaterial=@submaterial"
                 End If
-                Dim com1 As New MySqlCommand(qry1, con)
+                Dim com1 As New MySqlCommand(qry1, con, tr)
                 com1.Parameters.AddWithValue("@material", ListView1save.Items(i).Text)
                 com1.Parameters.AddWithValue("@submaterial", ListView1save.Items(i).SubItems(1).Text)
                 If CheckBox2.Checked = True Then com1.Parameters.AddWithValue("@lotno", ListView1save.Items(i).SubItems(3).Text)
@@ -171,17 +174,19 @@ Partial Public Class Issuematerial2
                 Else
                     qry2 = "update materials set quantity=@qnty where material=@material and submaterial=@submaterial"
                 End If
-                Dim com2 As New MySqlCommand(qry2, con)
+                Dim com2 As New MySqlCommand(qry2, con, tr)
                 com2.Parameters.AddWithValue("@qnty", CStr(resultantQnty))
                 com2.Parameters.AddWithValue("@material", ListView1save.Items(i).Text)
                 com2.Parameters.AddWithValue("@submaterial", ListView1save.Items(i).SubItems(1).Text)
                 If CheckBox2.Checked = True Then com2.Parameters.AddWithValue("@lotno", ListView1save.Items(i).SubItems(3).Text)
                 com2.ExecuteNonQuery()
             Next
+            tr.Commit()
             MsgBox("Record saved", MsgBoxStyle.Information, "Saved")
             ListView1save.Items.Clear()
             i = 0
         Catch ex As Exception
+            If tr IsNot Nothing Then tr.Rollback()
             MsgBox("Error while insert data", MsgBoxStyle.Critical, "Error")
         End Try
     End Function

@@ -83,6 +83,25 @@ Public Class MaterialIssueTests
         f.Close()
     End Sub
 
+    ' The second line's quantity has a doubled point (letters alone are blocked): the save fails
+    ' and leaves nothing behind, so a second save after the correction writes each line once.
+    <Fact>
+    Public Sub FailedSaveOfALaterLineKeepsTheEarlierLinesUnsaved()
+        Slip()
+        Dim f = IssueScreen()
+        f.cmbmaterial.Text = "T10CAT" : f.cmbsubmaterial.Text = "T10WOOL" : f.txtcolor.Text = "L10" : f.txtqnty.Text = "5"
+        Run(Sub() Fire(f.btnAdd, "Click"))
+        f.txtcolor.Text = "" : f.txtqnty.Text = "1..5"
+        Run(Sub() Fire(f.btnAdd, "Click"))
+        Said.Clear()
+        Run(Sub() Fire(f.btnissue, "Click"))
+        Assert.Contains("Error while insert data", String.Join(" ", Said))
+        Assert.Equal(0, Sql("select * from issuedmaterial where id='T10W'").Rows.Count)
+        Assert.Equal("100|100", Stock())
+        Assert.Equal(2, f.ListView1save.Items.Count)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub MaterialNamedWithAnXKeepsItsNameAndRequirement()
         Slip()
