@@ -74,8 +74,8 @@ Partial Public Class finishingProcess
                     While dr79.Read
                     End While
                 End If
-                ' Any error in the insert or update is swallowed here, and the source row below is
-                ' still marked out of stock.
+                ' An error in the insert or update goes on to the outer Catch, so the source row
+                ' below is not marked out of stock.
                 Try
                     If instockcheckfin = 0 Then
 
@@ -106,14 +106,14 @@ Partial Public Class finishingProcess
                     End If
 
                 Catch ex As Exception
-
+                    Throw
                 Finally
                     dr79.Close()
                 End Try
 
 
-                ' This runs for every bale, whether or not the stock write succeeded. The row is
-                ' matched on bale number, osno (sub-item 1) and id (sub-item 2) of the list item.
+                ' This runs only after the stock write succeeded. The row is matched on bale number,
+                ' osno (sub-item 1) and id (sub-item 2) of the list item.
                 Dim q As String = "update " & tableRec & " set instock=0, rdat=@rdat where baleno=@baleno and osno =@osno and id=@id"
                 cm7 = New MySqlCommand(q, con)
                 cm7.Parameters.AddWithValue("@rdat", rdate.Text)

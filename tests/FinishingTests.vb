@@ -406,6 +406,20 @@ Public Class FinishingTests
     End Sub
 
     <Fact>
+    Public Sub SendToTempStockOfACarpetWhoseStockRowIsGoneShowsTheErrorAndKeepsItIssued()
+        Issued("T12-C4")
+        Dim f = OpenReceive()
+        Enter(f.ComboBox2, "T12-C4")
+        Sql("delete from rawstock where baleno='T12-C4'")
+        Fire(f.Button4, "Click")
+        f.rbTempRec.Checked = True
+        Run(Sub() Fire(f.Button10, "Click"))
+        f.Close()
+        Assert.Contains("Error While Read Data", Said.Last())
+        Assert.Equal("1", Sql("select instock from finishing9 where baleno='T12-C4'").Rows(0)(0).ToString())
+    End Sub
+
+    <Fact>
     Public Sub ReceiveSkipsACarpetWithNoStockRowAndListsTheNextWithItsArea()
         Issued("T12-C3") : Issued("T12-C4")
         Sql("delete from rawstock where baleno='T12-C3'")
