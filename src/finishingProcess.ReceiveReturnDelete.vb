@@ -108,8 +108,7 @@ Partial Public Class finishingProcess
                         Try
                             ' With no tempstock row, a new one is inserted with instock 1;
                             ' otherwise only a row with instock 0 and the same osno is set back to
-                            ' 1. Failures are swallowed so the remaining carpets are still
-                            ' processed.
+                            ' 1. A failure is passed on, so the carpet is not marked received below.
                             If ff = False Then
 
 
@@ -139,6 +138,7 @@ Partial Public Class finishingProcess
                                 Call writeCmd.ExecuteNonQuery()
                             End If
                         Catch ex As Exception
+                            Throw
                         End Try
                     End If
                 End If
