@@ -342,11 +342,11 @@ Partial Public Class Payment_summery
 
           End If
 
-          ' SubItems(3) is the amount column when the Try block raised no exception. When it did,
-          ' a 0 was inserted there instead and the later columns shift by one.
-          totamt = totamt + ListView1.Items(p).SubItems(3).Text
+          ' SubItems(6) is the amount less the penalty when the Try block raised no exception.
+          ' When it did, a 0 was inserted at SubItems(3) instead and the later columns shift by one.
+          totamt = totamt + ListView1.Items(p).SubItems(6).Text
 
-          rscap = rscap + ListView1.Items(p).SubItems(3).Text
+          rscap = rscap + ListView1.Items(p).SubItems(6).Text
 
           p = p + 1
 

@@ -253,6 +253,26 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub FinishingTotalsTakeTheAmountsLessPenalty()
+        Sql("delete from finishingtype where finishingname='T48WASH'")
+        Sql("delete from finishing10 where id='T48F'")
+        Sql("insert into finishingtype values ('T48WASH','10')")
+        For Each b In {"'T48B1','20'", "'T48B2','10'"}
+            Sql("insert into finishing10 values ('T48OS','T48F'," & b.Split(","c)(0) & ",1,'F','','05/08/2026',4848,'','','5x8','','2','','06/08/2026'," & b.Split(","c)(1) & ",'')")
+        Next
+        Dim f = Opened()
+        f.rdofinishing.Checked = True
+        f.ChkalMtr.Checked = False
+        f.cmbIfintyp.SelectedItem = "T48WASH"
+        f.cmbnam.Text = "T48F"
+        Fire(f.Button2, "Click")
+        Assert.Equal({"06/08/2026|T48F 5x8 2 Pcs|4848|160|0|0|130", "Total.|1  Items|80|-|-|0|130", "Summery||||||",
+                      "Total.|T48F|1  Items|80|-|-|130", "Grand Total|1  Items|-|80|-|-|130"}, Rows(f.ListView1))
+        f.Close()
+        Sql("delete from finishingtype where finishingname='T48WASH'")
+    End Sub
+
+    <Fact>
     Public Sub BillWithRowsOnTwoDatesIsListedOnceInTheSummaries()
         Carpets()
         Sql("insert into purchase values ('OS17','04/08/2026','171','T17B','T17SUP','Q17','D17','5x8','RED',10,'F',0,'RECT','','0','26','1')")
