@@ -286,7 +286,7 @@ ff77:
                         Try
                             While (dr5.Read())
                                 ' flag12 turns True when any isudetails row matches. After the
-                                ' loop it decides whether payment rows are listed for this date.
+                                ' loop it decides whether this received row is listed.
                                 flag12 = True
 
                             End While
@@ -427,11 +427,10 @@ ff77:
                 dr4.Close()
             End Try
 
-            ' flag12 is reset for each date and for each received row, so it reflects only the
-            ' last in-range received row of the date. Payments are listed separately only when
-            ' that row found no isudetails match, or when the date had no received row. Otherwise
-            ' they were already taken off through tax.
-            If flag12 = False Then
+            ' Payments are listed separately only when no received row of the date found an
+            ' isudetails match (paidin stays False), or when the date had no received row.
+            ' Otherwise they were already taken off through tax.
+            If paidin = False Then
                 con2.Open()
 
 

@@ -146,6 +146,28 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub WeaverLedgerTakesTheDaysPaymentsOnceWhenItsLastLotHasNoIssueLine()
+        For Each t In {"recieved", "isudetails", "isumasterrate", "payments", "netbal"}
+            Sql("delete from " & t & " where id='T49W'")
+        Next
+        ' Lot 2 of the slip was received, then its issue line was moved to another weaver, so it
+        ' has no isudetails row under T49W any more.
+        Sql("insert into isudetails values ('T49W','T49OS','T49S','Q49','D49','RED','1','10','0')")
+        Sql("insert into isumasterrate values ('T49W','T49OS','T49S','10','0','0','Q49','D49','5x8')")
+        For Each r In {"'T49R1','1','30/08/2026','T49C',1,20", "'T49R2','2','30/08/2026','T49C',1,10"}
+            Sql("insert into recieved values ('T49W','T49OS','T49S'," & r & ",'',0,'5x8','05/08/2026','F',0,0)")
+        Next
+        Sql("insert into payments values ('05/08/2026','T49-1','By Cash',100,'T49W','T49S','adv','Weaving','05/08/2026')")
+        Dim f = Opened()
+        f.rdoweavr.Checked = True
+        f.cmbnam.Text = "T49W"
+        Fire(f.Button2, "Click")
+        Assert.Equal({"01/08/2026|Opening Balance |Opn.Bal.|0|0.00|0.00|0|0",
+                      "05/08/2026|5x8/D49/Q49/1 Pcs|T49S|400.00|120|0.00|280.00|280.00"}, Rows(f.ListView1))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub MaterialLedgerAndSummariesShowBillsWithGstLessPayments()
         Sql("delete from purchasematerial where name='T17MAT'")
         Sql("delete from payments where id='T17MAT'")
