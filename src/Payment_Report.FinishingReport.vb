@@ -17,6 +17,7 @@ Partial Public Class Payment_Report
         Dim ab, dd As Integer
         Dim areaUnit, counr As String
         Dim counr3 As Integer
+        Dim pen As Double
         Dim GrandqtyT As Decimal
         Dim cutamt As Decimal
         Dim Ctin As Integer
@@ -173,6 +174,7 @@ Partial Public Class Payment_Report
             For dd = 0 To dateF.Count - 1
                 flagmainc = False
                 counr3 = 0
+                pen = 0
                 If cmbId.Text = "BINDING" Then
                     query = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
                 ElseIf cmbId.Text = "KHATTI" Then
@@ -192,10 +194,11 @@ Partial Public Class Payment_Report
                 dr4 = cmd4.ExecuteReader
                 Try
                 ' counr3 counts the rows for this contractor, challan, length and date. It is the
-                ' piece count shown and is multiplied into every amount.
+                ' piece count shown and is multiplied into every amount. pen adds up their penalties.
                 Do While dr4.Read
                     flagmainc = True
                     counr3 = counr3 + 1
+                    pen = pen + CDbl(dr4.GetString(15))
                 Loop
                 counr = ""
                 If flagmainc = True Then
@@ -344,15 +347,15 @@ Partial Public Class Payment_Report
                     End If
                     listDue.Items(aa).SubItems.Add("0")
                     If cmbId.Text = "BINDING" Then
-                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - dr4.GetString(15))
+                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - pen)
                     ElseIf cmbId.Text = "KHATTI" Then
-                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - dr4.GetString(15))
+                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - pen)
                     ElseIf cmbId.Text = "THOKAI" Then
-                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - dr4.GetString(15))
+                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - pen)
                     ElseIf cmbId.Text = "REPAIR" Then
-                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - dr4.GetString(15))
+                        listDue.Items(aa).SubItems.Add(dr4.GetString(11) * dr4.GetString(12) * counr3 - pen)
                     Else
-                        listDue.Items(aa).SubItems.Add((CAREA * dr4.GetString(12) * counr3 - dr4.GetString(15)))
+                        listDue.Items(aa).SubItems.Add((CAREA * dr4.GetString(12) * counr3 - pen))
                     End If
 
                     ' The amount is recomputed for the share rather than read from the listed

@@ -26,6 +26,7 @@ Partial Public Class Payment_Report
         Dim sqlStreet As String
         Dim sqlType As String
         Dim ald As Integer
+        Dim pen As Double
         Dim idx As Integer
         Dim fIdx As Integer
         Dim ageq4 As New List(Of Decimal)
@@ -187,6 +188,7 @@ Partial Public Class Payment_Report
             For idx = 0 To rdats.Count - 1
                 flag = False
                 ald = 0
+                pen = 0
                 If cmbId.Text = "BINDING" Then
                     sql = "select * from " + fintable + " where id=@id  and challan=@challan and len1=@len1 and rdat=@rdat"
 
@@ -209,12 +211,14 @@ Partial Public Class Payment_Report
                 rd = cmd.ExecuteReader
                 Try
 
+                ' pen adds up the penalties (field 15) of the matching rows.
                 While rd.Read
                     flag = True
                     ald = ald + 1
+                    pen = pen + CDbl(rd.GetString(15))
                 End While
                 ' List columns in order: 0 field 14, 1 id, 2 "-", 3 field 7, 4 len1, 5 count, 6
-                ' quantity or area, 7 field 12, 8 amount, 9 "0", 10 amount minus field 15, 11
+                ' quantity or area, 7 field 12, 8 amount, 9 "0", 10 amount minus pen, 11
                 ' discount. The totals further down read these positions by index.
                 Dim d22 As String = ""
                 If flag = True Then
@@ -352,15 +356,15 @@ Partial Public Class Payment_Report
                     listDue.Items(pc).SubItems.Add("0")
 
                     If cmbId.Text = "BINDING" Then
-                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - CDbl(rd.GetString(15)))
+                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - pen)
                     ElseIf cmbId.Text = "KHATTI" Then
-                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - CDbl(rd.GetString(15)))
+                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - pen)
                     ElseIf cmbId.Text = "THOKAI" Then
-                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - CDbl(rd.GetString(15)))
+                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - pen)
                     ElseIf cmbId.Text = "REPAIR" Then
-                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - CDbl(rd.GetString(15)))
+                        listDue.Items(pc).SubItems.Add((CDbl(rd.GetString(11)) * CDbl(rd.GetString(12)) * ald) - pen)
                     Else
-                        listDue.Items(pc).SubItems.Add((CDbl(TORVAVIK.components.cAREA) * CDbl(rd.GetString(12)) * ald) - CDbl(rd.GetString(15)))
+                        listDue.Items(pc).SubItems.Add((CDbl(TORVAVIK.components.cAREA) * CDbl(rd.GetString(12)) * ald) - pen)
                     End If
 
                     ' The discount is 1% of the amount, rounded to 2 places: 1234.56 gives 12.35.

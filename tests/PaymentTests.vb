@@ -295,6 +295,31 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub PaymentListTakesThePenaltyOfEveryPieceOfAFinishingLine()
+        Sql("delete from finishingtype where finishingname='T43WASH'")
+        Sql("delete from finishing10 where id='T43F'")
+        Sql("insert into finishingtype values ('T43WASH','10')")
+        For Each b In {"'T43B1','20'", "'T43B2','10'"}
+            Sql("insert into finishing10 values ('T43OS','T43F'," & b.Split(","c)(0) & ",1,'F','','05/10/2031',4343,'','','5x8','','2','','06/10/2031'," & b.Split(","c)(1) & ",'')")
+        Next
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = New Date(2031, 10, 1)
+        r.Datto.Value = New Date(2031, 10, 31)
+        r.ChkalMtr.Checked = False
+        r.RadioButton2.Checked = True
+        r.cmbId.Text = "T43WASH"
+        r.cmbnam.Text = "T43F"
+        Fire(r.Button3, "Click")
+        Assert.Equal("06/10/2031|T43F|--|4343|5x8|2|80.00  Sq.Ft|2|160|0|130|1.60", Rows(r.listDue)(0))
+        r.chksumry.Checked = True
+        Fire(r.Button3, "Click")
+        Assert.Equal("T43F|--|-|-|2|80|-|160|0|130|1.6", String.Join("|", Rows(r.listDue)(0).Split("|"c).Skip(1)))
+        r.Close()
+        Sql("delete from finishingtype where finishingname='T43WASH'")
+    End Sub
+
+    <Fact>
     Public Sub BillWithRowsOnTwoDatesIsListedOnceInTheSummaries()
         Carpets()
         Sql("insert into purchase values ('OS17','04/08/2026','171','T17B','T17SUP','Q17','D17','5x8','RED',10,'F',0,'RECT','','0','26','1')")
