@@ -101,6 +101,9 @@ Partial Public Class StockDetails
                 ' con2 is opened here because reader is still open on con1.
                 con2.Open()
                 rate = 0
+                ' A size that calculateArea cannot read gives area and amount 0, not those of the bale before.
+                amount = 0
+                cAREA = 0
 
 
                 'cal amount
@@ -225,6 +228,8 @@ Partial Public Class StockDetails
 
                     con2.Open()
                     rate = 0
+                    amount = 0
+                    cAREA = 0
 
                     'cal amount
                     sql = "select rate from purchase where baleno =@baleno"

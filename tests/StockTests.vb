@@ -106,6 +106,15 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub ShowStockGivesABaleWithoutASizeNoAreaOrAmountOfTheBaleBefore()
+        Sql("insert into finishedstock values ('T14OS', 'T14-8', 'T14Q', 'T14D', '', 'T14C', 'Rect', 1, 'F', '', '', @p0, '8')", Today)
+        Sql("insert into purchase values ('T14OS', @p0, 'T14CH', 'T14-8', 'T14SUP', 'T14Q', 'T14D', '', 'T14C', 100, 'F', 0, 'Rect', '', '', '', '8')", Today)
+        Dim f = Listing(Nothing)
+        Assert.Equal({"T14OS|T14-8|T14Q|T14D|T14C||Rect|0.0000|100|0.0000", "|||||||||", "|Total |3|||||12.1600||608.0000"}, Rows(f.ListView1).Skip(2))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ShowStockOptionsListFinishingPackedAndAllBales()
         ' With raw / finishing: the unbought finishing bale takes no rate from the bale before it.
         Dim f = Listing(Function(x) x.CheckBox1)
