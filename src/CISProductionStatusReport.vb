@@ -357,11 +357,14 @@ Public Class CISProductionStatusReport
 				dr = cmd.ExecuteReader()
 
 				If dr.HasRows() Then
+					' One entry per report row, as Wastage(n) is read with the other lists: of several
+					' material rows, the last one read is kept.
+					_Wastage.Add(0)
 					Do While dr.Read()
 						If IsDBNull(dr.GetValue(0)) Then
-							_Wastage.Add(0)
+							_Wastage(n) = 0
 						Else
-							_Wastage.Add(dr.GetValue(0))
+							_Wastage(n) = dr.GetValue(0)
 						End If
 					Loop
 				Else
