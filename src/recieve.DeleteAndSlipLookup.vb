@@ -123,12 +123,10 @@ Partial Public Class recieve
         Next
 
         Dim i2 As Integer
-        For i2 = 0 To ListView1.Items.Count - 1 Step 1
+        For i2 = ListView1.Items.Count - 1 To 0 Step -1
             If ListView1.Items(i2).Selected = True Then
+                ' The loop runs from the end, so each RemoveAt shifts only rows it has already read.
                 ListView1.Items.RemoveAt(i2)
-                ' The loop stops after one RemoveAt, so it never reads an index that the removal
-                ' has shifted.
-                Exit For
             End If
         Next
 
