@@ -165,6 +165,9 @@ Partial Public Class recieve
             End If
             txtcno2.Text = ""
             txtcno2.Text = endcno
+            ' The next selected row's range follows this one: AB 101-AB 105, then AB 106-AB 110.
+            endcno = endcno + (txtQnty.Text * 1)
+            cno = Trim(txtcod2.Text & " " & (txtcno2.Text + 1)) & "-" & Trim(txtcod2.Text & " " & endcno)
         Next
         If slip = True Then
             Try

@@ -101,6 +101,29 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
+    Public Sub TwoSelectedLinesGetConsecutiveCarpetNumbers()
+        Issued()
+        Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 3, '2', 'T8/1', 'F', '6', '8', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
+        Sql("insert into isudetails values ('T8W', 'T8OS', 'T8/1', 'Q8', 'D9', 'C8', '2', '100', '0')")
+        Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, isueqnty, tno, startbale, endbale, recqnty, quality) values ('T8OS', '5x8', 'D9', 'Rect', 'C8', 3, 3, 2, '6', '8', 0, 'Q8')")
+        Dim f = Opened()
+        f.listID.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W").Selected = True
+        Fire(f.listID, "DoubleClick")
+        f.listOrdersheet.Items(0).Selected = True
+        Fire(f.listOrdersheet, "DoubleClick")
+        f.txtOrderSheet.SelectedIndex = 0
+        f.ListView1.Items(0).Selected = True
+        f.ListView1.Items(1).Selected = True
+        f.txtQnty.Text = "2"
+        f.txtcod2.Text = "T8"
+        f.txtcno2.Text = "101"
+        Fire(f.Button1, "Click")
+        Assert.Equal({"T8 101-T8 102", "T8 103-T8 104"}, f.ListView2.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(1).Text))
+        Assert.Equal("105", f.txtcno2.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub BulkWeightOfASlipsOnlyLineGoesWholeToIt()
         Issued()
         Dim f = Opened()
