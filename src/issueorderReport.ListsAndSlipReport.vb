@@ -435,9 +435,10 @@ Partial Public Class issueorderReport
                     End While
                     dr.Close()
 
-                    ' k advances once per tno, not once per sheetdetails row. Items(k) addresses
-                    ' the row just added only while each tno yields exactly one sheetdetails row.
-                    k = k + 1
+                    ' k moves to the row to be added next, so a tno without a sheetdetails row
+                    ' adds no row and shifts nothing. Items(k) addresses the row just added only
+                    ' while each tno yields at most one sheetdetails row.
+                    k = list.Items.Count
 
                 Next
 

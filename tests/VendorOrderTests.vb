@@ -534,4 +534,21 @@ Public Class VendorOrderTests
         Assert.Equal({"T7-J", "T7-K", "", ""}, f.list.Items.Cast(Of ListViewItem).Select(Function(r) r.Text).ToArray())
         f.Dispose()
     End Sub
+
+    ' Slip 7728 holds first a lot of order T7-F without its order sheet line, then a line of order T7-T.
+    <Fact>
+    Public Sub SlipBalanceListsTheLinesAfterALotWithoutItsOrderSheetLine()
+        MakeOrder("T7-F")
+        MakeOrder("T7-T")
+        Sql("delete from issueorder where slipno='7728'")
+        Sql("insert into issueorder values ('W7', 'T7-F', '01/06/2026', 3, '2', '7728', 'F', '5', '7', '10/06/2026', '4x6', '4x6', 'Weaving', 0, 0)")
+        MakeSlip("T7-T", "7728")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W7"
+        f.cmbSlip.Text = "7728"
+        Fire(f.Button3, "Click")
+        Assert.Equal("T7-T|D7|Red|5x8|Q7|14.88|4|0|4|0|0", String.Join("|", f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text)))
+        f.Dispose()
+    End Sub
 End Class
