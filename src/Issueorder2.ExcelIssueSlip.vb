@@ -444,6 +444,7 @@ Partial Public Class Issueorder2
                 CisSht.Cells(l + 3, 1) = " " & cuust(p)
                 CisSht.Cells(l + 3, 2) = " " & cuudst(p)
                 CisSht.Cells(l + 3, 3) = Format(clist(p), "0.00")
+                coss1 = coss1 + Format(clist(p), "0.00")
                 Try
 
                     ' Issued quantity is summed over every matching issuedmaterial row. Rows whose
@@ -515,7 +516,7 @@ Partial Public Class Issueorder2
                 CisSht.Cells(l + 3, 2) = " " & cuudst(p)
                 CisSht.Cells(l + 3, 3) = " " & cuuclr(p)
                 CisSht.Cells(l + 3, 4) = Format(clist(p), "0.00")
-                ' Only this layout adds to coss1, which was reset after the carpet totals.
+                ' coss1 was reset after the carpet totals and now sums the required quantities.
                 coss1 = coss1 + Format(clist(p), "0.00")
                 Try
                     ' In the colour layout, issued and returned rows are matched on remarks
@@ -570,9 +571,10 @@ Partial Public Class Issueorder2
             Next
         End If
 
-        CisSht.Cells(l + 3, 3) = "Total"
-        ' In the layout without colours, coss1 is still the 0 set after the carpet totals.
-        CisSht.Cells(l + 3, 4) = coss1
+        ' The required total sits under Req.Qty, one column further left in the layout without
+        ' colours.
+        CisSht.Cells(l + 3, If(CheckBox7.Checked, 3, 2)) = "Total"
+        CisSht.Cells(l + 3, If(CheckBox7.Checked, 4, 3)) = coss1
         ' Skips the Total row and one blank row before the warnings.
         l = l + 4
 

@@ -430,6 +430,24 @@ Public Class VendorOrderTests
         f.Close()
     End Sub
 
+    ' Layout without colours (CheckBox7 clear): the Total row sums the Req.Qty column.
+    <Fact>
+    Public Sub ExcelJobSlipTotalsTheYarnRequired()
+        MakeOrder("T7-3")
+        Sql("delete from issueorder where slipno='7730'")
+        MakeSlip("T7-3", "7730")
+        Sql("delete from materialsetting2 where quality='Q7'")
+        Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity, lentype, color, make_color, wastage) values ('Q7', 'D7', 'Wool', 'Wool 7s', 2, 'Sq.Yrd', 'Red', 'Red', 0.1)")
+        Dim f = OpenIssue()
+        f.txtSlipNo.Text = "7730"
+        Dim before = Date.Now.AddSeconds(-1)
+        f.printfinIssueOrder()
+        Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
+        Dim file = New DirectoryInfo(dir).GetFiles(" Issuorder_report-_*").Where(Function(x) x.LastWriteTime >= before).Single()
+        Assert.Contains(vbLf & vbTab & "Total" & vbTab & "320" & vbTab, IO.File.ReadAllText(file.FullName))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub ShowsTheContractorsWithTheMostProduction()
         MakeOrder("T7-M")
