@@ -788,8 +788,9 @@ Partial Public Class Issueorder2
     End Sub
 
     ''' <summary>
-    ''' This runs on every focus loss, so leaving the field twice adds the same quantity to endbal
-    ''' twice. If either text is not numeric, endbal keeps its old value.
+    ''' This runs on every focus loss. cretBaleNo proposes the start bale again each time, and endbal
+    ''' becomes its last bale: start 11 and 2 pieces give 12. If either text is not numeric, endbal
+    ''' keeps the proposed start bale.
     ''' </summary>
     Private Sub txtqunt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqunt.LostFocus
         ' The bale and piece numbers are refreshed before the running total, so they reflect the
@@ -798,7 +799,7 @@ Partial Public Class Issueorder2
         cmplt_tno()
 
         Try
-            endbal.Text = CDbl(endbal.Text * 1) + CDbl(txtqunt.Text)
+            endbal.Text = CDbl(endbal.Text * 1) + CDbl(txtqunt.Text) - 1
         Catch ex As Exception
 
         End Try

@@ -318,6 +318,19 @@ Public Class VendorOrderTests
         f.Close()
     End Sub
 
+    ' Bales are numbered inclusively: 2 pieces from bale n end on bale n + 1, however often the quantity is left.
+    <Fact>
+    Public Sub QuantityWithoutAnOrderSheetEndsOnItsLastBale()
+        Start()
+        Dim f = CType(OpenIssue(New Issueorder), Issueorder)
+        f.txtordersheet.Text = "T7-W"
+        f.txtqunt.Text = "2"
+        Fire(f.txtqunt, "LostFocus")
+        Fire(f.txtqunt, "LostFocus")
+        Assert.Equal(CInt(f.strtbal.Text) + 1, CInt(f.endbal.Text))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub BlankWeightSavesNoHalfOrder()
         MakeOrder("T7-O")
