@@ -619,6 +619,8 @@ Public Class Find_Carpet_Info
                 ' on con1, since dr keeps con busy until this loop ends. startbale and endbale
                 ' come from columns 7 and 8 of the current row.
                 While dr.Read
+                    ' Each match writes into the row it adds, so i moves to the new row's index.
+                    i = list.Items.Count
                     carpetfound = True
                     startbale = dr.GetString(7)
                     endbale = dr.GetString(8)
@@ -661,9 +663,9 @@ Public Class Find_Carpet_Info
                         dr2.Close()
                         con1.Close()
                     End Try
-                    ' The same issueorder query is run again on con1 because con is still busy
-                    ' with dr. Its first row gives columns 0, 2 and 5 for the weaver, issue date
-                    ' and slip columns.
+                    ' The same issueorder query is run again on con1, since con is still busy
+                    ' with dr, only to choose between values and "---". Columns 0, 2 and 5 of the
+                    ' current match give the weaver, issue date and slip columns.
                     Try
                         con1.Open()
                         If RadioButton1.Checked = True Then
@@ -681,10 +683,10 @@ Public Class Find_Carpet_Info
                             Exit While
                         End While
                         If stockflag = True Then
-                            list.Items(i).SubItems.Add(dr2.GetString(0))
-                            list.Items(i).SubItems.Add(dr2.GetString(2))
+                            list.Items(i).SubItems.Add(dr.GetString(0))
+                            list.Items(i).SubItems.Add(dr.GetString(2))
 
-                            list.Items(i).SubItems.Add(dr2.GetString(5))
+                            list.Items(i).SubItems.Add(dr.GetString(5))
                             stockflag = False
                         Else
                             list.Items(i).SubItems.Add("---")

@@ -409,6 +409,23 @@ Public Class OrderSheetTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub FindCarpetByBuyerNumberShowsEachMatchingIssueOnItsOwnRow()
+        Order("T5OS14")
+        Sql("delete from recieved where baleno in ('T5E2','T5E3')")
+        Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno, startbale, endbale) values ('T5W','T5OS14','02/04/2026',1,'1','S7','T5BC2','T5E2')")
+        Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno, startbale, endbale) values ('T5W2','T5OS14','03/04/2026',1,'2','S8','T5BC2','T5E3')")
+        Dim f As New Find_Carpet_Info
+        f.Show()
+        f.RadioButton1.Checked = True
+        f.txtcrpno.Text = "T5BC2"
+        Run(Sub() Fire(f.Button1, "Click"))
+        Dim rows = f.list.Items.Cast(Of ListViewItem).Select(Function(it) String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))).ToList()
+        Assert.Equal({"T5OS14|T5E2/T5BC2|T5Q|T5D|Red|5x8|T5W|02/04/2026|S7|---",
+                      "T5OS14|T5E3/T5BC2|T5Q|T5D|Blue|4x6|T5W2|03/04/2026|S8|---|---|---|---|---|---|---"}, rows)
+        f.Close()
+    End Sub
+
     ' Two pieces issued on slip T5S11 (order T5OS11, line 1); the first has map T5M1.
     Private Function MapReport() As Order_and_Material_Report
         Order("T5OS11")
