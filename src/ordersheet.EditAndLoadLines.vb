@@ -252,6 +252,7 @@ Partial Public Class ordersheet
                 dbr.Close()
                 If ic > 0 Then
                     MsgBox("This Order Already Issued,You Can't Update.", MsgBoxStyle.Critical, "Not Allow to Update")
+                    Exit Function
                 End If
             Catch ex As Exception
             End Try
@@ -297,6 +298,7 @@ Partial Public Class ordersheet
                     MsgBox("In selected stock's '" & gord.GetValue(0) & "'carpets is already issued." & Chr(13) & "You can't change quantity less then '" & gord.GetValue(0) & "'", MsgBoxStyle.Information, "Not valid issue quantity")
 
                     gord.Close()
+                    Exit Function
                 End If
 
 

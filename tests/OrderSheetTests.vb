@@ -135,8 +135,14 @@ Public Class OrderSheetTests
         Said.Clear()
         Run(Sub() Fire(f.btnPupdate, "Click"))
         Assert.Contains(Said, Function(m) m.Contains("This Order Already Issued"))
+        ' Only Qnty lets the issued line in, but not below the quantity already issued.
+        Fire(f.list, "DoubleClick")
+        f.chkonlqnt.Checked = True
+        f.txtPqnty.Text = "0"
+        Run(Sub() Fire(f.btnPupdate, "Click"))
+        Assert.Contains(Said, Function(m) m.Contains("You can't change quantity less then '1'"))
         Run(Sub() Fire(f.Button2, "Click"), DialogResult.Yes)
-        Assert.Equal("edited|15", String.Join("|", Sql("select remarks, rate from sheetdetails where osno='T5OS3' and tno=2").Rows(0).ItemArray))
+        Assert.Equal("r2|12|3", String.Join("|", Sql("select remarks, rate, quantity from sheetdetails where osno='T5OS3' and tno=2").Rows(0).ItemArray))
         Assert.Equal("r1|10", String.Join("|", Sql("select remarks, rate from sheetdetails where osno='T5OS3' and tno=1").Rows(0).ItemArray))
     End Sub
 
