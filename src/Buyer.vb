@@ -157,7 +157,8 @@ Public Class Buyer
     Private Sub btnsave_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
 
         ' The button text is the mode flag. "&Save" inserts, "Update" updates, and any other text
-        ' does nothing. Both strings must match what Buyer_Load and btnclose_Click set.
+        ' does nothing. Both strings must match what Buyer_Load, btnclose_Click and Delete_data
+        ' set.
         If btnsave.Text = "&Save" Then
 
             add_data()
@@ -521,6 +522,10 @@ Public Class Buyer
             ListView1.Items.Clear()
             i = 0
             s = 0
+            ' The emptied form takes a new buyer: typed rates edit no row picked before the
+            ' delete, and Save inserts instead of updating the deleted code.
+            TORVAVIK.components.Buyer_update = False
+            btnsave.Text = "&Save"
 
         Catch ex As Exception
             MsgBox("Error while delete record", MsgBoxStyle.Information, "Error")

@@ -140,6 +140,37 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub NewBuyerEnteredAfterADeleteIsSavedWithEachOfItsRates()
+        Sql("delete from buyer where bcode in ('TM-B8','TM-B9')")
+        Sql("delete from buyerrate where bcode in ('TM-B8','TM-B9')")
+        Sql("insert into buyer (bcode,bname,street) values ('TM-B8','Eighth Buyer','St')")
+        Sql("insert into buyerrate values ('TM-B8','Q1','D1','10.00','5x8')")
+        Dim o As New ordersheet
+        OnDialog(Sub() Fire(o.Button6, "Click"),
+                 Sub(d)
+                     Dim l = DirectCast(d, BuyerList)
+                     Pick(l.ListView1, "TM-B8")
+                     OnDialog(Sub() Fire(l.btnedit, "Click"),
+                              Sub(e)
+                                  Dim b = DirectCast(e, Buyer)
+                                  Pick(b.ListView1, "Q1")
+                                  Fire(b.btndelete, "Click")
+                                  b.txtbcode.Text = "TM-B9" : b.txtname.Text = "Ninth Buyer" : b.txtstreet.Text = "9 High St"
+                                  For Each r In {"Q3 D4 8 5x8", "Q3 D5 9 4x6"}
+                                      Dim v = r.Split(" "c)
+                                      b.txtquality.Text = v(0) : b.txtdesign.Text = v(1) : b.txtrate.Text = v(2) : b.txtlen.Text = v(3)
+                                      Fire(b.btnAddToList, "Click")
+                                  Next
+                                  Fire(b.btnsave, "Click")
+                              End Sub)
+                 End Sub)
+        o.Dispose()
+        Assert.Empty(Col("select * from buyer where bcode='TM-B8'"))
+        Assert.Equal({"Ninth Buyer|9 High St"}, Col("select bname,street from buyer where bcode='TM-B9'"))
+        Assert.Equal({"Q3|D4|8.00|5x8", "Q3|D5|9.00|4x6"}, Col("select quality,design,rate,length from buyerrate where bcode in ('TM-B8','TM-B9') order by design"))
+    End Sub
+
+    <Fact>
     Public Sub FullDetailsShowsTheBuyerReadOnlyAndOnlyOnce()
         Sql("delete from buyer where bcode='TM-B4'")
         Sql("delete from buyerrate where bcode='TM-B4'")
