@@ -458,6 +458,8 @@ Public Class Buyer
         ' Both counters go back to zero with the list, so the next add writes row 0.
         i = 0
         s = 0
+        ' Typed rates then edit no row picked before the removal.
+        TORVAVIK.components.Buyer_update = False
 
 
     End Sub
@@ -479,6 +481,8 @@ Public Class Buyer
                 ListView1.Items(ind).Remove()
                 i = i - 1
             Next
+            ' Typed rates then edit no row picked before the removal.
+            TORVAVIK.components.Buyer_update = False
 
         Catch ex As Exception
             MsgBox("There are no row select for delete", MsgBoxStyle.Information, "Blank data")

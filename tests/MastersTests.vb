@@ -171,6 +171,29 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub RatesTypedAfterRemovingThePickedRowAreAddedAsNewRows()
+        Dim b As New Buyer
+        b.Show()
+        Dim add = Sub(r As String)
+                      Dim v = r.Split(" "c)
+                      b.txtquality.Text = v(0) : b.txtdesign.Text = v(1) : b.txtrate.Text = v(2) : b.txtlen.Text = v(3)
+                      Run(Sub() Fire(b.btnAddToList, "Click"))
+                  End Sub
+        add("Q1 D1 1 5x8") : add("Q1 D2 2 5x8") : add("Q1 D3 3 5x8")
+        Pick(b.ListView1, "Q1")
+        Run(Sub() Fire(b.btnremove, "Click"))
+        add("Q2 D4 4 4x6")
+        Dim afterRemove = Cells(b.ListView1)
+        b.ListView1.Items(0).Selected = True
+        Run(Sub() Fire(b.btnremoveall, "Click"))
+        add("Q3 D5 5 6x9") : add("Q3 D6 6 6x9")
+        Dim afterRemoveAll = Cells(b.ListView1)
+        b.Close()
+        Assert.Equal({"Q1|D2|2.00|5x8", "Q1|D3|3.00|5x8", "Q2|D4|4.00|4x6"}, afterRemove)
+        Assert.Equal({"Q3|D5|5.00|6x9", "Q3|D6|6.00|6x9"}, afterRemoveAll)
+    End Sub
+
+    <Fact>
     Public Sub FullDetailsShowsTheBuyerReadOnlyAndOnlyOnce()
         Sql("delete from buyer where bcode='TM-B4'")
         Sql("delete from buyerrate where bcode='TM-B4'")
