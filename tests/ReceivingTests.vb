@@ -77,8 +77,8 @@ Public Class ReceivingTests
         Assert.True(f.IsDisposed)
     End Sub
 
-    <Fact>
-    Public Sub AddingTwoSelectedLinesMovesBothToTheReceiveList()
+    ' The slip's two lines listed, both selected, to be added with the given quantity each.
+    Private Function TwoLinesSelected(qnty As String) As recieve
         Issued()
         Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 3, '2', 'T8/1', 'F', '6', '8', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
         Sql("insert into isudetails values ('T8W', 'T8OS', 'T8/1', 'Q8', 'D9', 'C8', '2', '100', '0')")
@@ -92,7 +92,13 @@ Public Class ReceivingTests
         Assert.Equal(2, f.ListView1.Items.Count)
         f.ListView1.Items(0).Selected = True
         f.ListView1.Items(1).Selected = True
-        f.txtQnty.Text = "1"
+        f.txtQnty.Text = qnty
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub AddingTwoSelectedLinesMovesBothToTheReceiveList()
+        Dim f = TwoLinesSelected("1")
         f.txtcod2.Text = "T8"
         f.txtcno2.Text = "101"
         Fire(f.Button1, "Click")
@@ -102,19 +108,7 @@ Public Class ReceivingTests
 
     <Fact>
     Public Sub TwoSelectedLinesGetConsecutiveCarpetNumbers()
-        Issued()
-        Sql("insert into issueorder values ('T8W', 'T8OS', '01/04/2026', 3, '2', 'T8/1', 'F', '6', '8', '30/04/2026', '5x8', '5x8', 'Weaving', '', '')")
-        Sql("insert into isudetails values ('T8W', 'T8OS', 'T8/1', 'Q8', 'D9', 'C8', '2', '100', '0')")
-        Sql("insert into sheetdetails (osno, siz, design, shape, color, quantity, isueqnty, tno, startbale, endbale, recqnty, quality) values ('T8OS', '5x8', 'D9', 'Rect', 'C8', 3, 3, 2, '6', '8', 0, 'Q8')")
-        Dim f = Opened()
-        f.listID.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T8W").Selected = True
-        Fire(f.listID, "DoubleClick")
-        f.listOrdersheet.Items(0).Selected = True
-        Fire(f.listOrdersheet, "DoubleClick")
-        f.txtOrderSheet.SelectedIndex = 0
-        f.ListView1.Items(0).Selected = True
-        f.ListView1.Items(1).Selected = True
-        f.txtQnty.Text = "2"
+        Dim f = TwoLinesSelected("2")
         f.txtcod2.Text = "T8"
         f.txtcno2.Text = "101"
         Fire(f.Button1, "Click")
