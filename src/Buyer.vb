@@ -476,10 +476,13 @@ Public Class Buyer
 
         Try
             ' Each removal lowers i by one so i keeps matching Items.Count. Any exception in this
-            ' loop is reported as no row selected.
-            For Each ind In indx
-                ListView1.Items(ind).Remove()
-                i = i - 1
+            ' loop is reported as no row selected. The loop runs backwards because Remove shifts
+            ' the later indices.
+            For ind = ListView1.Items.Count - 1 To 0 Step -1
+                If ListView1.Items(ind).Selected Then
+                    ListView1.Items(ind).Remove()
+                    i = i - 1
+                End If
             Next
             ' Typed rates then edit no row picked before the removal.
             TORVAVIK.components.Buyer_update = False

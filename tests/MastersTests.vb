@@ -194,6 +194,24 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub RemoveTakesOutEachSelectedRateRow()
+        Dim b As New Buyer
+        b.Show()
+        For Each r In {"D1 1", "D2 2", "D3 3"}
+            b.txtquality.Text = "Q1" : b.txtdesign.Text = r.Split(" "c)(0) : b.txtrate.Text = r.Split(" "c)(1) : b.txtlen.Text = "5x8"
+            Run(Sub() Fire(b.btnAddToList, "Click"))
+        Next
+        b.ListView1.Items(0).Selected = True
+        b.ListView1.Items(1).Selected = True
+        Run(Sub() Fire(b.btnremove, "Click"))
+        b.txtquality.Text = "Q2" : b.txtdesign.Text = "D4" : b.txtrate.Text = "4" : b.txtlen.Text = "4x6"
+        Run(Sub() Fire(b.btnAddToList, "Click"))
+        Dim rows = Cells(b.ListView1)
+        b.Close()
+        Assert.Equal({"Q1|D3|3.00|5x8", "Q2|D4|4.00|4x6"}, rows)
+    End Sub
+
+    <Fact>
     Public Sub FullDetailsShowsTheBuyerReadOnlyAndOnlyOnce()
         Sql("delete from buyer where bcode='TM-B4'")
         Sql("delete from buyerrate where bcode='TM-B4'")
