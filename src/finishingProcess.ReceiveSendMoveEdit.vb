@@ -258,13 +258,13 @@ Partial Public Class finishingProcess
     ''' lookupMoveTable, when a target is picked in cmbMoveTo.
     ''' </summary>
     Public Function moveto() As Boolean
+        Dim dr5 As MySqlDataReader = Nothing
         Try
             Dim b As Integer
 
             For b = 0 To listMainRec.Items.Count - 1
                 If listMainRec.Items(b).Checked = True Then
                     Dim cm5, cm7 As MySqlCommand
-                    Dim dr5 As MySqlDataReader
 
                     Dim sq5, sq7 As String
                     sq5 = "select * from " & tableRec & " where baleno=@baleno and osno=@osno and id= @id "
@@ -307,6 +307,7 @@ Partial Public Class finishingProcess
             PanelMoveTo.Visible = False
             showrec()
         Catch ex As Exception
+            If dr5 IsNot Nothing Then dr5.Close()
             MsgBox("Error While Read Data", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Error")
         End Try
 

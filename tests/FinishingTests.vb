@@ -171,6 +171,9 @@ Public Class FinishingTests
         Dim f = OpenReceive()
         f.listMainRec.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "T12-C5").Checked = True
         Fire(f.btnMoveTo, "Click")
+        ' Move with no process chosen fails; the move after it still works.
+        Run(Sub() Fire(f.btnMove, "Click"))
+        Assert.Contains("Error While Read Data", Said.Last())
         f.cmbMoveTo.SelectedItem = "T12 CLIP"
         Run(Sub() Fire(f.btnMove, "Click"))
         f.Close()
