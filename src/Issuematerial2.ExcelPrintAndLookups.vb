@@ -343,6 +343,7 @@ Partial Public Class Issuematerial2
 
     Private Sub ListView4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView4.SelectedIndexChanged
         Dim selectedIndexCollection As ListView.SelectedIndexCollection = ListView4.SelectedIndices
+        If selectedIndexCollection.Count = 0 Then Exit Sub
         Dim selectedItemIndex As Integer
         For Each selectedItemIndex In selectedIndexCollection
         Next selectedItemIndex

@@ -111,6 +111,21 @@ Public Class MaterialIssueTests
         f.Close()
     End Sub
 
+    ' The picked requirement row leaves the list once added; the entry boxes then keep it and
+    ' are not filled from the row left first.
+    <Fact>
+    Public Sub AddedRequirementRowKeepsTheEntryBoxes()
+        Slip()
+        Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity, wastage) values ('T10Q','T10D','T10LUREX','T10SILK',0.25,0)")
+        Dim f = IssueScreen()
+        f.ListView4.Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "T10CAT").Selected = True
+        f.txtcolor.Text = "L10"
+        Run(Sub() Fire(f.btnAdd, "Click"))
+        Assert.Equal({"T10LUREX"}, f.ListView4.Items.Cast(Of ListViewItem).Select(Function(r) r.Text).ToArray())
+        Assert.Equal("T10CAT|T10WOOL|48.000", f.cmbmaterial.Text & "|" & f.cmbsubmaterial.Text & "|" & f.txtqnty.Text)
+        f.Close()
+    End Sub
+
     ' Line 2 (6x9) is added to the slip and the only details row moved to it: line 1 is listed
     ' with blank details and line 2 keeps its own.
     <Fact>
