@@ -541,6 +541,7 @@ Partial Public Class Issuematerial2
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         Dim selectedIndexCollection As ListView.SelectedIndexCollection = ListView1.SelectedIndices
+        If selectedIndexCollection.Count = 0 Then Exit Sub
         Dim selectedItemIndex As Integer
         For Each selectedItemIndex In selectedIndexCollection
         Next selectedItemIndex

@@ -173,6 +173,10 @@ Public Class MaterialIssueTests
         f.TextBox1.Text = "T10M1"
         Said.Clear()
         Run(Sub() Fire(f.butmap, "Click"))
+        f.ListView1.Items(1).Selected = True
+        Said.Clear()
+        Run(Sub() f.ListView1.Items(1).Selected = False)
+        Assert.Equal("|2", String.Join(" ", Said) & "|" & f.txtsno.Text)
         f.CheckBox3.Checked = True
         Fire(f.Button9, "Click")
         Assert.Equal({"T10Q|T10D|T10RED|5x8|40.00|1|2"}, Rows(f.ListView1))
