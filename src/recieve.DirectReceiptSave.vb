@@ -40,12 +40,12 @@ Partial Public Class recieve
 
         Dim p As String = ""
 
-        Dim penc As Decimal = txtpenolty2.Text
+        Dim penc As String = txtpenolty2.Text
         Dim tqun As String
         Dim recqnty As Integer
         Dim remc As String = txtremark2.Text
         Dim gnc As String
-        Dim recwt As Decimal = txtrecwt.Text
+        Dim recwt As String = txtrecwt.Text
 
         p = ""
         Dim gen As String = ""

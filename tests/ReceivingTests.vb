@@ -270,11 +270,14 @@ Public Class ReceivingTests
         f.TextBox2.Text = "4x6"
         f.txtqunt2.Text = "1"
         Fire(f.txtqunt2, "LostFocus")
+        ' Penalty and weight left blank are saved as 0.
+        f.txtpenolty2.Text = ""
+        f.txtrecwt.Text = ""
         f.txtChallanNo.Text = "T8CH8"
         f.txtcno.Text = "83003"
         Run(Sub() Fire(f.btnsav, "Click"), DialogResult.Yes)
         Assert.Equal("M", Sql("select len from issueorder where slipno = 'T8S3'").Rows(0)(0))
-        Assert.Equal("M", Sql("select len from recieved where challan = 'T8CH8'").Rows(0)(0))
+        Assert.Equal({"M", "0", "0"}, Sql("select len, penalty, weight from recieved where challan = 'T8CH8'").Rows(0).ItemArray.Select(Function(x) x.ToString()))
         f.Close()
     End Sub
 
