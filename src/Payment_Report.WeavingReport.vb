@@ -130,12 +130,13 @@ Partial Public Class Payment_Report
         'recdat-sno end
         Dim rSize As New List(Of String)
         Dim rSno As New List(Of String)
+        Dim rTno As New List(Of String)
 
-        ' rSize, rSno and ard are parallel, with one entry per (date, slip, size). ard was
-        ' cleared above and is refilled here in the same order.
+        ' rSize, rSno, rTno and ard are parallel, with one entry per (date, slip, size, sheet
+        ' line). ard was cleared above and is refilled here in the same order.
         For j = 0 To ardate.Count - 1
 
-            str = "select distinct(recievedsiz) from recieved where  slipno=@slipno and recdate=@recdate order by recievedsiz"
+            str = "select distinct recievedsiz, tno from recieved where  slipno=@slipno and recdate=@recdate order by recievedsiz"
             cmd = New MySqlCommand(str, con)
             cmd.Parameters.AddWithValue("@slipno", aSno(j))
             cmd.Parameters.AddWithValue("@recdate", ardate(j))
@@ -144,6 +145,7 @@ Partial Public Class Payment_Report
 
                 rSize.Add(rd1.GetString(0))
                 rSno.Add(aSno(j))
+                rTno.Add(rd1.GetString(1))
                 ard.Add(ardate(j))
             End While
             rd1.Close()
@@ -183,8 +185,8 @@ Partial Public Class Payment_Report
 
 
         ' The outer loop runs over contractors, and the inner loop over every (date, slip,
-        ' size) triple. The size list is not filtered by contractor, so lrpe decides whether
-        ' this contractor actually has rows for the triple.
+        ' size, sheet line). The size list is not filtered by contractor, so lrpe decides
+        ' whether this contractor actually has rows for the entry.
         For i = 0 To rName.Count - 1
             'name
             For j = 0 To ard.Count - 1
@@ -194,20 +196,21 @@ Partial Public Class Payment_Report
                 TlQty = 0
                 tpen = 0
 
-                str = "select * from recieved where id=@id  and slipno=@slipno and recievedsiz=@siz and recdate=@recdate"
+                str = "select * from recieved where id=@id  and slipno=@slipno and recievedsiz=@siz and recdate=@recdate and tno=@tno"
                 cmd = New MySqlCommand(str, con)
                 cmd.Parameters.AddWithValue("@id", rName.Item(i))
                 cmd.Parameters.AddWithValue("@slipno", rSno.Item(j))
                 cmd.Parameters.AddWithValue("@siz", rSize.Item(j))
                 cmd.Parameters.AddWithValue("@recdate", ard.Item(j))
+                cmd.Parameters.AddWithValue("@tno", rTno.Item(j))
                 rd1 = cmd.ExecuteReader
                 While rd1.Read
 
                     acRDate = rd1.GetString(5)
 
                     ' The quantity is summed over every received row with the same contractor,
-                    ' slip, size and date. The string column is converted to a number
-                    ' implicitly.
+                    ' slip, size, date and sheet line. The string column is converted to a
+                    ' number implicitly.
                     TlQty = TlQty + rd1.GetString(7)
                     tpen = tpen + rd1.GetString(8)
                     lrpe = True

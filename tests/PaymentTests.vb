@@ -225,6 +225,31 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub PaymentListPricesEachLineOfASlipAtItsOwnDesignsRate()
+        For Each t In {"recieved", "isudetails", "isumasterrate"}
+            Sql("delete from " & t & " where id='T75W'")
+        Next
+        Sql("delete from contractor where cid='T75W'")
+        Sql("insert into contractor (cid, nam, street, type) values ('T75W','Weaver','Loom Lane','Job Worker')")
+        ' Slip T75S has two 5x8 lines, design D75A at 10 and D75B at 20; one carpet of each came in on 05/08/2026.
+        For Each l In {({"1", "D75A", "10"}), ({"2", "D75B", "20"})}
+            Sql("insert into isudetails values ('T75W','T75OS','T75S','Q75',@p1,'RED',@p0,@p2,'0')", l(0), l(1), l(2))
+            Sql("insert into isumasterrate values ('T75W','T75OS','T75S',@p2,'0','0','Q75',@p1,'5x8')", l(0), l(1), l(2))
+            Sql("insert into recieved values ('T75W','T75OS','T75S','T75R',@p0,'30/08/2026','T75C',1,0,'',0,'5x8','05/08/2026','F',0,0)", l(0))
+        Next
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = New Date(2026, 8, 1)
+        r.Datto.Value = New Date(2026, 8, 31)
+        r.ChkalMtr.Checked = False
+        r.cmbnam.Text = "T75W"
+        Fire(r.Button3, "Click")
+        Assert.Equal({"05/08/2026|T75W|Loom Lane|T75S|5x8  D75A|1|40|10|400.00|0.00|400.00|4.00",
+                      "05/08/2026|T75W|Loom Lane|T75S|5x8  D75B|1|40|20|800.00|0.00|800.00|8.00"}, Rows(r.listDue).Take(2).OrderBy(Function(x) x))
+        r.Close()
+    End Sub
+
+    <Fact>
     Public Sub FinishingWorkListsAmountsLessPenaltyPerFinisher()
         Sql("delete from finishingtype where finishingname='T17WASH'")
         Sql("delete from finishing10 where id='T17F'")
