@@ -208,15 +208,18 @@ Partial Public Class DyeingIssueReceive
                 cmd_updt.Parameters.AddWithValue("@material", cmbitm.Text)
                 Dim reader_updt As MySqlDataReader = cmd_updt.ExecuteReader
                 Dim th As Decimal = 0
-                While reader_updt.Read()
-                    ' For example, a stored issueqnty of 40 plus an entered 15 writes back 55. If
-                    ' the text is not numeric, the conversion throws and the update below is
-                    ' skipped. If several rows match, the last one read sets th.
-                    th = reader_updt.GetValue(0) * 1 + txtrecqnt.Text * 1
-                End While
-                ' The reader must be closed before the update runs, because a MySQL connection
-                ' allows only one open reader at a time.
-                reader_updt.Close()
+                Try
+                    While reader_updt.Read()
+                        ' For example, a stored issueqnty of 40 plus an entered 15 writes back 55. If
+                        ' the text is not numeric, the conversion throws and the update below is
+                        ' skipped. If several rows match, the last one read sets th.
+                        th = reader_updt.GetValue(0) * 1 + txtrecqnt.Text * 1
+                    End While
+                Finally
+                    ' The reader must be closed before the update runs, and when the conversion
+                    ' throws, because a MySQL connection allows only one open reader at a time.
+                    reader_updt.Close()
+                End Try
 
                 Dim updateqnty As String = "update dyrrawmaterial set issueqnty=@issueqnty where dyrname=@dyrname and pchno=@pchno and material=@material"
                 Dim cmd_update_final_qnty As New MySqlCommand(updateqnty, con)
@@ -238,10 +241,13 @@ Partial Public Class DyeingIssueReceive
                     cmd_updt.Parameters.AddWithValue("@material", ListView2.Items(i).Text)
                     Dim reader_updt As MySqlDataReader = cmd_updt.ExecuteReader
                     Dim th As Decimal = 0
-                    While reader_updt.Read()
-                        th = reader_updt.GetValue(0) * 1 + ListView2.Items(i).SubItems(3).Text * 1
-                    End While
-                    reader_updt.Close()
+                    Try
+                        While reader_updt.Read()
+                            th = reader_updt.GetValue(0) * 1 + ListView2.Items(i).SubItems(3).Text * 1
+                        End While
+                    Finally
+                        reader_updt.Close()
+                    End Try
 
                     Dim updateqnty As String = "update dyrrawmaterial set issueqnty=@issueqnty where dyrname=@dyrname and pchno=@pchno and material=@material"
                     Dim cmd_update_final_qnty As New MySqlCommand(updateqnty, con)

@@ -110,6 +110,27 @@ Public Class DyeingTests
     End Sub
 
     <Fact>
+    Public Sub ListModeIssueSavesAfterATypoInARowIsCorrected()
+        Sql("insert into dyrrawmaterial values ('9201','P1','T11D','T11Y','Raw',100,0)")
+        Dim f = Menu("IssueToolStripMenuItem")
+        f.TextBox2.Text = "T11D"
+        f.ComboBox3.Text = "9201"
+        f.cmbordno.Text = "T11-1"
+        Fire(f.Button21, "Click")
+        f.CheckBox1.Checked = True
+        For Each qty In {"10 kg", "10"}
+            Fire(f.ListView2, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            f.TextBox6.Text = qty
+            Fire(f.Button12, "Click")
+            f.cmbcolr.Text = "T11S"
+            Run(Sub() Fire(f.Button1, "Click"))
+        Next
+        Assert.Equal("T11Y|Raw|10|T11S|T11W|Raw|20|T11R", Row("select item,color,quantity,address from dyngissu where dyrname='T11D' order by item desc"))
+        Assert.Equal("10", Row("select issueqnty from dyrrawmaterial where pchno='9201'"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ShowIssuedListsTheOrdersIssues()
         Issued()
         Dim f = Menu("IssueToolStripMenuItem")
