@@ -359,9 +359,8 @@ Partial Public Class DyeingIssueReceive
     ''' a grand total.
     ''' </summary>
     Function print_dyer_challan() As Boolean
-
+        Dim dr As MySqlDataReader = Nothing
         Try
-            Dim dr As MySqlDataReader
             Dim dr1 As MySqlDataReader = Nothing
             Dim gp1 As String
             Dim xlApp As Excel.Application
@@ -582,6 +581,7 @@ Partial Public Class DyeingIssueReceive
             Catch ex As Exception
             End Try
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             MsgBox("Error in Retriving data/Please Select Record in Text Field", MsgBoxStyle.Information, "Error")
         End Try
     End Function
