@@ -51,8 +51,8 @@ Partial Public Class DyeingIssueReceive
                     Exit Sub
                 End If
                 ' The text is compared numerically, so a value that equals zero is rejected as
-                ' well as an empty one.
-                If txtrecqnt.Text = "" OrElse txtrecqnt.Text = 0 Then
+                ' well as an empty one or one that is not a number.
+                If txtrecqnt.Text = "" OrElse Not IsNumeric(txtrecqnt.Text) OrElse txtrecqnt.Text = 0 Then
                     MsgBox("Please Enter Quantity !")
                     cmbitm.Focus()
                     Exit Sub

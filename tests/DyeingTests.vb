@@ -92,6 +92,21 @@ Public Class DyeingTests
     End Sub
 
     <Fact>
+    Public Sub QuantityThatIsNoNumberIsAskedForAgain()
+        Dim f = Menu("IssueToolStripMenuItem")
+        f.TextBox2.Text = "T11D"
+        f.cmbitm.Text = "T11Y"
+        f.cmbsubitm.Text = "Raw"
+        f.cmbcolr.Text = "T11S"
+        f.txtrecqnt.Text = "ten"
+        Said.Clear()
+        Run(Sub() Fire(f.Button1, "Click"))
+        Assert.Contains("Please Enter Quantity", Said.Single())
+        Assert.Equal("", Row("select * from dyngissu where dyrname='T11D'"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ListModeIssuesEveryRequirementRow()
         Sql("insert into dyrrawmaterial values ('9201','P1','T11D','T11Y','Raw',100,0)")
         Dim f = Menu("IssueToolStripMenuItem")
