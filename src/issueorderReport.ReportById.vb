@@ -54,6 +54,11 @@ Partial Public Class issueorderReport
                     SLIPNO2.Add(rd5.GetValue(1))
                 Loop
                 rd5.Close()
+                ' count is the number of this id's rows of this osno, the outer rows skipped below.
+                cmd2 = New MySqlCommand("select count(*) from issueorder where id=@id and osno=@osno", con3)
+                cmd2.Parameters.AddWithValue("@id", txtId.Text)
+                cmd2.Parameters.AddWithValue("@osno", rd.GetValue(0))
+                count = cmd2.ExecuteScalar
                 con3.Close()
                 For c = 0 To tnosheet.Count - 1
                     a2 = 0
@@ -155,8 +160,7 @@ Partial Public Class issueorderReport
                         End If
                         cAREA = Format(cAREA, "0.000")
                         con3.Open()
-                        ' Sums issued pieces over every issueorder row for this sheet. count keeps
-                        ' adding up for the whole osno group.
+                        ' Sums issued pieces over every issueorder row for this sheet.
                         sql = "select quantity,endbale from issueorder where osno=@osno and tno=@tno and id=@id"
                         cmd = New MySqlCommand(sql, con2)
                         cmd.Parameters.AddWithValue("@osno", rd.GetValue(0))
@@ -166,7 +170,6 @@ Partial Public Class issueorderReport
                         Do While rd3.Read
                             a2 = a2 + rd3.GetValue(0)
                             dbebale = rd3.GetValue(1)
-                            count = count + 1
                         Loop
                         a = 0
                         rd3.Close()
@@ -238,13 +241,13 @@ Partial Public Class issueorderReport
                         End Try
 
                         list.Items(i).SubItems.Add(avg)
+                        i = i + 1
                     Loop
                     rd2.Close()
-                    i = i + 1
                 Next
-                ' The outer reader already stands on the first of the count rows summed for this
-                ' osno; reading count - 1 more moves it past the rest of them, so the loop's next
-                ' Read starts the next osno.
+                ' The outer reader already stands on the first of the count rows of this osno;
+                ' reading count - 1 more moves it past the rest of them, so the loop's next Read
+                ' starts the next osno.
                 For q = 0 To count - 2
                     rd.Read()
                 Next

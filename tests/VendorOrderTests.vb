@@ -582,4 +582,21 @@ Public Class VendorOrderTests
         Assert.Equal("T7-T|D7|Red|5x8|Q7|14.88|4|0|4|0|0", String.Join("|", f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text)))
         f.Dispose()
     End Sub
+
+    ' Weaver W74: slip 7731 holds first a lot of order T7-4 without its order sheet line, then a line of the same order.
+    <Fact>
+    Public Sub WeaverBalanceListsTheLinesAfterALotWithoutItsOrderSheetLine()
+        MakeOrder("T7-4")
+        Sql("delete from issueorder where slipno='7731'")
+        Sql("insert into issueorder values ('W74', 'T7-4', '01/06/2026', 3, '2', '7731', 'F', '5', '7', '10/06/2026', '4x6', '4x6', 'Weaving', 0, 0)")
+        MakeSlip("T7-4", "7731")
+        Sql("update issueorder set id='W74' where slipno='7731'")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W74"
+        Fire(f.Button3, "Click")
+        Dim rows = f.list.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToArray()
+        Assert.Equal({"7731|D7|Red|5x8|Q7|14.88|4|0|4|0|0", "||||||||||", "||||Total: |14.88|4|0|4|0|0"}, rows)
+        f.Dispose()
+    End Sub
 End Class
