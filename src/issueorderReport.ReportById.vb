@@ -263,6 +263,7 @@ Partial Public Class issueorderReport
             If rd IsNot Nothing Then rd.Close()
             con1.Close()
             con2.Close()
+            con3.Close()
         End Try
 
 
