@@ -460,7 +460,7 @@ Partial Public Class Issueorder2
 
 
         Catch ex As Exception
-            dr2.Close()
+            If dr2 IsNot Nothing Then dr2.Close()
             con4.Close()
 
         End Try
