@@ -160,12 +160,13 @@ Partial Public Class issueorderReport
                         End If
                         cAREA = Format(cAREA, "0.000")
                         con3.Open()
-                        ' Sums issued pieces over every issueorder row for this sheet.
-                        sql = "select quantity,endbale from issueorder where osno=@osno and tno=@tno and id=@id"
+                        ' Sums issued pieces over every issueorder row for this sheet and slip.
+                        sql = "select quantity,endbale from issueorder where osno=@osno and tno=@tno and id=@id and slipno=@slipno"
                         cmd = New MySqlCommand(sql, con2)
                         cmd.Parameters.AddWithValue("@osno", rd.GetValue(0))
                         cmd.Parameters.AddWithValue("@tno", tnosheet(c))
                         cmd.Parameters.AddWithValue("@id", txtId.Text)
+                        cmd.Parameters.AddWithValue("@slipno", SLIPNO2(c))
                         rd3 = cmd.ExecuteReader
                         Do While rd3.Read
                             a2 = a2 + rd3.GetValue(0)
@@ -192,11 +193,12 @@ Partial Public Class issueorderReport
                         wt = 0
                         kmtr = 0
                         kk = 0
-                        sql = "select quantity,weight from recieved where osno=@osno and tno=@tno and id=@id "
+                        sql = "select quantity,weight from recieved where osno=@osno and tno=@tno and id=@id and slipno=@slipno "
                         cmd = New MySqlCommand(sql, con2)
                         cmd.Parameters.AddWithValue("@osno", rd.GetValue(0))
                         cmd.Parameters.AddWithValue("@tno", tnosheet(c))
                         cmd.Parameters.AddWithValue("@id", txtId.Text)
+                        cmd.Parameters.AddWithValue("@slipno", SLIPNO2(c))
                         Try
                             rd25 = cmd.ExecuteReader
                             Do While rd25.Read

@@ -621,4 +621,22 @@ Public Class VendorOrderTests
         Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", String.Join("|", f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text)))
         f.Dispose()
     End Sub
+
+    ' Weaver W77 has 4 pieces of line 1 of order T7-7 on slip 7735 and 2 more of it on slip 7736, one received.
+    <Fact>
+    Public Sub WeaverBalanceCountsEachSlipOfALineOnItsOwnRow()
+        MakeOrder("T7-7")
+        Sql("delete from issueorder where slipno in ('7735', '7736')")
+        MakeSlip("T7-7", "7735")
+        Sql("insert into issueorder values ('W77', 'T7-7', '02/06/2026', 2, '1', '7736', 'F', '5', '6', '10/06/2026', '5x8', '5x8', 'Weaving', 0, 0)")
+        Sql("insert into recieved (id, osno, slipno, tno, ddat, quantity) values ('W77', 'T7-7', '7736', '1', '10/06/2026', 1)")
+        Sql("update issueorder set id='W77' where slipno='7735'")
+        Dim f As New issueorderReport
+        Fire(f, "Load")
+        f.txtId.Text = "W77"
+        Fire(f.Button3, "Click")
+        Dim rows = f.list.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(9).Select(Function(c) c.Text))).ToArray()
+        Assert.Equal({"7735|D7|Red|5x8|Q7|14.88|4|0|4", "7736|D7|Red|5x8|Q7|7.44|2|1|1", "||||||||", "||||Total: |22.32|6|1|5"}, rows)
+        f.Dispose()
+    End Sub
 End Class
