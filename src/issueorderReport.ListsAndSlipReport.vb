@@ -461,6 +461,7 @@ Partial Public Class issueorderReport
             If dr1 IsNot Nothing Then dr1.Close()
             con1.Close()
             con2.Close()
+            con3.Close()
         End Try
 
 

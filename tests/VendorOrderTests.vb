@@ -600,25 +600,33 @@ Public Class VendorOrderTests
         f.Dispose()
     End Sub
 
-    ' Weaver W75 has bales 1-4 of order T7-5 on slip 7732 and, on slip 7733, pieces of the same line whose
-    ' bale box was cleared in the edit panel; weaver W76 has slip 7734 of order T7-6.
+    ' Weaver W75 has bales 1-4 of order T7-5 on slip 7732 and, due later on the same slip, 2 more pieces of the
+    ' line whose bale box was cleared in the edit panel; weaver W76 has slip 7734 of order T7-6.
     <Fact>
     Public Sub WeaverBalanceOfAnotherWeaverShowsAfterALineWithoutBales()
         MakeOrder("T7-5")
         MakeOrder("T7-6")
-        Sql("delete from issueorder where slipno in ('7732', '7733', '7734')")
+        Sql("delete from issueorder where slipno in ('7732', '7734')")
         MakeSlip("T7-5", "7732")
-        Sql("insert into issueorder values ('W75', 'T7-5', '01/06/2026', 2, '1', '7733', 'F', '', '', '10/06/2026', '5x8', '5x8', 'Weaving', 0, 0)")
+        Sql("insert into issueorder values ('W75', 'T7-5', '01/06/2026', 2, '1', '7732', 'F', '', '', '20/06/2026', '5x8', '5x8', 'Weaving', 0, 0)")
         MakeSlip("T7-6", "7734")
         Sql("update issueorder set id='W75' where slipno='7732'")
         Sql("update issueorder set id='W76' where slipno='7734'")
         Dim f As New issueorderReport
         Fire(f, "Load")
+        Dim w76 = Function()
+                      f.cmbSlip.Text = ""
+                      f.txtId.Text = "W76"
+                      Fire(f.Button3, "Click")
+                      Return String.Join("|", f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))
+                  End Function
+        f.txtId.Text = "W75"
+        f.cmbSlip.Text = "7732"
+        Fire(f.Button3, "Click")
+        Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
         f.txtId.Text = "W75"
         Fire(f.Button3, "Click")
-        f.txtId.Text = "W76"
-        Fire(f.Button3, "Click")
-        Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", String.Join("|", f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text)))
+        Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
         f.Dispose()
     End Sub
 
