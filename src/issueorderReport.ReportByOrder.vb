@@ -260,6 +260,7 @@ Partial Public Class issueorderReport
                 If readeru IsNot Nothing Then readeru.Close()
                 con1.Close()
                 con2.Close()
+                con3.Close()
             Catch ex As Exception
 
             End Try

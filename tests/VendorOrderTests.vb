@@ -627,6 +627,11 @@ Public Class VendorOrderTests
         f.txtId.Text = "W75"
         Fire(f.Button3, "Click")
         Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
+        f.txtId.Text = "W75"
+        f.txtOrder.Text = "T7-5"
+        Fire(f.Button3, "Click")
+        f.txtOrder.Text = ""
+        Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
         f.Dispose()
     End Sub
 
