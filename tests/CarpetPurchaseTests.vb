@@ -276,6 +276,22 @@ Public Class CarpetPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ProductionStatusShowsTheWastageSetForTheLinesQualityDesignAndColour()
+        Weaving()
+        Sql("delete from materialsetting where quality='Q16'")
+        Sql("insert into materialsetting (quality, design, color, material, submaterial, wastage) values ('Q16','D16','RED','WOOL','W16',7)")
+        Dim f As New frmProductionStatusReport
+        f.Show()
+        f.Datfrom.Value = New Date(2026, 4, 1)
+        f.Datto.Value = New Date(2026, 4, 30)
+        f.cmbbuyer.Text = "T16B"
+        Fire(f.btnshow, "Click")
+        Dim rows As List(Of repProductionStatus) = f.ReportViewer1.LocalReport.DataSources(0).Value
+        Assert.Equal({"T16R1|7"}, rows.Select(Function(r) r.Merchant & "|" & r.Wastage).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub CarpetPanelUpdatesThePickedCarpetsRow()
         Dim f = Picked()
         Assert.True(f.Panel12.Visible)
