@@ -590,7 +590,7 @@ Public Class Order_and_Material_Report
                         End If
 
 
-                        Dim buyercode As String
+                        Dim buyercode As String = ""
                         Try
                             con1.Open()
                             com = New MySql.Data.MySqlClient.MySqlCommand("select buyercode from ordersheet where osno=@osno", con1)
@@ -645,7 +645,9 @@ Public Class Order_and_Material_Report
 
                                 oSheet.Cells(row, 8) = "1"
                                 ' Here the area comes from h, the size found by the detail lookup,
-                                ' not from issueorder column 10 as in print.
+                                ' not from issueorder column 10 as in print. A piece with no size
+                                ' found gets area 0, not the area of the piece before.
+                                cAREA = 0
                                 calculateArea(h, uint)
                                 oSheet.Cells(row, 9) = Format(cAREA, "0.00")
                                 oSheet.Cells(row, 10) = oss

@@ -488,4 +488,17 @@ Public Class OrderSheetTests
         Assert.Equal("test_db_exl", opened)
         Assert.Contains(Report("contractor_"), Function(x) x(0) = "T5W" AndAlso x(1) = "T5 Weaver")
     End Sub
+
+    <Fact>
+    Public Sub MapNotIssuedReportGivesAPieceOfARenamedOrderNoAreaOrBuyerOfThePieceBefore()
+        Dim r = MapReport()
+        Sql("delete from issueorder where osno='T5OS11R'")
+        Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno, len, paymode) values ('T5W','T5OS11R','11/04/2026',1,'1','T5S11R','F','4x6')")
+        r.osno.Text = "" : r.cmbid.Text = "T5W"
+        r.CheckBox3.Checked = True
+        Run(Sub() Fire(r.Button12, "Click"))
+        Dim rows = Report(" Order_Material_Report").Where(Function(c) c.Length > 1 AndAlso c(1).StartsWith("T5S11"))
+        Assert.Equal({"T5S11|40.00|T5OS11|T5B", "T5S11R|0.00|T5OS11R|"}, rows.Select(Function(c) String.Join("|", c(1), c(8), c(9), If(c.Length > 10, c(10), ""))).ToArray())
+        r.Close()
+    End Sub
 End Class
