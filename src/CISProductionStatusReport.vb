@@ -290,7 +290,7 @@ Public Class CISProductionStatusReport
 
 		Try
 			For n = 0 To osno.Count - 1
-				sql = "select rc.weight,os.len,cr.nam,os.osno,io.slipno,io.dat,rc.recdate,rc.baleno,rc.recdate,sd.color,io.mapsiz,io.quantity,0,io.len,sd.avgwt,os.buyercode,sd.design,io.osno,io.tno,io.paymode,cr.street,cr.country,cr.aliasname,sd.quality from IssueOrder as io left join sheetdetails as sd on io.osno=sd.osno and io.tno=sd.tno left join contractor as cr on io.id=cr.cid left join ordersheet as os on sd.osno=os.osno left join recieved as rc on sd.osno=rc.osno and sd.tno=rc.tno where os.osno=@osno and sd.tno=@tno " & whereClause & ""
+				sql = "select rc.weight,os.len,cr.nam,os.osno,io.slipno,io.dat,rc.recdate,rc.baleno,rc.recdate,sd.color,io.mapsiz,io.quantity,0,io.len,sd.avgwt,os.buyercode,sd.design,io.osno,io.tno,io.paymode,cr.street,cr.country,cr.aliasname,sd.quality from IssueOrder as io left join sheetdetails as sd on io.osno=sd.osno and io.tno=sd.tno left join contractor as cr on io.id=cr.cid left join ordersheet as os on sd.osno=os.osno left join recieved as rc on sd.osno=rc.osno and sd.tno=rc.tno where os.osno=@osno and sd.tno=@tno and rc.slipno=io.slipno " & whereClause & ""
 
 				cmd = New MySqlCommand(sql, con)
 				cmd.Parameters.AddWithValue("@osno", osno(n))

@@ -292,6 +292,24 @@ Public Class CarpetPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ProductionStatusShowsEachReceiptUnderTheSlipItCameOn()
+        Weaving()
+        Sql("delete from contractor where cid='T16W2'")
+        Sql("insert into contractor (cid, nam) values ('T16W2','Weaver Two')")
+        Sql("insert into issueorder values ('T16W2','T16-OS','01/04/2026',2,'1','T16S2','F','3','4','30/04/2026','5x8','5x8','','','')")
+        Sql("insert into recieved values ('T16W2','T16-OS','T16S2','T16R3','1','30/04/2026','T16C2',1,0,'',5,'5x8','05/04/2026','F',0,0)")
+        Dim f As New frmProductionStatusReport
+        f.Show()
+        f.Datfrom.Value = New Date(2026, 4, 1)
+        f.Datto.Value = New Date(2026, 4, 30)
+        f.cmbbuyer.Text = "T16B"
+        Fire(f.btnshow, "Click")
+        Dim rows As List(Of repProductionStatus) = f.ReportViewer1.LocalReport.DataSources(0).Value
+        Assert.Equal({"1|T16R1|Weaver Sixteen|T16S|4|2|2", "2|T16R3|Weaver Two|T16S2|2|1|1"}, rows.Select(Function(r) String.Join("|", r.SerialNo, r.Merchant, r.VendorName, r.JobOrderNo, r.OrderQty, r.QtyMfdUnFinish, r.QtyBalUnFinish)).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub CarpetPanelUpdatesThePickedCarpetsRow()
         Dim f = Picked()
         Assert.True(f.Panel12.Visible)
