@@ -276,24 +276,10 @@ Public Class CarpetPurchaseTests
     End Sub
 
     <Fact>
-    Public Sub ProductionStatusShowsTheWastageSetForTheLinesQualityDesignAndColour()
+    Public Sub ProductionStatusShowsEachReceiptUnderTheSlipItCameOnWithItsLinesWastage()
         Weaving()
         Sql("delete from materialsetting where quality='Q16'")
         Sql("insert into materialsetting (quality, design, color, material, submaterial, wastage) values ('Q16','D16','RED','WOOL','W16',7)")
-        Dim f As New frmProductionStatusReport
-        f.Show()
-        f.Datfrom.Value = New Date(2026, 4, 1)
-        f.Datto.Value = New Date(2026, 4, 30)
-        f.cmbbuyer.Text = "T16B"
-        Fire(f.btnshow, "Click")
-        Dim rows As List(Of repProductionStatus) = f.ReportViewer1.LocalReport.DataSources(0).Value
-        Assert.Equal({"T16R1|7"}, rows.Select(Function(r) r.Merchant & "|" & r.Wastage).ToArray())
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub ProductionStatusShowsEachReceiptUnderTheSlipItCameOn()
-        Weaving()
         Sql("delete from contractor where cid='T16W2'")
         Sql("insert into contractor (cid, nam) values ('T16W2','Weaver Two')")
         Sql("insert into issueorder values ('T16W2','T16-OS','01/04/2026',2,'1','T16S2','F','3','4','30/04/2026','5x8','5x8','','','')")
@@ -305,7 +291,7 @@ Public Class CarpetPurchaseTests
         f.cmbbuyer.Text = "T16B"
         Fire(f.btnshow, "Click")
         Dim rows As List(Of repProductionStatus) = f.ReportViewer1.LocalReport.DataSources(0).Value
-        Assert.Equal({"1|T16R1|Weaver Sixteen|T16S|4|2|2", "2|T16R3|Weaver Two|T16S2|2|1|1"}, rows.Select(Function(r) String.Join("|", r.SerialNo, r.Merchant, r.VendorName, r.JobOrderNo, r.OrderQty, r.QtyMfdUnFinish, r.QtyBalUnFinish)).ToArray())
+        Assert.Equal({"1|T16R1|Weaver Sixteen|T16S|4|2|2|7", "2|T16R3|Weaver Two|T16S2|2|1|1|7"}, rows.Select(Function(r) String.Join("|", r.SerialNo, r.Merchant, r.VendorName, r.JobOrderNo, r.OrderQty, r.QtyMfdUnFinish, r.QtyBalUnFinish, r.Wastage)).ToArray())
         f.Close()
     End Sub
 
