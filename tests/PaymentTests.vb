@@ -31,6 +31,16 @@ Public Class PaymentTests
     End Function
 
     ' Rows of the newest file in XL_report whose name starts with prefix, cells joined by "|".
+    ' The payment report, shown for the given dates, in each line's own unit.
+    Private Function Report(from As Date, till As Date) As Payment_Report
+        Dim r As New Payment_Report
+        r.Show()
+        r.Datfrom.Value = from
+        r.Datto.Value = till
+        r.ChkalMtr.Checked = False
+        Return r
+    End Function
+
     Private Function Newest(prefix As String) As String()
         Dim dir = Path.Combine(Application.StartupPath, "Common Files", "XL_report")
         Return File.ReadAllLines(Directory.GetFiles(dir, prefix & "*").OrderBy(Function(x) File.GetLastWriteTime(x)).Last()).Select(Function(l) l.Replace(vbTab, "|")).ToArray()
@@ -207,11 +217,7 @@ Public Class PaymentTests
                                                       End Sub)
         Assert.Equal("Payment_Report", shown)
         f.Close()
-        Dim r As New Payment_Report
-        r.Show()
-        r.Datfrom.Value = New Date(2026, 8, 1)
-        r.Datto.Value = New Date(2026, 8, 31)
-        r.ChkalMtr.Checked = False
+        Dim r = Report(New Date(2026, 8, 1), New Date(2026, 8, 31))
         r.cmbnam.Text = "T17W"
         Fire(r.Button3, "Click")
         Assert.Equal("05/08/2026|T17W|Loom Lane|T17S|5x8  D17|2|80|10|800.00|0.00|770.00|8.00", Rows(r.listDue)(0))
@@ -237,11 +243,7 @@ Public Class PaymentTests
             Sql("insert into isumasterrate values ('T75W','T75OS','T75S',@p2,'0','0','Q75',@p1,'5x8')", l(0), l(1), l(2))
             Sql("insert into recieved values ('T75W','T75OS','T75S','T75R',@p0,'30/08/2026','T75C',1,0,'',0,'5x8','05/08/2026','F',0,0)", l(0))
         Next
-        Dim r As New Payment_Report
-        r.Show()
-        r.Datfrom.Value = New Date(2026, 8, 1)
-        r.Datto.Value = New Date(2026, 8, 31)
-        r.ChkalMtr.Checked = False
+        Dim r = Report(New Date(2026, 8, 1), New Date(2026, 8, 31))
         r.cmbnam.Text = "T75W"
         Fire(r.Button3, "Click")
         Assert.Equal({"05/08/2026|T75W|Loom Lane|T75S|5x8  D75A|1|40|10|400.00|0.00|400.00|4.00",
@@ -267,11 +269,7 @@ Public Class PaymentTests
         Fire(f.Button2, "Click")
         Assert.Equal({"06/08/2026|T17F 5x8 2 Pcs|1717|160|0|0|160", "Total.|1  Items|80|-|-|0|160"}, Rows(f.ListView1).Take(2).ToArray())
         f.Close()
-        Dim r As New Payment_Report
-        r.Show()
-        r.Datfrom.Value = New Date(2026, 8, 1)
-        r.Datto.Value = New Date(2026, 8, 31)
-        r.ChkalMtr.Checked = False
+        Dim r = Report(New Date(2026, 8, 1), New Date(2026, 8, 31))
         r.RadioButton2.Checked = True
         r.cmbId.Text = "T17WASH"
         r.chksumry.Checked = True
@@ -327,11 +325,7 @@ Public Class PaymentTests
         For Each b In {"'T43B1','20'", "'T43B2','10'"}
             Sql("insert into finishing10 values ('T43OS','T43F'," & b.Split(","c)(0) & ",1,'F','','05/10/2031',4343,'','','5x8','','2','','06/10/2031'," & b.Split(","c)(1) & ",'')")
         Next
-        Dim r As New Payment_Report
-        r.Show()
-        r.Datfrom.Value = New Date(2031, 10, 1)
-        r.Datto.Value = New Date(2031, 10, 31)
-        r.ChkalMtr.Checked = False
+        Dim r = Report(New Date(2031, 10, 1), New Date(2031, 10, 31))
         r.RadioButton2.Checked = True
         r.cmbId.Text = "T43WASH"
         r.cmbnam.Text = "T43F"
@@ -428,11 +422,7 @@ Public Class PaymentTests
         For Each s In {"T35SA", "T35SB"}
             Sql("insert into purchase values ('OS35','12/03/2031','351',@p0,@p1,'Q35','D35','5x8','RED',10,'F',0,'RECT','','0','31','1')", s & "1", s)
         Next
-        Dim r As New Payment_Report
-        r.Show()
-        r.Datfrom.Value = New Date(2031, 3, 1)
-        r.Datto.Value = New Date(2031, 3, 31)
-        r.ChkalMtr.Checked = False
+        Dim r = Report(New Date(2031, 3, 1), New Date(2031, 3, 31))
         r.RadioButton3.Checked = True
         r.cmbnam.Text = ""
         Fire(r.Button3, "Click")
@@ -463,11 +453,7 @@ Public Class PaymentTests
         For Each b In {"T35B1", "T35B2"}
             Sql("insert into finishing10 values ('T35OS','T35F',@p0,1,'F','','05/09/2031',3535,'','','5x8','','2','','06/09/2031','0','')", b)
         Next
-        Dim r As New Payment_Report
-        r.Show()
-        r.Datfrom.Value = New Date(2031, 9, 1)
-        r.Datto.Value = New Date(2031, 9, 30)
-        r.ChkalMtr.Checked = False
+        Dim r = Report(New Date(2031, 9, 1), New Date(2031, 9, 30))
         r.RadioButton2.Checked = True
         r.cmbId.Text = "T35WASH"
         Fire(r.Button3, "Click")
