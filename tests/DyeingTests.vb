@@ -83,25 +83,15 @@ Public Class DyeingTests
         Fire(f.Button21, "Click")
         f.TextBox2.Text = "T11D"
         f.ListView2.Items(0).Selected = True
-        f.txtrecqnt.Text = "50"
-        Said.Clear()
-        Run(Sub() Fire(f.Button1, "Click"), DialogResult.No)
-        Assert.Contains("Greater Than Required", Said.Single())
-        Assert.Equal("", Row("select * from dyngissu where dyrname='T11D'"))
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub QuantityThatIsNoNumberIsAskedForAgain()
-        Dim f = Menu("IssueToolStripMenuItem")
-        f.TextBox2.Text = "T11D"
-        f.cmbitm.Text = "T11Y"
-        f.cmbsubitm.Text = "Raw"
-        f.cmbcolr.Text = "T11S"
+        ' A quantity that is no number is asked for again.
         f.txtrecqnt.Text = "ten"
         Said.Clear()
         Run(Sub() Fire(f.Button1, "Click"))
         Assert.Contains("Please Enter Quantity", Said.Single())
+        f.txtrecqnt.Text = "50"
+        Said.Clear()
+        Run(Sub() Fire(f.Button1, "Click"), DialogResult.No)
+        Assert.Contains("Greater Than Required", Said.Single())
         Assert.Equal("", Row("select * from dyngissu where dyrname='T11D'"))
         f.Close()
     End Sub
