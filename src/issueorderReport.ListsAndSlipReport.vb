@@ -135,7 +135,7 @@ Partial Public Class issueorderReport
 
     ''' <summary>
     ''' Builds one list row per tno for the id in txtId and the slip in cmbSlip, then appends a
-    ''' totals row. Any query error ends the loop quietly and keeps the rows built so far.
+    ''' totals row. Any query error ends the loop, is shown, and keeps the rows built so far.
     ''' </summary>
     Function showData() As Boolean
         Dim area As String
@@ -454,7 +454,7 @@ Partial Public Class issueorderReport
             dr1.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
             If dr IsNot Nothing Then dr.Close()
             If dr2 IsNot Nothing Then dr2.Close()

@@ -620,9 +620,12 @@ Public Class VendorOrderTests
                       Fire(f.Button3, "Click")
                       Return String.Join("|", f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))
                   End Function
+        ' The blank end bale stops W75's slip and weaver reports; each says so rather than totalling part of it.
+        Dim shown = Said.Count
         f.txtId.Text = "W75"
         f.cmbSlip.Text = "7732"
-        Fire(f.Button3, "Click")
+        Run(Sub() Fire(f.Button3, "Click"))
+        Assert.Equal(shown + 1, Said.Count)
         Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
         f.txtId.Text = "W75"
         Fire(f.Button3, "Click")
