@@ -256,9 +256,9 @@ Partial Public Class issueorderReport
             Loop
             rd.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
-            ' The outer Catch drops errors silently. Readers and connections are closed here
+            ' The outer Catch shows the error. Readers and connections are closed here
             ' either way, and the total rows below are still added.
             If rd2 IsNot Nothing Then rd2.Close()
             If rd25 IsNot Nothing Then rd25.Close()

@@ -628,7 +628,8 @@ Public Class VendorOrderTests
         Assert.Equal(shown + 1, Said.Count)
         Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
         f.txtId.Text = "W75"
-        Fire(f.Button3, "Click")
+        Run(Sub() Fire(f.Button3, "Click"))
+        Assert.Equal(shown + 2, Said.Count)
         Assert.Equal("7734|D7|Red|5x8|Q7|14.88|4|0|4|0|0", w76())
         f.txtId.Text = "W75"
         f.txtOrder.Text = "T7-5"
