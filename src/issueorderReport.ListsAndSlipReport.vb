@@ -399,9 +399,10 @@ Partial Public Class issueorderReport
                             'code to cumulative qq
                             list.Items(k).SubItems.Add(c2)
                         Catch ex As Exception
-
-                            ' If the received query fails, received shows as 0 and the balance
-                            ' equals the full issued quantity.
+                            If dr2 IsNot Nothing Then dr2.Close()
+                            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                            ' If the received query fails, the error is shown, received shows as 0
+                            ' and the balance equals the full issued quantity.
                             list.Items(k).SubItems.Add(bl3)
                             c2 = dg - bl3
                             list.Items(k).SubItems.Add(c2)

@@ -216,6 +216,8 @@ Partial Public Class issueorderReport
                             list.Items(i).SubItems.Add(a4)
 
                         Catch ex As Exception
+                            If rd25 IsNot Nothing Then rd25.Close()
+                            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
                             list.Items(i).SubItems.Add(itot)
                             a4 = a2 - itot
                             list.Items(i).SubItems.Add(a4)
