@@ -168,7 +168,7 @@ Partial Public Class Issueorder2
     ''' </summary>
     Function loadColor()
         Dim cmdda As New MySqlCommand
-        Dim dr As MySqlDataReader
+        Dim dr As MySqlDataReader = Nothing
         Try
             Dim query As String
             query = "select distinct(color) from sheetdetails  order by color"
@@ -182,7 +182,7 @@ Partial Public Class Issueorder2
             End While
             dr.Close()
         Catch ex As Exception
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
 
         End Try
 
