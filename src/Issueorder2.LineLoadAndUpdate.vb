@@ -372,6 +372,7 @@ Partial Public Class Issueorder2
         Dim area As Decimal
         Dim MasterPrice As Decimal = 0
         Dim dr2 As MySqlDataReader
+        Dim dr1 As MySqlDataReader = Nothing
         area = 0
         strUnit = ""
         var = 0
@@ -402,7 +403,7 @@ Partial Public Class Issueorder2
                 sqly = "select * from issueorder where id=@id "
                 cmd = New MySqlCommand(sqly, con)
                 cmd.Parameters.AddWithValue("@id", dr2.GetString(0))
-                Dim dr1 As MySqlDataReader = cmd.ExecuteReader
+                dr1 = cmd.ExecuteReader
                 test = False
                 While dr1.Read
                     ' A row counts only when both CheckGreaterMonth calls hold: one against the
@@ -460,6 +461,7 @@ Partial Public Class Issueorder2
 
 
         Catch ex As Exception
+            If dr1 IsNot Nothing Then dr1.Close()
             If dr2 IsNot Nothing Then dr2.Close()
             con4.Close()
 
