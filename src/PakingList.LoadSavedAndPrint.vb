@@ -84,8 +84,8 @@ Partial Public Class PakingList
                 txtpakno.Text = packingno
                 txtInvoiceNo.Text = datrd.GetString(4)
 
-                datrd.Close()
             End If
+            datrd.Close()
         Catch ex As Exception
             datrd.Close()
         End Try
@@ -101,8 +101,8 @@ Partial Public Class PakingList
                 datrd.Read()
                 ' Only the first MarksNo row is shown, even if several exist.
                 txtMarksNo.Text = datrd.GetString(0)
-                datrd.Close()
             End If
+            datrd.Close()
         Catch ex As Exception
             datrd.Close()
         End Try
@@ -301,8 +301,8 @@ Partial Public Class PakingList
                 txtpakno.Text = packingno
                 txtInvoiceNo.Text = datrd.GetString(4)
 
-                datrd.Close()
             End If
+            datrd.Close()
         Catch ex As Exception
             datrd.Close()
         End Try
@@ -317,8 +317,8 @@ Partial Public Class PakingList
             If datrd.HasRows Then
                 datrd.Read()
                 txtMarksNo.Text = datrd.GetString(0)
-                datrd.Close()
             End If
+            datrd.Close()
         Catch ex As Exception
             datrd.Close()
         End Try

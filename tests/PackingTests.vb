@@ -187,6 +187,15 @@ Public Class PackingTests
             Assert.Equal(0, Sql("select * from packingdetail where carpetno='PKT-R1'").Rows.Count)
             Assert.Equal(1, Sql("select instock from finishedstock where baleno='PKT-R1'").Rows(0)(0))
             Assert.Equal(1, f.PackingList.Items.Count)
+            ' a list without its info row loads too, and the lists can be shown again after it
+            Sql("delete from packinginfo where packinglistno='990002'")
+            Fire(f.LoadPacking, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            Do While f.BackgroundWorker1.IsBusy
+                Application.DoEvents()
+            Loop
+            Assert.Equal({"PKT-R2"}, f.PackingList.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(5).Text))
+            Fire(f.Button11, "Click")
+            Assert.Contains("990002", f.LoadPacking.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
         Finally
             f.Close()
         End Try
