@@ -380,11 +380,14 @@ Partial Public Class PakingList
             ElseIf MsgBox("Are you want to Save ?", MsgBoxStyle.YesNo, "Confirmation") = MsgBoxResult.No Then
                 Exit Sub
             Else
-                ' General data, then info, then detail is saved. The sequence stops at the first
-                ' failure, and rows written by earlier steps stay in place.
+                ' General data, then info, then detail is saved in one transaction. The sequence
+                ' stops at the first failure, and rows written by earlier steps are rolled back, so
+                ' the same packing list number can be saved again.
+                Dim tr As MySqlTransaction = con.BeginTransaction()
                 Try
                     saveGeneralPackingData()
                 Catch ex As Exception
+                    tr.Rollback()
                     MsgBox("Error While Saving Data of Packing General", MsgBoxStyle.Exclamation, "Error!")
                     Exit Sub
                 End Try
@@ -392,6 +395,7 @@ Partial Public Class PakingList
                 Try
                     savePackingInfoData()
                 Catch ex As Exception
+                    tr.Rollback()
                     MsgBox("Error While Saving Data of Packing Info", MsgBoxStyle.Exclamation, "Error!")
                     Exit Sub
                 End Try
@@ -399,10 +403,11 @@ Partial Public Class PakingList
                 Try
                     savePackingDetailData()
                 Catch ex As Exception
+                    tr.Rollback()
                     MsgBox("Error While Saving Data of Packing Detail", MsgBoxStyle.Exclamation, "Error!")
                     Exit Sub
                 End Try
-
+                tr.Commit()
 
                 MsgBox("Successfully Saved", MsgBoxStyle.Information, "Saved")
                 ' The form is reset only after all three saves succeed, so a failed save keeps the
