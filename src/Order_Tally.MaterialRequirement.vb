@@ -38,7 +38,8 @@ Partial Public Class Order_Tally
                 matname = reader6.GetString(5)
                 l = Len(reader6.GetString(5))
                 ' The loop keeps the text before the last space, so "Red Wool 2/40" gives "Red
-                ' Wool". A name with no space leaves mname as it was for the previous row.
+                ' Wool". A name with no space is kept whole.
+                mname = matname
                 For o = 1 To l
                     co = Mid((matname), o, 1)
                     If (co = " ") Then
