@@ -937,10 +937,10 @@ Public Class Order_and_Material_Report
                     con1.Open()
                     rowfound = False
                     ' This check uses only the contractor id and slip taken from isucancel columns
-                    ' 0 and 5.
+                    ' 1 and 2.
                     com = New MySql.Data.MySqlClient.MySqlCommand("select * from mapno where id=@id and slipno=@slipno", con1)
-                    com.Parameters.AddWithValue("@id", dr.GetString(0))
-                    com.Parameters.AddWithValue("@slipno", dr.GetString(5))
+                    com.Parameters.AddWithValue("@id", dr.GetString(1))
+                    com.Parameters.AddWithValue("@slipno", dr.GetString(2))
                     drcon = com.ExecuteReader
 
                     While drcon.Read

@@ -470,10 +470,13 @@ Public Class OrderSheetTests
         Dim r = MapReport()
         Sql("insert into isucancel values ('T5W','T5W','T5S12','2','1','SUB1','','F','5x8','T5OS11','12/04/2026','R')")
         Sql("insert into isumaterialreq values ('T5W','T5OS11','T5S12','HS KATI 60C','',1.5), ('T5W','T5OS11','T5S12','HS KATI 60C','',2)")
+        Sql("insert into mapno values ('12/04/2026','T5S12','T5W','T5M2','T5Q','T5D','Red','5x8','1')")
         r.CheckBox1.Checked = True
         Run(Sub() Fire(r.Button12, "Click"))
         Dim rows = Report(" Order_Material_Report")
         Assert.Equal("T5 Weaver|T5S12 / R|12/04/2026| T5Q| T5D|Red|5x8|2|80.00|SUB1|SUB1|T5B|3.5", String.Join("|", rows(6).Take(13)))
+        ' The returned slip T5S12 has a map, so column 18 is marked.
+        Assert.Equal(" - ", rows(6)(17))
         Dim opened = ""
         Run(Sub() Fire(r.Button1, "Click"), , Sub(d)
                                                   opened = d.GetType().Name
