@@ -511,16 +511,16 @@ Public Class Buyer
         End If
 
         Try
-            ' The buyer row is deleted before its rates. Both use the code in txtbcode, not the
-            ' one originally loaded.
+            ' The buyer row is deleted before its rates. Both use the code as loaded, held in
+            ' txtbcod2, not the one typed in txtbcode.
             Dim qry As String = "delete from buyer where bcode=@bcode"
             Dim adp As New MySql.Data.MySqlClient.MySqlCommand(qry, TORVAVIK.components.con)
-            adp.Parameters.AddWithValue("@bcode", txtbcode.Text)
+            adp.Parameters.AddWithValue("@bcode", txtbcod2.Text)
             adp.ExecuteNonQuery()
 
             Dim qry2 = "delete from buyerrate where bcode=@bcode"
             Dim adp2 As New MySql.Data.MySqlClient.MySqlCommand(qry2, TORVAVIK.components.con)
-            adp2.Parameters.AddWithValue("@bcode", txtbcode.Text)
+            adp2.Parameters.AddWithValue("@bcode", txtbcod2.Text)
             adp2.ExecuteNonQuery()
 
             MsgBox("Record Deleted sucessfully", MsgBoxStyle.Information, "Deleted")

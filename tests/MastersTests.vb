@@ -109,9 +109,10 @@ Public Class MastersTests
 
     <Fact>
     Public Sub BuyerListEditsRenamesAndDeletesABuyer()
-        Sql("delete from buyer where bcode in ('TM-B2','TM-B3')")
+        Sql("delete from buyer where bcode in ('TM-B2','TM-B3','TM-B12')")
         Sql("delete from buyerrate where bcode in ('TM-B2','TM-B3')")
         Sql("insert into buyer (bcode,bname,street,imgloc) values ('TM-B2','Old Name','St','pic.png')")
+        Sql("insert into buyer (bcode,bname,street) values ('TM-B12','Other Buyer','St')")
         Sql("insert into buyerrate values ('TM-B2','Q1','D1','10.00','5x8')")
         Dim o As New ordersheet
         Dim loaded As String = Nothing
@@ -130,12 +131,17 @@ Public Class MastersTests
                               End Sub)
                      Assert.Contains("TM-B3|New Name|St|||", Cells(l.ListView1))
                      Pick(l.ListView1, "TM-B3")
-                     OnDialog(Sub() Fire(l.btnedit, "Click"), Sub(e) Fire(DirectCast(e, Buyer).btndelete, "Click"))
+                     ' The code box edited before the delete: the loaded buyer goes, not the one typed.
+                     OnDialog(Sub() Fire(l.btnedit, "Click"), Sub(e)
+                                                                  DirectCast(e, Buyer).txtbcode.Text = "TM-B12"
+                                                                  Fire(DirectCast(e, Buyer).btndelete, "Click")
+                                                              End Sub)
                  End Sub)
         o.Dispose()
         Assert.Equal("Old Name|pic.png|1", loaded)
         Assert.False(Buyer_update)
         Assert.Empty(Col("select * from buyer where bcode in ('TM-B2','TM-B3')"))
+        Assert.Equal({"Other Buyer"}, Col("select bname from buyer where bcode='TM-B12'"))
         Assert.Empty(Col("select * from buyerrate where bcode in ('TM-B2','TM-B3')"))
     End Sub
 
