@@ -1469,6 +1469,21 @@ Partial Public Class Order_Tally
                             xlsht1.Cells(matrow, 7) = " " & reader1.GetString(0)
                             xlsht1.Cells(matrow, 8) = "0.000"
                             xlsht1.Cells(matrow, 9) = Format(iok, "0.000")
+                            If mat = "Kati" Or mat = "N.Z. WOOL" Or mat = "KATI 60C" Or mat = "8 C WOOL" Or mat = "WOOL" Or mat = "Indian Wool" Or mat = "WOOL PET" Or mat = "60 C INDIAN WOOL" Or mat = "Woollen Yarn" Or mat = "NATURAL WOOL" Or mat = "NYLON" Or mat = "HAND SPAIN" Then
+                                isswool = isswool + Format(iok, "0.000")
+                            End If
+                            If mat = "VISCOSE" Or mat = "STAPLE" Or mat = "8 PLY 2/32" Or mat = "5 PLY 2/16" Or mat = "SILK" Or mat = "BAMBOO SILK" Or mat = "RAYAN SILK" Or mat = "0 C SILK" Then
+                                isssilk = isssilk + Format(iok, "0.000")
+                            End If
+                            If mat = "POLYESTER" Or mat = "POLYSTER" Or mat = "2/10" Or mat = "Polyester" Or mat = "Polyster" Then
+                                isspoly = isspoly + Format(iok, "0.000")
+                            End If
+                            If mat = "Soot" Or mat = "Bana" Or mat = "BANA" Or mat = "CONE" Or mat = "Tharri" Or mat = "60 C 2 PLY" Or mat = "THARRI" Or mat = "COTTON BANA" Or mat = "60 C INDIAN W" Or mat = "COTTON" Then
+                                issbana = issbana + Format(iok, "0.000")
+                            End If
+                            If mat = "TANA" Or mat = "COTTON TANA" Or mat = "6/6" Or mat = "TAANA" Or mat = "8/6" Or mat = "COAN" Or mat = "DT 9/6" Or mat = "10/10" Or mat = "12/20" Or mat = "7/6" Or mat = "4/3" Then
+                                isstana = isstana + Format(iok, "0.000")
+                            End If
 
                             con2.Open()
                             Dim cred11 As String

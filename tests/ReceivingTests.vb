@@ -5,7 +5,7 @@ Public Class ReceivingTests
     ''' <summary>Weaver T8W with slip T8/1 on order T8OS: 5 pieces of Q8/D8/C8 5x8 (sheet line 1, bales 1-5).</summary>
     Private Sub Issued()
         Start()
-        For Each t In {"issueorder", "isudetails", "isumasterrate", "recieved", "recieved_ret"}
+        For Each t In {"issueorder", "isudetails", "isumasterrate", "recieved", "recieved_ret", "issuedmaterial", "creditmaterial"}
             Sql("delete from " & t & " where id = @p0", "T8W")
         Next
         For Each t In {"sheetdetails", "ordersheet", "orderoptions", "rawstock", "finishingstock", "finishedstock"}
@@ -417,5 +417,24 @@ Public Class ReceivingTests
                              End Sub)
             Assert.Contains(" WOOL" & vbTab & " W8" & vbTab & "160.000", text)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub TallyByMaterialCountsAllIssuedYarnInItsGroup()
+        Dim text = Tally(Sub(f)
+                             ' 3 kg of tana issued and 0.25 kg returned twice, though no design of the weaver needs tana.
+                             Sql("insert into issuedmaterial (id, osno, slipno, dat, material, submaterial, quantity) values ('T8W', 'T8OS', 'T8/1', '10/04/2026', 'TANA', 'T8T', 3)")
+                             Sql("insert into creditmaterial (id, slipno, dat, material, submaterial, quantity) values ('T8W', 'T8/1', '11/04/2026', 'TANA', 'T8T', 0.25), ('T8W', 'T8/1', '12/04/2026', 'TANA', 'T8T', 0.25)")
+                             Sql("delete from materialsetting2 where quality = 'Q8'")
+                             Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity) values ('Q8', 'D8', 'WOOL', 'W8', 0.5)")
+                             f.CheckBox7.Checked = True
+                             f.ComboBox1.Text = "T8W"
+                             f.Datfrom.Value = New Date(2026, 4, 1)
+                             f.Datto.Value = New Date(2026, 4, 30)
+                             f.CheckBox4.Checked = True
+                             f.RadioButton2.Checked = True
+                         End Sub)
+        ' Net tana issued is 3 - 0.5.
+        Assert.Matches("Tot.WT-Iss.\t[^\t]*\t2.500\t", text)
     End Sub
 End Class
