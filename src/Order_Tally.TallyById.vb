@@ -1490,6 +1490,7 @@ Partial Public Class Order_Tally
                             Dim cred12 As MySqlCommand
                             Dim cred13 As MySqlDataReader
                             Dim cred4 As Decimal = 0
+                            Dim cred5 As Decimal = 0
 
                             cred11 = "select * from creditmaterial where material=@material and submaterial=@submaterial and id=@id"
                             cred12 = New MySqlCommand(cred11, con2)
@@ -1504,6 +1505,7 @@ Partial Public Class Order_Tally
 
                                         Try
                                             cred4 = cred13.GetString(5)
+                                            cred5 = cred5 + cred4
                                         Catch ex As Exception
 
                                         End Try
@@ -1535,19 +1537,19 @@ Partial Public Class Order_Tally
 
                             End Try
 
-                            xlsht1.Cells(matrow, 10) = Format(cred4, "0.000")
+                            xlsht1.Cells(matrow, 10) = Format(cred5, "0.000")
 
 
                             If RadioButton1.Checked = True Then
-                                xlsht1.Cells(matrow, 11) = Format(0 - iok + cred4, "0.000")
+                                xlsht1.Cells(matrow, 11) = Format(0 - iok + cred5, "0.000")
                                 balancetotal = balancetotal + Format(0 - iok, "0.000")
                             Else
-                                xlsht1.Cells(matrow, 11) = Format(0 - iok + cred4, "0.000")
+                                xlsht1.Cells(matrow, 11) = Format(0 - iok + cred5, "0.000")
                                 balancetotal = balancetotal + (Format(0 - iok, "0.000"))
                             End If
 
                             openweighttotal = openweighttotal + iok
-                            ttl2amtt = ttl2amtt + cred4
+                            ttl2amtt = ttl2amtt + cred5
                             xlsht1.Cells(matrow, 12) = 0
                             matrow = matrow + 1
 

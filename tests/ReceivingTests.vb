@@ -436,5 +436,7 @@ Public Class ReceivingTests
                          End Sub)
         ' Net tana issued is 3 - 0.5.
         Assert.Matches("Tot.WT-Iss.\t[^\t]*\t2.500\t", text)
+        ' The tana row returns both 0.25 kg.
+        Assert.Contains(" TANA" & vbTab & " T8T" & vbTab & "0.000" & vbTab & "3.000" & vbTab & "0.500" & vbTab & "-2.500", text)
     End Sub
 End Class
