@@ -1147,18 +1147,23 @@ Partial Public Class Order_Tally
                             End Try
                             If xmat = "Kati" Or xmat = "N.Z. WOOL" Or xmat = "KATI 60C" Or xmat = "8 C WOOL" Or xmat = "WOOL" Or xmat = "Indian Wool" Or xmat = "WOOL PET" Or xmat = "60 C INDIAN WOOL" Or xmat = "Woollen Yarn" Or xmat = "NATURAL WOOL" Or xmat = "NYLON" Or xmat = "HAND SPAIN" Then
                                 retwool = retwool + Format(xret, "0.000")
+                                isuwool = isuwool + Format(xisu, "0.000")
                             End If
                             If xmat = "VISCOSE" Or xmat = "STAPLE" Or xmat = "8 PLY 2/32" Or xmat = "5 PLY 2/16" Or xmat = "SILK" Or xmat = "BAMBOO SILK" Or xmat = "RAYAN SILK" Or xmat = "0 C SILK" Then
                                 retsilk = retsilk + Format(xret, "0.000")
+                                isusilk = isusilk + Format(xisu, "0.000")
                             End If
                             If xmat = "POLYESTER" Or xmat = "POLYSTER" Or xmat = "2/10" Or xmat = "Polyester" Or xmat = "Polyster" Then
                                 retpoly = retpoly + Format(xret, "0.000")
+                                isupoly = isupoly + Format(xisu, "0.000")
                             End If
                             If xmat = "Soot" Or xmat = "Bana" Or xmat = "BANA" Or xmat = "CONE" Or xmat = "Tharri" Or xmat = "60 C 2 PLY" Or xmat = "THARRI" Or xmat = "COTTON BANA" Or xmat = "60 C INDIAN W" Or xmat = "COTTON" Then
                                 retcotton = retcotton + Format(xret, "0.000")
+                                isucotton = isucotton + Format(xisu, "0.000")
                             End If
                             If xmat = "TANA" Or xmat = "COTTON TANA" Or xmat = "6/6" Or xmat = "TAANA" Or xmat = "8/6" Or xmat = "COAN" Or xmat = "DT 9/6" Or xmat = "10/10" Or xmat = "12/20" Or xmat = "7/6" Or xmat = "4/3" Then
                                 rettana = rettana + Format(xret, "0.000")
+                                isutana = isutana + Format(xisu, "0.000")
                             End If
                             xlWrkSht.Cells(jjc, 10) = Format(xret, "0.000")
                             If RadioButton1.Checked = True Then

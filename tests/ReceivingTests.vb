@@ -421,22 +421,25 @@ Public Class ReceivingTests
 
     <Fact>
     Public Sub TallyByMaterialCountsAllIssuedYarnInItsGroup()
-        Dim text = Tally(Sub(f)
-                             ' 3 kg of tana issued and 0.25 kg returned twice, though no design of the weaver needs tana.
-                             Sql("insert into issuedmaterial (id, osno, slipno, dat, material, submaterial, quantity) values ('T8W', 'T8OS', 'T8/1', '10/04/2026', 'TANA', 'T8T', 3)")
-                             Sql("insert into creditmaterial (id, slipno, dat, material, submaterial, quantity) values ('T8W', 'T8/1', '11/04/2026', 'TANA', 'T8T', 0.25), ('T8W', 'T8/1', '12/04/2026', 'TANA', 'T8T', 0.25)")
-                             Sql("delete from materialsetting2 where quality = 'Q8'")
-                             Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity) values ('Q8', 'D8', 'WOOL', 'W8', 0.5)")
-                             f.CheckBox7.Checked = True
-                             f.ComboBox1.Text = "T8W"
-                             f.Datfrom.Value = New Date(2026, 4, 1)
-                             f.Datto.Value = New Date(2026, 4, 30)
-                             f.CheckBox4.Checked = True
-                             f.RadioButton2.Checked = True
-                         End Sub)
-        ' Net tana issued is 3 - 0.5.
-        Assert.Matches("Tot.WT-Iss.\t[^\t]*\t2.500\t", text)
-        ' The tana row returns both 0.25 kg.
-        Assert.Contains(" TANA" & vbTab & " T8T" & vbTab & "0.000" & vbTab & "3.000" & vbTab & "0.500" & vbTab & "-2.500", text)
+        For Each slip In {"", "T8/1"}
+            Dim text = Tally(Sub(f)
+                                 ' 3 kg of tana issued and 0.25 kg returned twice, though no design of the weaver needs tana.
+                                 Sql("insert into issuedmaterial (id, osno, slipno, dat, material, submaterial, quantity) values ('T8W', 'T8OS', 'T8/1', '10/04/2026', 'TANA', 'T8T', 3)")
+                                 Sql("insert into creditmaterial (id, slipno, dat, material, submaterial, quantity, challan) values ('T8W', 'T8/1', '11/04/2026', 'TANA', 'T8T', 0.25, 'T8/1'), ('T8W', 'T8/1', '12/04/2026', 'TANA', 'T8T', 0.25, 'T8/1')")
+                                 Sql("delete from materialsetting2 where quality = 'Q8'")
+                                 Sql("insert into materialsetting2 (quality, design, material, submaterial, quantity) values ('Q8', 'D8', 'WOOL', 'W8', 0.5)")
+                                 f.CheckBox7.Checked = True
+                                 f.ComboBox1.Text = "T8W"
+                                 f.cmbslip.Text = slip
+                                 f.Datfrom.Value = New Date(2026, 4, 1)
+                                 f.Datto.Value = New Date(2026, 4, 30)
+                                 f.CheckBox4.Checked = True
+                                 f.RadioButton2.Checked = True
+                             End Sub)
+            ' Net tana issued is 3 - 0.5.
+            Assert.Matches("Tot.WT-Iss.\t[^\t]*\t2.500\t", text)
+            ' The tana row returns both 0.25 kg.
+            Assert.Contains(" TANA" & vbTab & " T8T" & vbTab & "0.000" & vbTab & "3.000" & vbTab & "0.500" & vbTab & "-2.500", text)
+        Next
     End Sub
 End Class
