@@ -283,6 +283,7 @@ Partial Public Class pur_report
                         record6.Close()
                         con1.Close()
                         con5.Close()
+                        MsgBox(ex.Message)
                     End Try
 
                 Next A
@@ -461,6 +462,7 @@ Partial Public Class pur_report
                         record6.Close()
                         con1.Close()
                         con5.Close()
+                        MsgBox(ex.Message)
                     End Try
 
                 Next A

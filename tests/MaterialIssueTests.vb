@@ -578,7 +578,7 @@ Public Class MaterialIssueTests
     Public Sub StockSummaryBySizeTakesDesignAndColourWithoutQuality()
         Sql("delete from finishedstock where baleno like 'T10B%'")
         Sql("delete from purchase where baleno like 'T10B%'")
-        Sql("delete from sizescale where msize='T10M'")
+        Sql("delete from sizescale where msize='T10M' or fsize='6.6x9.6'")
         For Each p In {"T10B1|T10IVORY", "T10B2|T10NAVY"}.Select(Function(x) x.Split("|"c))
             Sql("insert into finishedstock values ('T10-PO',@p0,'T10PQ','T10PD','5x8',@p1,'RECT',1,'F','','','03/06/2026','1')", p(0), p(1))
             Sql("insert into purchase values ('T10-PO','03/06/2026','9171',@p0,'T10SUP','T10PQ','T10PD','5x8','RED',100,'F',50,'RECT','T10 ROAD','3','26','1')", p(0))
@@ -594,7 +594,17 @@ Public Class MaterialIssueTests
         r.cmbcolor.Text = "T10IVORY"
         Fire(r.Button3, "Click")
         Dim summary = CType(r.BindingSource.DataSource, List(Of classPayReport)).Select(Function(x) x.Pcs & ";" & x.Area & ";" & x.GrossAmount & ";" & x.Penalty & ";" & x.NetAmount).ToArray()
+        ' A standard size written with foot marks cannot be read as a number: the report says so, with a size chosen or not.
+        Sql("insert into sizescale values ('6.6x9.6','6''x9''','T10Y')")
+        Sql("insert into finishedstock values ('T10-PO','T10B3','T10PQ','T10PD','6.6x9.6','T10IVORY','RECT',1,'F','','','03/06/2026','1')")
+        r.cmbsize.Text = "6'x9'"
+        Said.Clear()
+        Run(Sub() Fire(r.Button3, "Click"))
+        r.cmbsize.Text = ""
+        Run(Sub() Fire(r.Button3, "Click"))
         r.Close()
         Assert.Equal({"1;40.00;4000.00;50;3950.00"}, summary)
+        Assert.Equal(2, Said.Count)
+        Assert.All(Said, Sub(m) Assert.Contains("6'", m))
     End Sub
 End Class
