@@ -474,7 +474,7 @@ Public Class CISProductionStatusReport
 			dr.Close()
 
 		Catch ex As Exception
-
+			Return False
 		Finally
 			Try
 				dr.Close()
