@@ -25,10 +25,11 @@ Partial Public Class StockReport
         xlWS.Cells(2, 1) = ""
 
         If RadioButton8.Checked = True Then
+            Dim dr As MySqlDataReader = Nothing
+            Dim dr2 As MySqlDataReader = Nothing
             Try
                 Dim query As String
                 Dim mycmd, mycmd2 As MySqlCommand
-                Dim dr, dr2 As MySqlDataReader
 
                 If CheckBox19.Checked Then
                     query = "select distinct(design) from finishedstock where instock=1 and osno=@osno"
@@ -106,6 +107,10 @@ Partial Public Class StockReport
 
             Catch ex As Exception
 
+            Finally
+                If dr2 IsNot Nothing AndAlso Not dr2.IsClosed Then dr2.Close()
+                If con1.State = System.Data.ConnectionState.Open Then con1.Close()
+                If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             End Try
 
         ElseIf RadioButton6.Checked = True Then
