@@ -106,7 +106,7 @@ Partial Public Class StockReport
                 dr.Close()
 
             Catch ex As Exception
-
+                MsgBox("Error in Retriving data: " & ex.Message, MsgBoxStyle.Information, "Error")
             Finally
                 If dr2 IsNot Nothing AndAlso Not dr2.IsClosed Then dr2.Close()
                 If con1.State = System.Data.ConnectionState.Open Then con1.Close()
