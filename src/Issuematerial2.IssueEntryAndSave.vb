@@ -61,6 +61,7 @@ Partial Public Class Issuematerial2
             cmbsubmaterial.Text = ListView1save.Items(index_s).SubItems(1).Text
             txtqnty.Text = ListView1save.Items(index_s).SubItems(2).Text
             txtcolor.Text = ListView1save.Items(index_s).SubItems(3).Text
+            txtrate.Text = ListView1save.Items(index_s).SubItems(4).Text
         Next index_s
         btnAdd.Text = "&Update"
     End Sub

@@ -70,9 +70,15 @@ Public Class MaterialIssueTests
         Assert.Equal(CStr(gp), f.txtinvoice.Text)
         f.ListView4.Items(0).Selected = True
         Assert.Equal("48.000", f.txtqnty.Text)
-        f.txtcolor.Text = "L10"
+        f.txtcolor.Text = "L10" : f.txtrate.Text = "5"
         Run(Sub() Fire(f.btnAdd, "Click"))
-        Assert.Equal({"T10CAT|T10WOOL|48.000|L10|"}, Rows(f.ListView1save))
+        Assert.Equal({"T10CAT|T10WOOL|48.000|L10|5"}, Rows(f.ListView1save))
+        ' With another rate typed meanwhile, the line picked again and updated keeps its own.
+        f.txtrate.Text = "7"
+        f.ListView1save.Items(0).Selected = True
+        Fire(f.ListView1save, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Run(Sub() Fire(f.btnAdd, "Click"))
+        Assert.Equal({"T10CAT|T10WOOL|48.000|L10|5"}, Rows(f.ListView1save))
         Fire(f.Button9, "Click")
         Assert.Equal(1, f.ListView4.Items.Count)
         Run(Sub() Fire(f.btnissue, "Click"))
