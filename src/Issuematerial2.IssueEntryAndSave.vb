@@ -54,6 +54,8 @@ Partial Public Class Issuematerial2
     End Function
 
     Private Sub ListView1save_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1save.MouseClick
+        ' The issued lines and their totals shown for review are not entry lines to edit.
+        If btnshowissuedmate.Text = "Hide" Then Exit Sub
         indexes_s = ListView1save.SelectedIndices
         ' index_s keeps the last selected row. Update in btnAdd_Click writes back to that row.
         For Each index_s In indexes_s

@@ -213,6 +213,10 @@ Public Class MaterialIssueTests
         Assert.Equal("||Total||12.5", xl(13))
         Fire(f.btnShowDetails, "Click")
         Assert.Equal({"T10CAT|12.5"}, Rows(f.ListView1save))
+        ' A totals line clicked in review is no entry line to edit.
+        f.ListView1save.Items(0).Selected = True
+        Fire(f.ListView1save, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal("&Add", f.btnAdd.Text)
         Dim pass As String() = Nothing
         Run(Sub() Fire(f.Button7, "Click"), onDialog:=Sub(d)
                                                             Dim g = DirectCast(d, Gatepass2)
