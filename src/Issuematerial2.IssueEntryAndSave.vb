@@ -68,11 +68,12 @@ Partial Public Class Issuematerial2
         btnAdd.Text = "&Update"
     End Sub
     ''' <summary>
-    ''' The empty loop leaves ind at the last selected index. btnremove_Click removes the row at
-    ''' that index.
+    ''' The empty loop leaves ind at the last selected index, or -1 when none is selected.
+    ''' btnremove_Click removes the row at that index.
     ''' </summary>
     Private Sub ListView1save_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1save.SelectedIndexChanged
         index = ListView1save.SelectedIndices
+        ind = -1
         For Each ind In index
         Next
     End Sub

@@ -161,6 +161,10 @@ Public Class MaterialIssueTests
         f.CheckBox2.Checked = True
         f.cmbmaterial.Text = "T10CAT" : f.cmbsubmaterial.Text = "T10WOOL" : f.txtcolor.Text = "L10" : f.txtqnty.Text = "5"
         Run(Sub() Fire(f.btnAdd, "Click"))
+        ' Remove again with no line selected takes nothing off.
+        Said.Clear()
+        Run(Sub() Fire(f.btnremove, "Click"))
+        Assert.Contains("There are no data for delete", String.Join(" ", Said))
         Run(Sub() Fire(f.btnissue, "Click"))
         Assert.Equal("100|95", Stock())
         f.Close()
