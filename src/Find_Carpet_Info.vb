@@ -146,7 +146,7 @@ Public Class Find_Carpet_Info
 
             Dim dat, query2, slipno As String
             Dim ino As String
-            Dim dr As MySqlDataReader
+            Dim dr As MySqlDataReader = Nothing
             Dim dr4 As MySqlDataReader
             Dim i As Integer = 0
 
@@ -284,7 +284,7 @@ Public Class Find_Carpet_Info
 
 
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             ' From here the remaining columns follow the header order: temp stock date, finished
             ' stock date, bale and invoice numbers, then finishing name and type. A miss adds
@@ -572,7 +572,7 @@ Public Class Find_Carpet_Info
                 con1.Close()
             End Try
             i = i + 1
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End If
 
     End Function
@@ -584,7 +584,7 @@ Public Class Find_Carpet_Info
         Dim carpetfound, stockflag As Boolean
         Dim query1 As String
         Dim startbale, endbale, bale As String
-        Dim dr As MySqlDataReader
+        Dim dr As MySqlDataReader = Nothing
         Dim dr2 As MySqlDataReader
         Dim i As Integer = 0
         If txtcrpno.Text = "" Then
@@ -743,7 +743,7 @@ Public Class Find_Carpet_Info
 
                 dr.Close()
             Catch ex As Exception
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             ' This fallback runs when no issueorder match produced a row. The entered number is
             ' looked up as a bale in purchase, then in finishedstock. Purchase rows put "-" in the

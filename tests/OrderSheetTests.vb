@@ -396,6 +396,14 @@ Public Class OrderSheetTests
         Assert.Equal("T5OS12|T5C1|T5Q|T5D|Red|5x8|T5W|02/04/2026|S5|05/05/2026|---|---|PB5|INV5|T5FIN|Repair", String.Join("|", row))
         Run(Sub() Fire(f.Button6, "Click"))
         Assert.Equal(String.Join("|", row), String.Join("|", Report("Print_Findcarp.no")(6)))
+        ' With the shared connection closed, the stock lookup fails and no row is added.
+        con.Close()
+        Try
+            Run(Sub() Fire(f.Button1, "Click"), DialogResult.Yes)
+        Finally
+            con.Open()
+        End Try
+        Assert.Equal(1, f.list.Items.Count)
         f.Close()
     End Sub
 
@@ -412,6 +420,15 @@ Public Class OrderSheetTests
         Run(Sub() Fire(f.Button1, "Click"))
         Dim row = f.list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)
         Assert.Equal("T5OS13|T5E1/T5BC1|T5Q|T5D|Blue|4x6|T5W|02/04/2026|S6|09/05/2026|---|---|---|---|---|---", String.Join("|", row))
+        ' With the shared connection closed, the issue order lookup fails and the carpet is not found.
+        con.Close()
+        Try
+            Run(Sub() Fire(f.Button1, "Click"))
+        Finally
+            con.Open()
+        End Try
+        Assert.Equal(1, f.list.Items.Count)
+        Assert.Contains("Carpet No Not Found.", Said.Last())
         f.Close()
     End Sub
 
