@@ -942,7 +942,7 @@ Public Class Find_Carpet_Info
                 End While
                 If stockflag = True Then
                     list.Items(i).SubItems.Add(dr2.GetString(1))
-                    list.Items(i).SubItems.Add("THOKAI")
+                    list.Items(i).SubItems.Add("Color Cut")
                     dr2.Close()
                     con1.Close()
                     dr.Close()
@@ -1040,7 +1040,7 @@ Public Class Find_Carpet_Info
                 End While
                 If stockflag = True Then
                     list.Items(i).SubItems.Add(dr2.GetString(1))
-                    list.Items(i).SubItems.Add("KHATTI")
+                    list.Items(i).SubItems.Add("Thokai")
                     dr2.Close()
                     con1.Close()
                     dr.Close()
@@ -1074,7 +1074,7 @@ Public Class Find_Carpet_Info
                 End While
                 If stockflag = True Then
                     list.Items(i).SubItems.Add(dr2.GetString(1))
-                    list.Items(i).SubItems.Add("COLOUR CUT")
+                    list.Items(i).SubItems.Add("Khatti")
                     dr2.Close()
                     con1.Close()
                     dr.Close()

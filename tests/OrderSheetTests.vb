@@ -411,6 +411,7 @@ Public Class OrderSheetTests
     Public Sub FindCarpetByBuyerNumber()
         Order("T5OS13")
         Sql("delete from recieved where baleno='T5E1'")
+        Sql("delete from finishing5 where baleno='T5E1'")
         Sql("insert into issueorder (id, osno, dat, quantity, tno, slipno, startbale, endbale) values ('T5W','T5OS13','02/04/2026',1,'2','S6','T5BC1','T5E1')")
         Sql("insert into recieved (osno, baleno, recdate) values ('T5OS13','T5E1','09/05/2026')")
         Dim f As New Find_Carpet_Info
@@ -429,6 +430,10 @@ Public Class OrderSheetTests
         End Try
         Assert.Equal(1, f.list.Items.Count)
         Assert.Contains("Carpet No Not Found.", Said.Last())
+        ' A carpet in finishing5 shows the stage name the company number search gives that table.
+        Sql("insert into finishing5 (osno, id, baleno, instock) values ('T5OS13','T5FIN','T5E1',1)")
+        Run(Sub() Fire(f.Button1, "Click"))
+        Assert.Equal("T5FIN|Color Cut", f.list.Items(1).SubItems(14).Text & "|" & f.list.Items(1).SubItems(15).Text)
         f.Close()
     End Sub
 
