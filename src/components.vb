@@ -1270,9 +1270,9 @@ ErrorHandler:   ' Error-handling routine.
         If Not My.Computer.FileSystem.FileExists(Application.StartupPath + "\Imagesnm") Then
             Try
                 FileOpen(1, Application.StartupPath + "\Imagesnm", OpenMode.Output)
-                Write(1, Application.StartupPath + "\Imagesnm")
+                Write(1, Application.StartupPath + "\Images\")
                 FileClose(1)
-                If Not My.Computer.FileSystem.DirectoryExists(Application.StartupPath + "\Imagesnm") Then MkDir(Application.StartupPath + "\Imagesnm")
+                If Not My.Computer.FileSystem.DirectoryExists(Application.StartupPath + "\Images\") Then MkDir(Application.StartupPath + "\Images\")
             Catch ex As Exception
 
             End Try

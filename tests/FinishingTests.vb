@@ -59,11 +59,14 @@ Public Class FinishingTests
     <Fact>
     Public Sub IssueByCarpetNumberSavesTheChallanAndTakesCarpetsOutOfStock()
         Carpet("T12-C1") : Carpet("T12-C2")
+        ' First run: no Imagesnm file yet; choosing the finisher makes it and the folder it names.
+        File.Delete(Path.Combine(Application.StartupPath, "Imagesnm"))
         Dim challan = Val(Sql("select max(challan) from finishing9").Rows(0)(0).ToString()) + 1
         Dim f = Open()
         Pick(f.listIssue, "T12 WASH")
         Assert.Equal(challan.ToString(), f.txtChallanNo.Text)
         f.cmbFinId.Text = "T12F"
+        Assert.True(Directory.Exists(GetImageDirnm()))
         Enter(f.ComboBox1, "T12-C1")
         Enter(f.ComboBox1, "T12-C2")
         Assert.Equal(2, f.ListView1.Items.Count)
