@@ -125,8 +125,9 @@ Partial Public Class recieve
                     carpetNo = Trim(carpetNo)
 
 
-                    ' Each stock table has its own Try, so a failure in one table does not stop
-                    ' the inserts into the others.
+                    ' Each stock table has its own Try. A failed rawstock insert shows the error and
+                    ' stops the save, as a failed received insert does; a failure in the other
+                    ' tables does not stop the inserts after it.
                     Try
                         ' The eighth value is '0' when chkfinsdstk is ticked and '1' otherwise.
                         ' finishingstock follows the same rule.
@@ -140,6 +141,8 @@ Partial Public Class recieve
                         addStockParameters(cs2, carpetNo, siz, d3)
                         cs2.ExecuteNonQuery()
                     Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                        Return False
                     End Try
 
                     ''Saving Finished Stock
@@ -217,6 +220,8 @@ Partial Public Class recieve
                     addStockParameters(cs2, ListView2.Items.Item(i).SubItems(1).Text, siz2, d3)
                     cs2.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                    Return False
                 End Try
 
                 ''Saving Finished Stock
