@@ -126,6 +126,8 @@ Partial Public Class recieve
             ' Rebuilt on every pass so each piece gets the current carpet number, which advances
             ' at the end of the loop.
             gnc = txtcod.Text & " " & txtcno.Text
+            ' A failed stock insert goes on to the caller's error message, as a failed receipt or
+            ' carpet number insert does, and the receipt is not reported saved.
             Try
                 ' When CheckBox8 is checked the raw and finishing rows get '0' and the piece also
                 ' goes to finishedstock with '1'; otherwise they get '1'.
@@ -139,6 +141,7 @@ Partial Public Class recieve
                 AddStockParameters(cmd, gnc, p, tqun, remc)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
             End Try
             Try
                 If CheckBox8.Checked = True Then
@@ -151,7 +154,7 @@ Partial Public Class recieve
                 AddStockParameters(cmd, gnc, p, tqun, remc)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                Throw
             End Try
             If CheckBox8.Checked = True Then
                 Try
@@ -160,7 +163,7 @@ Partial Public Class recieve
                     AddStockParameters(cmd, gnc, p, tqun, remc)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
 
